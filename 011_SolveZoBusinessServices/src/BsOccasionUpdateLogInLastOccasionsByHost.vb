@@ -1,0 +1,20 @@
+''' <summary>
+''' Passes one occasion to the provider's UpdateLogInLastOccasionsByHost in the current session.
+''' </summary>
+Public Class BsOccasionUpdateLogInLastOccasionsByHost
+  Inherits Alnovik.BusinessServices.BusinessService
+
+  Dim _vo As BusinessObjects.VisitOccasion
+
+  Public Sub New(ByVal vo As BusinessObjects.VisitOccasion)
+    MyBase.New()
+    _vo = vo
+
+  End Sub
+
+  Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
+    ServiceManager.CurrentProvider.VisitOccasion.UpdateLogInLastOccasionsByHost(session, _vo)
+
+  End Sub
+
+End Class

@@ -1,0 +1,5 @@
+Imports SolveZo.BusinessObjects
+Imports Alnovik.BusinessServices
+
+Partial Public Interface IVisitOccasionServices
+End Interface

@@ -1,0 +1,2 @@
+Imports SolveZo.BusinessObjects
+Imports Alnovik.BusinessServices

@@ -1,0 +1,5 @@
+Partial Public Class ImportHostfromWebSettingUI
+    Inherits System.Windows.Forms.Form
+    Implements Alnovik.ApplicationFramework.ILocalizable
+
+End Class

@@ -1,0 +1,41 @@
+Imports SolveZo.BusinessObjects
+Imports SolveZo.BusinessObjects.SerializableEnums
+Imports SolveZo.BusinessServices
+Imports SolveZo.Common
+''' <summary>
+''' Unlike ActivateOnHoldOccasionCommand, this has no confirmation, card, parking or wifi steps.
+''' It always notifies the host.
+''' </summary>
+Public Class LoginOnHoldOccasionCommand
+    Inherits ManageOccasionCommandBase
+
+
+    Protected Overrides Sub ManageOccasionList(ByVal list As VisitOccasion.List)
+
+        Dim app = ManagerApplication.Singleton
+
+        Dim session As New Alnovik.BusinessServices.ServiceSession
+
+        For Each vo As VisitOccasion In list
+
+            Dim activaterequest = New BsApplicationActivateOnHoldVisit(vo, VisitOccasion.SourceType.SOFTWAREAPP, app.GlobalSettings, app.LocalSettings, app.GDPRSettings)
+            session.ExecuteService(activaterequest)
+            app.Commands.SendHostMail.Execute(Me, vo)
+            app.Commands.SendHostSMS.Execute(Me, vo)
+
+
+            ' An empty badge id is passed in place of a remembered one. The badge prints only
+            ' when a printer is configured for it.
+            Dim badge As Badge = BadgeHandler.GetStandardBadge(app.GlobalSettings,
+                                                            app.LocalSettings,
+                                                            "")
+            If BadgeHandler.HasPrinter(ManagerApplication.Singleton.LocalSettings, badge.ID) Then
+                app.Commands.PrintBadge.Execute(Me, vo, badge, False)
+            End If
+
+        Next
+
+        app = Nothing
+    End Sub
+
+End Class

@@ -1,0 +1,72 @@
+Partial Class MainUI
+    Inherits System.Windows.Forms.Form
+    Implements Alnovik.ApplicationFramework.ILocalizable
+
+    Friend WithEvents tlsMain As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbNavigateForward As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbSearchExecute As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tstSearch As Alnovik.ApplicationFramework.ToolStripSearchTextbox
+    Friend WithEvents pnlTaskBar As Alnovik.ApplicationFramework.VisualPanel
+    Friend WithEvents pnlPageContainer As Alnovik.ApplicationFramework.VisualPanel
+    Friend WithEvents tsbTest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbNavigateBack As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbHome As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pnlMainArea As Alnovik.ApplicationFramework.VisualPanel
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents tsbHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbReports As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pnlBottom As Alnovik.ApplicationFramework.VisualPanel
+    Friend WithEvents picPageInfo As System.Windows.Forms.PictureBox
+    Friend WithEvents lblPageInfo As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblVersion As System.Windows.Forms.Label
+    Friend WithEvents tsbVisitor As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuSolveZoIn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSolveZoOut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSettings As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuSolveZoinOnHold As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsbLicense As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tmrRefreshLinks As System.Windows.Forms.Timer
+    Friend WithEvents tmrRefreshSearchField As System.Windows.Forms.Timer
+    Friend WithEvents tsbStartPage As System.Windows.Forms.ToolStripButton
+    Friend WithEvents pnlSearch As System.Windows.Forms.Panel
+    Friend WithEvents lblLine8 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents linkFastSearchHost As System.Windows.Forms.LinkLabel
+    Friend WithEvents previewHost As SolveZo.Common.PreviewHostTextBox
+    Friend WithEvents tsbSearchMenu As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tslEmergencyList As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents bwLicenceCheck As System.ComponentModel.BackgroundWorker
+    Friend WithEvents lblUserLocation As System.Windows.Forms.Label
+    Friend WithEvents lblLoginUser As System.Windows.Forms.Label
+    Friend WithEvents pbLocation As System.Windows.Forms.PictureBox
+    Friend WithEvents pbLoginUser As System.Windows.Forms.PictureBox
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents pnlStatus As System.Windows.Forms.Panel
+    Friend WithEvents lblStatusHeader As System.Windows.Forms.LinkLabel
+    Friend WithEvents pnlSignedVisits As System.Windows.Forms.Panel
+    Friend WithEvents lblLine1 As System.Windows.Forms.Label
+    Friend WithEvents lnkShowCurrentlyLoggedIn As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblCurrentVisitCount As System.Windows.Forms.Label
+    Friend WithEvents pnlTodayVisits As System.Windows.Forms.Panel
+    Friend WithEvents lblLine2 As System.Windows.Forms.Label
+    Friend WithEvents lnkShowTodaysVisits As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblTodaysVisitsCount As System.Windows.Forms.Label
+    Friend WithEvents pnlPrebookedVisits As System.Windows.Forms.Panel
+    Friend WithEvents lblLine3 As System.Windows.Forms.Label
+    Friend WithEvents lnkShowOnHoldVisits As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblOnHoldVisitCount As System.Windows.Forms.Label
+    Friend WithEvents pnlTempOutVisits As System.Windows.Forms.Panel
+    Friend WithEvents lblLine4 As System.Windows.Forms.Label
+    Friend WithEvents lnkShowOnLunchVisits As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblOnLunchVisitCount As System.Windows.Forms.Label
+    Friend WithEvents pnlOldVisits As System.Windows.Forms.Panel
+    Friend WithEvents lblLine5 As System.Windows.Forms.Label
+    Friend WithEvents lnkShowOldVisits As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblOldVisitCount As System.Windows.Forms.Label
+    Friend WithEvents pnlLoggedInStaff As System.Windows.Forms.Panel
+
+End Class

@@ -1,0 +1,2 @@
+Imports SolveZo.BusinessServices
+Imports Alnovik.BusinessServices

@@ -1,0 +1,64 @@
+Partial Class UserDefinedFieldSettingsUI
+    Inherits SolveZo.Manager.App.GlobalSettingsPageBase
+
+    Friend WithEvents hdrTop As Alnovik.ApplicationFramework.PageHeader
+    Friend WithEvents chkActiveText1 As CheckBox
+    Friend WithEvents txtNameText1 As TextBox
+    Friend WithEvents lblNameText1 As Label
+    Friend WithEvents lblNameText2 As Label
+    Friend WithEvents txtNameText2 As TextBox
+    Friend WithEvents chkActiveText2 As CheckBox
+    Friend WithEvents lblNameText3 As Label
+    Friend WithEvents txtNameText3 As TextBox
+    Friend WithEvents chkActiveText3 As CheckBox
+    Friend WithEvents lblNameList3 As Label
+    Friend WithEvents txtNameList3 As TextBox
+    Friend WithEvents chkActiveList3 As CheckBox
+    Friend WithEvents lblNameList2 As Label
+    Friend WithEvents txtNameList2 As TextBox
+    Friend WithEvents chkActiveList2 As CheckBox
+    Friend WithEvents lblNameList1 As Label
+    Friend WithEvents txtNameList1 As TextBox
+    Friend WithEvents chkActiveList1 As CheckBox
+    Friend WithEvents lstValues1 As ListBox
+    Friend WithEvents lblListValues1 As Label
+    Friend WithEvents btnValueAdd1 As Alnovik.ApplicationFramework.VisualButton
+    Friend WithEvents btnValueDel1 As Alnovik.ApplicationFramework.VisualButton
+    Friend WithEvents lblListValues2 As Label
+    Friend WithEvents lstValues2 As ListBox
+    Friend WithEvents lblListValues3 As Label
+    Friend WithEvents lstValues3 As ListBox
+    Friend WithEvents lstFieldOrder As ListBox
+    Friend WithEvents lblFieldOrder As Label
+    Friend WithEvents btnOrderDown As Alnovik.ApplicationFramework.VisualButton
+    Friend WithEvents btnOrderUp As Alnovik.ApplicationFramework.VisualButton
+    Friend WithEvents btnValueEdit1 As Alnovik.ApplicationFramework.VisualButton
+    Friend WithEvents btnValueEdit2 As Alnovik.ApplicationFramework.VisualButton
+    Friend WithEvents btnValueDel2 As Alnovik.ApplicationFramework.VisualButton
+    Friend WithEvents btnValueAdd2 As Alnovik.ApplicationFramework.VisualButton
+    Friend WithEvents btnValueEdit3 As Alnovik.ApplicationFramework.VisualButton
+    Friend WithEvents btnValueDel3 As Alnovik.ApplicationFramework.VisualButton
+    Friend WithEvents btnValueAdd3 As Alnovik.ApplicationFramework.VisualButton
+    Friend WithEvents lnkLanguage As LinkLabel
+    Friend WithEvents lblVisibility1 As Label
+    Friend WithEvents udfVisibilityText1 As UserDefFieldVisibilityControl
+    Friend WithEvents udfVisibilityText2 As UserDefFieldVisibilityControl
+    Friend WithEvents lblVisibility2 As Label
+    Friend WithEvents udfVisibilityText3 As UserDefFieldVisibilityControl
+    Friend WithEvents lblVisibility3 As Label
+    Friend WithEvents udfVisibilityList3 As UserDefFieldVisibilityControl
+    Friend WithEvents lblVisibilityList3 As Label
+    Friend WithEvents udfVisibilityList2 As UserDefFieldVisibilityControl
+    Friend WithEvents lblVisibilityList2 As Label
+    Friend WithEvents udfVisibilityList1 As UserDefFieldVisibilityControl
+    Friend WithEvents lblVisibilityList1 As Label
+    Friend WithEvents chkRequiredA1 As CheckBox
+    Friend WithEvents chkRequiredB1 As CheckBox
+    Friend WithEvents chkRequiredC1 As CheckBox
+    Friend WithEvents chkRequiredC2 As CheckBox
+    Friend WithEvents chkRequiredB2 As CheckBox
+    Friend WithEvents chkRequiredA2 As CheckBox
+    Friend WithEvents chkClearFieldA1 As CheckBox
+    Friend WithEvents chkClearFieldB1 As CheckBox
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class VisitInfoUI
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents udfValueB As SolveZo.Common.UserDefinedFieldControl
+    Friend WithEvents chkUDFDataTextValue1 As System.Windows.Forms.CheckBox
+    Friend WithEvents udfValueC As SolveZo.Common.UserDefinedFieldControl
+    Friend WithEvents lblUdfA As System.Windows.Forms.Label
+    Friend WithEvents udfValueA As SolveZo.Common.UserDefinedFieldControl
+    Friend WithEvents lblUDFInfo As System.Windows.Forms.Label
+    Friend WithEvents pnlInfoUDF As System.Windows.Forms.Panel
+    Friend WithEvents udfValueF As SolveZo.Common.UserDefinedFieldControl
+    Friend WithEvents udfValueE As SolveZo.Common.UserDefinedFieldControl
+    Friend WithEvents udfValueD As SolveZo.Common.UserDefinedFieldControl
+    Friend WithEvents lblUdfF As System.Windows.Forms.Label
+    Friend WithEvents lblUdfE As System.Windows.Forms.Label
+    Friend WithEvents lblUdfD As System.Windows.Forms.Label
+    Friend WithEvents chkUDFDataListValue3 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkUDFDataListValue2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkUDFDataTextValue3 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkLogoutVisitor As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents chkPrintwifiBadge As System.Windows.Forms.CheckBox
+    Friend WithEvents chkPrintVisitorBadge As System.Windows.Forms.CheckBox
+    Friend WithEvents chkPrintParkingBadge As System.Windows.Forms.CheckBox
+    Friend WithEvents pnlPrintSetting As Alnovik.ApplicationFramework.VisualPanel
+    Friend WithEvents cmbBadge As System.Windows.Forms.ComboBox
+    Friend WithEvents lblBadge As System.Windows.Forms.Label
+    Friend WithEvents imgVisitor As ImageBox
+    Friend WithEvents pnlpicSignature As System.Windows.Forms.Panel
+    Friend WithEvents picSignature As System.Windows.Forms.PictureBox
+    Friend WithEvents lnkEditVisitorDetail As System.Windows.Forms.LinkLabel
+    Friend WithEvents pnlSurveyHistory As System.Windows.Forms.Panel
+    Friend WithEvents lblSurveName As System.Windows.Forms.Label
+    Friend WithEvents VisitorSurveyHistoryControl1 As SolveZo.Manager.App.VisitorSurveyHistoryControl
+    Friend WithEvents lnkSurveyHistory As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblHostLocation As System.Windows.Forms.Label
+    Friend WithEvents lblHostDepartment As System.Windows.Forms.Label
+    Friend WithEvents cmbLocation As System.Windows.Forms.ComboBox
+    Friend WithEvents chkLocation As System.Windows.Forms.CheckBox
+    Friend WithEvents lblHostTelephone As System.Windows.Forms.Label
+    Friend WithEvents txtHostTelephone As System.Windows.Forms.TextBox
+    Friend WithEvents chkHostTelephone As System.Windows.Forms.CheckBox
+    Friend WithEvents lblHostEmail As System.Windows.Forms.Label
+    Friend WithEvents txtHostEmail As System.Windows.Forms.TextBox
+    Friend WithEvents chkHostEmail As System.Windows.Forms.CheckBox
+    Friend WithEvents lblHostcellphone As System.Windows.Forms.Label
+    Friend WithEvents txtHostCellphone As System.Windows.Forms.TextBox
+    Friend WithEvents chkHostCellPhone As System.Windows.Forms.CheckBox
+    Friend WithEvents txtGroupname As SolveZo.Common.HostNameTextbox
+    Friend WithEvents ChkGroupname As System.Windows.Forms.CheckBox
+    Friend WithEvents lblGroupName As System.Windows.Forms.Label
+End Class
