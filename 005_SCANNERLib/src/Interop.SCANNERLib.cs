@@ -400,7 +400,7 @@ namespace SCANNERLib
 		
 		public void Dispose()
 		{
-			Finalize();
+			Unadvise();
 			GC.SuppressFinalize(this);
 		}
 	}
@@ -478,6 +478,84 @@ namespace SCANNERLib
 	[ComImport()]
 	public class ScannerClass : _DScanner, Scanner, _DScannerEvents_Event
 	{
+		
+		[DispId(1)]
+		public virtual extern string CheckHealthText { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(2)]
+		public virtual extern bool Claimed { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(3)]
+		public virtual extern bool DataEventEnabled { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(4)]
+		public virtual extern bool DeviceEnabled { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(5)]
+		public virtual extern bool FreezeEvents { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(6)]
+		public virtual extern int OutputID { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(7)]
+		public virtual extern int ResultCode { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(8)]
+		public virtual extern int ResultCodeExtended { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(9)]
+		public virtual extern int State { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(10)]
+		public virtual extern string ControlObjectDescription { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(11)]
+		public virtual extern int ControlObjectVersion { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(12)]
+		public virtual extern string ServiceObjectDescription { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(13)]
+		public virtual extern int ServiceObjectVersion { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(14)]
+		public virtual extern string DeviceDescription { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(15)]
+		public virtual extern string DeviceName { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(16)]
+		public virtual extern string ScanData { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(17)]
+		public virtual extern bool AutoDisable { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(18)]
+		public virtual extern int BinaryConversion { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(19)]
+		public virtual extern int CapPowerReporting { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(20)]
+		public virtual extern int DataCount { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(21)]
+		public virtual extern int PowerNotify { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(22)]
+		public virtual extern int PowerState { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(23)]
+		public virtual extern bool DecodeData { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(24)]
+		public virtual extern string ScanDataLabel { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(25)]
+		public virtual extern int ScanDataType { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		
+		[DispId(37)]
+		public virtual extern int OpenResult { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
 		
 		/// <summary>
 		/// With PreserveSig, the int result of this member and its siblings is returned to the
@@ -565,6 +643,84 @@ namespace SCANNERLib
 	[ComImport()]
 	public interface _DScanner
 	{
+		[DispId(1)]
+		string CheckHealthText { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+		
+		[DispId(2)]
+		bool Claimed { get; set; }
+		
+		[DispId(3)]
+		bool DataEventEnabled { get; set; }
+		
+		[DispId(4)]
+		bool DeviceEnabled { get; set; }
+		
+		[DispId(5)]
+		bool FreezeEvents { get; set; }
+		
+		[DispId(6)]
+		int OutputID { get; set; }
+		
+		[DispId(7)]
+		int ResultCode { get; set; }
+		
+		[DispId(8)]
+		int ResultCodeExtended { get; set; }
+		
+		[DispId(9)]
+		int State { get; set; }
+		
+		[DispId(10)]
+		string ControlObjectDescription { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+		
+		[DispId(11)]
+		int ControlObjectVersion { get; set; }
+		
+		[DispId(12)]
+		string ServiceObjectDescription { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+		
+		[DispId(13)]
+		int ServiceObjectVersion { get; set; }
+		
+		[DispId(14)]
+		string DeviceDescription { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+		
+		[DispId(15)]
+		string DeviceName { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+		
+		[DispId(16)]
+		string ScanData { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+		
+		[DispId(17)]
+		bool AutoDisable { get; set; }
+		
+		[DispId(18)]
+		int BinaryConversion { get; set; }
+		
+		[DispId(19)]
+		int CapPowerReporting { get; set; }
+		
+		[DispId(20)]
+		int DataCount { get; set; }
+		
+		[DispId(21)]
+		int PowerNotify { get; set; }
+		
+		[DispId(22)]
+		int PowerState { get; set; }
+		
+		[DispId(23)]
+		bool DecodeData { get; set; }
+		
+		[DispId(24)]
+		string ScanDataLabel { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+		
+		[DispId(25)]
+		int ScanDataType { get; set; }
+		
+		[DispId(37)]
+		int OpenResult { get; set; }
+		
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 		[DispId(26)]
 		int Open([MarshalAs(UnmanagedType.BStr)] 

@@ -11,8 +11,8 @@ using System.Net;
 using System.Net.Http;
 using System.Reflection;
 using SolveZo.BusinessObjects;
-using SolveZo.BusinessObjects.Host;
 using SolveZo.BusinessServices;
+using ServiceManager = SolveZo.BusinessServices.ServiceManager;
 
 namespace Solvezo.caltenoAppService
 {

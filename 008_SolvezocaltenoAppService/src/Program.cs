@@ -1,7 +1,6 @@
 using Alnovik.BusinessServices;
 using System;
 using SolveZo.BusinessObjects;
-using SolveZo.BusinessObjects.Host;
 using SolveZo.BusinessServices;
 
 namespace Solvezo.caltenoAppService

@@ -98,7 +98,7 @@ Public Class AlertRecipientSettings
     ''' Returns the visit value behind a "#Name#" macro. Names that match nothing give String.Empty,
     ''' not Nothing, so IsNull never holds for them while IsEmpty does.
     ''' </summary>
-    Private Function GetMacroFieldValue(macroField As String, ByVal vo As VisitOccasion, globalSetting As SolveZoGlobalSettings) As Object
+    Friend Shared Function GetMacroFieldValue(macroField As String, ByVal vo As VisitOccasion, globalSetting As SolveZoGlobalSettings) As Object
         Select Case macroField
             Case "#Barcode#"
 

@@ -21,8 +21,8 @@ End Class
 Public Class MailSettings
     Public Enum IncludeImageType
         NoImage
-        AttachmentImage
-        EmbeddedImage
+        Attachment
+        IncludeInBody
     End Enum
     ''' <summary>
     ''' XmlSerializer cannot handle a Drawing.Image, so the logo is skipped and stays Nothing after

@@ -62,7 +62,7 @@ Public Class RouterSSH
 
             wodSSH1.WaitFor("regex:[\$%#>] $")
             wodSSH1.DataReady = 0
-            For Each requestCommand In requestCommands
+            For Each requestCommand As String In requestCommands
                 logStr &= DateTime.Now.ToString & wodSSH1.Execute(ApplyVariables(vo, globalSettings, wifiNewUserName, wifiNewPassword, requestCommand.Trim) & vbLf, "regex:[\$%#>] $") & vbNewLine
                 wodSSH1.DataReady = 0
             Next

@@ -177,11 +177,11 @@ Public Class SMSMailSettings
             cloudVO.LocationUniqueGUID = vo.Location.ID.UniqueGUID
             ' Nullable times are copied only when set, so unset times keep the defaults of the
             ' cloud object.
-            If vo.LoginTime.HasValue Then cloudVO.StartTime = vo.LoginTime
-            If vo.LoginTimeFirst.HasValue Then cloudVO.StartTime2 = vo.LoginTimeFirst
-            If vo.ValidToTime.HasValue Then cloudVO.ValidToTime = vo.ValidToTime
-            If vo.LogoutTime.HasValue Then cloudVO.EndTime = vo.LogoutTime
-            If vo.PrebookedTime.HasValue Then cloudVO.PreebookVisitDate = vo.PrebookedTime
+            If vo.LoginTime.HasValue Then cloudVO.StartTime = vo.LoginTime.Value
+            If vo.LoginTimeFirst.HasValue Then cloudVO.StartTime2 = vo.LoginTimeFirst.Value
+            If vo.ValidToTime.HasValue Then cloudVO.ValidToTime = vo.ValidToTime.Value
+            If vo.LogoutTime.HasValue Then cloudVO.EndTime = vo.LogoutTime.Value
+            If vo.PrebookedTime.HasValue Then cloudVO.PreebookVisitDate = vo.PrebookedTime.Value
             cloudVO.SourceId = vo.CheckInSource.SourceID
             cloudVO.OutSourceId = vo.CheckOutSource.SourceID
             cloudVO.udfText1 = vo.UDFValues.TextValue1

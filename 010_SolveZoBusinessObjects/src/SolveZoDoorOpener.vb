@@ -9,5 +9,9 @@ Public Class SolveZoDoorOpener
         LogIn = 0
         LogOut = 1
         LogInAndLogOut = 2
+        CheckOutButtonOnly = 3
+        CheckInCheckOutButton = 4
+        Open_Door_Only = 5
+        Open_Door_RegisterVisit = 6
     End Enum
 End Class

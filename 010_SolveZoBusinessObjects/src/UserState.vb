@@ -1,11 +1,11 @@
 Public Class UserState
-    Public Enum States
+    Public Enum UserState
         Active = 0
-        UnActive = 1
+        Inactive = 1
     End Enum
 
     ''' <summary>
-    ''' These constants carry the same values as the States enum members, as Integer and as String.
+    ''' These constants carry the same values as the UserState enum members, as Integer and as String.
     ''' </summary>
     Public Const STATE_INT_ACTIVE As Integer = 0
     Public Const STATE_INT_UNACTIVE As Integer = 1

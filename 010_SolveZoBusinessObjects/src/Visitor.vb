@@ -18,7 +18,7 @@ Public Class Visitor : Inherits StatefulBusinessObject
     Private _citizenship As String = String.Empty
     Private _carRegistrationNo As String = String.Empty
     Private _visitorimage As Image = Nothing
-    Public UserState As UserState.d = userstate.d.Active
+    Public UserState As UserState.UserState = BusinessObjects.UserState.UserState.Active
     Private _signatureimage As Image = Nothing
     Private _idNumber As String = String.Empty
     Private _fingerPrintTemplate As Byte() = Nothing

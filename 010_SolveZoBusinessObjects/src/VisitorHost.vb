@@ -24,7 +24,7 @@ Public Class VisitorHost : Inherits StatefulBusinessObject
     Public Citizenship As String = String.Empty
     Public CarRegistrationNo As String = String.Empty
     Public Visitorimage As Image = Nothing
-    Public UserState As UserState.d = userstate.d.Active
+    Public UserState As UserState.UserState = BusinessObjects.UserState.UserState.Active
     Public IsPrebooked As Boolean = False
     Public PrebookedTime As New NullableDate
     Public ValidToTime As New Alnovik.BusinessServices.NullableDate

@@ -17,7 +17,7 @@ Public Class BsOccasionSaveTempVisitoccasion
 
     Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
         ' Uses the same three values that BsOccasionGetTodayTempVisitOccasion takes.
-        Me.ServiceManager.CurrentProvider.VisitOccasion.SaveTempVisitOccasion(session, Me._hostid, Me._prebookdate, Me._mettingname)
+        ServiceManager.CurrentProvider.VisitOccasion.SaveTempVisitOccasion(session, Me._hostid, Me._prebookdate, Me._mettingname)
     End Sub
 
 End Class

@@ -150,6 +150,7 @@ Public Class BsApplicationCheckout
             UseCurrentTime
             UseEndOfLogInDate
             UseOtherTime
+            LogoutByAppTime = UseCurrentTime
         End Enum
 
         Public DateInfoType As LogoutTimeInfoType = LogoutTimeInfoType.UseCurrentTime

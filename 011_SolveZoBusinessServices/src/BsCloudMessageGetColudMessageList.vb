@@ -16,6 +16,6 @@ Public Class BsCloudMessageGetColudMessageList
   End Sub
 
   Protected Overrides Sub ExecuteTask(session As Alnovik.BusinessServices.ServiceSession)
-    Result = Me.ServiceManager.CurrentProvider.CloudMessage.GetColudMessageList(session.Transaction, _visitOccasionID, _sentFrom)
+    Result = ServiceManager.CurrentProvider.CloudMessage.GetColudMessageList(session.Transaction, _visitOccasionID, _sentFrom)
   End Sub
 End Class

@@ -9,7 +9,7 @@ Public Class BsCloudSyncStatus
   Public syncStatus As Integer
   Protected Overrides Sub ExecuteTask(session As Alnovik.BusinessServices.ServiceSession)
 
-      syncStatus = Me.ServiceManager.CurrentProvider.VisitOccasion.GetCloudSyncStatus(session)
+      syncStatus = ServiceManager.CurrentProvider.VisitOccasion.GetCloudSyncStatus(session)
 
   End Sub
 End Class

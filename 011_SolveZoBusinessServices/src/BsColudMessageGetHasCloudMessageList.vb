@@ -19,6 +19,6 @@ Public Class BsColudMessageGetHasCloudMessageList
   End Sub
 
   Protected Overrides Sub ExecuteTask(session As Alnovik.BusinessServices.ServiceSession)
-    Result = Me.ServiceManager.CurrentProvider.CloudMessage.GetHasCloudMessageList(session.Transaction, Me._options, Me._sentFrom)
+    Result = ServiceManager.CurrentProvider.CloudMessage.GetHasCloudMessageList(session.Transaction, Me._options, Me._sentFrom)
   End Sub
 End Class

@@ -88,9 +88,9 @@ Public Class BsGetLoginUser
         Dim entry As DirectoryEntry = Nothing
 
         If dnPath.StartsWith("LDAP://") Then
-            entry = New DirectoryEntry(dnPath, Username, Password, AuthenticationTypes.Secure)
+            entry = New DirectoryEntry(dnPath, Username, Password, System.DirectoryServices.AuthenticationTypes.Secure)
         Else
-            entry = New DirectoryEntry("LDAP://" + domain + ":" + CStr(domainport) + "/" + dnPath, Username, Password, AuthenticationTypes.Secure)
+            entry = New DirectoryEntry("LDAP://" + domain + ":" + CStr(domainport) + "/" + dnPath, Username, Password, System.DirectoryServices.AuthenticationTypes.Secure)
         End If
 
         Dim Searcher As DirectorySearcher = New DirectorySearcher(entry)

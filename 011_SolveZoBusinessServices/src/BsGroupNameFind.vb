@@ -18,7 +18,7 @@ Public Class BsGroupNameFind
     End Sub
 
     Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-      Me.Result = Me.ServiceManager.CurrentProvider.GroupVisit.FindGroup(session.Transaction, Me._groupname, Me._onlyVisible, Me._options)
+      Me.Result = ServiceManager.CurrentProvider.GroupVisit.FindGroup(session.Transaction, Me._groupname, Me._onlyVisible, Me._options)
     End Sub
 
   End Class

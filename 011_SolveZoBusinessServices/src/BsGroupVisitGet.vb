@@ -12,6 +12,6 @@ Public Class BsGroupVisitGet
     End Sub
 
     Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-        Me.Result = Me.ServiceManager.CurrentProvider.GroupVisit.Get(session.Transaction, Me._ID)
+        Me.Result = ServiceManager.CurrentProvider.GroupVisit.Get(session.Transaction, Me._ID)
     End Sub
 End Class

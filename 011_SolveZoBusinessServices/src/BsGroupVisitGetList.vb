@@ -7,6 +7,6 @@ Public Class BsGroupVisitGetList
   Public Result As SolveZo.BusinessObjects.GroupVisit.List
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Me.Result = Me.ServiceManager.CurrentProvider.GroupVisit.GetList(session.Transaction)
+    Me.Result = ServiceManager.CurrentProvider.GroupVisit.GetList(session.Transaction)
   End Sub
 End Class

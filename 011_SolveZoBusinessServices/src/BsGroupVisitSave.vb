@@ -26,7 +26,7 @@ Public Class BsGroupVisitSave
     Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
         ' The save runs in the session's transaction, so it commits or rolls back with the rest of
         ' that session.
-        Me.ServiceManager.CurrentProvider.GroupVisit.Save(session.Transaction, Me._groupVisit, Me._saveOption)
+        ServiceManager.CurrentProvider.GroupVisit.Save(session.Transaction, Me._groupVisit, Me._saveOption)
     End Sub
 
 

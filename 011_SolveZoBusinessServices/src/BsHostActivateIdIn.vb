@@ -12,7 +12,7 @@ Public Class BsHostActivateIdIn
   End Sub
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Me.ServiceManager.CurrentProvider.Host.ActivateIdIn(session, _hostID)
+    ServiceManager.CurrentProvider.Host.ActivateIdIn(session, _hostID)
 
   End Sub
 End Class

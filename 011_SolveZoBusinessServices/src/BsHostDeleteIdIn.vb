@@ -11,7 +11,7 @@ Public Class BsHostDeleteIdIn
   End Sub
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Me.ServiceManager.CurrentProvider.Host.DeleteIdIn(session, _hostID)
+    ServiceManager.CurrentProvider.Host.DeleteIdIn(session, _hostID)
 
   End Sub
 

@@ -33,7 +33,7 @@ Public Class BsHostDirectoryMappedFieldSave
     Dim host As Host = Nothing
     ' One provider call per host, all in the caller's transaction. An empty list writes nothing.
     For Each host In Me._hostList
-      Me.ServiceManager.CurrentProvider.Host.DirectoryMappedFieldSave(session.Transaction, host, Me._adSetting)
+      ServiceManager.CurrentProvider.Host.DirectoryMappedFieldSave(session.Transaction, host, Me._adSetting)
     Next
   End Sub
 End Class

@@ -16,6 +16,6 @@ Public Class BsHostFileGetByHostID
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
     ' The provider is only called for a positive HostID. For example, HostID 0 or -1 leaves Result
     ' empty.
-    If Me._options.HostID > 0 Then Me.Result = Me.ServiceManager.CurrentProvider.HostFile.GetList(session.Transaction, Me._options)
+    If Me._options.HostID > 0 Then Me.Result = ServiceManager.CurrentProvider.HostFile.GetList(session.Transaction, Me._options)
   End Sub
 End Class

@@ -17,6 +17,6 @@ Public Class BSHostFileGetByID
   End Sub
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Me.Result = Me.ServiceManager.CurrentProvider.HostFile.GetByID(session.Transaction, Me._options)
+    Me.Result = ServiceManager.CurrentProvider.HostFile.GetByID(session.Transaction, Me._options)
   End Sub
 End Class

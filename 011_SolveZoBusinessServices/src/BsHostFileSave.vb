@@ -22,7 +22,7 @@ Public Class BsHostFileSave
   End Property
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Me.ServiceManager.CurrentProvider.HostFile.Save(session.Transaction, Me._host)
+    ServiceManager.CurrentProvider.HostFile.Save(session.Transaction, Me._host)
   End Sub
 
 

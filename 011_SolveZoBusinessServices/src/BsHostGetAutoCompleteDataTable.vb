@@ -15,6 +15,6 @@ Public Class BsHostGetAutoCompleteDataTable
   End Sub
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Me.Result = Me.ServiceManager.CurrentProvider.Host.GetAutoCompleteDataTable(session, _options)
+    Me.Result = ServiceManager.CurrentProvider.Host.GetAutoCompleteDataTable(session, _options)
   End Sub
 End Class

@@ -18,6 +18,6 @@ Public Class BsHostGetByUniqueGuid
   End Sub
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Me.Result = Me.ServiceManager.CurrentProvider.Host.GetHostGuid(session.Transaction, Me._hostGuidID, Me._options)
+    Me.Result = ServiceManager.CurrentProvider.Host.GetHostGuid(session.Transaction, Me._hostGuidID, Me._options)
   End Sub
 End Class

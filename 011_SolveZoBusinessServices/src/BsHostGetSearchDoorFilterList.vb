@@ -38,7 +38,7 @@ Public Class BsHostGetSearchDoorFilterList
   ''' The search runs in the caller's transaction. Its outcome replaces Result.
   ''' </summary>
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Me.Result = Me.ServiceManager.CurrentProvider.Host.GetSearchDoorFilterList(session.Transaction, Me._options, Me._doorfilter)
+    Me.Result = ServiceManager.CurrentProvider.Host.GetSearchDoorFilterList(session.Transaction, Me._options, Me._doorfilter)
 
   End Sub
 

@@ -17,6 +17,6 @@ Public Class BsHostGetWebAutoCompleteList
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
     ' Both strings go to the provider as given. No trimming or empty check is done here.
-    Me.Result = Me.ServiceManager.CurrentProvider.Host.GetWebAutoCompleteList(session.Transaction, Me._searchText, Me._HostFilterAtWebPrebook)
+    Me.Result = ServiceManager.CurrentProvider.Host.GetWebAutoCompleteList(session.Transaction, Me._searchText, Me._HostFilterAtWebPrebook)
   End Sub
 End Class

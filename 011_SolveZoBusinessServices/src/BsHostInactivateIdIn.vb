@@ -12,7 +12,7 @@ Public Class BsHostInactivateIdIn
 
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Me.ServiceManager.CurrentProvider.Host.InactivateIdIn(session, _hostID)
+    ServiceManager.CurrentProvider.Host.InactivateIdIn(session, _hostID)
 
   End Sub
 End Class

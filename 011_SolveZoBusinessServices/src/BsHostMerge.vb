@@ -17,7 +17,7 @@ Public Class BsHostMerge
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
     ' The merge runs in the caller's transaction, so the target and all merged hosts commit
     ' together.
-    Me.ServiceManager.CurrentProvider.Host.Merge(session.Transaction, Me._mergeIntoHost, Me._mergedHostList)
+    ServiceManager.CurrentProvider.Host.Merge(session.Transaction, Me._mergeIntoHost, Me._mergedHostList)
 
   End Sub
 End Class

@@ -31,7 +31,7 @@ Public Class BsHostRcoImportMappedFieldSave
     Dim host As Host = Nothing
     ' One provider call per host in the caller's transaction. An empty list writes nothing.
     For Each host In Me._hostList
-      Me.ServiceManager.CurrentProvider.Host.RCOImportMappedFieldSave(session.Transaction, host)
+      ServiceManager.CurrentProvider.Host.RCOImportMappedFieldSave(session.Transaction, host)
     Next
   End Sub
 End Class

@@ -34,7 +34,7 @@ Public Class BsHostSqlImportMappedFieldSave
     ' One provider call per host, in list order and in the caller's transaction. An empty list
     ' writes nothing.
     For Each host In Me._hostList
-      Me.ServiceManager.CurrentProvider.Host.SqlImportMappedFieldSave(session.Transaction, host, Me._sqlSetting)
+      ServiceManager.CurrentProvider.Host.SqlImportMappedFieldSave(session.Transaction, host, Me._sqlSetting)
     Next
   End Sub
 End Class

@@ -34,7 +34,7 @@ Public Class BsHostTextFileImportMappedFieldSave
     ' One provider call per host, in list order and in the caller's transaction. An empty list
     ' writes nothing.
     For Each host In Me._hostList
-      Me.ServiceManager.CurrentProvider.Host.TextFileImportMappedFieldSave(session.Transaction, host, Me._textFileSetting)
+      ServiceManager.CurrentProvider.Host.TextFileImportMappedFieldSave(session.Transaction, host, Me._textFileSetting)
     Next
   End Sub
 End Class

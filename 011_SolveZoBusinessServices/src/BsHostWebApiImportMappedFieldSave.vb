@@ -34,7 +34,7 @@ Public Class BsHostWebApiImportMappedFieldSave
     ' One provider call per host, in list order and in the caller's transaction. An empty list
     ' writes nothing.
     For Each host In Me._hostList
-      Me.ServiceManager.CurrentProvider.Host.WebApiImportMappedFieldSave(session.Transaction, host, Me._WebApiSetting)
+      ServiceManager.CurrentProvider.Host.WebApiImportMappedFieldSave(session.Transaction, host, Me._WebApiSetting)
     Next
   End Sub
 End Class

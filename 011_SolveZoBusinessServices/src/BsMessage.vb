@@ -1,4 +1,3 @@
-Imports Alnovik = Alnovik.BusinessServices
 Imports System.Net.Mail
 Imports Alnovik.BusinessServices
 Imports SolveZo.BusinessObjects
@@ -408,7 +407,7 @@ Public Class SendMailCommand
             'Don't send out mail if no one is defined to receive it.
             If .ToEmailAddress.Trim() = String.Empty Then Return
 
-            Alnovik.LogEvent.AddEventLog(Me, "SendMail: Try to send mail to:" & .ToEmailAddress, "SolveZo", EventLogEntryType.Information, Convert.ToInt32(_visitOccasion.ID.Number))
+            Alnovik.BusinessServices.LogEvent.AddEventLog(Me, "SendMail: Try to send mail to:" & .ToEmailAddress, "SolveZo", EventLogEntryType.Information, Convert.ToInt32(_visitOccasion.ID.Number))
 
             Dim MailBody As String = VisitOccasionMacro.ApplyMacros(.MessageBody, _visitOccasion, _globalSets, True, True, QrLink)
             Dim MailSubject As String = VisitOccasionMacro.ApplyMacros(.MessageSubject, _visitOccasion, _globalSets, False, True, "")
@@ -454,14 +453,14 @@ Public Class SendMailCommand
                 ' therefore written even on failure, and the Error entry follows it.
                 msg.Send(.SmtpMailServer, .Port, .UseAuthentication, .ModernAuthentication, .Tenantid, .Clientid, .ClientSecret, .Scope, errormsg, .UseSSL)
 
-                Alnovik.LogEvent.AddEventLog(Me, "SendMail: Sent mail correct to: " & strLogMSG, "SolveZo", EventLogEntryType.Information, Convert.ToInt32(_visitOccasion.Host.ID.Number))
+                Alnovik.BusinessServices.LogEvent.AddEventLog(Me, "SendMail: Sent mail correct to: " & strLogMSG, "SolveZo", EventLogEntryType.Information, Convert.ToInt32(_visitOccasion.Host.ID.Number))
 
                 If errormsg <> String.Empty Then
-                    Alnovik.LogEvent.AddEventLog(Me, "SendMail:errorMSG:" & errormsg, "SolveZo", EventLogEntryType.[Error], Convert.ToInt32(_visitOccasion.Host.ID.Number))
+                    Alnovik.BusinessServices.LogEvent.AddEventLog(Me, "SendMail:errorMSG:" & errormsg, "SolveZo", EventLogEntryType.[Error], Convert.ToInt32(_visitOccasion.Host.ID.Number))
                 End If
 
             Catch exc As Exception
-                Alnovik.LogEvent.AddEventLog(Me, "SendMail:" & exc.Message, "SolveZo", EventLogEntryType.[Error], Convert.ToInt32(_visitOccasion.Host.ID.Number))
+                Alnovik.BusinessServices.LogEvent.AddEventLog(Me, "SendMail:" & exc.Message, "SolveZo", EventLogEntryType.[Error], Convert.ToInt32(_visitOccasion.Host.ID.Number))
             End Try
         End With
     End Sub
@@ -470,7 +469,7 @@ Public Class SendMailCommand
 End Class
 
 Public Class BsOccasionCheckOut
-    Inherits Alnovik.BusinessService
+    Inherits Alnovik.BusinessServices.BusinessService
 
     Private _logoutTime As String = String.Empty
     Private _validToTime As String = String.Empty
@@ -492,7 +491,7 @@ Public Class BsOccasionCheckOut
 
     End Sub
 
-    Protected Overrides Sub ExecuteTask(session As Alnovik.ServiceSession)
+    Protected Overrides Sub ExecuteTask(session As Alnovik.BusinessServices.ServiceSession)
         ' Check-out is done in bulk by the provider, using the values captured in the constructor.
         ServiceManager.CurrentProvider.VisitOccasion.CheckOutBulk(session, _logoutTime, _logoutTimeValue, _validToTime, _validToTimeValue, _checkOutSource, _ocString, _staffMessage)
     End Sub
@@ -500,7 +499,7 @@ Public Class BsOccasionCheckOut
 End Class
 
 Public Class BsOccasionGetLastByVisitorID
-    Inherits Alnovik.BusinessService
+    Inherits Alnovik.BusinessServices.BusinessService
 
     Public Result As VisitOccasion = Nothing
     ''' <summary>
@@ -514,13 +513,13 @@ Public Class BsOccasionGetLastByVisitorID
         _udfSets = udfSets
     End Sub
 
-    Protected Overrides Sub ExecuteTask(session As Alnovik.ServiceSession)
+    Protected Overrides Sub ExecuteTask(session As Alnovik.BusinessServices.ServiceSession)
         Result = ServiceManager.CurrentProvider.VisitOccasion.GetLastByVisitorID(session, _visitorID, _udfSets)
     End Sub
 End Class
 
 Public Class BsVisitorPinCodeNumberIsExist
-    Inherits Alnovik.BusinessService
+    Inherits Alnovik.BusinessServices.BusinessService
 
     Public Result As Boolean
 
@@ -530,13 +529,13 @@ Public Class BsVisitorPinCodeNumberIsExist
         _visitorPinCode = visitorPinCode
     End Sub
 
-    Protected Overrides Sub ExecuteTask(session As Alnovik.ServiceSession)
+    Protected Overrides Sub ExecuteTask(session As Alnovik.BusinessServices.ServiceSession)
         Result = ServiceManager.CurrentProvider.VisitOccasion.IsVisitorPinCodeNumberIsExist(session, _visitorPinCode)
     End Sub
 End Class
 
 Public Class BsOccasionGetLastByHostID
-    Inherits Alnovik.BusinessService
+    Inherits Alnovik.BusinessServices.BusinessService
 
     Public Result As VisitOccasion = Nothing
     Private _hostID As Long = Nothing
@@ -547,41 +546,41 @@ Public Class BsOccasionGetLastByHostID
         _udfSets = udfSets
     End Sub
 
-    Protected Overrides Sub ExecuteTask(session As Alnovik.ServiceSession)
+    Protected Overrides Sub ExecuteTask(session As Alnovik.BusinessServices.ServiceSession)
         Result = ServiceManager.CurrentProvider.VisitOccasion.GetLastByHostID(session, _hostID, _udfSets)
     End Sub
 End Class
 
 Public Class BsOccasionMailSent
-    Inherits Alnovik.BusinessService
+    Inherits Alnovik.BusinessServices.BusinessService
 
     Private _vo As SolveZo.BusinessObjects.VisitOccasion
     Public Sub New(vo As VisitOccasion)
         _vo = vo
     End Sub
 
-    Protected Overrides Sub ExecuteTask(session As Alnovik.ServiceSession)
+    Protected Overrides Sub ExecuteTask(session As Alnovik.BusinessServices.ServiceSession)
         ServiceManager.CurrentProvider.VisitOccasion.SetMailSent(session, _vo)
     End Sub
 
 End Class
 
 Public Class BsOccasionDelayMailSent
-    Inherits Alnovik.BusinessService
+    Inherits Alnovik.BusinessServices.BusinessService
 
     Private _vo As SolveZo.BusinessObjects.VisitOccasion
     Public Sub New(vo As VisitOccasion)
         _vo = vo
     End Sub
 
-    Protected Overrides Sub ExecuteTask(session As Alnovik.ServiceSession)
+    Protected Overrides Sub ExecuteTask(session As Alnovik.BusinessServices.ServiceSession)
         ServiceManager.CurrentProvider.VisitOccasion.SetDelayMailSent(session, _vo)
     End Sub
 
 End Class
 Public Class BsOccasionMakeAnonymous
 
-    Inherits Alnovik.BusinessService
+    Inherits Alnovik.BusinessServices.BusinessService
 
     Private _anonymousDays As Integer
 
@@ -599,7 +598,7 @@ Public Class BsOccasionMakeAnonymous
         _anonymousDays = AnonymousDays
     End Sub
 
-    Protected Overrides Sub ExecuteTask(session As Alnovik.ServiceSession)
+    Protected Overrides Sub ExecuteTask(session As Alnovik.BusinessServices.ServiceSession)
         ' The day count is passed to the provider unchanged.
         ServiceManager.CurrentProvider.VisitOccasion.MakeAnonymous(session, _anonymousDays)
     End Sub
@@ -607,7 +606,7 @@ End Class
 
 
 Public Class BsOccasionMakeAnonymousLoggedOutVisit
-    Inherits Alnovik.BusinessService
+    Inherits Alnovik.BusinessServices.BusinessService
 
     Private _visitoccasionids As String
 
@@ -622,7 +621,7 @@ Public Class BsOccasionMakeAnonymousLoggedOutVisit
         _visitoccasionids = visitoccasionids
     End Sub
 
-    Protected Overrides Sub ExecuteTask(session As Alnovik.ServiceSession)
+    Protected Overrides Sub ExecuteTask(session As Alnovik.BusinessServices.ServiceSession)
         ' The ids string is passed to the provider exactly as given to the constructor.
         ServiceManager.CurrentProvider.VisitOccasion.MakeAnonymousbyloggedoutvisit(session, _visitoccasionids)
     End Sub

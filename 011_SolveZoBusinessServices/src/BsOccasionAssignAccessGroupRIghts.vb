@@ -16,6 +16,6 @@ Public Class BsOccasionAssignAccessGroupRIghts
 
     Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
         ' The whole session goes to the provider, with all three values as received.
-        Me.ServiceManager.CurrentProvider.VisitOccasion.AssignAccessGroupRightsToHost(session, _vid, _accessgroupid, _accessgroupname)
+        ServiceManager.CurrentProvider.VisitOccasion.AssignAccessGroupRightsToHost(session, _vid, _accessgroupid, _accessgroupname)
     End Sub
 End Class

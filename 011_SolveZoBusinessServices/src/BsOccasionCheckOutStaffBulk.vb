@@ -11,6 +11,6 @@ Public Class BsOccasionCheckOutStaffBulk
   End Sub
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Me.ServiceManager.CurrentProvider.VisitOccasion.CheckOutStaffBulk(session)
+    ServiceManager.CurrentProvider.VisitOccasion.CheckOutStaffBulk(session)
   End Sub
 End Class

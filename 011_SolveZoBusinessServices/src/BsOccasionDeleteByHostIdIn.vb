@@ -12,7 +12,7 @@ Public Class BsOccasionDeleteByHostIdIn
   End Sub
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Me.ServiceManager.CurrentProvider.VisitOccasion.DeleteByHostIdIn(session, _hostID)
+    ServiceManager.CurrentProvider.VisitOccasion.DeleteByHostIdIn(session, _hostID)
 
   End Sub
 

@@ -18,7 +18,7 @@ Public Class BsOccasionDeleteOlderPrebooked
   End Sub
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Me.ServiceManager.CurrentProvider.VisitOccasion.DeleteOlderPrebooked(session, _olderPrebookedDays, _olderPrebookedHours)
+    ServiceManager.CurrentProvider.VisitOccasion.DeleteOlderPrebooked(session, _olderPrebookedDays, _olderPrebookedHours)
 
   End Sub
 End Class

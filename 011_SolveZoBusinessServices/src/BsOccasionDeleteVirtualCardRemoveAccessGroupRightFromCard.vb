@@ -13,7 +13,7 @@ Public Class BsOccasionDeleteVirtualCardRemoveAccessGroupRightFromCard
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
     ' The whole session goes to the provider.
-    Me.ServiceManager.CurrentProvider.VisitOccasion.DeleteVirtualCardRemoveAccessGroupRightFromCard(session, _void)
+    ServiceManager.CurrentProvider.VisitOccasion.DeleteVirtualCardRemoveAccessGroupRightFromCard(session, _void)
 
   End Sub
 

@@ -14,7 +14,7 @@ Public Class BsOccasionGetBadgeID
   End Sub
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Result = Me.ServiceManager.CurrentProvider.VisitOccasion.GetBadgeID(session, Me._visitOccasionID)
+    Result = ServiceManager.CurrentProvider.VisitOccasion.GetBadgeID(session, Me._visitOccasionID)
   End Sub
 
 End Class

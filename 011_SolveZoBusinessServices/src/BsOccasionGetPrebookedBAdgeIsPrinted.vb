@@ -14,7 +14,7 @@ Public Class BsOccasionGetPrebookedBadgeIsPrinted
     End Sub
 
     Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-        Result = Me.ServiceManager.CurrentProvider.VisitOccasion.GetPrebookedBadgeIsPrinted(session, Me._visitOccasionID)
+        Result = ServiceManager.CurrentProvider.VisitOccasion.GetPrebookedBadgeIsPrinted(session, Me._visitOccasionID)
 
     End Sub
 

@@ -20,7 +20,7 @@ Public Class BsOccasionGetTodayTempVisitOccasion
   End Sub
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Result = Me.ServiceManager.CurrentProvider.VisitOccasion.GetTodayTempVisitOccasion(session, Me._hostID, Me._prebookdate, Me._mettingname)
+    Result = ServiceManager.CurrentProvider.VisitOccasion.GetTodayTempVisitOccasion(session, Me._hostID, Me._prebookdate, Me._mettingname)
 
   End Sub
 

@@ -17,6 +17,6 @@ Public Class BsOccasionGetVisitStatusCount
   End Sub
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-    Me.Result = Me.ServiceManager.CurrentProvider.VisitOccasion.GetVisitStatusCount(session, Me._options)
+    Me.Result = ServiceManager.CurrentProvider.VisitOccasion.GetVisitStatusCount(session, Me._options)
   End Sub
 End Class

@@ -13,7 +13,7 @@ Public Class BsOccasionSetGDPRDetails
 
   Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
     ' The whole session goes to the provider, with the occasion as given.
-    Me.ServiceManager.CurrentProvider.VisitOccasion.SetGDPRInfo(session, Me._vo)
+    ServiceManager.CurrentProvider.VisitOccasion.SetGDPRInfo(session, Me._vo)
 
   End Sub
 End Class

@@ -32,8 +32,8 @@ Public Class DeleteOlderLogs
         While (_run)
             Try
 
-                If Directory.Exists(GetCommonProviderInfoFilePath("SolveZo")) Then
-                    Dim files As String() = Directory.GetFiles(GetCommonProviderInfoFilePath("SolveZo"))
+                If IO.Directory.Exists(GetCommonProviderInfoFilePath("SolveZo")) Then
+                    Dim files As String() = IO.Directory.GetFiles(GetCommonProviderInfoFilePath("SolveZo"))
                     For i As Integer = 0 To files.Length - 1
                         ' Contains is case-sensitive and tests the full path, not only the file
                         ' name.

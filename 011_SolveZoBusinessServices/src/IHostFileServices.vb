@@ -12,6 +12,8 @@ Public Interface IHostFileServices
             All
             ByHostID
             ByHostFileID
+            GetByHostID = ByHostID
+            GetByID = ByHostFileID
         End Enum
 
         ''' <summary>

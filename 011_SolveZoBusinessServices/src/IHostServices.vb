@@ -83,6 +83,7 @@ Public Interface IHostServices
         Equals
         NotEquals
         Contains
+        ByRelative
     End Enum
 
     Enum FieldFilterType
@@ -95,5 +96,7 @@ Public Interface IHostServices
         Department
         Location
         Company
+        HostName = FullName
+        Name = FullName
     End Enum
 End Interface

@@ -129,16 +129,36 @@ Partial Public Interface IVisitOccasionServices
             OnLunch
             OnHoldToday
             StaffAll
+            Today
+            TodayAndOnhold = OnHoldToday
+            APrioriValid
+            LastLoggedInHost
+            AllVisits = OnHold
+            TodaysPrebookings = OnHoldToday
+            ByVoID
+            HostVisits
+            Logged
+            NoConstraint
+            Prebooked
+            PresentAndAfterwards
         End Enum
         Enum OnHoldScopeType
             All
             Validated
             NotValidated
+            UnValidated = NotValidated
+            AllOnHoldVisits = All
+            ValidatedPrebookingsOnly = Validated
         End Enum
         Enum VisitScopeType
             All
             Prebooked
             PreRegister
+            OnlyPreBooked = Prebooked
+            OnlyPreRegistered = PreRegister
+            AllVisits = All
+            PrebookedVisits = Prebooked
+            PreRegisteredVisits = PreRegister
         End Enum
 
 
@@ -184,6 +204,36 @@ Partial Public Interface IVisitOccasionServices
         SendMessageForMobileSignOut
         SendMessageForMobileSignIn
         PrebookedByDelayDays
+        CurrentVisit = AllNotLoggedOut
+        CurrentVisitInToday = LoggedInTodayAndNotLoggedOut
+        CurrentVisitInTimeRange
+        HistoricalAll
+        Today
+        Yesterday
+        DateRange
+        NextDayNotLoggented
+        PrebookedDelete
+        PrebookConfirmation
+        PrebookEmail
+        InValidOccasions
+        PrebookWebEmail
+        PrebookedHistory
+        DemonstratorHistoryDetele
+        PastPrebooked
+        VirtualCardDelete
+        VirtualCardSignoutMessage
+        VirtualCardSigninMessage
+        Prebooked
+        InHostRoom
+        WhosInHostRoom
+        MonthToDate
+        NoDateFilter = None
+        DayVisitsFilter = Today
+        Period = DateRange
+        LoginTime = DateRange
+        TemporaryOutFilter = LoggedOutOnLunch
+        bOnLunch = LoggedOutOnLunch
+        OldVisitOccasions = LoggedInOlderAndNotLoggedOut
     End Enum
 
     ''' <summary>
@@ -194,6 +244,10 @@ Partial Public Interface IVisitOccasionServices
         Equals
         NotEquals
         Contains
+        NotEqualTo = NotEquals
+        Equal = Equals
+        StartsWith
+        None
     End Enum
 
     ''' <summary>
@@ -242,6 +296,46 @@ Partial Public Interface IVisitOccasionServices
         Descriptions
         VisitorIDNumber
         VisitorCarRegistrationNo
+        All = AllField
+        MatchCode = AllField
+        ShowAll = None
+        UserDefinedOnly
+        OccasionID = VisitOccassionID
+        VoID = VisitOccassionID
+        VisitOccasionGUID = VisitOccassionUniqueGUID
+        UniqueGUID = VisitOccassionUniqueGUID
+        VisitorFullName = VisitorName
+        HostFullName = HostName
+        HostId_IT_I = HostID
+        Company_VST = VisitorCompany
+        Department_HST = HostDepartment
+        HostTelephone = HostTelephoneNumber
+        HostCellPhone = HostCellPhoneNumber
+        HostNationalID = HostIDNumber
+        HostPostCode = Postcode
+        HostAddress = Address
+        HostCity = City
+        HostCountry = Country
+        SourceMachineIN = CheckInComputerName
+        SourceMachineOut = CheckOutComputerName
+        Udf1 = UdfText1
+        Udf2 = UdfText2
+        Udf3 = UdfText3
+        Udf4 = UdfList1
+        Udf5 = UdfList2
+        Udf6 = UdfList3
+        VisitorCitizenship = Citizenship
+        HostUsername
+        RegionSearch
+        VisitorCardID
+        VisitorHostCellphone
+        VisitorHostCustom
+        VisitorHostDepartment
+        VisitorHostEmail
+        VisitorHostLocation
+        VisitorHostNationalId
+        VisitorHostTelephone
+        VisitorNumber
     End Enum
 
     ''' <summary>
@@ -250,6 +344,8 @@ Partial Public Interface IVisitOccasionServices
     Enum SourceType
         CheckInSource
         CheckOutSource
+        CheckIn = CheckInSource
+        CheckOut = CheckOutSource
     End Enum
 
 

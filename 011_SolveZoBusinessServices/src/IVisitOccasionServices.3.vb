@@ -26,5 +26,13 @@ Partial Public Interface IVisitOccasionServices
         Public UseWifiDayCode As Boolean
         Public IsViewPrebookedVisit As Boolean
         Public IsViewPreRegisteredVisit As Boolean
+
+        ''' <summary>
+        ''' The values PrebookScope takes: every prebooking counted, or only validated ones.
+        ''' </summary>
+        Enum PrebookQueryScopeValue As Short
+            All = 0
+            OnlyValidated = 1
+        End Enum
     End Class
 End Interface

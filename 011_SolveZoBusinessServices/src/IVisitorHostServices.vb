@@ -76,11 +76,20 @@ Partial Public Interface IVisitorHostServices
         WithHost
         PrebookedOnly
         LoggedInVisitorOnly
+        VisitorWithHost = WithHost
+        PrebookedVisitor = PrebookedOnly
+        LoggedInVisitor = LoggedInVisitorOnly
+        [Default] = None
+        NotMarkedAsLocal
+        UseAllHostsFromCache
     End Enum
 
     Enum UserStateOption
         ALL
         Active
         Deactive
+        Visitor
+        Employee
+        UserState0 = Visitor
     End Enum
 End Interface

@@ -141,6 +141,11 @@ Partial Public Interface IVisitorServices
         None
         FindByIDNumber
         SelectQueryBySearch
+        Basic
+        Full
+        All = None
+        GenericResults = SelectQueryBySearch
+        VisitorIdNumber = FindByIDNumber
     End Enum
 
     ''' <summary>
@@ -151,6 +156,7 @@ Partial Public Interface IVisitorServices
         ALL
         Active
         Deactive
+        InActive = Deactive
     End Enum
 
 End Interface

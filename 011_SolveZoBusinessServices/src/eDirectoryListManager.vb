@@ -34,8 +34,8 @@ Public Class eDirectoryListManager
         End Try
     End Function
 
-    Public Function MySSLHandler(certificate As System.Security.Cryptography.X509Certificates.X509Certificate, certificateErrors As Integer()) As Boolean
-        Return certificateErrors Is Nothing OrElse certificateErrors.Length = 0
+    Public Function MySSLHandler(certificate As System.Security.Cryptography.X509Certificates.X509Certificate, certificateErrors As System.Net.Security.SslPolicyErrors) As Boolean
+        Return certificateErrors = System.Net.Security.SslPolicyErrors.None
     End Function
 
     Public Shared Function ServerCallback(connection As LdapConnection, certificate As System.Security.Cryptography.X509Certificates.X509Certificate) As Boolean

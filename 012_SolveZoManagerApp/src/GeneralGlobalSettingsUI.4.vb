@@ -7,36 +7,6 @@ Imports System.Web
 Partial Class GeneralGlobalSettingsUI
     Inherits GlobalSettingsPageBase
 
-#Region " _RcoRCardM5Setting, ArxSetting "
-
-    ''' <summary>
-    ''' Plain pass-through to the backing field. The setter does no check, so Nothing is stored as
-    ''' given.
-    ''' </summary>
-    Public Property _RcoRCardM5Setting() As SolveZo.BusinessObjects.RCOSetting
-        Get
-            Return __RcoRCardM5Setting
-        End Get
-        Set(ByVal value As SolveZo.BusinessObjects.RCOSetting)
-            __RcoRCardM5Setting = value
-        End Set
-    End Property
-
-
-    ''' <summary>
-    ''' Same pass-through as above: no validation on set, and the getter returns whatever was last
-    ''' assigned.
-    ''' </summary>
-    Public Property _ArxSetting() As SolveZo.BusinessObjects.ARXSetting
-        Get
-            Return __ArxSetting
-        End Get
-        Set(ByVal value As SolveZo.BusinessObjects.ARXSetting)
-            __ArxSetting = value
-        End Set
-    End Property
-
-#End Region
 
 
 #Region " LocalizePage "

@@ -74,10 +74,4 @@ Partial Public Class ImportHostFromSQLSettingUI
     ''' From here on, the fields hold form state rather than controls.
     ''' </summary>
     Private _globalSettings As SolveZoGlobalSettings
-    ''' <summary>
-    ''' Unlike the fields around it, this is an auto-implemented property, so VB adds a hidden
-    ''' backing field named __importHostSqlSetting; a field of that name declared in this class
-    ''' would clash with it.
-    ''' </summary>
-    Private Property _importHostSqlSetting As ImportHostSqlSetting
 End Class

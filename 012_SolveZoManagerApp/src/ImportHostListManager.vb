@@ -18,6 +18,7 @@ Imports SolveZo.Common
 ''' message and returning Nothing.
 ''' </summary>
 Public Class ImportHostListManager
+    Inherits SolveZo.BusinessServices.ImportHostListManager
     Private Const TXT_EXT As String = ".txt"
     Private Const CSV_EXT As String = ".csv"
     Private Const XLS_EXT As String = ".xls"

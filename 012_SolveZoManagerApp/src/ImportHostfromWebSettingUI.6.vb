@@ -17,8 +17,6 @@ Partial Public Class ImportHostfromWebSettingUI
 #End Region
 
 #Region "Public Properties"
-    Public Property _importHostWebSetting As ImportHostWebSetting
-    Public Property _importHostWebSettingAzure As ImportHostWebSettingAzure
 #End Region
 
 #Region "Control events"

@@ -124,18 +124,6 @@ Partial Public Class ImportHostfromWebSettingUI
 
     Private _globalSettings As SolveZo.BusinessObjects.SolveZoGlobalSettings
 
-    ''' <summary>
-    ''' Declared WithEvents so Handles clauses on this form receive the setting's events.
-    ''' Assigning a new instance detaches the handlers from the old object and attaches them to
-    ''' the new one. Assigning Nothing leaves the form listening to nothing.
-    ''' </summary>
-    Private WithEvents _importHostWebSetting As SolveZo.BusinessObjects.ImportHostWebSetting
-    ''' <summary>
-    ''' The same WithEvents rule holds for the Azure setting. It is held apart from the plain
-    ''' web setting, so each field keeps its own handlers, and swapping one never rewires the
-    ''' other.
-    ''' </summary>
-    Private WithEvents _importHostWebSettingAzure As SolveZo.BusinessObjects.ImportHostWebSettingAzure
 
     Private _httpDefaultSetting As String
     Private _httpUsername As String

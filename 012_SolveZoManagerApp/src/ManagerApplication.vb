@@ -73,11 +73,10 @@ Public Class ManagerApplication : Inherits SolveZoApplicationBase
             If dlg.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
                 Return False
             End If
+            logged = True
         End If
 
-        ' Whatever the dialog returns, this method returns False here; True comes only from
-        ' the zero-user path and the automatic Windows sign-in.
-        Return False
+        Return logged
 
     End Function
 

@@ -81,10 +81,14 @@ Partial Public Class SettingsPageBase
     Protected Overridable Sub UpdateSettings()
     End Sub
 
+    Private _isAuthorized As Boolean
+
     Public Property IsAuthorized() As Boolean Implements ISettingPage.IsAuthorized
         Get
+            Return _isAuthorized
         End Get
         Set(ByVal value As Boolean)
+            _isAuthorized = value
         End Set
     End Property
 

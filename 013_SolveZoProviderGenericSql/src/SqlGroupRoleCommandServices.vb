@@ -41,7 +41,7 @@ Public Class SqlGroupRoleCommandServices
     ''' <summary>
     ''' Gives an empty list when the group has no live rows of this type.
     ''' </summary>
-    Public Function GetAllowedUserCommandList(ByVal tran As IServiceTransaction, ByVal group As Group, ByVal roleCommandType As String) As AllowedCommandList Implements IGroupRoleCommandServices.GetAllowedCommandList
+    Public Function GetAllowedUserCommandList(ByVal tran As IServiceTransaction, ByVal group As Group, ByVal roleCommandType As String) As AllowedCommandList Implements IGroupRoleCommandServices.GetAllowedUserCommandList
         Dim allowedCmdIDList As New AllowedCommandList
         Dim cmd As New SqlTransactionCommand(tran, _provider, QUERY_SELECT_LIST)
         cmd.AddNamedParameter(FIELD_GROUPID, group.ID.Number)

@@ -1150,7 +1150,7 @@ Friend Class SqlHostServices
    ''' Returns live active hosts ordered by full name, with an extra accent-free name column and
    ''' an empty first row.
    ''' </summary>
-   Public Function GetAutoCompleteDataTable(ByVal session As ServiceSession, ByVal options As IHostServices.GetListOptions) As DataTable
+   Public Function GetAutoCompleteDataTable(ByVal session As ServiceSession, ByVal options As IHostServices.GetListOptions) As DataTable Implements IHostServices.GetAutoCompleteDataTable
       Dim sqlScript As String = "SELECT [id]," & vbCrLf & _
                                 "       [uniqueGUID]," & vbCrLf & _
                                 "       [fullname]," & vbCrLf & _

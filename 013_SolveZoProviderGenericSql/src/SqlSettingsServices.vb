@@ -143,7 +143,7 @@ Friend Class SqlSettingsServices
     ''' <summary>
     ''' Lists each distinct computer that has written local settings; empty names are skipped.
     ''' </summary>
-    Public Function GetLocalPCnameList(tran As IServiceTransaction) As List(Of String)
+    Public Function GetLocalPCnameList(tran As IServiceTransaction) As List(Of String) Implements ISettingsServices.GetLocalPCnameList
         Dim cmd As New SqlTransactionCommand(tran, _provider)
         cmd.QueryText = "Select DISTINCT(updatedby) as PCName" & _
                         " FROM xmlconfigdata" & _
@@ -165,7 +165,7 @@ Friend Class SqlSettingsServices
     ''' Removes the local settings rows written under that computer name. It always returns False,
     ''' whatever was deleted.
     ''' </summary>
-    Public Function DeleteLocalPcName(transaction As IServiceTransaction, SyncPcListName As String) As Boolean
+    Public Function DeleteLocalPcName(transaction As IServiceTransaction, SyncPcListName As String) As Boolean Implements ISettingsServices.DeleteLocalPcName
         Dim cmd As New SqlTransactionCommand(transaction, _provider)
         cmd.QueryText = "Delete FROM xmlconfigdata WHERE updatedby is not null and configkey='Localsettings' AND updatedby=@SyncPcName"
         cmd.AddNamedParameter("SyncPcName", SyncPcListName)
@@ -315,7 +315,7 @@ Friend Class SqlSettingsServices
     Public Function GetDBLicence(tran As IServiceTransaction) As DBLicenceSettings Implements ISettingsServices.GetDBLicence
         ' This connection is never opened; it only supplies the database name parsed from the
         ' connection string.
-        Dim sqlConn = New SqlConnection(ServiceManager.Singleton.CurrentProvider.GetConnectionString())
+        Dim sqlConn = New SqlConnection(Alnovik.BusinessServices.ServiceManager.Singleton.CurrentProvider.GetConnectionString())
         Dim cmd = New SqlTransactionCommand(tran, _provider, "SELECT database_id, name, create_date, SERVERPROPERTY('MachineName') As MachineName FROM sys.databases WHERE name=@name;")
 
         cmd.AddNamedParameter("name", sqlConn.Database)

@@ -39,7 +39,7 @@ Friend Class SqlSurveyServices
 
 
     Private Const QUERY_SELECT_ALL As String = "SELECT * FROM survey where [isrowdeleted]=0"
-    Private Const QUERY_SELECT_FROM_NAME As String = "SELECT * FROM survey where [isrowdeleted]=0 AND [isrowdeleted]=0 Andsurveyname LIKE '%'+ @surveyname + '%' "
+    Private Const QUERY_SELECT_FROM_NAME As String = "SELECT * FROM survey where [isrowdeleted]=0 AND [isrowdeleted]=0 AND surveyname LIKE '%'+ @surveyname + '%' "
     Private Const QUERY_SELECT_FROM_STATUS As String = "SELECT * FROM survey where [isrowdeleted]=0 AND [isrowdeleted]=0 And surveystatus=@surveystatus"
     Private Const QUERY_SELECT_FROM_STATUS_LANGUAGEID As String = "SELECT * FROM survey where [isrowdeleted]=0 AND [isrowdeleted]=0 and surveystatus=@surveystatus AND languageid=@languageid"
     ''' <summary>

@@ -49,7 +49,7 @@ Public Class SqlUserLocationServices
         cmd.ExecuteNonQuery()
     End Sub
 
-    Public Function GetAllowedLocationScopeHostFilterList(ByVal tran As IServiceTransaction, ByVal user As BusinessObjects.User, ByVal locationid As Long) As BusinessObjects.AllowedLocationList
+    Public Function GetAllowedLocationScopeHostFilterList(ByVal tran As IServiceTransaction, ByVal user As BusinessObjects.User, ByVal locationid As Long) As BusinessObjects.AllowedLocationList Implements BusinessServices.IUserLocationServices.GetAllowedLocationScopeHostFilterList
         Dim list As New BusinessObjects.AllowedLocationList
 
         Dim cmd As New SqlTransactionCommand(tran, _provider, QUERY_SELECT_GETLOCATIONSCOPEHOSTFILTERLIST)

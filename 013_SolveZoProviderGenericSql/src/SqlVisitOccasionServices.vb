@@ -122,7 +122,7 @@ Friend Class SqlVisitOccasionServices
 
 	End Sub
 
-	Public Sub DeleteHistory(ByVal session As ServiceSession, ByVal id As Int64)
+	Public Sub DeleteHistory(ByVal session As ServiceSession, ByVal id As Int64) Implements IVisitOccasionServices.DeleteHistory
 
 		' Hard delete of one history row by its own id, not by visitoccasionid.
 		Dim Query As String = "DELETE FROM visitoccasionhistory WHERE id=@id"
@@ -1977,7 +1977,7 @@ Friend Class SqlVisitOccasionServices
 		If options.GetCloudMessageStatus Then
 			' One id list goes to two lookups: "all" messages and "host" messages. Each item
 			' then gets a flag from each result.
-			Ids = String.Join(",", (From x In result Select x.ID.Number.ToString).ToArray)
+			Ids = String.Join(",", (From x In result Select id = x.ID.Number.ToString).ToArray)
 			cloudMessageServiceOptions = New ICloudMessageServices.GetListOptions
 			cloudMessageServiceOptions.IncludedVisitOccasionIDs = Ids
 			cloudMessageService = New BsColudMessageGetHasCloudMessageList(cloudMessageServiceOptions, "all")
@@ -1997,7 +1997,7 @@ Friend Class SqlVisitOccasionServices
 			Dim hostSearchOptions As SolveZo.BusinessServices.IHostServices.GetListOptions
 			Dim hostDictionaryService As SolveZo.BusinessServices.BsHostGetDictionary
 			Dim hostDictionaryResult As SolveZo.BusinessObjects.Host.Dictionary
-			hostIds = String.Join(",", (From x In result Select x.Host.ID.Number.ToString).ToArray)
+			hostIds = String.Join(",", (From x In result Select id = x.Host.ID.Number.ToString).ToArray)
 			hostSearchOptions = New SolveZo.BusinessServices.IHostServices.GetListOptions
 			hostSearchOptions.HostStatus = String.Empty
 			hostSearchOptions.IncludedIDs = hostIds
@@ -2018,7 +2018,7 @@ Friend Class SqlVisitOccasionServices
 			Dim visitorSearchOptions As SolveZo.BusinessServices.IVisitorServices.GetListOptions
 			Dim visitorDictionaryService As SolveZo.BusinessServices.BsVisitorGetDictionary
 			Dim visitorDictionaryResult As SolveZo.BusinessObjects.Visitor.Dictionary
-			visitorIds = String.Join(",", (From x In result Select x.Visitor.ID.Number.ToString).ToArray)
+			visitorIds = String.Join(",", (From x In result Select id = x.Visitor.ID.Number.ToString).ToArray)
 			visitorSearchOptions = New SolveZo.BusinessServices.IVisitorServices.GetListOptions
 			visitorSearchOptions.WithImage = False
 			visitorSearchOptions.ResultType = IVisitorServices.ResultTypes.All

@@ -284,7 +284,7 @@ Friend Class SqlVisitorServices
     ''' </summary>
     ''' <param name="session">Service session</param>
     ''' <param name="AnonymousDays">Days befor making anonymous</param>
-    Public Sub MakeAnonymous(ByVal session As ServiceSession, ByVal AnonymousDays As Integer)
+    Public Sub MakeAnonymous(ByVal session As ServiceSession, ByVal AnonymousDays As Integer) Implements IVisitorServices.MakeAnonymous
     End Sub
 
     ''' <summary>
@@ -293,7 +293,7 @@ Friend Class SqlVisitorServices
     ''' <param name="tran">Transaction</param>
     ''' <param name="Options">Options object</param>
     ''' <returns>List of Visitor object</returns>
-    Public Function GetList(ByVal tran As IServiceTransaction, ByVal Options As IVisitorServices.GetListOptions) As Visitor.List Implements IVisitorServices.GetList
+    Public Overloads Function GetList(ByVal tran As IServiceTransaction, ByVal Options As IVisitorServices.GetListOptions) As Visitor.List Implements IVisitorServices.GetList
 
         Dim cmd As New SqlTransactionCommand(tran, _provider)
         cmd.QueryText = BuildSelectListQuery(cmd, Options)

@@ -9,6 +9,7 @@ Public Class ScannerHelper
         CheckIn = 1
         CheckOut = 2
         LocationChange = 3
+        NotifyNotExpired = 4
     End Enum
 
     <DllImport("user32.dll", SetLastError:=True, CharSet:=CharSet.Auto)> _

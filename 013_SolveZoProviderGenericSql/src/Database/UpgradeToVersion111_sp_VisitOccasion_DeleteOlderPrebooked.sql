@@ -1,0 +1,12 @@
+IF OBJECT_ID(N'[dbo].[sp_VisitOccasion_DeleteOlderPrebooked]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[sp_VisitOccasion_DeleteOlderPrebooked]
+/*EXECUTE*/
+CREATE PROCEDURE [dbo].[sp_VisitOccasion_DeleteOlderPrebooked]
+ @OlderPrebookedDays int,
+ @OlderPrebookedHours int
+AS
+BEGIN
+ SET NOCOUNT ON;
+ UPDATE [visitoccasion] SET [isrowdeleted] = 1, [needtosync] = 1
+ WHERE [isrowdeleted] = 0 AND [preebookvisitdate] IS NOT NULL AND [starttime2] IS NULL AND [endtime] IS NULL
+  AND DATEDIFF(hour, [preebookvisitdate], GETDATE()) >= (@OlderPrebookedDays * 24) + @OlderPrebookedHours;
+END

@@ -1,0 +1,16 @@
+IF OBJECT_ID(N'[dbo].[sp_VisitOccasion_DeleteByVisitor]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[sp_VisitOccasion_DeleteByVisitor]
+/*EXECUTE*/
+CREATE PROCEDURE [dbo].[sp_VisitOccasion_DeleteByVisitor]
+ @VisitorID bigint
+AS
+BEGIN
+ SET NOCOUNT ON;
+ UPDATE [visitoccasion] SET [isrowdeleted] = 1, [needtosync] = 1
+ WHERE [visitorid] = @VisitorID;
+
+ DELETE FROM [visitoccasionhistory]
+ WHERE [visitorid] = @VisitorID;
+
+ DELETE FROM [wifiscratchcodelog]
+ WHERE [visitorid] = @VisitorID;
+END

@@ -1,0 +1,13 @@
+IF OBJECT_ID(N'[dbo].[sp_VisitOccasion_DeleteByHost]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[sp_VisitOccasion_DeleteByHost]
+/*EXECUTE*/
+CREATE PROCEDURE [dbo].[sp_VisitOccasion_DeleteByHost]
+ @HostID bigint
+AS
+BEGIN
+ SET NOCOUNT ON;
+ UPDATE [visitoccasion] SET [isrowdeleted] = 1, [needtosync] = 1
+ WHERE [hostid] = @HostID;
+
+ DELETE FROM [visitoccasionhistory]
+ WHERE [hostid] = @HostID;
+END

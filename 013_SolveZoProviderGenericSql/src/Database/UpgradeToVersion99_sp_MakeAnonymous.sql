@@ -1,0 +1,23 @@
+IF OBJECT_ID(N'[dbo].[sp_MakeAnonymous]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[sp_MakeAnonymous]
+/*EXECUTE*/
+CREATE PROCEDURE [dbo].[sp_MakeAnonymous]
+ @AnonymousDays int
+AS
+BEGIN
+ SET NOCOUNT ON;
+ UPDATE [visitor] SET
+  [fullname] = N'', [company] = N'', [email] = N'', [phone] = N'', [department] = N'', [location] = N'',
+  [cellphone] = N'', [description] = N'', [visitoridnumber] = N'', [citizenship] = N'',
+  [visitorimage] = NULL, [signatureimage] = NULL, [fingerprinttemplate] = NULL, [carregistrationno] = N'', [needtosync] = 1
+ WHERE [visitor].[id] <> 0
+  AND EXISTS (SELECT 1 FROM [visitoccasion] WHERE [visitoccasion].[visitorid] = [visitor].[id] AND [visitoccasion].[endtime] IS NOT NULL AND DATEDIFF(day, [visitoccasion].[endtime], GETDATE()) >= @AnonymousDays AND [visitoccasion].[isrowdeleted] = 0 AND ISNULL([visitoccasion].[isanonymoused], 0) = 0)
+  AND NOT EXISTS (SELECT 1 FROM [visitoccasion] WHERE [visitoccasion].[visitorid] = [visitor].[id] AND [visitoccasion].[isrowdeleted] = 0
+   AND ([visitoccasion].[endtime] IS NULL OR DATEDIFF(day, [visitoccasion].[endtime], GETDATE()) < @AnonymousDays));
+
+ UPDATE [visitoccasion] SET [isanonymoused] = 1, [imagesnapshot] = NULL, [needtosync] = 1
+ WHERE [visitoccasion].[endtime] IS NOT NULL AND DATEDIFF(day, [visitoccasion].[endtime], GETDATE()) >= @AnonymousDays AND [visitoccasion].[isrowdeleted] = 0 AND ISNULL([visitoccasion].[isanonymoused], 0) = 0;
+
+ UPDATE [visitoccasionhistory] SET [isanonymoused] = 1, [imagesnapshot] = NULL
+ WHERE [visitoccasionhistory].[endtime] IS NOT NULL AND DATEDIFF(day, [visitoccasionhistory].[endtime], GETDATE()) >= @AnonymousDays
+  AND ISNULL([visitoccasionhistory].[isanonymoused], 0) = 0;
+END
