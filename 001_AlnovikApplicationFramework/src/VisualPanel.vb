@@ -35,6 +35,38 @@ Public Class VisualPanel
         VerticalGradient
         BackImage
         Transperent
+        Background
+        BottomMenu
+        BottomPanel
+        CanvasPanel
+        CheckBoxOptions
+        Dialog
+        Footer
+        FormBasePanel
+        Full
+        Gradient
+        GroupBox2
+        Gutter
+        HeaderPanel
+        Lowest
+        Main
+        NoGradient
+        None
+        Normal
+        Options
+        OptionsPanel
+        panel
+        panel_inactive
+        panel_white
+        Plain
+        Small
+        Stoic
+        Streched
+        Thin3D
+        TitledPanel
+        Transparent
+        UltraLightBlue
+        WithGradient
     End Enum
 
 #Region "Variables"

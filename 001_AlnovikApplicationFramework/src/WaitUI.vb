@@ -44,6 +44,7 @@ Partial Public Class WaitUI
     Private Sub ShowInternal()
         If Me._showNext Then
             Me.Owner = Me._owner
+            MyBase.Show()
             Me.CenterToParent()
             Thread.Sleep(200) ' allow UI thread to raise window
             MyBase.Refresh()

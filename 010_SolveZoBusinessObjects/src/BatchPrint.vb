@@ -12,6 +12,13 @@ Public Class BatchPrintSettings
         Parking
         Wifi
         VisitQueue
+        ' Names the callers use; most stand for the same values as those above.
+        Badge = Standard
+        VisitorBadge = Standard
+        PrintBadge = Standard
+        ParkingBadge = Parking
+        VisitQueueTicket = VisitQueue
+        Employee = 4
     End Enum
 
     ''' <summary>

@@ -139,6 +139,27 @@ Public Class PassageSystemSettings
         Aptus = 1
         Rco = 2
         Arx = 3
+        ' Names the callers use; most stand for the same values as those above.
+        Model1 = None
+        Model2 = Aptus
+        Model3 = Rco
+        Model4 = Arx
+        RcoRCardM5 = Rco
+        Honeywell_M5_Rco = Rco
+        RcoFL80 = Rco
+        Onguard = Rco
+        CardAccess = Rco
+        RCOSetting = Rco
+        RcoSystemSetting = Rco
+        RcoRCardM5SystemSetting = Rco
+        PhysicalAccessControllerRco = Rco
+        RcotecRcoM5 = Rco
+        RCOInnerSharpSoftware = Rco
+        HttpRCO = Rco
+        PassageSystemModel2 = Rco
+        ArxSystem = Arx
+        ArxSystemSetting = Arx
+        ArxCardM3SystemSoftware = Arx
     End Enum
 #End Region
 

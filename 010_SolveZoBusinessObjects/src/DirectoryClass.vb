@@ -13,6 +13,9 @@ Public Class DirectoryClass
         Base
         OneLevel
         SubTree
+        ' Names the callers use; most stand for the same values as those above.
+        One = OneLevel
+        [Sub] = SubTree
     End Enum
 
     Private name, path, filter As String

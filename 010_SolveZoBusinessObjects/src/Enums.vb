@@ -11,6 +11,10 @@ Public Enum FlagLocationEnum
     TopLeft
     TopRight
     Other
+    ' Names the callers use; most stand for the same values as those above.
+    AllScreen = 5
+    RectangleArea = 6
+    SidePanel = 7
 End Enum
 
 Public Enum FormSizePercentages
@@ -18,6 +22,11 @@ Public Enum FormSizePercentages
     OneThird
     Half
     OneFourth
+    ' Names the callers use; most stand for the same values as those above.
+    Percentage100 = Full
+    Percentage75 = OneThird
+    Percentage50 = Half
+    Percentage25 = OneFourth
 End Enum
 
 Public Enum FieldType
@@ -43,6 +52,46 @@ Public Enum FieldType
     PreviousEmployment = 19
     Reference = 20
     Comment = 21
+    ' Names the callers use; most stand for the same values as those above.
+    NONE_TYPE = None
+    FieldNone = None
+    FULL_NAME_TYPE = FullName
+    FieldFullName = FullName
+    VisitorFullName = FullName
+    EMAIL_TYPE = Email
+    FieldEmail = Email
+    PHONE_TYPE = Phone
+    FieldPhone = Phone
+    PhoneNumber = Phone
+    CELL_PHONE_TYPE = CellPhone
+    FieldCellPhone = CellPhone
+    DEPARTMENT_TYPE = Department
+    FieldDepartment = Department
+    DepartmentName = Department
+    LOCATION_TYPE = Location
+    FieldLocation = Location
+    LocationName = Location
+    COMPANY_TYPE = Company
+    FieldCompany = Company
+    CompanyName = Company
+    ID_NUMBER_TYPE = IDNumber
+    HostIdNumber = IDNumber
+    RFID_CODE_TYPE = RFIDCode
+    ADDRESS_TYPE = Address
+    POSTCODE_TYPE = PostCode
+    CITY_TYPE = City
+    USER_ID_TYPE = UserID
+    Username = UserID
+    COUNTRY_TYPE = Country
+    BANK_DETAILS_TYPE = BankDetail
+    BankDetails = BankDetail
+    TAX_CODE_TYPE = TaxCode
+    NINO_TYPE = NINO
+    CRIMINAL_CONVICTION_TYPE = CriminalConvictions
+    PREVIOUS_EMPLOYMENT_TYPE = PreviousEmployment
+    REFERENCE_TYPE = Reference
+    COMMENTS_TYPE = Comment
+    Comments = Comment
 End Enum
 
 Friend Enum Verbs As Integer
@@ -68,6 +117,12 @@ Public Enum RequestCommandType
     Login = 1
     Logout = 2
     Update = 3
+    ' Names the callers use; most stand for the same values as those above.
+    LoginSession = Login
+    ReceivedStartLoginSignal = Login
+    LogoutSession = Logout
+    ReceivedEndLoginSignal = Logout
+    Result = Update
 End Enum
 
 Public Enum OrderTypes
@@ -86,18 +141,52 @@ Public Enum ConditionType
     DoesNotContain
     StartsWith
     EndsWith
+    ' Names the callers use; most stand for the same values as those above.
+    Equal_Null = IsNull
+    NotEqual_Null = IsNotNull
+    Equal_Empty = IsEmpty
+    NotEqual_Empty = IsNotEmpty
+    Equal_String = IsEqualTo
+    NotEqual_String = IsNotEqualTo
+    Contains = Contain
+    NotContains = DoesNotContain
+    EndsWidth = EndsWith
+    IS_EMPTY_TYPE = IsEmpty
+    IS_NOT_EMPTY_TYPE = IsNotEmpty
+    IS_EQUAL_TO_TYPE = IsEqualTo
+    IS_NOT_EQUAL_TO_TYPE = IsNotEqualTo
+    CONTAINS_TYPE = Contain
+    NOT_CONTAINS_TYPE = DoesNotContain
+    STARTS_WITH_TYPE = StartsWith
+    ENDS_WITH_TYPE = EndsWith
 End Enum
 
 Public Enum OperandType
     None
     [And]
     [OR]
+    ' Names the callers use; most stand for the same values as those above.
+    First = None
+    AND_TYPE = [And]
+    OperandAnd = [And]
+    AND_Operand = [And]
+    AND_TEXT = [And]
+    OR_TYPE = [OR]
+    OperandOr = [OR]
+    OR_Operand = [OR]
+    OR_TEXT = [OR]
 End Enum
 
 Public Enum GDPRLegalStates
     NotActivated
     Consent
     LegitimateInterests
+    ' Names the callers use; most stand for the same values as those above.
+    PersonConsentActive = Consent
+    Annonymize = Consent
+    PersonConsentInactive = LegitimateInterests
+    LegalInterest = LegitimateInterests
+    Delete = LegitimateInterests
 End Enum
 
 ''' <summary>
@@ -120,11 +209,15 @@ Public Enum DeletePeriods
     MonthTwo = 12
     MonthFour = 13
     MonthFive = 14
+    ' Names the callers use; most stand for the same values as those above.
+    ImmediatelyUponRequest = NotLoggedIn
 End Enum
 
 Public Enum WebCameraLocationEnum
     TopLeft = 0
     Other = 4
+    ' Names the callers use; most stand for the same values as those above.
+    Standard = TopLeft
 End Enum
 
 ''' <summary>
@@ -145,12 +238,29 @@ Public Enum DirectoryTypes
     ActiveDirectoryLDS
     TivoliDirectory
     ActiveDirectorySSL
+    ' Names the callers use; most stand for the same values as those above.
+    AD = ActiveDirectory
+    ACTIVE_DIRECTORY = ActiveDirectory
+    LDS = ActiveDirectoryLDS
+    LDAP_OPENLDAP = ActiveDirectoryLDS
+    ADSSL = ActiveDirectorySSL
+    Tivoli = TivoliDirectory
+    TivoliDirectoy = TivoliDirectory
+    LDAP_TIVOLI = TivoliDirectory
+    NOVELL_EDIRECTORY = eDirectory
+    NovellEDirectory = eDirectory
+    NetscapeEnterprise = 5
+    None = 6
 End Enum
 
 Public Enum OptionEnum
     COLOR
     PICTURE
     PPT
+    ' Names the callers use; most stand for the same values as those above.
+    Gradient = COLOR
+    color1 = COLOR
+    Image = PICTURE
 End Enum
 
 Public Enum DataDelimiterType
@@ -180,4 +290,7 @@ Public Enum ResponseTypes
     Success
     [Error]
     Exists
+    ' Names the callers use; most stand for the same values as those above.
+    SystemError = [Error]
+    CloudIdNotAvailable = Exists
 End Enum

@@ -6,6 +6,13 @@ Public Class GDPRRule
     ''' </summary>
     Public GDPRLegalState As GDPRLegalStates = GDPRLegalStates.NotActivated
     Public DeletePeriod As DeletePeriods = DeletePeriods.Never
+
+    ''' <summary>
+    ''' Compared with DeletePeriod: a rule with _NoDataDeleted (Never) deletes no data.
+    ''' </summary>
+    Public Enum DeleteOptions
+        _NoDataDeleted = DeletePeriods.Never
+    End Enum
     Public Class List
         Inherits List(Of GDPRRule)
         Sub New()

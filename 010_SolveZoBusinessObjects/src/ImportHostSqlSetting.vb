@@ -18,6 +18,12 @@ Public Class ImportHostSqlSetting
     Property TableName As String = String.Empty
     Property SQLQuery As String = String.Empty
     Property ImportInterval As Integer = 6
+    Property ADSettingID As Long = 0
+    Property ImportEveryHours As Integer = 0
+    Property IsFieldMappingCompleted As Boolean = False
+    Property IsImportScheduleOn As Boolean = False
+    Property LastImportStartDate As Date
+    Property LastImportFinishedDate As Date
     Property FullNameColumnNo As Integer = 0
     Property FullNameExColumnNo As Integer = 0
     Property EmailColumnNo As Integer = 0

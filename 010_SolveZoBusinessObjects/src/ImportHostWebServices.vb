@@ -144,6 +144,10 @@ Public Class ADSetting
         Unchanged = 0
         Modified = 1
         Added = 2
+        ' Names the callers use; most stand for the same values as those above.
+        Clean = Unchanged
+        ClearState = Unchanged
+        NewItem = Added
     End Enum
 
     Private _id As String = UniqueID.NewID
@@ -434,6 +438,12 @@ Public Class ADSetting
 End Class
 Public Class ADSettingList
     Inherits List(Of ADSetting)
+
+    Public ReadOnly Property List() As ADSettingList
+        Get
+            Return Me
+        End Get
+    End Property
 
     Public Sub New()
     End Sub

@@ -15,6 +15,13 @@ Public Class Location : Inherits BusinessObject
     Property HostFilterList As New System.Collections.Generic.List(Of FilterCondition)
     Property SublocationName As String = String.Empty
 
+    <Xml.Serialization.XmlIgnore()> _
+    Public ReadOnly Property LocationID() As Long
+        Get
+            Return ID.Number
+        End Get
+    End Property
+
     Public Class List
         Inherits List(Of Location)
         Public Sub New()

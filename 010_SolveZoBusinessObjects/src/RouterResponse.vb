@@ -11,6 +11,10 @@ Public Class RouterResponse
 End Class
 
 Public Class WebServiceApiResponse
+    Public Function Clone() As WebServiceApiResponse
+        Return DirectCast(MemberwiseClone(), WebServiceApiResponse)
+    End Function
+
     Public UserName As String = String.Empty
     Public Password As String = String.Empty
     Public WIFIExternallyID As String = String.Empty

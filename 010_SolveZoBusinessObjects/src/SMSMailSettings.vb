@@ -13,12 +13,43 @@ Public Class SMSMailSettings
         NoAuth = 0
         BasicAuth = 1
         Bearer = 2
+        ' Names the callers use; most stand for the same values as those above.
+        None = NoAuth
+        Basic = BasicAuth
+        OAuth2 = Bearer
+        Credentials = 3
     End Enum
 
     Enum HTTPBodyTypes
         FormData = 0
         URLEncoded = 1
         RawData = 2
+        ' Names the callers use; most stand for the same values as those above.
+        XwwwFormUrlencoded = URLEncoded
+        Raw = RawData
+        JSON_XML = RawData
+        body = RawData
+        None = 3
+    End Enum
+
+    ''' <summary>
+    ''' Index of each content type in the request editor's list.
+    ''' </summary>
+    Public Enum HTTPContentTypes
+        urlencoded = 0
+        xml = 1
+        json = 2
+        html = 3
+        other = 4
+    End Enum
+
+    ''' <summary>
+    ''' Index of each charset in the request editor's list.
+    ''' </summary>
+    Public Enum HTTPCharsets
+        None = 0
+        UTF8 = 1
+        Latin1 = 2
     End Enum
 
     Public Enum HTTPDefaultSettingTypes

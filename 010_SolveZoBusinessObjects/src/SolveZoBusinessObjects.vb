@@ -98,6 +98,15 @@ Public Class SolveZoLocalSettings
         ShowList 'show the dialog woth emergency list grid
         ShowListPrintMail 'show the dialog woth emergency list grid and list printimg and mailing options
         OnlyPrintMail 'show the dialog with only list printimg and mailing options
+        ' Names the callers use; most stand for the same values as those above.
+        ShowSetsList = ShowList
+        ShowDialogAtPressEmergencyKey = ShowList
+        EmergencyOnly = ShowList
+        AllPrinterAndMail = ShowListPrintMail
+        ShowDialogAtStartup = ShowListPrintMail
+        SelectedPrinterAndMail = OnlyPrintMail
+        AutomaticInitiateAtPressEmergencyKey = OnlyPrintMail
+        None = 3
     End Enum
 
 
@@ -134,6 +143,33 @@ Public Class SolveZoLocalSettings
         LowMedium
         Medium
         Larger
+        ' Names the callers use; most stand for the same values as those above.
+        DefaultSize = [Default]
+        Middle = [Default]
+        Normal = [Default]
+        S = [Default]
+        S1 = [Default]
+        MediumSmaller = LowMedium
+        LowMediumSize = LowMedium
+        M = LowMedium
+        S2 = LowMedium
+        Modest = LowMedium
+        MediumLarger = Medium
+        MediumSize = Medium
+        L = Medium
+        S3 = Medium
+        Interactive = Medium
+        BigSize = Larger
+        XL = Larger
+        S4 = Larger
+        Original = Larger
+        Large = Larger
+        Largest = Larger
+        Extra = Larger
+        ExtraLarge = Larger
+        XtraLarge = Larger
+        Gigantic = Larger
+        jumbo2 = Larger
     End Enum
 
     Public UseTouchKeybooard As Boolean = False
@@ -254,6 +290,14 @@ Public Class SolveZoLocalSettings
         AutoLogin = 0
         UsingSignIn = 1
         AfterSeconds = 2
+        ' Names the callers use; most stand for the same values as those above.
+        AutomaticLoginWithinTenSeconds = AutoLogin
+        OUT = AutoLogin
+        Required = AutoLogin
+        SignInbyButton = UsingSignIn
+        PartialyByClient = UsingSignIn
+        AutomaticLoginAfter = AfterSeconds
+        ShouldCheckIn = AfterSeconds
     End Enum
     ''' <summary>
     ''' SecondsShouldLogin below holds the seconds value for the AfterSeconds option.

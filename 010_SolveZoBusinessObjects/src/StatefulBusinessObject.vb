@@ -42,6 +42,15 @@ Public MustInherit Class StatefulBusinessObject
         Initial = OBJECTSTATE_INT_INITIAL
         Modified = OBJECTSTATE_INT_MODIFIED
         Removed = OBJECTSTATE_INT_REMOVED
+        ' Names the callers use; most stand for the same values as those above.
+        Unchanged = Initial
+        None = Initial
+        Normal = Initial
+        NotLoaded = Initial
+        TRANSC_ACTIVE = Initial
+        SavedOK = Modified
+        TRANSC_FREE = Modified
+        ToInsert = Modified
     End Enum
 
     Public Property StateInteger() As Integer

@@ -16,6 +16,13 @@ Public Class Survey
   Public Status As String = String.Empty
   Public FailureText As String = String.Empty
   Public FailureAction As Integer
+  ''' <summary>
+  ''' FailureAction values that still let the visit go on after a failed survey.
+  ''' </summary>
+  Public Enum FailureActions
+    EnableButtonFinishTheVisit = 1
+    BadgeSurveyPrintingOnly = 2
+  End Enum
   Public FailureTextBadge As String = String.Empty
   Public CorrectTextBadge As String = String.Empty
   Public BackgroundColor As Integer = System.Drawing.Color.Blue.ToArgb

@@ -60,6 +60,12 @@ Public MustInherit Class UserDefinedField
         SelectedClients
         SolvezoWeb
         SolvezoWebSignIn
+        ' Names the callers use; most stand for the same values as those above.
+        AllVisitorClients = AllClients
+        [Default] = AllClients
+        ClientGroup = SelectedClients
+        WebVisitorClients = SolvezoWeb
+        WebSignInVisitorClients = SolvezoWebSignIn
     End Enum
     Public IdInputMaskFormat As String = ""
     Public IdOutputFormat As String = ""

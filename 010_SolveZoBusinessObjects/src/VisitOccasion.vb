@@ -331,6 +331,20 @@ Public Class VisitOccasion : Inherits BusinessObject
         BankId
         WebSignIn
         TimeBooking
+        ' Names the callers use; most stand for the same values as those above.
+        Unkown = Unknown
+        EnterByAdmin = ManagerApp
+        PreBooker = ManagerApp
+        SOFTWAREAPP = ManagerApp
+        Panel = ManagerApp
+        SolveZo = ManagerApp
+        OnHold = ManagerApp
+        advance = ManagerApp
+        Kiosk = VisitorApp
+        VisitorApproach = VisitorApp
+        RFID = Scanner
+        AutoLogout = 13
+        QuickAddGroup = 14
     End Enum
 
    

@@ -26,10 +26,9 @@ Public Class VisitOccasionMacro
         For Each macro As String In FieldMacros
             values(macro) = ToText(AlertRecipientSettings.GetMacroFieldValue(macro, vo, globalSettings))
         Next
-        For Each field As UserDefinedField In globalSettings.UserDefinedFields.GetAllFields(False)
-            Dim macro As String = "#" & field.Name.Replace(" ", "").Trim() & "#"
-            If macro <> "##" AndAlso Not values.ContainsKey(macro) Then
-                values(macro) = ToText(AlertRecipientSettings.GetMacroFieldValue(macro, vo, globalSettings))
+        For Each field As VisitOccasionMacroField In GetUserDefinedMacroFields(globalSettings)
+            If field.MacroField <> "##" AndAlso Not values.ContainsKey(field.MacroField) Then
+                values(field.MacroField) = ToText(AlertRecipientSettings.GetMacroFieldValue(field.MacroField, vo, globalSettings))
             End If
         Next
         values("#PrebookTime#") = vo.PrebookedTime.ToFormatTime()
@@ -44,6 +43,17 @@ Public Class VisitOccasionMacro
             If result.Contains(pair.Key) Then result = result.Replace(pair.Key, Encode(pair.Value, isHtml, isNotJson))
         Next
         Return result.Replace("#LinkToQR#", If(qrLinkText, String.Empty))
+    End Function
+
+    ''' <summary>
+    ''' One macro per active user-defined field: its name, and "#" + the name without spaces + "#".
+    ''' </summary>
+    Public Shared Function GetUserDefinedMacroFields(ByVal globalSettings As SolveZoGlobalSettings) As List(Of VisitOccasionMacroField)
+        Dim result As New List(Of VisitOccasionMacroField)
+        For Each field As UserDefinedField In globalSettings.UserDefinedFields.GetAllActiveFields()
+            result.Add(VisitOccasionMacroField.GetMacroField(field.Name, "#" & field.Name.Replace(" ", "").Trim() & "#"))
+        Next
+        Return result
     End Function
 
     Private Shared Function ToText(ByVal value As Object) As String

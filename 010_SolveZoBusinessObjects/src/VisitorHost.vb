@@ -41,6 +41,41 @@ Public Class VisitorHost : Inherits StatefulBusinessObject
     ''' </summary>
     Public AccessgroupvisitorName As String = "No Access"
     Public PinCode As Integer = 0
+    ''' <summary>
+    ''' The kind of ID (SolveZoLocalSettings.ScanIdField) a scanned card is matched with; the fields
+    ''' below give the value of each kind: 1 the ID number, 2 the telephone, 3 the cellphone.
+    ''' </summary>
+    Public VisitorIDNumberFieldIdType As Integer = SolveZoLocalSettings.ScanIdField.IdNumber
+
+    Public ReadOnly Property VisitorIDNumberField1 As String
+        Get
+            Return VisitorIDNumber
+        End Get
+    End Property
+
+    Public ReadOnly Property VisitorIDNumberField2 As String
+        Get
+            Return Phone
+        End Get
+    End Property
+
+    Public ReadOnly Property VisitorIDNumberField3 As String
+        Get
+            Return Cellphone
+        End Get
+    End Property
+
+    Public ReadOnly Property VisitPrefixID As Long
+        Get
+            Return VisitOccassionID
+        End Get
+    End Property
+
+    Public ReadOnly Property VisitorHostPinCode As Integer
+        Get
+            Return PinCode
+        End Get
+    End Property
 
     Public Sub New()
     End Sub

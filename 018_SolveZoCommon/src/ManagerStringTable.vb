@@ -115,6 +115,9 @@ Public Class ManagerStringTable
     Public ChangeUserUI_Text As String = String.Empty
     Public ChangeUserUI_lblChangeUserInfo As String = String.Empty
     Public ChatViewUI_SendSMS As String = String.Empty
+    Public CheckOutCommand_UserConfirmHeader As String = String.Empty
+    Public CheckOutCommand_UserConfirmMultiple As String = String.Empty
+    Public CheckOutCommand_UserConfirmSingle As String = String.Empty
     Public CloudSettingsUI_AlsoFillSmsSettingsAndTextMessage As String = String.Empty
     Public CloudSettingsUI_InfoHeaderText As String = String.Empty
     Public CloudSettingsUI_InfoText As String = String.Empty
@@ -928,11 +931,17 @@ Public Class ManagerStringTable
     Public NoPrinterTextHeader As String = String.Empty
     Public OccasionListPageBase_nbrOfMarkedLabel As String = String.Empty
     Public OccasionListPageBase_nbrOfVisitOccationsLabel As String = String.Empty
+    Public OffLunchCommand_UserConfirmHeader As String = String.Empty
+    Public OffLunchCommand_UserConfirmMultiple As String = String.Empty
+    Public OffLunchCommand_UserConfirmSingle As String = String.Empty
     Public OnHoldVisitsUI_chkViewPreRegisterVisit As String = String.Empty
     Public OnHoldVisitsUI_chkViewPrebookedVisit As String = String.Empty
     Public OnHoldVisitsUI_chkViewToDaysPrebooked As String = String.Empty
     Public OnHoldVisitsUI_hdrInfoInfoHeaderText As String = String.Empty
     Public OnHoldVisitsUI_hdrInfoInfoTextLine As String = String.Empty
+    Public OnLunchCommand_UserConfirmHeader As String = String.Empty
+    Public OnLunchCommand_UserConfirmMultiple As String = String.Empty
+    Public OnLunchCommand_UserConfirmSingle As String = String.Empty
     Public PreviewSurvey_FinishButton As String = String.Empty
     Public PreviewSurvey_HeaderText As String = String.Empty
     Public PreviewSurvey_NextButton As String = String.Empty

@@ -1,0 +1,138 @@
+Imports System.Xml.Serialization
+Imports Alnovik.BusinessServices
+Imports SolveZo.BusinessObjects
+Imports SolveZo.BusinessServices
+
+''' <summary>
+''' The provider as a program gets it: named by a provider settings file, loaded by
+''' ProviderAssemblyLoader, its database made by its own Setup (on the SQLite stand-in).
+''' </summary>
+Public Class ProviderTests
+
+    Private Shared ReadOnly Provider As ISolveZoServiceProvider = LoadProvider()
+
+    Private Shared Function LoadProvider() As ISolveZoServiceProvider
+        Dim folder = Path.Combine(Path.GetTempPath(), "solvezo_provider_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim info As New ProviderInfo With {
+            .ProviderAssembly = "SolveZo.Provider.Sqlite.dll",
+            .ProviderClass = "SqliteSolveZoProvider",
+            .ProviderConnectionString = "Data Source=" & Path.Combine(folder, "solvezo.db")}
+        Environment.CurrentDirectory = folder
+        Using file As New FileStream(ProviderInfo.GetProviderSettingsFileName(), FileMode.Create)
+            Call New XmlSerializer(GetType(ProviderInfo)).Serialize(file, info)
+        End Using
+
+        info = ProviderInfo.Load("SolveZoProviderTests")
+        Dim p = New ProviderAssemblyLoader().Load(info)
+        p.Setup(info.ProviderConnectionString)
+        ServiceManager.CurrentProvider = DirectCast(p, ISolveZoServiceProvider)
+        Return ServiceManager.CurrentProvider
+    End Function
+
+    ''' <summary>
+    ''' Runs the work as a business service in a new session, as the programs do.
+    ''' </summary>
+    Private Class Work
+        Inherits BusinessService
+
+        Private _work As Action(Of ServiceSession)
+
+        Public Sub New(ByVal work As Action(Of ServiceSession))
+            _work = work
+        End Sub
+
+        Protected Overrides Sub ExecuteTask(ByVal session As ServiceSession)
+            _work(session)
+        End Sub
+    End Class
+
+    Private Shared Sub Run(ByVal work As Action(Of ServiceSession))
+        Call New ServiceSession().ExecuteService(New Work(work))
+    End Sub
+
+    Private Shared Function GetVisitor(ByVal id As Long) As Visitor
+        Dim result As Visitor = Nothing
+        Run(Sub(s) result = Provider.Visitor.Get(s.Transaction, id, New IVisitorServices.GetListOptions()))
+        Return result
+    End Function
+
+    Private Shared Function SaveVisitor(ByVal session As ServiceSession, ByVal name As String) As Visitor
+        Dim v As New Visitor With {.FullName = name, .Company = "ACME", .Email = "visitor@example.org"}
+        Provider.Visitor.Save(session.Transaction, v, New IVisitorServices.GetSaveOptions())
+        Return v
+    End Function
+
+    <Fact>
+    Public Sub ServiceSession_CommitsOnSuccess_AndRollsBackWhenAServiceThrows()
+        Dim committed As Visitor = Nothing
+        Run(Sub(s) committed = SaveVisitor(s, "Committed Visitor"))
+
+        Dim rolledBack As Visitor = Nothing
+        Assert.Throws(Of InvalidOperationException)(
+            Sub() Run(Sub(s)
+                          rolledBack = SaveVisitor(s, "Rolled Back Visitor")
+                          Throw New InvalidOperationException("the service fails")
+                      End Sub))
+
+        Assert.Equal("Committed Visitor", GetVisitor(committed.ID.Number).FullName)
+        Assert.True(rolledBack.HasIdentity)
+        Assert.Null(GetVisitor(rolledBack.ID.Number))
+    End Sub
+
+    <Fact>
+    Public Sub VisitorHostVisitAndSettings_ReadBackAsSaved()
+        Dim host As New Host With {.FullName = "Hanna Host", .Email = "hanna@example.org", .Department = "Sales"}
+        Dim vo As New VisitOccasion
+        Dim login As New Date(2026, 3, 4, 9, 30, 0)
+        Run(Sub(s)
+                vo.Visitor = SaveVisitor(s, "Vera Visitor")
+                Provider.Host.Save(s.Transaction, host)
+                vo.Host = host
+                vo.LoginTime = New NullableDate(login)
+                Provider.VisitOccasion.Save(s, vo)
+                Dim settings = Provider.Settings.GetGlobal(s.Transaction)
+                settings.VisitorIDPrefix = "RT-"
+                Provider.Settings.SaveGlobal(s.Transaction, settings)
+            End Sub)
+
+        Dim readVisitor = GetVisitor(vo.Visitor.ID.Number)
+        Assert.Equal({"Vera Visitor", "ACME", "visitor@example.org"}, {readVisitor.FullName, readVisitor.Company, readVisitor.Email})
+
+        Dim readHost As Host = Nothing
+        Dim visits As List(Of VisitOccasion) = Nothing
+        Dim readSettings As SolveZoGlobalSettings = Nothing
+        Run(Sub(s)
+                readHost = Provider.Host.Get(s.Transaction, host.ID.Number, New IHostServices.GetListOptions())
+                Dim options As New IVisitOccasionServices.GetListOptions With {
+                    .FieldFilter = IVisitOccasionServices.FieldFilterType.VisitorCardID,
+                    .FieldFilterOp = IVisitOccasionServices.FieldFilterOperation.Equals,
+                    .FieldFilterValue = vo.ID.Number}
+                visits = Provider.VisitOccasion.GetList(New UserDefinedFieldSettings(), s, options)
+                readSettings = Provider.Settings.GetGlobal(s.Transaction)
+            End Sub)
+        Assert.Equal({"Hanna Host", "hanna@example.org", "Sales"}, {readHost.FullName, readHost.Email, readHost.Department})
+        Dim visit = Assert.Single(visits)
+        Assert.Equal(login, visit.LoginTime.Value)
+        Assert.Equal(vo.Visitor.ID.Number, visit.Visitor.ID.Number)
+        Assert.Equal(host.ID.Number, visit.Host.ID.Number)
+        Assert.Equal("RT-", readSettings.VisitorIDPrefix)
+    End Sub
+
+    <Fact>
+    Public Sub SoftDeletedRows_AreHiddenFromReads()
+        Dim host As New Host With {.FullName = "Deleted Host"}
+        Run(Sub(s) Provider.Host.Save(s.Transaction, host))
+        Run(Sub(s) Provider.Host.Delete(s, host))
+
+        Dim read As Host = Nothing
+        Dim list As Host.List = Nothing
+        Run(Sub(s)
+                read = Provider.Host.Get(s.Transaction, host.ID.Number, New IHostServices.GetListOptions())
+                list = Provider.Host.GetList(s.Transaction, New IHostServices.GetListOptions())
+            End Sub)
+        Assert.Null(read)
+        Assert.DoesNotContain(list, Function(h) h.ID.Number = host.ID.Number)
+    End Sub
+
+End Class
