@@ -199,3 +199,18 @@ Public Class CloudHostUDT
     Public Property SyncRowVersion As Long
 
 End Class
+
+''' <summary>
+''' A chat SMS sent from a visit's chat view: a cloud message marked as chat, with the company's
+''' cloud ID that the cloud service files it under.
+''' </summary>
+Public Class ChatSMS
+    Inherits CloudMessage
+
+    Public Sub New()
+        MyBase.New()
+        IsChatSMS = True
+    End Sub
+
+    Public Property CloudID As String
+End Class

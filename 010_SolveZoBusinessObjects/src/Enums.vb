@@ -294,3 +294,11 @@ Public Enum ResponseTypes
     SystemError = [Error]
     CloudIdNotAvailable = Exists
 End Enum
+
+''' <summary>
+''' Values of VisitOccasion.ParkingTicketResponse after a parking request (-1: none was made).
+''' </summary>
+Public Enum ParkingTicketResponses
+    NutRegistered = 0
+    SuccesfullyRegistered = 1
+End Enum

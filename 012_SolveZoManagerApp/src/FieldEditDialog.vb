@@ -45,7 +45,7 @@ Public Class FieldEditDialog
     Protected Function ShowFields(ByVal owner As IWin32Window) As Boolean
         If ShowDialog(owner) <> DialogResult.OK Then Return False
         For Each f As Tuple(Of TextBox, Action(Of String)) In _fields
-            f.Item2(f.Item1.Text.Trim)
+            f.Item2.Invoke(f.Item1.Text.Trim)
         Next
         Return True
     End Function

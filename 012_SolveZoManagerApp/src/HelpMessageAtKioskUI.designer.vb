@@ -34,7 +34,7 @@ Partial Class HelpMessageAtKioskUI
         Me.rtfMsg = New System.Windows.Forms.RichTextBox()
         Me.btnPreviewOK = New Alnovik.ApplicationFramework.VisualButton()
         Me.lblFormCloseTime = New System.Windows.Forms.Label()
-        Me.txtMsgAtKiosk = New SolveZo.Manager.App.RichTextBoxEx()
+        Me.txtMsgAtKiosk = New SolveZo.Common.RichTextBoxEx()
         Me.chkActivateHelpSms = New System.Windows.Forms.CheckBox()
         Me.btnActivateHelpSms = New System.Windows.Forms.Button()
         Me.TableLayoutPanel1.SuspendLayout()
@@ -249,7 +249,7 @@ Partial Class HelpMessageAtKioskUI
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents btnOK As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
-    Friend WithEvents txtMsgAtKiosk As SolveZo.Manager.App.RichTextBoxEx
+    Friend WithEvents txtMsgAtKiosk As SolveZo.Common.RichTextBoxEx
     Friend WithEvents btnBackgroundColor As System.Windows.Forms.Button
     Friend WithEvents lblBackgroundColor As System.Windows.Forms.Label
     Friend WithEvents ColorDlg As System.Windows.Forms.ColorDialog

@@ -143,7 +143,7 @@ Partial Class SetOpenCloseQueueSettingsUI
         Me.lblLanguage = New System.Windows.Forms.Label()
         Me.cmbLanguage = New System.Windows.Forms.ComboBox()
         Me.btnCopy = New System.Windows.Forms.Button()
-        Me.txtMessage = New SolveZo.Manager.App.RichTextBoxEx()
+        Me.txtMessage = New SolveZo.Common.RichTextBoxEx()
         Me.hdrTop = New SolveZo.Manager.App.PageHeader()
         Me.SuspendLayout()
         '
@@ -1618,7 +1618,7 @@ Partial Class SetOpenCloseQueueSettingsUI
     Friend WithEvents chkOpenTimes0 As System.Windows.Forms.CheckBox
     Friend WithEvents hdrTop As PageHeader
     Friend WithEvents lblMessage As System.Windows.Forms.Label
-    Friend WithEvents txtMessage As RichTextBoxEx
+    Friend WithEvents txtMessage As SolveZo.Common.RichTextBoxEx
     Friend WithEvents lblLanguage As System.Windows.Forms.Label
     Friend WithEvents cmbLanguage As System.Windows.Forms.ComboBox
     Friend WithEvents btnCopy As System.Windows.Forms.Button

@@ -337,7 +337,7 @@ Partial Public Class SignInUI
         Dim vo As VisitOccasion = checkin.SavedOccasion
         Dim cmds As SolveZoCommandManager = ManagerApplication.Singleton.Commands
         If PageType() = PageTypes.SignIn AndAlso cmbBadge.SelectedItem IsNot Nothing AndAlso
-            DirectCast(cmbBadge.SelectedItem, Badge).BadgeType <> BadgeType.DoNotPrint Then
+            DirectCast(cmbBadge.SelectedItem, Badge).BadgeType <> BatchPrintSettings.BadgeTypes.DoNotPrint Then
             Try
                 cmds.PrintBadge.Execute(Me, vo, DirectCast(cmbBadge.SelectedItem, Badge), False)
             Catch ex As Exception

@@ -44,7 +44,7 @@ Partial Class SingleSelectQuestionTypeUI
         Me.txtQuestionName = New System.Windows.Forms.TextBox
         Me.lblQuestionType = New System.Windows.Forms.Label
         Me.Panel2 = New System.Windows.Forms.Panel
-        Me.txtQuestionText = New SolveZo.Manager.App.RichTextBoxEx
+        Me.txtQuestionText = New SolveZo.Common.RichTextBoxEx
         Me.errorProvider = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.hdrTopCreateSurvey = New SolveZo.Manager.App.PageHeader
         Me.Panel1.SuspendLayout()
@@ -350,7 +350,7 @@ Partial Class SingleSelectQuestionTypeUI
     Friend WithEvents txtQuestionName As System.Windows.Forms.TextBox
     Friend WithEvents lblQuestionType As System.Windows.Forms.Label
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
-    Friend WithEvents txtQuestionText As RichTextBoxEx
+    Friend WithEvents txtQuestionText As SolveZo.Common.RichTextBoxEx
     Friend WithEvents chkActivateSignArea As System.Windows.Forms.CheckBox
 
 End Class

@@ -9,10 +9,11 @@ Partial Public Class VisitorBaseUI
     Inherits Form
     Implements CheckInCommand.ICheckinUI
 
-    <DllImport("user32.dll", EntryPoint:="SendMessage")>
-    Private Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Integer,
-     ByVal wp As IntPtr, ByVal lp As IntPtr) As IntPtr
-    End Function
+    ' Declared in VisitorBaseUI.vb:
+    '<DllImport("user32.dll", EntryPoint:="SendMessage")>
+    'Private Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Integer,
+    ' ByVal wp As IntPtr, ByVal lp As IntPtr) As IntPtr
+    'End Function
 
     ''' <summary>
     ''' Set backspace buttons to a textbox or combobox

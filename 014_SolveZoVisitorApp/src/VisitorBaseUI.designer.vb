@@ -50,7 +50,7 @@ Partial Class VisitorBaseUI
         Me.lblIDNumberIsExist = New System.Windows.Forms.Label
         Me.lblHostImageSuggestion = New System.Windows.Forms.Label
         Me.lblEmergency = New System.Windows.Forms.Label
-        Me.lblRiwsoftware = New System.Windows.Forms.Label
+        Me.lblSelvera = New System.Windows.Forms.Label
         Me.cbPrebookedVisitors = New System.Windows.Forms.ComboBox
         Me.lblPrebookedVisitors = New System.Windows.Forms.Label
         Me.pnlUDF = New System.Windows.Forms.Panel
@@ -147,7 +147,7 @@ Partial Class VisitorBaseUI
         Me.pnlBack.Controls.Add(Me.lblIDNumberIsExist)
         Me.pnlBack.Controls.Add(Me.lblHostImageSuggestion)
         Me.pnlBack.Controls.Add(Me.lblEmergency)
-        Me.pnlBack.Controls.Add(Me.lblRiwsoftware)
+        Me.pnlBack.Controls.Add(Me.lblSelvera)
         Me.pnlBack.Controls.Add(Me.cbPrebookedVisitors)
         Me.pnlBack.Controls.Add(Me.lblPrebookedVisitors)
         Me.pnlBack.Controls.Add(Me.pnlUDF)
@@ -667,15 +667,15 @@ Partial Class VisitorBaseUI
         '
         'lblRiwsoftware
         '
-        Me.lblRiwsoftware.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.lblRiwsoftware.BackColor = System.Drawing.Color.Transparent
-        Me.lblRiwsoftware.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblRiwsoftware.Location = New System.Drawing.Point(971, 758)
-        Me.lblRiwsoftware.Name = "lblRiwsoftware"
-        Me.lblRiwsoftware.RightToLeft = System.Windows.Forms.RightToLeft.Yes
-        Me.lblRiwsoftware.Size = New System.Drawing.Size(130, 16)
-        Me.lblRiwsoftware.TabIndex = 17
-        Me.lblRiwsoftware.Text = "TELVALIA Software tech © "
+        Me.lblSelvera.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblSelvera.BackColor = System.Drawing.Color.Transparent
+        Me.lblSelvera.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblSelvera.Location = New System.Drawing.Point(971, 758)
+        Me.lblSelvera.Name = "lblRiwsoftware"
+        Me.lblSelvera.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.lblSelvera.Size = New System.Drawing.Size(130, 16)
+        Me.lblSelvera.TabIndex = 17
+        Me.lblSelvera.Text = "TELVALIA Software tech © "
         '
         'cbPrebookedVisitors
         '

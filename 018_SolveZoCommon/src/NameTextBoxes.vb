@@ -82,12 +82,20 @@ Public Class KioskVisitorNameTextBox
     Public Property UseAutoFill As Boolean
     Public Property UseAutoFillNameCompnay As Boolean
 
+    Private ReadOnly _textLength As Integer = 1
+
     Public Sub New()
-        TextLengthTrigger = 1
+    End Sub
+
+    ''' <summary>
+    ''' Names are offered once textLength characters are typed.
+    ''' </summary>
+    Public Sub New(ByVal textLength As Integer)
+        _textLength = textLength
     End Sub
 
     Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
-        TextLengthTrigger = If(UseAutoFill OrElse UseAutoFillNameCompnay, 1, 0)
+        TextLengthTrigger = If(UseAutoFill OrElse UseAutoFillNameCompnay, _textLength, 0)
         MyBase.OnTextChanged(e)
     End Sub
 
@@ -213,9 +221,9 @@ Public Class HostNameTextboxDT
 
     Private Shared Function Passes(ByVal conditions As List(Of FilterCondition), ByVal host As Host) As Boolean
         If conditions.Count = 0 Then Return True
-        Dim single As New Host.List
-        single.Add(host)
-        Return SolveZo.BusinessServices.ImportHostListManager.GetFilterList(conditions, single).Count > 0
+        Dim hosts As New Host.List
+        hosts.Add(host)
+        Return SolveZo.BusinessServices.ImportHostListManager.GetFilterList(conditions, hosts).Count > 0
     End Function
 
     Protected Overrides Function IncludeRow(ByVal row As DataRow) As Boolean

@@ -68,7 +68,8 @@ Public Class VisitBadgePrintDoc
             Else
                 With info.fontSetting
                     Using font As New Font(.NewFontName, .NewFontSize, .NewFontStyle), brush As New SolidBrush(Color.FromArgb(.NewFontColor))
-                        Dim format As New StringFormat With {.Alignment = .NewTextAllign}
+                        Dim format As New StringFormat
+                        format.Alignment = .NewTextAllign
                         gfx.DrawString(GetText(info), font, brush, bounds, format)
                     End Using
                 End With

@@ -27,7 +27,9 @@ Public Class VisitQueueTicketPrintDoc
             Else
                 With info.fontSetting
                     Using font As New Font(.NewFontName, .NewFontSize, .NewFontStyle), brush As New SolidBrush(Color.FromArgb(.NewFontColor))
-                        e.Graphics.DrawString(GetText(info), font, brush, bounds, New StringFormat With {.Alignment = .NewTextAllign})
+                        Dim format As New StringFormat
+                        format.Alignment = .NewTextAllign
+                        e.Graphics.DrawString(GetText(info), font, brush, bounds, format)
                     End Using
                 End With
             End If

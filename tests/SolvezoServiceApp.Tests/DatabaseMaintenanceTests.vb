@@ -14,7 +14,7 @@ Public Class DatabaseMaintenanceTests
         Directory.CreateDirectory(dir)
         Dim dbFile = Path.Combine(dir, "solvezo.db")
         Dim info As New ProviderInfo With {
-            .ProviderAssembly = GetType(SqliteSolveZoProvider).Assembly.Location,
+            .ProviderAssembly = GetType(SolveZo.Provider.Sqlite.SqliteSolveZoProvider).Assembly.Location,
             .ProviderClass = "SqliteSolveZoProvider",
             .ProviderConnectionString = New Crpthlp().pack("Data Source=" & dbFile, "YOUR_CONNECTION_KEY")}
         Environment.CurrentDirectory = dir
@@ -40,7 +40,7 @@ Public Class DatabaseMaintenanceTests
         Try
             form.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, Nothing)
         Catch ex As TargetInvocationException
-            Throw ex.InnerException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
         End Try
     End Sub
 

@@ -1,0 +1,71 @@
+''' <summary>
+''' Rules of the visit objects that the sign-in, list and messaging jobs rest on.
+''' </summary>
+Public Class BusinessObjectRulesTests
+
+    Private Shared Function Visit(ByVal hostDepartment As String) As VisitOccasion
+        Dim vo As New VisitOccasion
+        vo.Visitor.FullName = "Ann ""A"" Berg"
+        vo.Host.FullName = "Bo Ek"
+        vo.Host.Department = hostDepartment
+        Return vo
+    End Function
+
+    <Fact>
+    Public Sub VisitStatusFollowsItsTimes()
+        Dim preRegistered As VisitOccasion = Visit("Sales")
+        Assert.True(preRegistered.OnHold)
+        Assert.True(preRegistered.OnPreRrgister)
+
+        Dim prebooked As VisitOccasion = Visit("Sales")
+        prebooked.PrebookedTime.Value = Date.Today.AddHours(10)
+        Assert.True(prebooked.OnHold)
+        Assert.False(prebooked.OnPreRrgister)
+
+        Dim signedIn As VisitOccasion = Visit("Sales")
+        signedIn.LoginTime.Value = Date.Now
+        Assert.False(signedIn.OnHold)
+        Assert.False(signedIn.OnLunch)
+
+        signedIn.LogoutTime.Value = Date.Now
+        signedIn.ValidToTime.Value = Date.Now.AddHours(2)
+        Assert.True(signedIn.OnLunch)
+    End Sub
+
+    <Fact>
+    Public Sub AlertMailNeedsTheTriggerAndEveryCondition()
+        Dim alert As New AlertRecipientSettings
+        alert.UseAlertRecipientMessaging = True
+        alert.TriggerAction = TriggerActions.SignIn
+        ' The condition as the manager's filter editor writes it.
+        alert.ConditionList.Add(New FilterCondition With {.MacroFieldType = "#HostDepartment#", .ConditionType = ConditionType.CONTAINS_TYPE, .Value = "sales"})
+        Dim gs As New SolveZoGlobalSettings
+
+        Dim signedIn As VisitOccasion = Visit("Sales EMEA")
+        signedIn.LoginTime.Value = Date.Now
+        Assert.True(alert.IsNeedToSendMail(signedIn, gs))
+
+        Dim otherHost As VisitOccasion = Visit("IT")
+        otherHost.LoginTime.Value = Date.Now
+        Assert.False(alert.IsNeedToSendMail(otherHost, gs))
+
+        Dim prebooked As VisitOccasion = Visit("Sales")
+        prebooked.PrebookedTime.Value = Date.Today.AddHours(10)
+        Assert.False(alert.IsNeedToSendMail(prebooked, gs))
+    End Sub
+
+    <Fact>
+    Public Sub MessageMacrosAreFilledFromTheVisit()
+        Dim vo As VisitOccasion = Visit("Sales")
+        vo.PinCode = 4711
+        Dim gs As New SolveZoGlobalSettings
+
+        Assert.Equal("Bo Ek: Ann ""A"" Berg, PIN 4711 #Unknown#",
+                     VisitOccasionMacro.ApplyMacros("#HostName#: #VisitorName#, PIN #PinCode# #Unknown#", vo, gs, False, True, ""))
+        ' A JSON body gets escaped values and keeps the cloud data macro for the SMS code.
+        Assert.Equal("{""to"":""Ann \""A\"" Berg"",""data"":{#cloudservicedata#}}",
+                     VisitOccasionMacro.ApplyMacros("{""to"":""#VisitorName#"",""data"":{#cloudservicedata#}}", vo, gs, False, False, ""))
+        Assert.Equal("Ann &quot;A&quot; Berg LINK", VisitOccasionMacro.ApplyMacros("#VisitorName# #LinkToQR#", vo, gs, True, True, "LINK"))
+    End Sub
+
+End Class
