@@ -88,7 +88,7 @@ Public Class ChatViewUI
         Dim canSendTohost As Boolean = False
         Dim canSendToVisitor As Boolean = False
         If smsSetting IsNot Nothing Then
-            If smsSetting.SMSMailSettings.IsPhoneField() Then
+            If smsSetting.SMSMailSettings.IsPhoneField Then
                 'then use host phone number
                 canSendTohost = Not (Me._vo.Host.PhoneNumber.Trim() = String.Empty)
                 canSendToVisitor = Not (Me._vo.Visitor.Phone.Trim() = String.Empty)

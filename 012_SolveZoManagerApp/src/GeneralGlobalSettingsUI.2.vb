@@ -18,11 +18,6 @@ Partial Public Class GeneralGlobalSettingsUI
         InitializeComponent()
     End Sub
 
-    'Retreive the RcoRCardM5 setting. If it has not been set, use a default by asigning the value of nothing.
-    Public Property _RcoRCardM5Setting() As RCOSetting = Nothing
-
-
-    Public Property _ArxSetting() As ARXSetting = Nothing
 
     'UserControl overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -12,9 +12,6 @@ Partial Public Class ImportHostFromSQLSettingUI
 #Region " Fields "
 #End Region
 
-#Region " Current working ImportHostSqlSetting object "
-    Public Property _importHostSqlSetting As ImportHostSqlSetting
-#End Region
 
     Private Sub btnAddEnableDisable() Handles cbOperand.SelectedIndexChanged, cbFieldName.SelectedIndexChanged, cbCondition.SelectedIndexChanged, txtValue.TextChanged
         ' Index 0 of the field list does not count as a field choice; the add handler resets to

@@ -10,15 +10,6 @@ Partial Public Class ImportHostfromWebSettingUI
 #Region "Http global settings variables"
 #End Region
 
-#Region "Properties"
-    ''' <summary>
-    ''' Only the property that matches _Azuresettings is read or written. Only that one has to be
-    ''' set before ShowObject or UpdateObject runs.
-    ''' </summary>
-    Public Property _importHostWebSetting As ImportHostWebSetting
-
-    Public Property _importHostWebSettingAzure As ImportHostWebSettingAzure
-#End Region
 
 #Region "Private methods"
     ''' <summary>

@@ -277,7 +277,7 @@ Partial Class RichTextBoxEx
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents rtb As System.Windows.Forms.RichTextBox
+    Public WithEvents rtb As System.Windows.Forms.RichTextBox
     Friend WithEvents FontDlg As System.Windows.Forms.FontDialog
     Friend WithEvents ColorDlg As System.Windows.Forms.ColorDialog
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
