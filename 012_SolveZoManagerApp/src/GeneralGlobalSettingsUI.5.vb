@@ -72,7 +72,7 @@ Partial Public Class GeneralGlobalSettingsUI
 
         Me.chkViewDialogLoggoutUser.Checked = globalSetting.ShowDialogVisitorLoggedOut
         Me.chkAccessGroupVisitor.Checked = globalSetting.ShowAccessGroupVisitorAtPrebook
-        Me.numKioskCacheRefreshSeconds.Value = globalSetting.KioskCacheRefreshSeconds()
+        Me.numKioskCacheRefreshSeconds.Value = globalSetting.KioskCacheRefreshSeconds
 
         Me.chkAdminPassword.Checked = globalSetting.IsAdminPassword
         Me.txtPasswordAdmin.Text = globalSetting.AdminPassword

@@ -25,7 +25,7 @@ Public Class GroupLocationControl
 
         Public Groups As Group
 
-        Overloads Sub New(ByVal item As Group)
+        Sub New(ByVal item As Group)
             MyBase.New(New String() { _
                 item.GroupName})
 

@@ -19,7 +19,7 @@ Public Class GroupPage
 
         Public GroupItem As Group
 
-        Overloads Sub New(ByVal item As Group)
+        Sub New(ByVal item As Group)
             MyBase.New(New String() { _
                 item.GroupName})
 

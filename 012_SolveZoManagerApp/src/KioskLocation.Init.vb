@@ -10,6 +10,16 @@ Partial Public Class KioskLocation
         _locationVisitorScreenSettings = locationVisitorScreenSettings
         Dock = DockStyle.Fill
         ShowSettings()
+        Localize()
+    End Sub
+
+    Public Sub Localize() Implements Alnovik.ApplicationFramework.ILocalizable.Localize
+        With ManagerApplication.Singleton.Resources.Strings
+            btnBackImageSelect.Text = .VisitorScreenSettingsUI_btnBackImageSelect
+            btnBackImageClear.Text = .VisitorScreenSettingsUI_btnBackImageClear
+            btnLogoImageSelect.Text = .VisitorScreenSettingsUI_btnLogoImageSelect
+            btnLogoImageClear.Text = .VisitorScreenSettingsUI_btnLogoImageClear
+        End With
     End Sub
 
 End Class

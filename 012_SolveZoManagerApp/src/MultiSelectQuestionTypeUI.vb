@@ -235,7 +235,7 @@ Public Class MultiSelectQuestionTypeUI
         End Set
     End Property
 
-    Public Function IsSecurityPage() As Boolean
+    Public Function IsSecurityPage() As Boolean Implements Alnovik.ApplicationFramework.PageManager.ISettingPage.IsSecurityPage
 
     End Function
 End Class

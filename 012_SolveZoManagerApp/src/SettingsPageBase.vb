@@ -42,7 +42,7 @@ Partial Public Class SettingsPageBase
     End Sub
 
 
-    Public Function SavePage() As Boolean Implements ISettingPage.SavePage
+    Public Function SavePage() As Boolean
         ' Validation runs first so that nothing is copied or persisted when it fails. IsDirty
         ' stays set then, so closing still prompts.
         If ValidateSettings() = True Then

@@ -44,7 +44,7 @@ Public Class SettingsPanelUI
         pnlTiles.Controls.Clear()
         AddTile(False, RoleCommand.AdminCommand.LocalSettings, s.SettingsPanelUI_lnkLocalSettings, My.Resources.w8_local_setting_sm, cmds.ViewLocalSettings)
         AddTile(True, RoleCommand.AdminCommand.GeneralSetting, s.SettingsPanelUI_lnkViewGeneralSettings, My.Resources.w8_gen_setting_sm, cmds.ViewGeneralGlobalSettings)
-        AddTile(True, RoleCommand.AdminCommand.GeneralSetting, s.SettingsPanelUI_lnkServiceProvider, My.Resources.w8_storage_sm, cmds.ViewAdvancedGlobalSettings)
+        AddTile(True, RoleCommand.AdminCommand.DatabaseProviderSettings, s.SettingsPanelUI_lnkServiceProvider, My.Resources.w8_storage_sm, cmds.ViewAdvancedGlobalSettings)
         AddTile(True, RoleCommand.AdminCommand.PrintVisitorBadge, s.SettingsPanelUI_lnkViewBadgePrintSettings, My.Resources.w8_print_visitor_sm, cmds.ViewBadgePrintSettings)
         AddTile(True, RoleCommand.AdminCommand.HostMessaging, s.SettingsPanelUI_lblHostMessaging, My.Resources.w8_host_message_sm, cmds.ViewHostMessagingSettings)
         AddTile(True, RoleCommand.AdminCommand.VisitorMessaging, s.SettingsPanelUI_lnkVisitorMessaging, My.Resources.w8_visitor_message_sm, cmds.ViewVisitorMessagingSettings)

@@ -48,7 +48,7 @@ Public Class SignInOnHoldUI
         If locationList IsNot Nothing AndAlso locationList.Count > 0 Then
             Dim FilteList As New List(Of FilterCondition)
             FilteList.Clear()
-            For Each location In locationList
+            For Each location As Location In locationList
                 If location.HostFilterList IsNot Nothing Then
                     FilteList.AddRange(location.HostFilterList)
                 End If

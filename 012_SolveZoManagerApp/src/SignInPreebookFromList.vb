@@ -485,8 +485,8 @@ Public Class SignInPreebookFromList
         Dim _validDateTime As DateTime = GetValidDateTime()
         ' Visible is also false when pnlValidtime is hidden.
         If dtpValidTime.Visible AndAlso _currentDateTime > _validDateTime Then
-            Dim _headerText As String = ManagerApplication.Singleton.Resources.Strings.SignInUI_msgHeaderValidToTime()
-            Dim _msgText As String = ManagerApplication.Singleton.Resources.Strings.SignInUI_msgTextValidToTime()
+            Dim _headerText As String = ManagerApplication.Singleton.Resources.Strings.SignInUI_msgHeaderValidToTime
+            Dim _msgText As String = ManagerApplication.Singleton.Resources.Strings.SignInUI_msgTextValidToTime
             _msgText = ManagerApplication.Singleton.Resources.Strings.ApplyMacros(_msgText, "")
             ManagerApplication.Singleton.Resources.ShowMessage(_msgText, _headerText)
             dtpValidTime.Focus()
@@ -736,7 +736,7 @@ Public Class SignInPreebookFromList
             ' only a selected badge of type DoNotPrint, and PrintBadge uses request.BadgeID, which
             ' is set only when the option was checked.
             If _isPrintBadge Then
-                If Not Me.cmbBadge.SelectedItem Is Nothing AndAlso Not DirectCast(Me.cmbBadge.SelectedItem, Badge).BadgeType = BadgeType.DoNotPrint Then
+                If Not Me.cmbBadge.SelectedItem Is Nothing AndAlso Not DirectCast(Me.cmbBadge.SelectedItem, Badge).BadgeType = BatchPrintSettings.BadgeTypes.DoNotPrint Then
                     PrintBadge(_checkinRequest, _vo)
                 End If
             End If

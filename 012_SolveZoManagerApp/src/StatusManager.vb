@@ -43,7 +43,7 @@ Public Class StatusManager
 
 
         ' The handler is never removed here, so the singleton keeps this instance reachable.
-        AddHandler ServiceManager.Singleton.ServiceExecuted, AddressOf Me.OnServiceExecuted
+        AddHandler Alnovik.BusinessServices.ServiceManager.Singleton.ServiceExecuted, AddressOf Me.OnServiceExecuted
         ' Interval in milliseconds, e.g. freqSeconds = 30 gives 30000. Timers.Timer rejects an
         ' interval of zero or less, so freqSeconds must be at least 1.
         Me._timer = New Timers.Timer(freqSeconds * 1000)

@@ -1,7 +1,7 @@
 Partial Class UserDefinedFieldSettingsUI
     Inherits SolveZo.Manager.App.GlobalSettingsPageBase
 
-    Friend WithEvents hdrTop As Alnovik.ApplicationFramework.PageHeader
+    Friend WithEvents hdrTop As SolveZo.Manager.App.PageHeader
     Friend WithEvents chkActiveText1 As CheckBox
     Friend WithEvents txtNameText1 As TextBox
     Friend WithEvents lblNameText1 As Label

@@ -116,7 +116,7 @@ Partial Public Class UserDefinedFieldSettingsUI
         Dim allOfLocations = ManagerApplication.Singleton.GetLocations()
         With GlobalSettings.UserDefinedFields
             If (.TextField1.UserDefinedTextFieldAllowedLocationList Is Nothing) Then
-                For Each loc In allOfLocations
+                For Each loc As Location In allOfLocations
                     .TextField1.UserDefinedTextFieldAllowedLocationList.Add(loc)
                 Next
             End If

@@ -560,11 +560,11 @@ Partial Public Class VisitorListUI : Inherits PageBase : Implements ISettingPage
         End If
 
         Dim tmppath As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), ManagerApplication.Singleton.ApplicationShortName & "\Temp")
-        If Directory.Exists(tmppath) Then
+        If IO.Directory.Exists(tmppath) Then
             ' The temp folder is wiped recursively before every export. When photos go there, the
             ' name clash check below only sees files from this run. A chosen destination folder is
             ' not wiped.
-            Directory.Delete(tmppath, True)
+            IO.Directory.Delete(tmppath, True)
         End If
 
 
@@ -603,8 +603,8 @@ Partial Public Class VisitorListUI : Inherits PageBase : Implements ISettingPage
                     photopath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), ManagerApplication.Singleton.ApplicationShortName & "\Temp")
                 End If
 
-                If Not Directory.Exists(photopath) Then
-                    Directory.CreateDirectory(photopath)
+                If Not IO.Directory.Exists(photopath) Then
+                    IO.Directory.CreateDirectory(photopath)
                 End If
 
                 ' Column 0 is widened only when some photo is wider than 120. For example, a

@@ -73,7 +73,7 @@ Public Class EmergencyListDialog
 
         Timer1.Start()
 
-        lvwOccasions.Init(OccasionListViewType.Emergency, Nothing)
+        lvwOccasions.Init(OccasionListViewType.EmergencyOccasion, Nothing)
         ' Column changes made in this dialog are not saved.
         lvwOccasions.SetSaveColumnInformation(False)
         lvwOccasions.SetResourse(VisitorApplication.Singleton.Resources)

@@ -287,7 +287,7 @@ Public Class SignoutUI
 
                         If mSolveZoGlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
                             'check if the room has an access group ID
-                            If mSolveZoGlobalSettings.RcoRCardM5SystemSetting.ScanCardOfStaff() AndAlso mSolveZoGlobalSettings.RcoRCardM5SystemSetting.httpRoomAccessGroupList.Count > 0 AndAlso visitOccasion.Host IsNot Nothing Then
+                            If mSolveZoGlobalSettings.RcoRCardM5SystemSetting.ScanCardOfStaff AndAlso mSolveZoGlobalSettings.RcoRCardM5SystemSetting.httpRoomAccessGroupList.Count > 0 AndAlso visitOccasion.Host IsNot Nothing Then
                                 'handle the reset of virtual card for Host 
                                 If visitOccasion.Host.RFIDCode <> String.Empty Then
                                     If mSolveZoGlobalSettings.RcoRCardM5SystemSetting.httpRoomAccessGroupList.Count > 0 Then

@@ -376,11 +376,11 @@ Public Class VisitQueueTicketUI
             Dim VisitQueueTicketPrintDoc As New SolveZo.Common.VisitQueueTicketPrintDoc(visitqueueprintticket, oBadge)
 
             If (VisitQueueTicketPrintDoc IsNot Nothing) Then
-                Dim settings As Drawing.Printing.PrinterSettings = GetPrinterSets()
+                Dim settings As System.Drawing.Printing.PrinterSettings = GetPrinterSets()
                 VisitQueueTicketPrintDoc.PrinterSettings = settings
                 ' StandardPrintController prints without the page progress dialog that a
                 ' PrintDocument shows by default.
-                VisitQueueTicketPrintDoc.PrintController = New Drawing.Printing.StandardPrintController()
+                VisitQueueTicketPrintDoc.PrintController = New System.Drawing.Printing.StandardPrintController()
 
                 Dim printheight As Double = oBadge.BadgePrintLayout.BadgePrintHeight
                 Dim printwidth As Double = oBadge.BadgePrintLayout.BadgePrintWidth
@@ -405,7 +405,7 @@ Public Class VisitQueueTicketUI
         End Try
         Return String.Empty
     End Function
-    Private Function GetPrinterSets() As Drawing.Printing.PrinterSettings
+    Private Function GetPrinterSets() As System.Drawing.Printing.PrinterSettings
         Dim settings As New Printing.PrinterSettings
         ' A new PrinterSettings targets the default printer; the configured printer name replaces
         ' it only when UseDefaultPrinter is off.

@@ -200,7 +200,7 @@ Partial Public Class VisitorBaseUI
                     Next
                 Next
 
-                If VisitorApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn() Then
+                If VisitorApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn Then
                     If VisitorApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.PassageSystemModel2 AndAlso VisitorApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
                         ' Access group values change only for passage model 2 with HTTP RCO
                         ' enabled. Otherwise the earlier values are kept.

@@ -353,12 +353,12 @@ Partial Public Class VisitorBaseUI
         If _fingerpintManager IsNot Nothing Then
             Select Case _fingerpintManager.FingerPrintScanFlag
                 Case FingerPrintScanFlags.InitializeDevice
-                    picFingerPrintScannerStatus.Image = My.Resources.fingerprint_scanner_initialize
+                    _picFingerPrintScannerStatus.Image = My.Resources.fingerprint_scanner_initialize
                 ' Any other flag leaves the current image in place.
                 Case FingerPrintScanFlags.MatchedFingerImage, FingerPrintScanFlags.CapturedFingerImage
-                    picFingerPrintScannerStatus.Image = My.Resources.fingerprint_scan_success
+                    _picFingerPrintScannerStatus.Image = My.Resources.fingerprint_scan_success
                 Case FingerPrintScanFlags.NotMatchedFingerImage, FingerPrintScanFlags.FailCaptureFingerImage
-                    picFingerPrintScannerStatus.Image = My.Resources.fingerprint_scan_fail
+                    _picFingerPrintScannerStatus.Image = My.Resources.fingerprint_scan_fail
             End Select
         End If
     End Sub

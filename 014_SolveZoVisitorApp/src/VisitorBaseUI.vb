@@ -157,7 +157,7 @@ Partial Public Class VisitorBaseUI
     ''' <summary>
     ''' LanguagePictureBox is nested in this form.
     ''' </summary>
-    Private _picFingerPrintScannerStatus As VisitorBaseUI.LanguagePictureBox
+    Private _picFingerPrintScannerStatus As New VisitorBaseUI.LanguagePictureBox
 
     Private _selectedvisitorHost As VisitorHost
 
@@ -165,7 +165,7 @@ Partial Public Class VisitorBaseUI
 
     Private _Values As List(Of UserDefinedListValue)
 
-    Private _kioskManager As KioskManager
+    Private _kioskManager As New KioskManager
 
     Private components As System.ComponentModel.IContainer
 
@@ -176,7 +176,7 @@ Partial Public Class VisitorBaseUI
     Private _CovidPassCheck As CovidPassCheckUI
     Private _mGDPRInfoPage As GDPRInfoUI
     Private _HelpMessagePage As MessageDialogUI
-    Private _flpHostImage As FlowLayoutPanel
+    Private _flpHostImage As New FlowLayoutPanel
 
     Private _globalSettings As SolveZoGlobalSettings
     Private _localSettings As SolveZoLocalSettings
@@ -216,18 +216,17 @@ Partial Public Class VisitorBaseUI
 #Region " CheckIn Lists "
 
     ''' <summary>
-    ''' The list fields start as Nothing. Calling Add or Count before assignment throws
-    ''' NullReferenceException.
+    ''' The lists are created with the form; the cache threads refill them.
     ''' </summary>
-    Private _listOfControl As List(Of System.Windows.Forms.Control)
+    Private _listOfControl As New List(Of System.Windows.Forms.Control)
 
     Private _visitorHostList As List(Of VisitorHost)
 
-    Private _hostList As List(Of Host)
+    Private _hostList As New List(Of Host)
 
     ' Member Declaration
-    Private _surveyList As Survey.List
-    Private _questionList As SurveyQuestion.List
+    Private _surveyList As New Survey.List
+    Private _questionList As New SurveyQuestion.List
     ''' <summary>
     ''' Public fields: other classes can replace these lists, not just modify their contents.
     ''' </summary>

@@ -5,21 +5,6 @@ Imports Alnovik.ApplicationFramework
 ''' </summary>
 Public NotInheritable Class Helper
 
-    ''' <summary>
-    ''' The kiosk button sizes a location can choose (the numbers are the stored ButtonSize).
-    ''' </summary>
-    Public Enum ControlSizeSometimesServer
-        Small = 12
-        Medium = 13
-        Large = 14
-        ExtremlyLarge = 15
-        ExtremlyLarge_Height16 = 16
-        ExtremlyLarge_Height17 = 17
-        ExtremlyLarge_Height18 = 18
-        ExtremlyLarge_Height19 = 19
-        ExtremlyLarge_Height20 = 20
-    End Enum
-
     Private Sub New()
     End Sub
 

@@ -114,7 +114,10 @@ Public Class ManagerStringTable
     Public BadgePrintSettingsUI_tsmVertical As String = String.Empty
     Public ChangeUserUI_Text As String = String.Empty
     Public ChangeUserUI_lblChangeUserInfo As String = String.Empty
+    Public ChatViewUI_HostMessages As String = String.Empty
+    Public ChatViewUI_Messages As String = String.Empty
     Public ChatViewUI_SendSMS As String = String.Empty
+    Public ChatViewUI_VisitorMessages As String = String.Empty
     Public CheckOutCommand_UserConfirmHeader As String = String.Empty
     Public CheckOutCommand_UserConfirmMultiple As String = String.Empty
     Public CheckOutCommand_UserConfirmSingle As String = String.Empty

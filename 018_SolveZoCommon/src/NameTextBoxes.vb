@@ -142,8 +142,8 @@ Public MustInherit Class DataTableAutoCompleteTextBox
         _displayColumn = displayColumn
         _bindingSource.DataSource = table
         TextLengthTrigger = textLength
-        Me.Width = width
-        BeforeListUpdate()
+        InitWidth = width
+        RefillItems()
     End Sub
 
     Public Function GetDataTable() As DataTable
@@ -155,10 +155,17 @@ Public MustInherit Class DataTableAutoCompleteTextBox
     ''' </summary>
     Public Sub ApplyFilter(ByVal filter As String)
         _bindingSource.Filter = filter
-        BeforeListUpdate()
+        RefillItems()
     End Sub
 
     Protected Overrides Sub BeforeListUpdate()
+        RefillItems()
+    End Sub
+
+    ''' <summary>
+    ''' Offers the rows that pass the filter and IncludeRow.
+    ''' </summary>
+    Protected Sub RefillItems()
         Items.Clear()
         If _bindingSource.DataSource Is Nothing Then Return
         For Each view As DataRowView In _bindingSource.List
@@ -198,10 +205,12 @@ Public Class HostNameTextboxDT
 
     Public Sub AddLocationHostFilterConditionList(ByVal conditions As List(Of FilterCondition))
         _locationConditions = If(conditions, New List(Of FilterCondition))
+        RefillItems()
     End Sub
 
     Public Sub AddUDFHostFilterConditionList(ByVal conditions As List(Of FilterCondition))
         _udfConditions = If(conditions, New List(Of FilterCondition))
+        RefillItems()
     End Sub
 
     ''' <summary>
@@ -210,6 +219,13 @@ Public Class HostNameTextboxDT
     ''' </summary>
     Public Sub AddHostFilterConditionList(ByVal useUdfConditions As Boolean)
         If Not useUdfConditions Then _udfConditions = New List(Of FilterCondition)
+        RefillItems()
+    End Sub
+
+    ''' <summary>
+    ''' The hosts offered depend on the filters only, so typing does not refill them.
+    ''' </summary>
+    Protected Overrides Sub BeforeListUpdate()
     End Sub
 
     ''' <summary>

@@ -22,7 +22,7 @@ Public Class TSqlBatchRunner
     Private _returned As Boolean
     Private Shared _tempCounter As Integer
 
-    ''' <summary>First result set of the batch (a reader of the connection, or of a copy).</summary>
+    ''' <summary>A copy of the first result set of the batch.</summary>
     Public Result As IDataReader
     Public RowsAffected As Integer = -1
 
@@ -32,45 +32,45 @@ Public Class TSqlBatchRunner
     End Sub
 
     ''' <summary>Runs a batch; parameters are the command's, with or without @.</summary>
-    Public Sub RunBatch(text As String, parameters As IEnumerable(Of KeyValuePair(Of String, Object)), wantRows As Boolean)
+    Public Sub RunBatch(text As String, parameters As IEnumerable(Of KeyValuePair(Of String, Object)))
         For Each p In parameters
             _vars(If(p.Key.StartsWith("@"), p.Key, "@" & p.Key)) = p.Value
         Next
-        RunList(TSqlScript.Parse(text), wantRows)
+        RunList(TSqlScript.Parse(text))
     End Sub
 
     ''' <summary>Calls a stored procedure with the command's parameters.</summary>
-    Public Sub RunProcedure(name As String, parameters As IEnumerable(Of KeyValuePair(Of String, Object)), wantRows As Boolean)
+    Public Sub RunProcedure(name As String, parameters As IEnumerable(Of KeyValuePair(Of String, Object)))
         Dim args = parameters.Select(Function(p) New KeyValuePair(Of String, Object)(If(p.Key.StartsWith("@"), p.Key, "@" & p.Key), p.Value)).ToList()
-        CallProcedure(TSqlTranslator.ObjectName(name), args, wantRows)
+        CallProcedure(TSqlTranslator.ObjectName(name), args)
     End Sub
 
-    Private Sub RunList(list As List(Of TSqlStatement), streamLast As Boolean)
+    Private Sub RunList(list As List(Of TSqlStatement))
         For i = 0 To list.Count - 1
             If _returned Then Return
-            RunStatement(list(i), streamLast AndAlso i = list.Count - 1)
+            RunStatement(list(i))
         Next
     End Sub
 
-    Private Sub RunStatement(st As TSqlStatement, streamLast As Boolean)
+    Private Sub RunStatement(st As TSqlStatement)
         Select Case st.Kind
             Case TSqlStatement.Kinds.Block
-                RunList(st.Body, streamLast)
+                RunList(st.Body)
             Case TSqlStatement.Kinds.If
                 If Test(st.Condition) Then
-                    If st.ThenPart IsNot Nothing Then RunStatement(st.ThenPart, streamLast)
+                    If st.ThenPart IsNot Nothing Then RunStatement(st.ThenPart)
                 ElseIf st.ElsePart IsNot Nothing Then
-                    RunStatement(st.ElsePart, streamLast)
+                    RunStatement(st.ElsePart)
                 End If
             Case TSqlStatement.Kinds.While
                 Dim guard = 0
                 While Not _returned AndAlso Test(st.Condition)
-                    RunStatement(st.ThenPart, False)
+                    RunStatement(st.ThenPart)
                     guard += 1
                     If guard > 1000000 Then Throw New InvalidOperationException("WHILE loop does not end")
                 End While
             Case Else
-                RunSimple(st.Tokens, streamLast)
+                RunSimple(st.Tokens)
         End Select
     End Sub
 
@@ -89,13 +89,13 @@ Public Class TSqlBatchRunner
 
 #Region "Statements"
 
-    Private Sub RunSimple(t As List(Of TSqlToken), streamLast As Boolean)
+    Private Sub RunSimple(t As List(Of TSqlToken))
         If t.Count = 0 Then Return
         Dim head = If(t(0).Upper, "")
         Dim second = If(t.Count > 1, If(t(1).Upper, ""), "")
         Select Case head
             Case "SELECT"
-                RunSelect(t, streamLast)
+                RunSelect(t)
             Case "INSERT", "UPDATE", "DELETE", "WITH", "MERGE"
                 Count(NonQuery(TSqlTranslator.Translate(t)))
             Case "TRUNCATE"
@@ -111,12 +111,12 @@ Public Class TSqlBatchRunner
             Case "DROP"
                 Drop(t)
             Case "EXEC", "EXECUTE"
-                Exec(t.Skip(1).ToList(), streamLast)
+                Exec(t.Skip(1).ToList())
             Case "RETURN"
                 _returned = True
             Case "PRINT", "COMMIT", "ROLLBACK", "BEGIN", "SAVE", "USE"
             Case Else
-                Exec(t, streamLast)
+                Exec(t)
         End Select
     End Sub
 
@@ -126,9 +126,9 @@ Public Class TSqlBatchRunner
         RowsAffected = If(RowsAffected < 0, n, RowsAffected + n)
     End Sub
 
-    Private Sub RunSelect(t As List(Of TSqlToken), streamLast As Boolean)
+    Private Sub RunSelect(t As List(Of TSqlToken))
         ' SELECT @a = x, @b = y ... assigns the values of the last row
-        If t.Count > 2 AndAlso t(1).Value.StartsWith("@") AndAlso Not t(1).Value.StartsWith("@@") AndAlso (t(2).Value = "=" OrElse t(2).Value = "+=") Then
+        If t.Count > 2 AndAlso t(1).Value.StartsWith("@") AndAlso Not t(1).Value.StartsWith("@@") AndAlso t(2).Value = "=" Then
             Dim fromAt = TopLevelIndex(t, "FROM")
             Dim items = TSqlScript.SplitCommas(t.GetRange(1, If(fromAt < 0, t.Count, fromAt) - 1))
             Dim q = TSqlScript.Tokenize("SELECT")
@@ -160,22 +160,12 @@ Public Class TSqlBatchRunner
             NonQuery(TSqlScript.Tokenize(create).Concat(TSqlTranslator.Translate(q)).ToList())
             Return
         End If
-        Dim sql = TSqlTranslator.Translate(t)
-        If Result IsNot Nothing Then
-            Using cmd = Command(sql)
-                cmd.ExecuteNonQuery()
+        ' Only the first result set is kept, as a copy, so that no statement stays open.
+        Using c = Command(TSqlTranslator.Translate(t))
+            Using reader = c.ExecuteReader()
+                If Result Is Nothing Then Result = Copy(reader).CreateDataReader()
             End Using
-            Return
-        End If
-        Dim c = Command(sql)
-        Dim reader = c.ExecuteReader()
-        If streamLast Then
-            Result = reader
-        Else
-            Result = Copy(reader).CreateDataReader()
-            reader.Close()
-            c.Dispose()
-        End If
+        End Using
     End Sub
 
     Private Shared Function Copy(r As IDataReader) As DataTable
@@ -424,14 +414,14 @@ Public Class TSqlBatchRunner
 
 #Region "EXEC and procedures"
 
-    Private Sub Exec(t As List(Of TSqlToken), streamLast As Boolean)
+    Private Sub Exec(t As List(Of TSqlToken))
         If t.Count = 0 Then Return
         ' EXEC (@sql) / EXEC ('...'): dynamic SQL in a scope of its own
         If t(0).Value = "(" Then
             Dim text = Evaluate(t.GetRange(1, TSqlScript.Closing(t, 0) - 1))
             If text Is Nothing OrElse TypeOf text Is DBNull Then Return
             Dim inner As New TSqlBatchRunner(_conn, _tran)
-            inner.RunBatch(text.ToString(), New Dictionary(Of String, Object), streamLast AndAlso Result Is Nothing)
+            inner.RunBatch(text.ToString(), New Dictionary(Of String, Object))
             Take(inner)
             Return
         End If
@@ -479,11 +469,11 @@ Public Class TSqlBatchRunner
                         End If
                     Next
                 End If
-                inner.RunList(TSqlScript.Parse(CStr(args(0).Value)), streamLast AndAlso Result Is Nothing)
+                inner.RunList(TSqlScript.Parse(CStr(args(0).Value)))
                 inner.DropTables()
                 Take(inner)
             Case Else
-                CallProcedure(name, args, streamLast)
+                CallProcedure(name, args)
         End Select
     End Sub
 
@@ -514,7 +504,7 @@ Public Class TSqlBatchRunner
     ''' positional (#0, #1, ...); a DataTable argument fills a temporary table of the parameter's
     ''' table type, which the body then reads in place of the parameter.
     ''' </summary>
-    Private Sub CallProcedure(name As String, args As List(Of KeyValuePair(Of String, Object)), streamLast As Boolean)
+    Private Sub CallProcedure(name As String, args As List(Of KeyValuePair(Of String, Object)))
         Dim text = Definition(name, "P")
         If text Is Nothing Then Throw New SqliteException(String.Format("Could not find stored procedure '{0}'.", name))
         Dim t = TSqlScript.Tokenize(text)
@@ -555,9 +545,9 @@ Public Class TSqlBatchRunner
             End If
         Next
         Try
-            inner.RunList(TSqlScript.Parse(t.Skip(asAt + 1).ToList()), streamLast AndAlso Result Is Nothing)
+            inner.RunList(TSqlScript.Parse(t.Skip(asAt + 1).ToList()))
         Finally
-            If Not (inner.Result IsNot Nothing AndAlso TypeOf inner.Result Is SqliteDataReader) Then inner.DropTables()
+            inner.DropTables()
         End Try
         Take(inner)
     End Sub

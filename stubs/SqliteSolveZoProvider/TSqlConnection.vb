@@ -77,9 +77,9 @@ Public Class TSqlConnection
 
     Public Overrides Sub Open()
         TSqlFunctions.Register()
-        _inner.ConnectionString = "Data Source=" & FileName & ";Version=3;BinaryGUID=False"
+        _inner.ConnectionString = "Data Source=" & FileName & ";Version=3;BinaryGUID=False;Journal Mode=WAL"
         _inner.Open()
-        For Each pragma In {"PRAGMA journal_mode=WAL", "PRAGMA busy_timeout=10000", TSqlBatchRunner.ObjectsTable}
+        For Each pragma In {"PRAGMA busy_timeout=10000", TSqlBatchRunner.ObjectsTable}
             Using cmd = _inner.CreateCommand()
                 cmd.CommandText = pragma
                 cmd.ExecuteNonQuery()
@@ -192,20 +192,20 @@ Public Class TSqlCommand
         Return New SqliteParameter()
     End Function
 
-    Private Function Run(wantRows As Boolean) As TSqlBatchRunner
+    Private Function Run() As TSqlBatchRunner
         Dim runner As New TSqlBatchRunner(_connection.Inner, If(_transaction Is Nothing, Nothing, _transaction.Inner))
         TSqlBatchRunner.CurrentFile = _connection.FileName
         Dim values = _holder.Parameters.Cast(Of DbParameter)().Select(Function(p) New KeyValuePair(Of String, Object)(p.ParameterName, p.Value)).ToList()
         If CommandType = CommandType.StoredProcedure Then
-            runner.RunProcedure(CommandText, values, wantRows)
+            runner.RunProcedure(CommandText, values)
         Else
-            runner.RunBatch(CommandText, values, wantRows)
+            runner.RunBatch(CommandText, values)
         End If
         Return runner
     End Function
 
     Public Overrides Function ExecuteNonQuery() As Integer
-        Dim runner = Run(False)
+        Dim runner = Run()
         If runner.Result IsNot Nothing Then runner.Result.Dispose()
         Return runner.RowsAffected
     End Function
@@ -218,7 +218,7 @@ Public Class TSqlCommand
     End Function
 
     Protected Overrides Function ExecuteDbDataReader(behavior As CommandBehavior) As DbDataReader
-        Dim result = Run(True).Result
+        Dim result = Run().Result
         If result Is Nothing Then Return New DataTable().CreateDataReader()
         Return DirectCast(result, DbDataReader)
     End Function

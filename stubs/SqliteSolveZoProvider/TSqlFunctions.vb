@@ -1,6 +1,7 @@
 ' Stand-in for Microsoft SQL Server, because SQL Server can't be had here: the SQL Server
 ' functions that SQLite lacks, registered as SQLite functions (GETDATE, NEWID, DATEADD,
-' DATEDIFF, DATEPART, CONVERT/CAST to dates and text, ISNUMERIC, QUOTENAME, SERVERPROPERTY).
+' DATEDIFF, DATEPART, CONVERT/CAST to dates and text, ISNUMERIC, QUOTENAME, SERVERPROPERTY), and
+' SQL Server's case-insensitive text comparison: the collation TSQL_CI, UPPER/LOWER and LIKE.
 
 Imports System.Globalization
 Imports Mono.Data.Sqlite
@@ -18,7 +19,8 @@ Public Module TSqlFunctions
             For Each f In {GetType(GetDateFunction), GetType(GetUtcDateFunction), GetType(NewIdFunction), GetType(DateAddFunction), GetType(DateDiffFunction),
                            GetType(DatePartFunction), GetType(ConvertFunction), GetType(IsNumericFunction), GetType(QuoteNameFunction),
                            GetType(ServerPropertyFunction), GetType(YearFunction), GetType(MonthFunction), GetType(DayFunction),
-                           GetType(DbNameFunction), GetType(DbCreatedFunction)}
+                           GetType(DbNameFunction), GetType(DbCreatedFunction), GetType(CaseInsensitiveCollation),
+                           GetType(UpperFunction), GetType(LowerFunction), GetType(LikeFunction), GetType(LikeEscapeFunction)}
                 SqliteFunction.RegisterFunction(f)
             Next
             _registered = True
@@ -270,6 +272,91 @@ Public Module TSqlFunctions
         Public Overrides Function Invoke(args() As Object) As Object
             Return If(TSqlBatchRunner.CurrentFile Is Nothing OrElse Not IO.File.Exists(TSqlBatchRunner.CurrentFile), CObj(DBNull.Value),
                       FormatDate(IO.File.GetCreationTime(TSqlBatchRunner.CurrentFile)))
+        End Function
+    End Class
+
+    ''' <summary>Text compares as in SQL Server's default collation: any letter case, trailing spaces ignored.</summary>
+    <SqliteFunction(Name:="TSQL_CI", FuncType:=FunctionType.Collation)>
+    Public Class CaseInsensitiveCollation
+        Inherits SqliteFunction
+        Public Overrides Function Compare(param1 As String, param2 As String) As Integer
+            Return String.Compare(param1.TrimEnd(" "c), param2.TrimEnd(" "c), StringComparison.InvariantCultureIgnoreCase)
+        End Function
+    End Class
+
+    <SqliteFunction(Name:="upper", Arguments:=1, FuncType:=FunctionType.Scalar)>
+    Public Class UpperFunction
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            If TypeOf args(0) Is String Then Return CStr(args(0)).ToUpperInvariant()
+            Return args(0)
+        End Function
+    End Class
+
+    <SqliteFunction(Name:="lower", Arguments:=1, FuncType:=FunctionType.Scalar)>
+    Public Class LowerFunction
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            If TypeOf args(0) Is String Then Return CStr(args(0)).ToLowerInvariant()
+            Return args(0)
+        End Function
+    End Class
+
+    Private ReadOnly _patterns As New Dictionary(Of String, Text.RegularExpressions.Regex)
+
+    ''' <summary>T-SQL LIKE: % and _, [abc] and [^a-z] sets, any letter case.</summary>
+    Public Function IsLike(pattern As Object, value As Object, escape As Char?) As Object
+        If pattern Is Nothing OrElse TypeOf pattern Is DBNull OrElse value Is Nothing OrElse TypeOf value Is DBNull Then Return DBNull.Value
+        Dim p = Convert.ToString(pattern, CultureInfo.InvariantCulture)
+        Dim key = p & If(escape.HasValue, ChrW(0) & escape.Value, "")
+        Dim re As Text.RegularExpressions.Regex = Nothing
+        SyncLock _patterns
+            If Not _patterns.TryGetValue(key, re) Then
+                Dim sb As New Text.StringBuilder("^")
+                Dim i = 0
+                While i < p.Length
+                    Dim c = p(i)
+                    If escape.HasValue AndAlso c = escape.Value AndAlso i + 1 < p.Length Then
+                        sb.Append(Text.RegularExpressions.Regex.Escape(p(i + 1).ToString())) : i += 2 : Continue While
+                    End If
+                    Select Case c
+                        Case "%"c : sb.Append(".*")
+                        Case "_"c : sb.Append(".")
+                        Case "["c
+                            Dim e = p.IndexOf("]"c, i + 1)
+                            If e < 0 Then
+                                sb.Append("\[")
+                            Else
+                                Dim inner = p.Substring(i + 1, e - i - 1)
+                                sb.Append("[").Append(inner.Replace("\", "\\")).Append("]")
+                                i = e
+                            End If
+                        Case Else : sb.Append(Text.RegularExpressions.Regex.Escape(c.ToString()))
+                    End Select
+                    i += 1
+                End While
+                re = New Text.RegularExpressions.Regex(sb.Append("$").ToString(), Text.RegularExpressions.RegexOptions.IgnoreCase Or Text.RegularExpressions.RegexOptions.Singleline Or Text.RegularExpressions.RegexOptions.CultureInvariant)
+                _patterns(key) = re
+            End If
+        End SyncLock
+        Return If(re.IsMatch(Convert.ToString(value, CultureInfo.InvariantCulture)), 1L, 0L)
+    End Function
+
+    ''' <summary>x LIKE pattern: SQLite calls like(pattern, x).</summary>
+    <SqliteFunction(Name:="like", Arguments:=2, FuncType:=FunctionType.Scalar)>
+    Public Class LikeFunction
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            Return IsLike(args(0), args(1), Nothing)
+        End Function
+    End Class
+
+    <SqliteFunction(Name:="like", Arguments:=3, FuncType:=FunctionType.Scalar)>
+    Public Class LikeEscapeFunction
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            Dim e = Convert.ToString(args(2))
+            Return IsLike(args(0), args(1), If(String.IsNullOrEmpty(e), CType(Nothing, Char?), e(0)))
         End Function
     End Class
 

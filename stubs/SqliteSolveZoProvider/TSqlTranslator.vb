@@ -159,7 +159,7 @@ Public Class TSqlTranslator
                 Continue While
             End If
             If u = "COLLATE" AndAlso i + 1 < t.Count Then
-                r.Add(tk) : r.Add(W(If(t(i + 1).Value.ToUpperInvariant().Contains("_CS"), "BINARY", "NOCASE"))) : i += 2 : Continue While
+                r.Add(tk) : r.Add(W(If(t(i + 1).Value.ToUpperInvariant().Contains("_CS"), "BINARY", "TSQL_CI"))) : i += 2 : Continue While
             End If
             r.Add(tk)
             i += 1
@@ -295,7 +295,7 @@ Public Class TSqlTranslator
         If typeName = "TIMESTAMP" OrElse typeName = "ROWVERSION" Then
             sqlType = "bigint"
         ElseIf TextTypes.Contains(typeName) Then
-            sqlType = typeName.ToLowerInvariant() & " COLLATE NOCASE"
+            sqlType = typeName.ToLowerInvariant() & " COLLATE TSQL_CI"
         Else
             sqlType = typeName.ToLowerInvariant()
         End If

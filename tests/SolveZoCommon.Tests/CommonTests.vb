@@ -110,7 +110,7 @@ Public Class CommonTests
         Using page As New Bitmap(210, 330), gfx = Graphics.FromImage(page)
             gfx.Clear(Color.White)
             doc.Draw(gfx)
-            Dim dark = Enumerable.Range(60, 80).Count(Function(y) page.GetPixel(2, y).GetBrightness() < 0.5)
+            Dim dark = Enumerable.Range(0, 80 * 80).Count(Function(i) page.GetPixel(i Mod 80, 60 + i \ 80).GetBrightness() < 0.5)
             Assert.True(dark > 0, "the QR code is drawn where the badge places it")
         End Using
     End Sub

@@ -13,7 +13,7 @@ Public Class ProviderTests
 
     Private Shared Function LoadProvider() As ISolveZoServiceProvider
         Dim folder = Path.Combine(Path.GetTempPath(), "solvezo_provider_" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
+        System.IO.Directory.CreateDirectory(folder)
         Dim info As New ProviderInfo With {
             .ProviderAssembly = "SolveZo.Provider.Sqlite.dll",
             .ProviderClass = "SqliteSolveZoProvider",
@@ -26,8 +26,8 @@ Public Class ProviderTests
         info = ProviderInfo.Load("SolveZoProviderTests")
         Dim p = New ProviderAssemblyLoader().Load(info)
         p.Setup(info.ProviderConnectionString)
-        ServiceManager.CurrentProvider = DirectCast(p, ISolveZoServiceProvider)
-        Return ServiceManager.CurrentProvider
+        SolveZo.BusinessServices.ServiceManager.CurrentProvider = DirectCast(p, ISolveZoServiceProvider)
+        Return SolveZo.BusinessServices.ServiceManager.CurrentProvider
     End Function
 
     ''' <summary>
