@@ -73,4 +73,14 @@ Public Class NullableDate
         Return ToFormatString(True)
     End Function
 
+    ''' <summary>
+    ''' Today's and yesterday's dates read as the given words before the short time.
+    ''' </summary>
+    Public Overloads Function ToString(ByVal todayText As String, ByVal yesterdayText As String) As String
+        If IsNull Then Return String.Empty
+        If _value.Value.Date = Date.Today Then Return todayText & " " & _value.Value.ToShortTimeString()
+        If _value.Value.Date = Date.Today.AddDays(-1) Then Return yesterdayText & " " & _value.Value.ToShortTimeString()
+        Return ToFormatString(True)
+    End Function
+
 End Class

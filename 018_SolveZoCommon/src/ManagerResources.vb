@@ -11,6 +11,7 @@ Public Class ManagerResources
 
     Private Const DEFAULT_LANGUAGE As String = "eng"
     Private Const RESOURCE_PREFIX As String = "SolveZo.Common.Languages."
+    Private Shared ReadOnly Serializer As New XmlSerializer(GetType(ManagerStringTable))
 
     Public Sub New()
         ActivateManagerLanguage(DEFAULT_LANGUAGE)
@@ -54,7 +55,7 @@ Public Class ManagerResources
         If String.IsNullOrEmpty(shortName) Then Return Nothing
         Using stream As IO.Stream = GetType(ManagerResources).Assembly.GetManifestResourceStream(RESOURCE_PREFIX & shortName.ToLower() & ".xml")
             If stream Is Nothing Then Return Nothing
-            Dim table As ManagerStringTable = CType(New XmlSerializer(GetType(ManagerStringTable)).Deserialize(stream), ManagerStringTable)
+            Dim table As ManagerStringTable = CType(Serializer.Deserialize(stream), ManagerStringTable)
             table.LanguageShortName = shortName.ToLower()
             Return table
         End Using
