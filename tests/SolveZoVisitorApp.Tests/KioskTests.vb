@@ -15,7 +15,7 @@ Public Class KioskTests
 
     Private Shared Function StartKiosk() As VisitorApplication
         Dim provider As New SolveZo.Provider.Sqlite.SqliteSolveZoProvider()
-        ServiceManager.CurrentProvider = provider
+        SolveZo.BusinessServices.ServiceManager.CurrentProvider = provider
         provider.Setup("Data Source=" & Path.Combine(Path.GetTempPath(), "kiosk_" & Guid.NewGuid().ToString("N") & ".db"))
         Dim app As New VisitorApplication()
         Invoke(app, GetType(SolveZo.Common.SolveZoApplicationBase), "OnProviderLoaded")
