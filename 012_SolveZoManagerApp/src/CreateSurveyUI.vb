@@ -12,7 +12,7 @@ Public Class CreateSurveyUI
     Public Shared Provider As New GenericSingletonPageProvider(Of CreateSurveyUI)
 
     Protected Overrides Function GetSurvey() As Survey
-        Return New Survey
+        Return New Survey With {.CreatedDate = New Alnovik.BusinessServices.NullableDate(Date.Now)}
     End Function
 
 End Class

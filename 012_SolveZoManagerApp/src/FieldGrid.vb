@@ -43,6 +43,7 @@ Public Class FieldGrid
                 Else
                     Continue For
                 End If
+                editor.Name = f.Name
                 _grid.Controls.Add(New Label With {.Text = f.Name, .AutoSize = True, .Anchor = AnchorStyles.Left})
                 _grid.Controls.Add(editor)
                 _editors.Add(Tuple.Create(f, editor))

@@ -576,7 +576,7 @@ Public Class VisitOccasionListViewControl : Inherits ListView
         ' Columns, not the display position.
         NewSortRequest(CastColumnHeader(e.Column), False)
         UpdateSortOrder(CastColumnHeader(e.Column), e.Column)
-        Me.SetSortIcon(e.Column, _currentSortOrder)
+        SetSortIcon(e.Column, _currentSortOrder)
 
     End Sub
     '-----------------------------------------------------------------------------

@@ -27,8 +27,4 @@ Public Class SerialPortManager
             LogEvent.AddEventLog("SerialPortManager:" & _port.PortName, ex.Message, , EventLogEntryType.Error)
         End Try
     End Sub
-
-    Public Sub Close()
-        _port.Close()
-    End Sub
 End Class

@@ -47,20 +47,9 @@ Public Class SerialPort
     Public Function ReadLine() As String
         If String.IsNullOrEmpty(_file) Then Return _port.ReadLine()
         Do
-            Dim reader = _reader
-            If reader Is Nothing Then Throw New InvalidOperationException("The port is closed.")
-            Dim line = reader.ReadLine()
+            Dim line = _reader.ReadLine()
             If line IsNot Nothing Then Return line
             Threading.Thread.Sleep(100)
         Loop
     End Function
-
-    Public Sub Close()
-        If String.IsNullOrEmpty(_file) Then
-            _port.Close()
-        ElseIf _reader IsNot Nothing Then
-            _reader.Dispose()
-            _reader = Nothing
-        End If
-    End Sub
 End Class

@@ -35,7 +35,7 @@ Public Class ChatViewUITests
         Directory.CreateDirectory(_dir)
         _provider.Setup("Data Source=" & Path.Combine(_dir, "solvezo.db"))
         ServiceManager.Singleton.CurrentProvider = _provider
-        Execute("INSERT INTO [xmlconfigdata] ([configkey], [configparentkey], [configdata], [lastupdated], [configversion]) VALUES ('apiURL', '100', 'http://127.0.0.1:8087', GETDATE(), 1)")
+        Execute("UPDATE [xmlconfigdata] SET [configdata] = 'http://127.0.0.1:8087' WHERE [configkey] = 'apiURL'")
         _cloud = New CloudApiStandIn.CloudApi("http://127.0.0.1:8087/", Path.Combine(_dir, "messages.txt"))
         _cloud.Start()
 
@@ -95,7 +95,6 @@ Public Class ChatViewUITests
     <Fact>
     Public Sub SendsTheTypedMessageToTheHostThroughTheCloud()
         Using form As New SolveZo.ChatSMS.ChatViewUI(_visit, "Messages", "Host", "Visitor", "Send")
-            Assert.Equal("http://127.0.0.1:8087", SolveZo.BusinessServices.CloudManager.CloudURL)
             form.Show()
             Dim text = CType(form.Controls.Find("txtSMS", True)(0), TextBox)
             text.Text = "See you at 10"

@@ -98,6 +98,10 @@ Public Class ProviderTests
 
         Dim readVisitor = GetVisitor(vo.Visitor.ID.Number)
         Assert.Equal({"Vera Visitor", "ACME", "visitor@example.org"}, {readVisitor.FullName, readVisitor.Company, readVisitor.Email})
+        ' A second save of a stored visitor updates its row.
+        readVisitor.FullName = "Vera Renamed"
+        Run(Sub(s) Provider.Visitor.Save(s.Transaction, readVisitor, New IVisitorServices.GetSaveOptions()))
+        Assert.Equal("Vera Renamed", GetVisitor(vo.Visitor.ID.Number).FullName)
 
         Dim readHost As Host = Nothing
         Dim visits As List(Of VisitOccasion) = Nothing

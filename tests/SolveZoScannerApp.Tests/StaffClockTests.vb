@@ -11,13 +11,13 @@ Imports SolveZo.BusinessServices
 Public Class StaffClockTests
 
     <Fact>
-    Public Sub StaffRfidReadClocksInThenSecondReadClocksOut()
+    Public Sub StaffRfidReadsClockInOutAndChangeLocationAndAnEnrolRequestGetsTheNextCard()
         Dim dir = Path.Combine(Path.GetTempPath(), "scanner" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(dir)
+        IO.Directory.CreateDirectory(dir)
         Environment.CurrentDirectory = dir
         Dim provider As New SolveZo.Provider.Sqlite.SqliteSolveZoProvider()
         provider.Setup("Data Source=" & Path.Combine(dir, "solvezo.db"))
-        ServiceManager.Singleton.CurrentProvider = provider
+        Alnovik.BusinessServices.ServiceManager.Singleton.CurrentProvider = provider
         Dim info As New ProviderInfo With {
             .ProviderAssembly = GetType(SolveZo.Provider.Sqlite.SqliteSolveZoProvider).Assembly.Location,
             .ProviderClass = "SqliteSolveZoProvider",
@@ -44,6 +44,38 @@ Public Class StaffClockTests
             File.AppendAllText(reads, "RF1001" & vbCrLf)
             Assert.True(WaitFor(Function() LastVisit(host) Is Nothing OrElse LastVisit(host).LogoutTime.HasValue))
             Assert.Equal(1, Visits(host))
+
+            ' With location change on, a read of a clocked-in host moves the visit to the location
+            ' the local settings name.
+            File.AppendAllText(reads, "RF1001" & vbCrLf)
+            Assert.True(WaitFor(Function() LastVisit(host) IsNot Nothing AndAlso Not LastVisit(host).LogoutTime.HasValue))
+            Dim floor As New Location With {.LocationName = "Floor 2"}
+            Call New BsLocationSave(floor).Execute()
+            Dim changed As New SolveZoLocalSettings With {.ActivateStaffModule = True, .StaffRFIDCOMPort = 5, .ActivateChangeLocationAtKiosk = True}
+            changed.ChangeLocationAtKioskSetting.LocationId = floor.ID.Number
+            Call New BsLocalSettingsSave(changed).Execute()
+            File.AppendAllText(reads, "RF1001" & vbCrLf)
+            Assert.True(WaitFor(Function() LastVisit(host).Location.ID.Number = floor.ID.Number))
+            Assert.False(LastVisit(host).LogoutTime.HasValue)
+            Assert.Equal(2, Visits(host))
+
+            ' Enrolling: the Manager names its reply pipe and a host; the next read, confirmed in
+            ' the dialog, is sent back to it instead of clocking.
+            Dim replies As New Concurrent.ConcurrentBag(Of String)
+            Dim manager As New SolveZo.Common.NamedPipeManager()
+            AddHandler manager.PipeMessage, Sub(data) replies.Add(data)
+            manager.StartListen("SolveZo_Pipe_Test_Manager")
+            Call New SolveZo.Common.NamedPipeManager().Send("server:SolveZo_Pipe_Test_Manager,hostid:" & host.ID.Number, "SolveZo_Pipe_Tray_Server", 1000)
+            Thread.Sleep(500)
+            File.AppendAllText(reads, "RF2002" & vbCrLf)
+            Dim dialog As Form = Nothing
+            Assert.True(WaitFor(Function()
+                                    dialog = Application.OpenForms.OfType(Of SolveZo.Scanner.App.EditHostRFIDCodeDialog)().FirstOrDefault()
+                                    Return dialog IsNot Nothing
+                                End Function))
+            dialog.Invoke(Sub() CType(dialog.Controls.Find("btnYes", True)(0), Button).PerformClick())
+            Assert.True(WaitFor(Function() replies.Contains("rfid:RF2002")))
+            Assert.Equal(2, Visits(host))
         Finally
             Dim ui = SolveZo.Scanner.App.ScannerController.Singleton?.MainUI
             If ui IsNot Nothing AndAlso ui.IsHandleCreated Then ui.Invoke(Sub() Application.Exit())
@@ -58,10 +90,13 @@ Public Class StaffClockTests
     End Function
 
     Private Shared Function Visits(ByVal host As Host) As Integer
-        Dim opts As New IVisitOccasionServices.GetListOptions With {.GetHost = True, .Scope = IVisitOccasionServices.GetListOptions.ScopeType.StaffAll}
-        Dim list As New BsOccasionGetList(New SolveZoGlobalSettings().UserDefinedFields, opts)
-        list.Execute()
-        Return list.Result.Where(Function(v) v.Host.ID.Number = host.ID.Number).Count()
+        Using con As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Path.Combine(Environment.CurrentDirectory, "solvezo.db"))
+            con.Open()
+            Using cmd = con.CreateCommand()
+                cmd.CommandText = "SELECT count(*) FROM visitoccasion WHERE hostid = " & host.ID.Number
+                Return CInt(cmd.ExecuteScalar())
+            End Using
+        End Using
     End Function
 
     Private Shared Function WaitFor(ByVal condition As Func(Of Boolean?)) As Boolean

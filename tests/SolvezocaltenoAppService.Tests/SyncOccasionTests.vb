@@ -3,37 +3,41 @@ Imports Alnovik.BusinessServices
 Imports SolveZo.BusinessObjects
 Imports SolveZo.BusinessServices
 
+''' <summary>
+''' The sync runs as the program runs it, on a new stand-in database, against the HR API stand-in
+''' serving users and today's time rows from a file.
+''' </summary>
 Public Class SyncOccasionTests
 
-    ''' <summary>
-    ''' The HR API stand-in serves two users with today's time rows; the run stores each user as a
-    ''' host with the HR id and each row as the host's staff visit.
-    ''' </summary>
-    <Fact>
-    Public Sub ImportsTwoUsersTimeRowsAsStaffVisits()
-        Dim dir = Path.Combine(Path.GetTempPath(), "calteno" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(dir)
-        Dim conn = "Data Source=" & Path.Combine(dir, "solvezo.db")
-        Dim provider As New SolveZo.Provider.Sqlite.SqliteSolveZoProvider()
-        provider.Setup(conn)
+    Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "calteno" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _today As String = Date.Today.ToString("yyyy-MM-dd")
+
+    Public Sub New()
+        IO.Directory.CreateDirectory(_dir)
+        Dim conn = "Data Source=" & Path.Combine(_dir, "solvezo.db")
+        Call New SolveZo.Provider.Sqlite.SqliteSolveZoProvider().Setup(conn)
         ' The settings file holds the connection text packed under the placeholder that the
         ' service unpacks with.
         Dim info As New ProviderInfo With {
             .ProviderAssembly = GetType(SolveZo.Provider.Sqlite.SqliteSolveZoProvider).Assembly.Location,
             .ProviderClass = "SqliteSolveZoProvider",
             .ProviderConnectionString = New Crpthlp().pack(conn, "CRYPTO_KEY_PLACEHOLDER")}
-        Environment.CurrentDirectory = dir
-        Using fs = File.Create(Path.Combine(dir, ProviderInfo.GetProviderSettingsFileName()))
+        Environment.CurrentDirectory = _dir
+        Using fs = File.Create(Path.Combine(_dir, ProviderInfo.GetProviderSettingsFileName()))
             Call New XmlSerializer(GetType(ProviderInfo)).Serialize(fs, info)
         End Using
+    End Sub
 
-        Dim today = Date.Today.ToString("yyyy-MM-dd")
-        Dim data = Path.Combine(dir, "hr.json")
+    Private Function Row(ByVal fromTime As String, ByVal toTime As String) As String
+        Return "[ { ""FromTime"": """ & _today & "T" & fromTime & """, ""TomTime"": """ & If(toTime = "", "", _today & "T" & toTime) & """ } ]"
+    End Function
+
+    Private Sub Sync(ByVal annaRows As String, ByVal erikRows As String)
+        Dim data = Path.Combine(_dir, "hr.json")
         File.WriteAllText(data, "{ ""Authorization"": ""Bearer hr-stand-in"", ""Users"": [" &
             "{ ""Id"": ""1001"", ""CardBadgeId"": ""B1"", ""Employee"": { ""Name"": ""Anna Berg"", ""AddressRow2"": """", ""Phone1"": """", ""Phone2"": """", ""EmailWork"": ""anna@example.com"", ""PostalCode"": """" } }," &
             "{ ""Id"": ""1002"", ""CardBadgeId"": ""B2"", ""Employee"": { ""Name"": ""Erik Lund"", ""AddressRow2"": """", ""Phone1"": """", ""Phone2"": """", ""EmailWork"": ""erik@example.com"", ""PostalCode"": """" } } ]," &
-            """TimeRows"": { ""1001"": [ { ""FromTime"": """ & today & "T08:00:00"", ""TomTime"": """ & today & "T12:00:00"" } ]," &
-            """1002"": [ { ""FromTime"": """ & today & "T09:00:00"", ""TomTime"": """" } ] } }")
+            """TimeRows"": { ""1001"": " & annaRows & ", ""1002"": " & erikRows & " } }")
         Dim api As New HrApiStandIn.HrApi("http://127.0.0.1:8086/", data)
         api.Start()
         Try
@@ -41,19 +45,58 @@ Public Class SyncOccasionTests
         Finally
             api.Stop()
         End Try
+    End Sub
 
+    ''' <summary>The hosts that came from the HR system, by HR id.</summary>
+    Private Shared Function Staff() As List(Of Host)
         Dim hosts As New BsHostGetList(New IHostServices.GetListOptions With {.HostStatus = String.Empty})
         hosts.Execute()
-        Dim opts As New IVisitOccasionServices.GetListOptions With {.GetHost = True, .Scope = IVisitOccasionServices.GetListOptions.ScopeType.Logged}
-        Dim visits As New BsOccasionGetList(New SolveZoGlobalSettings().UserDefinedFields, opts)
-        visits.Execute()
+        Return hosts.Result.Where(Function(h) h.ExternalID <> "").OrderBy(Function(h) h.ExternalID).ToList()
+    End Function
 
-        Assert.Equal({"Anna Berg", "Erik Lund"}, hosts.Result.Where(Function(h) h.ExternalID <> "").OrderBy(Function(h) h.ExternalID).Select(Function(h) h.FullName))
-        Dim anna = visits.Result.Single(Function(v) v.Host.FullName = "Anna Berg")
-        Dim erik = visits.Result.Single(Function(v) v.Host.FullName = "Erik Lund")
+    Private Shared Function LastVisit(ByVal host As Host) As VisitOccasion
+        Dim last As New BsOccasionGetLastByHostID(host.ID.Number, New SolveZoGlobalSettings().UserDefinedFields)
+        last.Execute()
+        Return last.Result
+    End Function
+
+    Private Function VisitCount() As Integer
+        Using con As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Path.Combine(_dir, "solvezo.db"))
+            con.Open()
+            Using cmd = con.CreateCommand()
+                cmd.CommandText = "SELECT count(*) FROM visitoccasion"
+                Return CInt(cmd.ExecuteScalar())
+            End Using
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ImportsTwoUsersTimeRowsAsStaffVisits()
+        Sync(Row("08:00:00", "12:00:00"), Row("09:00:00", ""))
+
+        Dim hosts = Staff()
+        Assert.Equal({"Anna Berg", "Erik Lund"}, hosts.Select(Function(h) h.FullName))
+        Dim anna = LastVisit(hosts(0))
+        Dim erik = LastVisit(hosts(1))
         Assert.Equal(Date.Today.AddHours(8), anna.LoginTime.Value)
+        Assert.Equal(Date.Today.AddHours(12), anna.LogoutTime.Value)
         Assert.Equal(Date.Today.AddHours(9), erik.LoginTime.Value)
         Assert.False(erik.LogoutTime.HasValue)
+    End Sub
+
+    ''' <summary>
+    ''' A later run finds the stored hosts by HR id and the open visit by its login time: it
+    ''' clocks that visit out and adds no host or visit.
+    ''' </summary>
+    <Fact>
+    Public Sub LaterRunClocksOutTheOpenVisitWithoutDuplicates()
+        Sync(Row("08:00:00", "12:00:00"), Row("09:00:00", ""))
+        Sync(Row("08:00:00", "12:00:00"), Row("09:00:00", "17:00:00"))
+
+        Dim hosts = Staff()
+        Assert.Equal(2, hosts.Count)
+        Assert.Equal(2, VisitCount())
+        Assert.Equal(Date.Today.AddHours(17), LastVisit(hosts(1)).LogoutTime.Value)
     End Sub
 
 End Class
