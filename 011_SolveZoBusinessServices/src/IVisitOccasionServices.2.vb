@@ -136,9 +136,9 @@ Partial Public Interface IVisitOccasionServices
             AllVisits = OnHold
             TodaysPrebookings = OnHoldToday
             ByVoID
-            HostVisits
-            Logged
-            NoConstraint
+            HostVisits = LastLoggedInHost
+            Logged = LastLoggedInHost
+            NoConstraint = All
             Prebooked
             PresentAndAfterwards
         End Enum
