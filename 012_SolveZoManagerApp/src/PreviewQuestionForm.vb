@@ -280,24 +280,24 @@ Public Class PreviewQuestionForm
 
     End Sub
 
-    Private Sub lblQuestionText_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lblQuestionText_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblQuestionText.MouseDown
         Me.FlowLayoutPanel1.Focus()
     End Sub
 
-    Private Sub lblQuestionText_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lblQuestionText_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblQuestionText.MouseMove
         Me.lblQuestionText.Cursor = Cursors.Arrow
     End Sub
 
-    Private Sub lblQuestionText_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblQuestionText_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblQuestionText.Click
         Me.FlowLayoutPanel1.Focus()
     End Sub
 
-    Private Sub lblQuestionText_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblQuestionText_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblQuestionText.DoubleClick
         Me.FlowLayoutPanel1.Focus()
     End Sub
 
 
-    Private Sub lblQuestionText_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lblQuestionText_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblQuestionText.SelectionChanged
         Me.FlowLayoutPanel1.Focus()
     End Sub
 

@@ -238,7 +238,7 @@ Public Class SignInOnHoldUI
         ui.ShowDialog()
     End Sub
 
-    Private Sub chkMultiLogin_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkMultiLogin_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMultiLogin.CheckedChanged
         If IsMultiple AndAlso chkMultiLogin.Checked = False Then
             IsMultiple = False
         End If

@@ -52,7 +52,7 @@ Public Class StartPageUI
         If addcommand = True Then
             cmds.ViewCheckIn.AddControl(lnkSignIn)
             cmds.ViewCheckOut.AddControl(lnkSignOut)
-            cmds.ViewVisitorList.AddControl(lnkVisitors, True)
+            cmds.ViewVisitorList.AddControl(lnkVisitors)
             cmds.ViewActiveVisits.AddControl(lnkViewCurrentlyLoggedIn)
             cmds.ViewTodaysVisits.AddControl(lnkViewTodaysVisits)
             cmds.ViewSearchPage.AddControl(lnkSearchOccasions)

@@ -394,7 +394,7 @@ Public Class VisitOccasionListViewRenderer
     Private Sub DrawPartTime(ByRef col As VisitOccasionListColumnManager.VisitOccasionColumnHeader, ByVal datetime As NullableDate, ByVal textbounds As Rectangle, ByVal bounds As Rectangle, ByVal gfx As Graphics, ByVal resources As Common.ManagerResources)
         Dim textToDraw As String = String.Empty
         If datetime.HasValue Then
-            textToDraw = datetime.ToString("HH:mm tt")
+            textToDraw = datetime.Value.ToString("HH:mm tt")
         End If
 
         If Not String.IsNullOrEmpty(textToDraw) Then

@@ -29,9 +29,9 @@ Public Module ManagerRun
     End Function
 
     ''' <summary>
-    ''' Runs the program on its own UI thread. Whenever the program waits, check is given the open
-    ''' forms; when it returns True every form is closed and the program ends. Returns what Run
-    ''' threw, or Nothing.
+    ''' Runs the program on its own UI thread. Whenever the program waits, check is given the
+    ''' program; when it returns True every open form is closed, which ends the program. Returns
+    ''' what Run or the check threw, or Nothing.
     ''' </summary>
     Public Function Run(ByVal app As Func(Of Object), ByVal check As Func(Of Object, Boolean), Optional ByVal seconds As Integer = 60) As Exception
         Dim failure As Exception = Nothing
@@ -43,18 +43,17 @@ Public Module ManagerRun
                     Sub(s, e)
                         If done OrElse instance Is Nothing Then Return
                         Try
-                            If check(instance) Then
-                                done = True
-                                For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
-                                    f.Close()
-                                Next
-                                Application.ExitThread()
-                            End If
+                            done = check(instance)
                         Catch ex As Exception
                             failure = ex
                             done = True
-                            Application.ExitThread()
                         End Try
+                        ' Closing the main window, or the login dialog, ends Run.
+                        If done Then
+                            For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
+                                f.Close()
+                            Next
+                        End If
                     End Sub
                 AddHandler Application.Idle, idle
                 Try

@@ -89,4 +89,36 @@ Public Class ReceptionTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SignOut_TakesTheVisitOffTheActiveList()
+        WithMainWindow(
+            Sub(app)
+                app.Commands.ViewCheckIn.Execute(app.MainForm)
+                Dim page As SignInUI = DirectCast(app.Pages.ActivePage, SignInUI)
+                Find(Of Control)(page, "txtVisitorName").Text = "Anna Visitor"
+                Dim vo As VisitOccasion = page.SignIn()
+                app.Commands.CheckOut.Execute(app.MainForm, New List(Of VisitOccasion) From {vo}, VisitOccasion.SourceType.Panel, False, "SolveZo")
+                app.Pages.TryShowPage(ActiveVisitsUI.Provider)
+                Assert.Empty(ListOf(app.Pages.ActivePage).CurrentList)
+                app.Pages.TryShowPage(TodaysVisitsUI.Provider)
+                Assert.True(ListOf(app.Pages.ActivePage).CurrentList.Single().LogoutTime.HasValue)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Prebook_ShowsInThePrebookedList()
+        WithMainWindow(
+            Sub(app)
+                app.Pages.TryShowPage(SignInOnHoldUI.ConcreteProvider)
+                Dim page As SignInOnHoldUI = Assert.IsType(Of SignInOnHoldUI)(app.Pages.ActivePage)
+                Find(Of Control)(page, "txtVisitorName").Text = "Bo Visitor"
+                Find(Of Control)(page, "txtHostName").Text = "Hugo Host"
+                page.SignIn()
+                app.Pages.TryShowPage(ActiveVisitsUI.Provider)
+                Assert.Empty(ListOf(app.Pages.ActivePage).CurrentList)
+                app.Pages.TryShowPage(OnHoldVisitsUI.Provider)
+                Assert.Equal("Bo Visitor", ListOf(app.Pages.ActivePage).CurrentList.Single().Visitor.FullName)
+            End Sub)
+    End Sub
+
 End Class

@@ -10,13 +10,17 @@ Imports SolveZo.Visitor.App
 Public Class KioskTests
     Implements IDisposable
 
+    Private Shared ReadOnly _provider As New SolveZo.Provider.Sqlite.SqliteSolveZoProvider()
     Private Shared ReadOnly _app As VisitorApplication = StartKiosk()
     Private _ui As VisitorBaseUI
 
     Private Shared Function StartKiosk() As VisitorApplication
-        Dim provider As New SolveZo.Provider.Sqlite.SqliteSolveZoProvider()
-        SolveZo.BusinessServices.ServiceManager.CurrentProvider = provider
-        provider.Setup("Data Source=" & Path.Combine(Path.GetTempPath(), "kiosk_" & Guid.NewGuid().ToString("N") & ".db"))
+        SolveZo.BusinessServices.ServiceManager.CurrentProvider = _provider
+        _provider.Setup("Data Source=" & Path.Combine(Path.GetTempPath(), "kiosk_" & Guid.NewGuid().ToString("N") & ".db"))
+        ' The settings upgrade of a new database (languages, fields, badges), saved as the programs save it.
+        Dim update As New BsGlobalSettingsUpdate
+        update.ExecuteNonSession()
+        Call New ServiceSession().ExecuteService(New BsGlobalSettingsSave(update.Result))
         Dim app As New VisitorApplication()
         Invoke(app, GetType(SolveZo.Common.SolveZoApplicationBase), "OnProviderLoaded")
         Return app
@@ -32,9 +36,13 @@ Public Class KioskTests
 
     ''' <summary>A control or field of the kiosk form.</summary>
     Private Function Field(Of T)(ByVal name As String) As T
-        Dim p = GetType(VisitorBaseUI).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic)
-        If p IsNot Nothing Then Return CType(p.GetValue(_ui), T)
-        Return CType(GetType(VisitorBaseUI).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(_ui), T)
+        Return Member(Of T)(_ui, name)
+    End Function
+
+    Private Shared Function Member(Of T)(ByVal target As Object, ByVal name As String) As T
+        Dim p = target.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic)
+        If p IsNot Nothing Then Return CType(p.GetValue(target), T)
+        Return CType(target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(target), T)
     End Function
 
     ''' <summary>Opens the kiosk form as the program does.</summary>
@@ -49,20 +57,35 @@ Public Class KioskTests
         If _ui IsNot Nothing AndAlso Not _ui.IsDisposed Then _ui.Dispose()
     End Sub
 
-    Private Shared Function AddHost(ByVal name As String) As Host
+    Private Shared Function AddHost(ByVal name As String, Optional ByVal idNumber As String = "") As Host
         Dim h As New Host(name)
+        h.IDNumber = idNumber
         Call New BsHostSave(h).Execute()
         Return h
     End Function
 
-    ''' <summary>The visits of today at the kiosk's location, signed in or not.</summary>
-    Private Shared Function Visits() As List(Of VisitOccasion)
-        Dim options As New IVisitOccasionServices.GetListOptions
-        options.DateFilter = IVisitOccasionServices.DateFilterType.AllNotLoggedOut
-        Dim getList As New BsOccasionGetList(_app.GlobalSettings.UserDefinedFields, options)
-        Call New ServiceSession().ExecuteDataContextService(getList)
-        Return getList.Result
+    ''' <summary>A value of the last visit whose visitor (or host) has the name.</summary>
+    Private Shared Function LastVisit(ByVal name As String, ByVal column As String, Optional ByVal byHost As Boolean = False) As Object
+        Dim tran = _provider.BeginNoTransaction()
+        Try
+            Dim cmd As New Alnovik.Provider.GenericSql.SqlTransactionCommand(tran, _provider,
+                "SELECT " & column & " FROM visitoccasion o LEFT JOIN visitor v ON v.id = o.visitorid LEFT JOIN host h ON h.id = o.hostid WHERE " &
+                If(byHost, "h", "v") & ".fullname = @name ORDER BY o.id DESC")
+            cmd.AddNamedParameter("name", name)
+            Dim value = cmd.ExecuteScalar()
+            Return If(TypeOf value Is DBNull, Nothing, value)
+        Finally
+            tran.Finish()
+        End Try
     End Function
+
+    ''' <summary>Fills the sign-in form and submits it as the visitor does.</summary>
+    Private Sub SignIn(ByVal visitor As String, ByVal host As String)
+        Field(Of TextBox)("txtVisitorName").Text = visitor
+        Field(Of Control)("txtVisitorCompany").Text = "ACME"
+        Field(Of TextBox)("txtHostName").Text = host
+        Run("TryApply")
+    End Sub
 
     <Fact>
     Public Sub J28_CloseKeepsTheKioskOpenOnAWrongPasswordAndClosesItOnTheRightOne()
@@ -89,15 +112,142 @@ Public Class KioskTests
     Public Sub J1_SignInByTheFormCreatesAVisitForTheChosenHost()
         AddHost("Hanna Host")
         OpenKiosk()
-        Field(Of TextBox)("txtVisitorName").Text = "Vera Visitor"
-        Field(Of Control)("txtVisitorCompany").Text = "ACME"
-        Field(Of TextBox)("txtHostName").Text = "Hanna Host"
 
-        Run("TryApply")
+        SignIn("Vera Visitor", "Hanna Host")
 
-        Dim visit = Visits().Single(Function(v) v.Visitor.FullName = "Vera Visitor")
-        Assert.Equal("Hanna Host", visit.Host.FullName)
-        Assert.Equal("ACME", visit.Visitor.Company)
+        Assert.Equal("Hanna Host", LastVisit("Vera Visitor", "h.fullname"))
+        Assert.Equal("ACME", LastVisit("Vera Visitor", "v.company"))
+        Assert.NotNull(LastVisit("Vera Visitor", "o.starttime2"))
+    End Sub
+
+    <Fact>
+    Public Sub J5_J4_PreRegisterGivesAPinAndThePinSignsTheVisitorIn()
+        AddHost("Paul Pin")
+        _app.LocalSettings.ActivateGetPinCodeSecurityModule = True
+        Try
+            OpenKiosk()
+            Run("ShowVisitorPage", "pin")
+            Field(Of TextBox)("txtVisitorName").Text = "Petra Prebook"
+            Field(Of TextBox)("txtHostName").Text = "Paul Pin"
+            Field(Of Control)("udfVisitorCellPhone").Text = "0701234567"
+            Run("btnGetPinCode_Click", Nothing, EventArgs.Empty)
+
+            Dim pin = CInt(LastVisit("Petra Prebook", "o.pincode"))
+            Assert.InRange(pin, 1000, 9998)
+            Assert.Null(LastVisit("Petra Prebook", "o.starttime2"))
+
+            Run("UpdateVisitorCacheList")
+            Run("PINValidate", If(pin = 1000, 1001, pin - 1))
+            Assert.Null(LastVisit("Petra Prebook", "o.starttime2"))
+            Run("PINValidate", pin)
+            Assert.NotNull(LastVisit("Petra Prebook", "o.starttime2"))
+            Assert.Equal("Paul Pin", LastVisit("Petra Prebook", "h.fullname"))
+        Finally
+            _app.LocalSettings.ActivateGetPinCodeSecurityModule = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J6_CourierSignsInForTheCourierHost()
+        Dim host = AddHost("Carla Courier Desk")
+        _app.LocalSettings.ActivateCourierSecurityModule = True
+        _app.LocalSettings.DefaultHostIdCourierVisitor = CInt(host.ID.Number)
+        Try
+            OpenKiosk()
+            Run("ShowVisitorPage", "pin")
+            Assert.Equal("Carla Courier Desk", Field(Of TextBox)("txtHostName").Text)
+            Field(Of TextBox)("txtVisitorName").Text = "Quick Parcel"
+            Field(Of Control)("txtVisitorCompany").Text = "DHL"
+            Run("TryApply")
+
+            Assert.Equal("Carla Courier Desk", LastVisit("Quick Parcel", "h.fullname"))
+            Assert.NotNull(LastVisit("Quick Parcel", "o.starttime2"))
+        Finally
+            _app.LocalSettings.ActivateCourierSecurityModule = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J16_SignOutEndsTheVisit()
+        AddHost("Olga Out")
+        OpenKiosk()
+        SignIn("Otto Outgoing", "Olga Out")
+        Assert.Null(LastVisit("Otto Outgoing", "o.endtime"))
+
+        Run("ShowSignoutPage", False)
+        Dim page = Field(Of SignoutUI)("_signoutPage")
+        Dim names = Member(Of Alnovik.ApplicationFramework.AutoCompleteTextBox)(page, "txtVisitorName")
+        names.Text = names.Items.OfType(Of VisitorHost)().First(Function(v) v.VisitorFullName = "Otto Outgoing").ToString()
+        Invoke(page, GetType(SignoutUI), "btnSignout_Click", Nothing, EventArgs.Empty)
+
+        Assert.NotNull(LastVisit("Otto Outgoing", "o.endtime"))
+    End Sub
+
+    <Fact>
+    Public Sub J17_StaffClocksInAndOutByEmployeeNumber()
+        AddHost("Stina Staff", "S-17")
+        _app.LocalSettings.ActivateStaffModule = True
+        Try
+            OpenKiosk()
+            Run("ShowStaffPage", False)
+            Dim page = Field(Of StaffClockUI)("_staffClockPage")
+            Member(Of TextBox)(page, "txtEmployeeNo").Text = "S-17"
+            Invoke(page, GetType(StaffClockUI), "btnCheckIn_Click", Nothing, EventArgs.Empty)
+            Assert.NotNull(LastVisit("Stina Staff", "o.starttime2", True))
+            Assert.Null(LastVisit("Stina Staff", "o.endtime", True))
+
+            Run("ShowStaffPage", False)
+            Member(Of TextBox)(page, "txtEmployeeNo").Text = "S-17"
+            Invoke(page, GetType(StaffClockUI), "btnCheckOut_Click", Nothing, EventArgs.Empty)
+            Assert.NotNull(LastVisit("Stina Staff", "o.endtime", True))
+        Finally
+            _app.LocalSettings.ActivateStaffModule = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J19_QueueNumbersCountUpForTheQueueHost()
+        Dim host = AddHost("Quentin Queue")
+        _app.LocalSettings.ActivateQueueModule = True
+        _app.LocalSettings.ActivateSimpleQueueModule = True
+        _app.LocalSettings.DefaultHostIdSimpleQueueVisitor = CInt(host.ID.Number)
+        Try
+            OpenKiosk()
+            Run("SaveQueueVisitor")
+            Run("SaveQueueVisitor")
+
+            Dim first = CLng(LastVisit("Quentin Queue", "MIN(CAST(v.fullname AS INTEGER))", True))
+            Assert.Equal(first + 1, CLng(LastVisit("Quentin Queue", "MAX(CAST(v.fullname AS INTEGER))", True)))
+        Finally
+            _app.LocalSettings.ActivateQueueModule = False
+            _app.LocalSettings.ActivateSimpleQueueModule = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J23_EmergencyKeyListsWhoIsSignedIn()
+        AddHost("Egon Exit")
+        _app.LocalSettings.EmergencyListDialog = SolveZoLocalSettings.EmergencyListDialogOptions.ShowDialogAtPressEmergencyKey
+        OpenKiosk()
+        SignIn("Eva Evacuee", "Egon Exit")
+
+        Dim listed As New List(Of String)
+        Dim closer As New Timer With {.Interval = 500}
+        AddHandler closer.Tick, Sub()
+                                    For Each dlg In Application.OpenForms.OfType(Of EmergencyListDialog)().ToList()
+                                        closer.Stop()
+                                        Dim lvw = Member(Of ListView)(dlg, "lvwOccasions")
+                                        For Each item As ListViewItem In lvw.Items
+                                            listed.AddRange(item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(si) si.Text))
+                                        Next
+                                        dlg.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Run("VisitorBaseUI_KeyDown", _ui, New KeyEventArgs(Keys.F11))
+        closer.Stop()
+
+        Assert.Contains("Eva Evacuee", listed)
     End Sub
 
 End Class
