@@ -48,8 +48,11 @@ Public Module ManagerRun
                             failure = ex
                             done = True
                         End Try
-                        ' Closing the main window, or the login dialog, ends Run.
+                        ' Closing the main window, or the login dialog, ends Run. The pages are
+                        ' taken off the window first: their providers keep them for the next run.
                         If done Then
+                            Dim manager As ManagerApplication = TryCast(instance, ManagerApplication)
+                            If manager IsNot Nothing AndAlso manager.Pages.Container IsNot Nothing Then manager.Pages.Container.Controls.Clear()
                             For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
                                 f.Close()
                             Next
