@@ -136,6 +136,10 @@ Public Class KioskTests
             Assert.InRange(pin, 1000, 9998)
             Assert.Null(LastVisit("Petra Prebook", "o.starttime2"))
 
+            ' Later the visitor comes back and enters the PIN (a sign-in of the same name within
+            ' the minute is taken for a double submit, so a new kiosk form is opened).
+            _ui.Dispose()
+            OpenKiosk()
             Run("UpdateVisitorCacheList")
             Run("PINValidate", If(pin = 1000, 1001, pin - 1))
             Assert.Null(LastVisit("Petra Prebook", "o.starttime2"))
@@ -170,6 +174,7 @@ Public Class KioskTests
     <Fact>
     Public Sub J16_SignOutEndsTheVisit()
         AddHost("Olga Out")
+        _app.LocalSettings.ActivateManuallySignOutAtKiosk = True
         OpenKiosk()
         SignIn("Otto Outgoing", "Olga Out")
         Assert.Null(LastVisit("Otto Outgoing", "o.endtime"))
