@@ -2,7 +2,7 @@ Imports Alnovik.ApplicationFramework
 Partial Class LocalSettingsUI
     Inherits SolveZo.Manager.App.SettingsPageBase
 
-    Friend WithEvents hdrTop As Alnovik.ApplicationFramework.PageHeader
+    Friend WithEvents hdrTop As SolveZo.Manager.App.PageHeader
     Friend WithEvents pnlMain As System.Windows.Forms.Panel
     Friend WithEvents ColorDlg As System.Windows.Forms.ColorDialog
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl

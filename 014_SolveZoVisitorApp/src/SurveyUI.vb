@@ -41,6 +41,8 @@ Public Class SurveyUI
     ''' Summary for DisableCloseButton function.
     ''' </summary>
     Public Sub DisableCloseButton(ByVal hwnd As IntPtr)
+        ' The system menu is the Windows shell's (user32); other systems have none to change.
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Return
         Dim hMenu As IntPtr
         Dim n As Integer
         hMenu = GetSystemMenu(hwnd, False)

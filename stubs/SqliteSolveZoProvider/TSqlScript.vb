@@ -96,34 +96,9 @@ Public Class TSqlScript
                 i = If(e < 0, n, e + 2)
             ElseIf c = "'"c OrElse ((c = "N"c OrElse c = "n"c) AndAlso i + 1 < n AndAlso text(i + 1) = "'"c AndAlso (i = 0 OrElse Not IsWordChar(text(i - 1)))) Then
                 If c <> "'"c Then i += 1
-                Dim sb As New StringBuilder("'")
-                i += 1
-                While i < n
-                    If text(i) = "'"c Then
-                        If i + 1 < n AndAlso text(i + 1) = "'"c Then
-                            sb.Append("''") : i += 2 : Continue While
-                        End If
-                        Exit While
-                    End If
-                    sb.Append(text(i)) : i += 1
-                End While
-                i += 1
-                sb.Append("'")
-                list.Add(New TSqlToken(TSqlToken.Kinds.Text, sb.ToString()))
+                list.Add(New TSqlToken(TSqlToken.Kinds.Text, ReadDelimited(text, i, "'"c, "'"c)))
             ElseIf c = "["c Then
-                Dim sb As New StringBuilder("[")
-                i += 1
-                While i < n
-                    If text(i) = "]"c Then
-                        If i + 1 < n AndAlso text(i + 1) = "]"c Then
-                            sb.Append("]]") : i += 2 : Continue While
-                        End If
-                        Exit While
-                    End If
-                    sb.Append(text(i)) : i += 1
-                End While
-                i += 1
-                list.Add(New TSqlToken(TSqlToken.Kinds.Quoted, sb.Append("]").ToString()))
+                list.Add(New TSqlToken(TSqlToken.Kinds.Quoted, ReadDelimited(text, i, "["c, "]"c)))
             ElseIf c = """"c Then
                 Dim e = text.IndexOf(""""c, i + 1)
                 If e < 0 Then e = n - 1
@@ -151,6 +126,26 @@ Public Class TSqlScript
             End If
         End While
         Return list
+    End Function
+
+    ''' <summary>
+    ''' Reads from the opening character at i to the closing one (doubled, it stands for itself);
+    ''' i ends after the closing character.
+    ''' </summary>
+    Private Shared Function ReadDelimited(text As String, ByRef i As Integer, open As Char, close As Char) As String
+        Dim sb As New StringBuilder(open)
+        i += 1
+        While i < text.Length
+            If text(i) = close Then
+                If i + 1 < text.Length AndAlso text(i + 1) = close Then
+                    sb.Append(close, 2) : i += 2 : Continue While
+                End If
+                Exit While
+            End If
+            sb.Append(text(i)) : i += 1
+        End While
+        i += 1
+        Return sb.Append(close).ToString()
     End Function
 
     Private Shared Function IsWordChar(c As Char) As Boolean

@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Windows.Forms
 Imports System.Windows.Forms.Integration
 Imports Alnovik.BusinessServices
 Imports SolveZo.BusinessObjects
@@ -56,18 +55,24 @@ Public Class ChatViewUITests
         _cloud.Stop()
     End Sub
 
-    Private Sub Execute(ByVal sql As String)
+    Private Sub Execute(ByVal sql As String, ParamArray values() As Object)
         Using con = _provider.CreateConnection()
             con.Open()
             Using cmd = con.CreateCommand()
                 cmd.CommandText = sql
+                For n = 0 To values.Length - 1
+                    Dim p = cmd.CreateParameter()
+                    p.ParameterName = "@p" & n
+                    p.Value = values(n)
+                    cmd.Parameters.Add(p)
+                Next
                 cmd.ExecuteNonQuery()
             End Using
         End Using
     End Sub
 
     Private Sub AddMessage(ByVal sendType As String, ByVal sentFrom As String, ByVal text As String, ByVal isChat As Integer)
-        Execute(String.Format("INSERT INTO [CloudMessage] ([UniqueGUID], [VisitOccasionID], [SentFrom], [MessageText], [TimeStamp], [SendType], [IsChatSMS]) VALUES (NEWID(), 42, '{0}', '{1}', GETDATE(), '{2}', {3})", sentFrom, text, sendType, isChat))
+        Execute("INSERT INTO [CloudMessage] ([UniqueGUID], [VisitOccasionID], [SentFrom], [MessageText], [TimeStamp], [SendType], [IsChatSMS]) VALUES (NEWID(), 42, @p0, @p1, GETDATE(), @p2, @p3)", sentFrom, text, sendType, isChat)
     End Sub
 
     Private Shared Function View(ByVal form As Form, ByVal hostName As String) As ChatView

@@ -1,5 +1,4 @@
 Imports System.Threading
-Imports System.Windows.Forms
 Imports Alnovik.BusinessServices
 Imports SolveZo.BusinessObjects
 Imports SolveZo.BusinessServices
@@ -93,7 +92,8 @@ Public Class StaffClockTests
         Using con As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Path.Combine(Environment.CurrentDirectory, "solvezo.db"))
             con.Open()
             Using cmd = con.CreateCommand()
-                cmd.CommandText = "SELECT count(*) FROM visitoccasion WHERE hostid = " & host.ID.Number
+                cmd.CommandText = "SELECT count(*) FROM visitoccasion WHERE hostid = @hostid"
+                cmd.Parameters.AddWithValue("@hostid", host.ID.Number)
                 Return CInt(cmd.ExecuteScalar())
             End Using
         End Using

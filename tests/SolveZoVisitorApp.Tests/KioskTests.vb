@@ -12,6 +12,7 @@ Public Class KioskTests
 
     Private Shared ReadOnly _provider As New SolveZo.Provider.Sqlite.SqliteSolveZoProvider()
     Private Shared ReadOnly _app As VisitorApplication = StartKiosk()
+    Private Shared ReadOnly _uiErrors As New List(Of Exception)
     Private _ui As VisitorBaseUI
 
     Private Shared Function StartKiosk() As VisitorApplication
@@ -21,6 +22,11 @@ Public Class KioskTests
         Dim update As New BsGlobalSettingsUpdate
         update.ExecuteNonSession()
         Call New ServiceSession().ExecuteService(New BsGlobalSettingsSave(update.Result))
+        ' Mono's WinForms theme fails painting a combo box taken off its panel; any other error
+        ' of the message loop fails the test that caused it.
+        AddHandler Application.ThreadException, Sub(o, e)
+                                                    If Not e.Exception.StackTrace.Contains("System.Windows.Forms.Theme") Then _uiErrors.Add(e.Exception)
+                                                End Sub
         Dim app As New VisitorApplication()
         Invoke(app, GetType(SolveZo.Common.SolveZoApplicationBase), "OnProviderLoaded")
         Return app
@@ -53,8 +59,18 @@ Public Class KioskTests
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Closes the kiosk form as the program does (its cache thread stops with it).</summary>
+    Private Sub CloseKiosk()
+        If _ui Is Nothing OrElse _ui.IsDisposed Then Return
+        Run("CloseDialog")
+        _ui.Dispose()
+        Dim errors = _uiErrors.ToList()
+        _uiErrors.Clear()
+        Assert.Empty(errors)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
-        If _ui IsNot Nothing AndAlso Not _ui.IsDisposed Then _ui.Dispose()
+        CloseKiosk()
     End Sub
 
     Private Shared Function AddHost(ByVal name As String, Optional ByVal idNumber As String = "") As Host
@@ -138,7 +154,7 @@ Public Class KioskTests
 
             ' Later the visitor comes back and enters the PIN (a sign-in of the same name within
             ' the minute is taken for a double submit, so a new kiosk form is opened).
-            _ui.Dispose()
+            CloseKiosk()
             OpenKiosk()
             Run("UpdateVisitorCacheList")
             Run("PINValidate", If(pin = 1000, 1001, pin - 1))
@@ -150,6 +166,50 @@ Public Class KioskTests
             _app.LocalSettings.ActivateGetPinCodeSecurityModule = False
         End Try
     End Sub
+
+    <Fact>
+    Public Sub J11_TheSurveyIsAnsweredAtSignInAndItsResultStoredWithTheVisit()
+        AddHost("Siri Survey")
+        OpenKiosk()
+        Dim question As New Question With {.Name = "Q1", .Text = "Safety shoes on?", .Index = 0}
+        question.Choices.AddRange({"Yes", "No"})
+        question.ChoiceXml = question.ToChoiceXml()
+        question.Answers.Add("Yes")
+        question.AnswerXml = question.ToAnswerXml()
+        Call New BsQuestionSave(question).Execute()
+        Dim survey As New Survey With {.Name = "Safety", .Status = SurveyStatus.Active.ToString(), .LanguageID = Field(Of VisitorLanguage)("_language").ID, .CorrectTextBadge = "PASSED", .FailureTextBadge = "FAILED"}
+        Call New BsSurveySave(survey).Execute()
+        Call New BsSurveyLocationSave(New SurveyLocation With {.SurveyId = survey.ID.Number, .LocationId = _app.LocalSettings.LocationId}).Execute()
+        Call New BsSurveyQuestionSave(New SurveyQuestion With {.SurveyId = survey.ID.Number, .QuestionId = question.ID.Number, .QuestionOrder = 1}).Execute()
+
+        Dim answered = False
+        Dim visitor As New Timer With {.Interval = 300}
+        AddHandler visitor.Tick, Sub()
+                                     For Each dlg In Application.OpenForms.OfType(Of SurveyUI)().ToList()
+                                         Dim yes = FindAll(dlg).OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Yes")
+                                         If yes IsNot Nothing Then answered = True : yes.PerformClick()
+                                     Next
+                                 End Sub
+        visitor.Start()
+        Try
+            SignIn("Sam Surveyed", "Siri Survey")
+        Finally
+            visitor.Stop()
+            Call New BsSurveyDelete(survey).Execute()
+        End Try
+
+        Assert.True(answered)
+        Assert.Equal("PASSED", LastVisit("Sam Surveyed", "o.surveyresultbadgetext"))
+    End Sub
+
+    Private Shared Iterator Function FindAll(ByVal parent As Control) As IEnumerable(Of Control)
+        For Each c As Control In parent.Controls
+            Yield c
+            For Each child In FindAll(c)
+                Yield child
+            Next
+        Next
+    End Function
 
     <Fact>
     Public Sub J6_CourierSignsInForTheCourierHost()
@@ -242,8 +302,8 @@ Public Class KioskTests
                                     For Each dlg In Application.OpenForms.OfType(Of EmergencyListDialog)().ToList()
                                         closer.Stop()
                                         Dim lvw = Member(Of ListView)(dlg, "lvwOccasions")
-                                        For Each item As ListViewItem In lvw.Items
-                                            listed.AddRange(item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(si) si.Text))
+                                        For Each item As SolveZo.Manager.App.VisitOccasionListViewControl.OccasionListViewReportItem In lvw.Items
+                                            listed.Add(item.Occasion.Visitor.FullName)
                                         Next
                                         dlg.Close()
                                     Next

@@ -1,9 +1,0 @@
-IF OBJECT_ID(N'[dbo].[sp_VisitorHistoryDelete]', N'P') IS NOT NULL DROP PROCEDURE [dbo].[sp_VisitorHistoryDelete]
-/*EXECUTE*/
-CREATE PROCEDURE [dbo].[sp_VisitorHistoryDelete]
-AS
-BEGIN
- SET NOCOUNT ON;
- DELETE FROM [visitoccasionhistory]
- WHERE [visitorid] <> 0 AND NOT EXISTS (SELECT 1 FROM [visitor] WHERE [visitor].[id] = [visitoccasionhistory].[visitorid]);
-END
