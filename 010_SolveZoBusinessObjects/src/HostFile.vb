@@ -187,7 +187,7 @@ Public Class Question
 		Dim rootElement As XmlElement
 		xmlDoc.LoadXml(ChoiceXml)
 		rootElement = xmlDoc.DocumentElement
-		Type = rootElement.Attributes.Item(TypeKey).Value
+		Type = rootElement.Attributes.ItemOf(TypeKey).Value
 		Select Case Index
 
 			Case 0, 1, 2
@@ -230,7 +230,7 @@ Public Class Question
 		Dim rootElement As XmlElement
 		xmlDoc.LoadXml(AnswerXml)
 		rootElement = xmlDoc.DocumentElement
-		Type = rootElement.Attributes.Item(TypeKey).Value
+		Type = rootElement.Attributes.ItemOf(TypeKey).Value
 		Select Case Index
 
 			Case 0, 1, 2

@@ -68,4 +68,23 @@ Public Class BusinessObjectRulesTests
         Assert.Equal("Ann &quot;A&quot; Berg LINK", VisitOccasionMacro.ApplyMacros("#VisitorName# #LinkToQR#", vo, gs, True, True, "LINK"))
     End Sub
 
+    <Fact>
+    Public Sub SurveyQuestionReadsBackItsChoicesAndAnswers()
+        Dim q As New Question("Q1")
+        q.Type = "single"
+        q.Choices.Add("Yes") : q.Choices.Add("No")
+        q.Answers.Add("Yes")
+        q.ChoiceXml = q.ToChoiceXml()
+        q.AnswerXml = q.ToAnswerXml()
+
+        Dim read As New Question("Q1")
+        read.ChoiceXml = q.ChoiceXml
+        read.AnswerXml = q.AnswerXml
+        read.ParseChoiceXml()
+        read.ParseAnswerXml()
+        Assert.Equal("single", read.Type)
+        Assert.Equal(New Object() {"Yes", "No"}, read.Choices.ToArray())
+        Assert.Equal(New Object() {"Yes"}, read.Answers.ToArray())
+    End Sub
+
 End Class

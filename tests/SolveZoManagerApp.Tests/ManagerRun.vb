@@ -12,6 +12,7 @@ Public Module ManagerRun
     ''' Makes a new database and the provider settings file that points at it.
     ''' </summary>
     Public Function NewDatabase() As SqliteSolveZoProvider
+        NewPageProviders()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "hmgr_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Environment.CurrentDirectory = folder
@@ -29,6 +30,21 @@ Public Module ManagerRun
     End Function
 
     ''' <summary>
+    ''' Gives every page class new providers, so a run starts with new pages as a new process
+    ''' does (the pages of the last run went with its main window).
+    ''' </summary>
+    Private Sub NewPageProviders()
+        For Each t As Type In GetType(ManagerApplication).Assembly.GetTypes()
+            For Each f As Reflection.FieldInfo In t.GetFields(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static)
+                If Not f.IsInitOnly AndAlso GetType(Alnovik.ApplicationFramework.PageManager.IPageProvider).IsAssignableFrom(f.FieldType) AndAlso
+                   f.FieldType.GetConstructor(Type.EmptyTypes) IsNot Nothing Then
+                    f.SetValue(Nothing, Activator.CreateInstance(f.FieldType))
+                End If
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Runs the program on its own UI thread. Whenever the program waits, check is given the
     ''' program; when it returns True every open form is closed, which ends the program. Returns
     ''' what Run or the check threw, or Nothing.
@@ -39,23 +55,25 @@ Public Module ManagerRun
             Sub()
                 Dim instance As Object = Nothing
                 Dim done As Boolean = False
+                Dim busy As Boolean = False
                 Dim idle As EventHandler =
                     Sub(s, e)
-                        If done OrElse instance Is Nothing Then Return
-                        Try
-                            done = check(instance)
-                        Catch ex As Exception
-                            failure = ex
-                            done = True
-                        End Try
-                        ' Closing the main window, or the login dialog, ends Run. The pages are
-                        ' taken off the window first: their providers keep them for the next run.
-                        If done Then
-                            Dim manager As ManagerApplication = TryCast(instance, ManagerApplication)
-                            If manager IsNot Nothing AndAlso manager.Pages.Container IsNot Nothing Then manager.Pages.Container.Controls.Clear()
-                            For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse().ToList()
-                                f.Close()
-                            Next
+                        If instance Is Nothing OrElse busy Then Return
+                        If Not done Then
+                            busy = True
+                            Try
+                                done = check(instance)
+                            Catch ex As Exception
+                                failure = ex
+                                done = True
+                            End Try
+                            busy = False
+                        End If
+                        ' Closing the main window, or the login dialog, ends Run. One form closes
+                        ' per pass, the last opened first, so a dialog's own loop ends before its
+                        ' owner closes.
+                        If done AndAlso Application.OpenForms.Count > 0 Then
+                            Application.OpenForms(Application.OpenForms.Count - 1).Close()
                         End If
                     End Sub
                 AddHandler Application.Idle, idle
@@ -90,7 +108,7 @@ Public Module ManagerRun
                 job(app)
                 Return True
             End Function)
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
     End Sub
 
     ''' <summary>

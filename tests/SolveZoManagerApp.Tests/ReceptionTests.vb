@@ -34,11 +34,11 @@ Public Class ReceptionTests
         WithMainWindow(
             Sub(app)
                 Dim file As String = Path.Combine(Environment.CurrentDirectory, "hosts.txt")
-                IO.File.WriteAllLines(file, {"name;email;department", "Hugo Host;hugo@example.org;Sales", "Ina Host;ina@example.org;IT"})
+                IO.File.WriteAllLines(file, {"name,email,department", "Hugo Host,hugo@example.org,Sales", "Ina Host,ina@example.org,IT"})
                 Using dlg As New ImportHostListUI
                     Assert.Equal(2, dlg.Import(file))
                 End Using
-                IO.File.WriteAllLines(file, {"name;email;department", "Hugo Host;hugo@example.org;Support"})
+                IO.File.WriteAllLines(file, {"name,email,department", "Hugo Host,hugo@example.org,Support"})
                 Using dlg As New ImportHostListUI
                     dlg.Import(file)
                 End Using

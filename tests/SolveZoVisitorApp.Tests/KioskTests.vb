@@ -54,6 +54,7 @@ Public Class KioskTests
     ''' <summary>Opens the kiosk form as the program does.</summary>
     Private Sub OpenKiosk()
         _ui = New VisitorBaseUI()
+        _app.MainForm = _ui
         GetType(VisitorBaseUI).GetField("_bwLicenceCheck", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(_ui, New ComponentModel.BackgroundWorker)
         _ui.Show()
         Application.DoEvents()
