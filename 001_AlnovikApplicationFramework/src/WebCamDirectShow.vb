@@ -261,7 +261,7 @@ Public Partial Class WebCamDirectShow
         DsError.ThrowExceptionForHR(hr)
 
 
-        Marshal.ReleaseComObject(devEnum)
+        If Marshal.IsComObject(devEnum) Then Marshal.ReleaseComObject(devEnum)
 
         If devices Is Nothing Then
             Return False

@@ -110,6 +110,17 @@ Public Class BsApplicationCheckin
 
 	Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
 		Dim host As SolveZo.BusinessObjects.Host = Nothing
+		' A booked visit signed in by PIN, booking ID or barcode brings no visitor fields: it keeps
+		' its own visitor, and its own host when the request names none.
+		If Me.Request.IsPrebooked AndAlso Me.Request.Visitor Is Nothing AndAlso Me.Request.VisitorOcassionId <> 0 Then
+			Dim options As New IVisitOccasionServices.GetListOptions With {.FieldFilter = IVisitOccasionServices.FieldFilterType.VisitorCardID, .FieldFilterOp = IVisitOccasionServices.FieldFilterOperation.Equals, .FieldFilterValue = Me.Request.VisitorOcassionId, .GetUDFValues = False, .GetCloudMessageStatus = False}
+			Dim booked As New BsOccasionGetList(Me.Request.UserDefinedFieldSettings, options)
+			session.ExecuteDataContextService(booked)
+			If booked.Result IsNot Nothing AndAlso booked.Result.Count > 0 Then
+				Me.Request.Visitor = booked.Result(0).Visitor
+				If Me.Request.Host Is Nothing AndAlso Me.Request.NewHostName = String.Empty Then Me.Request.Host = booked.Result(0).Host
+			End If
+		End If
 		' An existing host keeps its stored email. The request email is applied only to a host
 		' that was just created and has no identity yet.
 		If Me.Request.Host Is Nothing Then

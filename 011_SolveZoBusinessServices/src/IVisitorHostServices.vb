@@ -80,8 +80,8 @@ Partial Public Interface IVisitorHostServices
         PrebookedVisitor = PrebookedOnly
         LoggedInVisitor = LoggedInVisitorOnly
         [Default] = None
-        NotMarkedAsLocal
-        UseAllHostsFromCache
+        NotMarkedAsLocal = VisitorWithHost
+        UseAllHostsFromCache = LoggedInVisitor
     End Enum
 
     Enum UserStateOption

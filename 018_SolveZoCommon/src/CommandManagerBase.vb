@@ -79,6 +79,14 @@ Public Class CheckInCommand
 
         Dim vo As VisitOccasion = SavedOccasion
         If vo Is Nothing OrElse request.IsStaffLogon Then Return
+        ' The survey answers of the sign-in are stored with the saved visit, one row per question.
+        If request.UserAnswerList IsNot Nothing AndAlso VisitBadgePrintDoc.Survey IsNot Nothing Then
+            Dim history As New VisitorSurveyHistory.List
+            For Each answer As SurveyAnswer In request.UserAnswerList
+                history.Add(New VisitorSurveyHistory With {.VisitOccasionId = vo.ID.Number, .SurveyId = VisitBadgePrintDoc.Survey.ID.Number, .SurveyName = VisitBadgePrintDoc.Survey.Name, .QuestionText = answer.Text, .AnswerText = String.Join(", ", answer.Answers.ToArray())})
+            Next
+            Call New BsVisitorSurveyHistorySave(history).Execute()
+        End If
         If request.GlobalSettings.WiFiModule.IsEnable AndAlso app IsNot Nothing AndAlso app.IsWIFIActivated Then
             WifiHandler.SaveWifiInformation(vo, request.GlobalSettings)
         End If

@@ -99,6 +99,11 @@ Public MustInherit Class SolveZoApplicationBase
     End Sub
 
     Protected Overrides Function OnProviderLoaded() As Boolean
+        ' The global settings are brought up to the program's version first; a new database gets
+        ' its default visitor-screen languages here.
+        Dim update As New BsGlobalSettingsUpdate
+        update.ExecuteNonSession()
+        _globalSettings = update.Result
         SettingsManager.LoadGlobalSettings(_globalSettings)
         SettingsManager.LoadLocalSettings(_localSettings)
         SettingsManager.LoadGDPRSettings(_gdprSettings)

@@ -9,8 +9,10 @@ Imports Mono.Data.Sqlite
 
 Public Class TSqlBatchRunner
 
-    ''' <summary>File of the connection that runs at the moment (for the database name).</summary>
+    ''' <summary>File of the connection that runs at the moment (for the database's creation date).</summary>
     <ThreadStatic> Public Shared CurrentFile As String
+    ''' <summary>Database name the connection that runs at the moment gives (sys.databases answers to it).</summary>
+    <ThreadStatic> Public Shared CurrentCatalog As String
 
     Public Const ObjectsTable As String = "CREATE TABLE IF NOT EXISTS [tsql_objects] (name TEXT COLLATE NOCASE NOT NULL, type TEXT NOT NULL, definition TEXT, PRIMARY KEY (name, type))"
 

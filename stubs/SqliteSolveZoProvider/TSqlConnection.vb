@@ -38,6 +38,18 @@ Public Class TSqlConnection
         End Get
     End Property
 
+    ''' <summary>Database the connection text names (Initial Catalog or Database); empty when it names none, which means the file itself.</summary>
+    Public ReadOnly Property Catalog As String
+        Get
+            Dim b As New DbConnectionStringBuilder()
+            b.ConnectionString = _connectionString
+            For Each key In {"Initial Catalog", "Database"}
+                If b.ContainsKey(key) Then Return CStr(b(key))
+            Next
+            Return String.Empty
+        End Get
+    End Property
+
     Public Overrides Property ConnectionString As String
         Get
             Return _connectionString
@@ -195,6 +207,7 @@ Public Class TSqlCommand
     Private Function Run() As TSqlBatchRunner
         Dim runner As New TSqlBatchRunner(_connection.Inner, If(_transaction Is Nothing, Nothing, _transaction.Inner))
         TSqlBatchRunner.CurrentFile = _connection.FileName
+        TSqlBatchRunner.CurrentCatalog = _connection.Catalog
         Dim values = _holder.Parameters.Cast(Of DbParameter)().Select(Function(p) New KeyValuePair(Of String, Object)(p.ParameterName, p.Value)).ToList()
         If CommandType = CommandType.StoredProcedure Then
             runner.RunProcedure(CommandText, values)

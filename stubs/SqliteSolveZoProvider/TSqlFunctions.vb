@@ -257,12 +257,12 @@ Public Module TSqlFunctions
         End Function
     End Class
 
-    ''' <summary>Name of the database: the file name without extension.</summary>
+    ''' <summary>Name of the database as the connection text names it; empty (the file itself) when it names none.</summary>
     <SqliteFunction(Name:="dbname", Arguments:=0, FuncType:=FunctionType.Scalar)>
     Public Class DbNameFunction
         Inherits SqliteFunction
         Public Overrides Function Invoke(args() As Object) As Object
-            Return If(TSqlBatchRunner.CurrentFile Is Nothing, "", IO.Path.GetFileNameWithoutExtension(TSqlBatchRunner.CurrentFile))
+            Return If(TSqlBatchRunner.CurrentCatalog, "")
         End Function
     End Class
 

@@ -25,7 +25,10 @@ Public Class CommonTests
     Private Class SignInForm
         Implements CheckInCommand.ICheckinUI
 
+        Public Answers As SurveyAnswer.List
+
         Public Sub PopulateRequest(request As BsApplicationCheckin.CheckinRequest) Implements CheckInCommand.ICheckinUI.PopulateRequest
+            request.UserAnswerList = Answers
             request.NewVisitorName = "Anna Visitor"
             request.NewVisitorCompany = "ACME"
             request.NewHostName = "Hugo Host"
@@ -72,6 +75,32 @@ Public Class CommonTests
         Call New CheckOutCommand().Execute(Nothing, New List(Of VisitOccasion) From {checkIn.SavedOccasion}, VisitOccasion.SourceType.Panel, False, "SolveZo")
 
         Assert.Equal(0L, OpenVisits("Anna Visitor"))
+    End Sub
+
+    <Fact>
+    Public Sub CheckIn_StoresTheSurveyAnswersWithTheVisit()
+        Dim app = NewApplication()
+        Assert.NotEmpty(app.GlobalSettings.VisitorScreenLanguage.LanguageList)
+        VisitBadgePrintDoc.Survey = New Survey With {.Name = "Safety"}
+        Dim answer As New SurveyAnswer("Q1") With {.Text = "Helmet needed?"}
+        answer.Answers.AddRange({"Yes", "Always"})
+        Dim form As New SignInForm()
+        form.Answers = New SurveyAnswer.List From {answer}
+        Dim checkIn As New CheckInCommand()
+
+        checkIn.Execute(form)
+
+        Dim provider = CType(SolveZo.BusinessServices.ServiceManager.CurrentProvider, SqliteSolveZoProvider)
+        Dim tran = provider.BeginNoTransaction()
+        Try
+            Dim cmd As New SqlTransactionCommand(tran, provider, "SELECT answertext FROM visitorsurveyhistory WHERE visitoccasionid = @id AND questiontext = @q")
+            cmd.AddNamedParameter("id", checkIn.SavedOccasion.ID.Number)
+            cmd.AddNamedParameter("q", "Helmet needed?")
+            Assert.Equal("Yes, Always", cmd.ExecuteScalar())
+        Finally
+            tran.Finish()
+            VisitBadgePrintDoc.Survey = Nothing
+        End Try
     End Sub
 
     <Fact>

@@ -37,4 +37,16 @@ Public Class AdministrationTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AddManyUsers_SavesOneUserPerLine()
+        WithMainWindow(
+            Sub(app)
+                Dim users As User.List = ImportUserUI.SaveUsers("anna;Anna Reception;anna@example.org, bo" & vbCrLf & " ;nobody")
+                Assert.Equal(2, users.Count)
+                Dim saved As User.List = app.GetUsers()
+                Assert.Equal("Anna Reception", saved.Single(Function(u) u.UserName = "anna").DisplayName)
+                Assert.Equal("bo", saved.Single(Function(u) u.UserName = "bo").DisplayName)
+            End Sub)
+    End Sub
+
 End Class

@@ -79,7 +79,7 @@ Public Module ManagerRun
                 AddHandler Application.Idle, idle
                 Try
                     instance = app()
-                    CallByName(instance, "Run", CallType.Method, New Object() {New String() {}})
+                    DirectCast(instance, Alnovik.ApplicationFramework.CommonApplication).Run(New String() {})
                 Catch ex As Exception
                     If failure Is Nothing Then failure = ex
                 Finally

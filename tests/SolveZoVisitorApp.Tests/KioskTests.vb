@@ -18,10 +18,6 @@ Public Class KioskTests
     Private Shared Function StartKiosk() As VisitorApplication
         SolveZo.BusinessServices.ServiceManager.CurrentProvider = _provider
         _provider.Setup("Data Source=" & Path.Combine(Path.GetTempPath(), "kiosk_" & Guid.NewGuid().ToString("N") & ".db"))
-        ' The settings upgrade of a new database (languages, fields, badges), saved as the programs save it.
-        Dim update As New BsGlobalSettingsUpdate
-        update.ExecuteNonSession()
-        Call New ServiceSession().ExecuteService(New BsGlobalSettingsSave(update.Result))
         ' Mono's WinForms theme fails painting a combo box taken off its panel; any other error
         ' of the message loop fails the test that caused it.
         AddHandler Application.ThreadException, Sub(o, e)
@@ -172,7 +168,7 @@ Public Class KioskTests
     Public Sub J11_TheSurveyIsAnsweredAtSignInAndItsResultStoredWithTheVisit()
         AddHost("Siri Survey")
         OpenKiosk()
-        Dim question As New Question With {.Name = "Q1", .Text = "Safety shoes on?", .Index = 0}
+        Dim question As New Question With {.Name = "Q1", .Text = "Safety shoes on?", .Index = 0, .IsActivateSignArea = False}
         question.Choices.AddRange({"Yes", "No"})
         question.ChoiceXml = question.ToChoiceXml()
         question.Answers.Add("Yes")
