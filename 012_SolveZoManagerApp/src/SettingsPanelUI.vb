@@ -67,9 +67,9 @@ Public Class SettingsPanelUI
         If Not (app.SelectedUser.IsSuperUser OrElse app.AllowedAdminCommandList.IsCommandAllowed(adminCommand)) Then Return
         Dim tile As Control
         If isGlobal Then
-            tile = New GeneralItemTemplate With {.TemplateHeaderText = text, .TemplateImage = image}
+            tile = New GeneralItemTemplate With {.TemplateHeaderText = text, .TemplateHeaderTextInfo = String.Empty, .TemplateImage = image}
         Else
-            tile = New LocalItemTemplate With {.TemplateHeaderText = text, .TemplateImage = image}
+            tile = New LocalItemTemplate With {.TemplateHeaderText = text, .TemplateHeaderTextInfo = String.Empty, .TemplateImage = image}
         End If
         tile.Tag = command
         AddHandler tile.Click, AddressOf Tile_Click

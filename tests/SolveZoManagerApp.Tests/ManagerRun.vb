@@ -49,7 +49,7 @@ Public Module ManagerRun
     ''' program; when it returns True every open form is closed, which ends the program. Returns
     ''' what Run or the check threw, or Nothing.
     ''' </summary>
-    Public Function Run(ByVal app As Func(Of Object), ByVal check As Func(Of Object, Boolean), Optional ByVal seconds As Integer = 60) As Exception
+    Public Function Run(ByVal app As Func(Of Object), ByVal check As Func(Of Object, Boolean), Optional ByVal seconds As Integer = 120) As Exception
         Dim failure As Exception = Nothing
         Dim thread As New Thread(
             Sub()

@@ -93,6 +93,10 @@ Public Class ProviderTests
                 Provider.VisitOccasion.Save(s, vo)
                 Dim settings = Provider.Settings.GetGlobal(s.Transaction)
                 settings.VisitorIDPrefix = "RT-"
+                settings.ForceManualLogOut = True
+                settings.AutoLogoutVisitorAtTime = New Date(2026, 1, 2, 18, 30, 0)
+                settings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Rco
+                settings.HostFilterListAtWebPrebook.Add(New FilterCondition With {.FieldType = FieldType.Department, .ConditionType = ConditionType.IsEqualTo, .Value = "Sales"})
                 Provider.Settings.SaveGlobal(s.Transaction, settings)
             End Sub)
 
@@ -121,6 +125,10 @@ Public Class ProviderTests
         Assert.Equal(vo.Visitor.ID.Number, visit.Visitor.ID.Number)
         Assert.Equal(host.ID.Number, visit.Host.ID.Number)
         Assert.Equal("RT-", readSettings.VisitorIDPrefix)
+        Assert.True(readSettings.ForceManualLogOut)
+        Assert.Equal(New Date(2026, 1, 2, 18, 30, 0), readSettings.AutoLogoutVisitorAtTime)
+        Assert.Equal(PassageSystemSettings.PassageSystemModelTypes.Rco, readSettings.PassageSystemSetting.PassageSystemModelType)
+        Assert.Equal("Sales", readSettings.HostFilterListAtWebPrebook.Single().Value)
     End Sub
 
     <Fact>
