@@ -103,8 +103,27 @@ Public Class TSqlConnection
         _inner.Close()
     End Sub
 
+    Private Shared ReadOnly _fileLocks As New Dictionary(Of String, Object)
+
+    ''' <summary>
+    ''' One lock a file: a transaction of another thread waits for the open one to end, as SQL
+    ''' Server's locks make it wait, instead of failing on SQLite's single writer.
+    ''' </summary>
+    Friend Function FileLock() As Object
+        SyncLock _fileLocks
+            If Not _fileLocks.ContainsKey(FileName) Then _fileLocks(FileName) = New Object()
+            Return _fileLocks(FileName)
+        End SyncLock
+    End Function
+
     Protected Overrides Function BeginDbTransaction(isolationLevel As IsolationLevel) As DbTransaction
-        Return New TSqlTransaction(Me, _inner.BeginTransaction(True))
+        Dim locked As Boolean = Threading.Monitor.TryEnter(FileLock(), 30000)
+        Try
+            Return New TSqlTransaction(Me, _inner.BeginTransaction(True), locked)
+        Catch
+            If locked Then Threading.Monitor.Exit(FileLock())
+            Throw
+        End Try
     End Function
 
     Protected Overrides Function CreateDbCommand() As DbCommand
@@ -123,9 +142,12 @@ Public Class TSqlTransaction
     Private ReadOnly _connection As TSqlConnection
     Public ReadOnly Inner As SqliteTransaction
 
-    Public Sub New(connection As TSqlConnection, inner As SqliteTransaction)
+    Private ReadOnly _locked As Boolean
+
+    Public Sub New(connection As TSqlConnection, inner As SqliteTransaction, locked As Boolean)
         _connection = connection
         Me.Inner = inner
+        _locked = locked
     End Sub
 
     Protected Overrides ReadOnly Property DbConnection As DbConnection
@@ -141,11 +163,19 @@ Public Class TSqlTransaction
     End Property
 
     Public Overrides Sub Commit()
-        Inner.Commit()
+        Try
+            Inner.Commit()
+        Finally
+            If _locked Then Threading.Monitor.Exit(_connection.FileLock())
+        End Try
     End Sub
 
     Public Overrides Sub Rollback()
-        Inner.Rollback()
+        Try
+            Inner.Rollback()
+        Finally
+            If _locked Then Threading.Monitor.Exit(_connection.FileLock())
+        End Try
     End Sub
 End Class
 

@@ -49,4 +49,22 @@ Public Class AdministrationTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub GDPRSettings_ShownSavedAndReloaded()
+        WithMainWindow(
+            Sub(app)
+                app.Pages.TryShowPage(GDPRSettingsUI.Provider)
+                Dim page As GDPRSettingsUI = Assert.IsType(Of GDPRSettingsUI)(app.Pages.ActivePage)
+                Find(Of CheckBox)(page, "IsAnonymousVisitorInfo").Checked = True
+                Find(Of TextBox)(page, "AnonymousVisitorInfoDays").Text = "x"
+                Assert.False(page.SavePage())
+                Find(Of TextBox)(page, "AnonymousVisitorInfoDays").Text = "30"
+                Assert.True(page.SavePage())
+                Dim reload As New BsGDPRSettingsGet(Nothing)
+                reload.Execute()
+                Assert.True(reload.Result.IsAnonymousVisitorInfo)
+                Assert.Equal(30, reload.Result.AnonymousVisitorInfoDays)
+            End Sub)
+    End Sub
+
 End Class
