@@ -231,8 +231,8 @@ Partial Public Interface IVisitOccasionServices
         DayVisitsFilter = Today
         Period = DateRange
         LoginTime = DateRange
-        TemporaryOutFilter = LoggedOutOnLunch
-        bOnLunch = LoggedOutOnLunch
+        TemporaryOutFilter = InValidOccasions
+        bOnLunch = InValidOccasions
         OldVisitOccasions = LoggedInOlderAndNotLoggedOut
     End Enum
 

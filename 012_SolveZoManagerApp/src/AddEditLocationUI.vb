@@ -9,6 +9,8 @@ Public Class AddEditLocationUI
 
     Private ReadOnly _location As Location
     Private ReadOnly chkDefault As New CheckBox With {.Dock = DockStyle.Bottom, .Text = "Default"}
+    Private ReadOnly lstUsers As New UserLocationControl With {.Dock = DockStyle.Bottom, .Height = 150}
+    Private ReadOnly lstGroups As New GroupLocationControl With {.Dock = DockStyle.Bottom, .Height = 150}
 
     ''' <summary>
     ''' A Nothing location makes a new one.
@@ -21,6 +23,19 @@ Public Class AddEditLocationUI
         Controls.Add(chkDefault)
         chkDefault.Checked = _location.IsDefault
         AddField(ManagerApplication.Singleton.Resources.Strings.LocationPage_msgLocation, _location.LocationName, Sub(v) _location.LocationName = v)
+        If _location.ID.HasIdentity Then
+            ' An existing location shows the users and the groups allowed at it.
+            Dim users As New BsUserLocationGetAllowedUserList(_location)
+            Dim groups As New BsGroupLocationGetAllowedGroupList(_location)
+            users.Execute()
+            groups.Execute()
+            lstUsers.Localize()
+            lstGroups.Localize()
+            lstUsers.ShowUsers(users.Result)
+            lstGroups.ShowGroups(groups.Result)
+            Controls.AddRange(New Control() {lstUsers, lstGroups})
+            ClientSize = New Size(ClientSize.Width, ClientSize.Height + 300)
+        End If
     End Sub
 
     ''' <summary>

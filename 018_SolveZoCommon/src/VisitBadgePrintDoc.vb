@@ -58,7 +58,7 @@ Public Class VisitBadgePrintDoc
     ''' Draws every control of the badge.
     ''' </summary>
     Public Sub Draw(ByVal gfx As Graphics)
-        For Each info As ControlInfo In _badge.ControlInfoList
+        For Each info As ControlInfo In _badge.BadgePrintSetting.ControlInfoList
             Dim bounds As New Rectangle(info.ControlPositionX, info.ControlPositionY, info.ControlWidth, info.ControlHeight)
             Dim img As Image = GetImage(info)
             If info.ControlType.ToLower() = "line" Then

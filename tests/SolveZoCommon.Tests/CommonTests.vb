@@ -131,7 +131,7 @@ Public Class CommonTests
         Dim name As New ControlInfo With {.ControlType = "label", .DBColumnMapping = "Visitor.FullName", .ControlWidth = 200, .ControlHeight = 20}
         Dim text As New ControlInfo With {.ControlType = "TextField", .ControlInput = "Welcome, #HostName# waits for #VisitorCompany#", .ControlPositionY = 30, .ControlWidth = 200, .ControlHeight = 20}
         Dim code As New ControlInfo With {.ControlType = "qrcode", .ControlPositionY = 60, .ControlWidth = 80, .ControlHeight = 80}
-        badge.ControlInfoList.AddRange({name, text, code})
+        badge.BadgePrintSetting.ControlInfoList.AddRange({name, text, code})
         Dim doc As New VisitBadgePrintDoc(vo, badge, New SolveZoGlobalSettings())
 
         Assert.Equal("Anna Visitor", doc.GetText(name))

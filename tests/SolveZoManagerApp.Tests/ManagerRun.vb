@@ -96,15 +96,27 @@ Public Module ManagerRun
     End Function
 
     ''' <summary>
-    ''' Starts the Manager on a new database and runs the job once its main window shows.
+    ''' Starts the Manager on a new database and runs the job once its main window shows. Under
+    ''' Mono the posts of the synchronization context (the end of the licence check among them)
+    ''' reach only the first UI thread of the process; where they arrive, the job waits for the
+    ''' registration dialog of the refused licence, so that it does not open above a dialog of
+    ''' the job.
     ''' </summary>
     Public Sub WithMainWindow(ByVal job As Action(Of ManagerApplication))
         NewDatabase()
+        Dim posted As Boolean = False
+        Dim postsArrive As Boolean = False
         Dim failure As Exception = Run(
             Function() New ManagerApplication(),
             Function(o)
                 Dim app As ManagerApplication = DirectCast(o, ManagerApplication)
                 If app.MainForm Is Nothing OrElse Not app.MainForm.Visible Then Return False
+                If Not posted Then
+                    posted = True
+                    SynchronizationContext.Current.Post(Sub(x) postsArrive = True, Nothing)
+                    Return False
+                End If
+                If postsArrive AndAlso OpenForm(Of SolveZo.Common.RegistrationUI)() Is Nothing Then Return False
                 job(app)
                 Return True
             End Function)

@@ -10,6 +10,61 @@ Public Class ReceptionTests
         Return Find(Of VisitOccasionList)(DirectCast(page, Control), "lvwOccasions")
     End Function
 
+    ''' <summary>
+    ''' The toolbar or context-menu item of that name on the page.
+    ''' </summary>
+    Private Shared Function Item(ByVal owner As Control, ByVal name As String) As ToolStripItem
+        For Each c As Control In owner.Controls
+            Dim found As ToolStripItem = If(TypeOf c Is ToolStrip, DirectCast(c, ToolStrip).Items.Find(name, True).FirstOrDefault(), Nothing)
+            If found Is Nothing AndAlso c.ContextMenuStrip IsNot Nothing Then found = c.ContextMenuStrip.Items.Find(name, True).FirstOrDefault()
+            If found Is Nothing Then found = Item(c, name)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Runs the job, answering the dialog of type T it opens once that shows (the user's part
+    ''' while the dialog's own loop waits); fails when no such dialog showed.
+    ''' </summary>
+    Private Shared Sub Answering(Of T As Form)(ByVal answer As Action(Of T), ByVal job As Action)
+        Dim answered As Boolean = False
+        Dim failure As Exception = Nothing
+        Dim idle As EventHandler =
+            Sub(s, e)
+                Dim dlg As T = OpenForm(Of T)()
+                If answered OrElse dlg Is Nothing OrElse Not dlg.Visible Then Return
+                answered = True
+                Try
+                    answer(dlg)
+                Catch ex As Exception
+                    failure = ex
+                    dlg.Close()
+                End Try
+            End Sub
+        AddHandler Application.Idle, idle
+        Try
+            job()
+        Finally
+            RemoveHandler Application.Idle, idle
+        End Try
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        Assert.True(answered)
+    End Sub
+
+    ''' <summary>
+    ''' The text fields of an edit dialog, in their order.
+    ''' </summary>
+    Private Shared Function Fields(ByVal dlg As Form) As TextBox()
+        Return dlg.Controls.OfType(Of TableLayoutPanel)().Single().Controls.OfType(Of TextBox)().ToArray()
+    End Function
+
+    Private Shared Sub CheckIn(ByVal app As ManagerApplication, ByVal visitor As String, ByVal host As String)
+        Dim request As New BsApplicationCheckin.CheckinRequest With {.NewVisitorName = visitor, .NewHostName = host,
+            .LocationID = app.SelectedLocationID, .IsSendNotificationToHost = False}
+        Call New BsApplicationCheckin(request).Execute()
+    End Sub
+
     <Fact>
     Public Sub SignIn_VisitShowsInActiveAndTodaysLists()
         WithMainWindow(
@@ -118,6 +173,111 @@ Public Class ReceptionTests
                 Assert.Empty(ListOf(app.Pages.ActivePage).CurrentList)
                 app.Pages.TryShowPage(OnHoldVisitsUI.Provider)
                 Assert.Equal("Bo Visitor", ListOf(app.Pages.ActivePage).CurrentList.Single().Visitor.FullName)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TemporarilyOut_ThenBackIn()
+        WithMainWindow(
+            Sub(app)
+                CheckIn(app, "Anna Visitor", "Hugo Host")
+                app.Pages.TryShowPage(ActiveVisitsUI.Provider)
+                Dim vo As VisitOccasion = ListOf(app.Pages.ActivePage).CurrentList.Single()
+                app.Commands.OnLunch.Execute(app.MainForm, New List(Of VisitOccasion) From {vo}, VisitOccasion.SourceType.Panel, False, "SolveZo")
+                app.Pages.TryShowPage(TemperoryOutVisitsUI.Provider)
+                vo = ListOf(app.Pages.ActivePage).CurrentList.Single()
+                Assert.True(vo.OnLunch)
+                app.Commands.OffLunch.Execute(app.MainForm, New List(Of VisitOccasion) From {vo}, VisitOccasion.SourceType.Panel, False, "SolveZo")
+                app.Pages.TryShowPage(TemperoryOutVisitsUI.Provider)
+                Assert.Empty(ListOf(app.Pages.ActivePage).CurrentList)
+                app.Pages.TryShowPage(ActiveVisitsUI.Provider)
+                Assert.False(ListOf(app.Pages.ActivePage).CurrentList.Single().OnLunch)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Prebook_ThenActivate_SignsTheVisitorIn()
+        WithMainWindow(
+            Sub(app)
+                app.Pages.TryShowPage(SignInOnHoldUI.ConcreteProvider)
+                Dim page As SignInOnHoldUI = DirectCast(app.Pages.ActivePage, SignInOnHoldUI)
+                Find(Of Control)(page, "txtVisitorName").Text = "Bo Visitor"
+                page.SignIn()
+                app.Pages.TryShowPage(OnHoldVisitsUI.Provider)
+                Answering(Of ActivatePrebookedVisitUI)(Sub(dlg) Find(Of Button)(dlg, "btnYes").PerformClick(),
+                    Sub() app.Commands.ActivateOnHoldOccasion.Execute(app.MainForm, ListOf(app.Pages.ActivePage).CurrentList))
+                app.Pages.TryShowPage(OnHoldVisitsUI.Provider)
+                Assert.Empty(ListOf(app.Pages.ActivePage).CurrentList)
+                app.Pages.TryShowPage(ActiveVisitsUI.Provider)
+                Assert.Equal("Bo Visitor", ListOf(app.Pages.ActivePage).CurrentList.Single().Visitor.FullName)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditVisitor_FromTheVisitorList_SavesTheDetails()
+        WithMainWindow(
+            Sub(app)
+                CheckIn(app, "Anna Visitor", "Hugo Host")
+                app.Commands.ViewVisitorList.Execute(app.MainForm)
+                Dim page As VisitorListUI = Assert.IsType(Of VisitorListUI)(app.Pages.ActivePage)
+                Answering(Of EditVisitorUI)(
+                    Sub(dlg)
+                        Dim boxes As TextBox() = Fields(dlg)
+                        Assert.Equal("Anna Visitor", boxes(0).Text)
+                        boxes(1).Text = "Globex"
+                        dlg.AcceptButton.PerformClick()
+                    End Sub,
+                    Sub() Item(page, "tsbEdit").PerformClick())
+                Dim search As New BsVisitorGetSearchList(New IVisitorServices.GetListOptions With {.LocationID = "0"})
+                search.Execute()
+                Assert.Equal("Globex", search.Result.Single().Company)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditHost_FromTheHostList_SavesTheDetails()
+        WithMainWindow(
+            Sub(app)
+                CheckIn(app, "Anna Visitor", "Hugo Host")
+                app.Commands.ViewHostList.Execute(app.MainForm)
+                Dim page As HostListUI = Assert.IsType(Of HostListUI)(app.Pages.ActivePage)
+                Find(Of ListView)(page, "lvwHosts").Items(0).Selected = True
+                Answering(Of EditHostUI)(
+                    Sub(dlg)
+                        Dim boxes As TextBox() = Fields(dlg)
+                        Assert.Equal("Hugo Host", boxes(0).Text)
+                        boxes(4).Text = "Sales"
+                        dlg.AcceptButton.PerformClick()
+                    End Sub,
+                    Sub() Item(page, "tsbEdit").PerformClick())
+                Assert.Equal("Sales", app.Lists.GetHostList(True, Nothing).Single().Department)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MergeVisitors_KeepsOneVisitorWithAllVisits()
+        WithMainWindow(
+            Sub(app)
+                CheckIn(app, "Anna Visitor", "Hugo Host")
+                CheckIn(app, "Anna Visitor.", "Hugo Host")
+                app.Commands.ViewVisitorList.Execute(app.MainForm)
+                Dim page As VisitorListUI = Assert.IsType(Of VisitorListUI)(app.Pages.ActivePage)
+                For Each row As ListViewItem In Find(Of ListView)(page, "lvwVisitors").Items
+                    row.Selected = True
+                Next
+                Answering(Of MergeVisitorUI)(
+                    Sub(dlg)
+                        Find(Of ListView)(dlg, "lvwVisitors").Items(0).Selected = True
+                        Find(Of Button)(dlg, "btnOk").PerformClick()
+                    End Sub,
+                    Sub() Item(page, "mnuMergeVisitors").PerformClick())
+                Dim search As New BsVisitorGetSearchList(New IVisitorServices.GetListOptions With {.LocationID = "0"})
+                search.Execute()
+                Dim kept As Visitor = search.Result.Single()
+                app.Pages.TryShowPage(ActiveVisitsUI.Provider)
+                Dim visits As List(Of VisitOccasion) = ListOf(app.Pages.ActivePage).CurrentList.ToList()
+                Assert.Equal(2, visits.Count)
+                Assert.All(visits, Sub(vo) Assert.Equal(kept.ID.Number, vo.Visitor.ID.Number))
             End Sub)
     End Sub
 
