@@ -18,7 +18,7 @@ Public Class VisitQueueTicketPrintDoc
 
     Protected Overrides Sub OnPrintPage(ByVal e As PrintPageEventArgs)
         MyBase.OnPrintPage(e)
-        For Each info As ControlInfo In _badge.ControlInfoList
+        For Each info As ControlInfo In _badge.BadgePrintSetting.ControlInfoList
             Dim bounds As New Rectangle(info.ControlPositionX, info.ControlPositionY, info.ControlWidth, info.ControlHeight)
             If info.ControlType.ToLower() = "line" Then
                 e.Graphics.DrawLine(Pens.Black, bounds.Left, bounds.Top, bounds.Right, bounds.Top)
