@@ -327,7 +327,7 @@ End Class
 ''' asks for it, and marks the visit as mailed.
 ''' </summary>
 Public Class SendHostMailCommand
-    Inherits AppCommand
+    Inherits ManageOccasionCommandBase
 
     Public Overloads Sub Execute(ByVal sender As Object, ByVal occasion As VisitOccasion)
         Dim args As New OccasionCommandArguments
@@ -335,10 +335,8 @@ Public Class SendHostMailCommand
         MyBase.Execute(sender, args)
     End Sub
 
-    Protected Overrides Sub ExecuteCommand(ByVal sender As Object, ByVal args As AppCommandArguments)
-        Dim a As OccasionCommandArguments = TryCast(args, OccasionCommandArguments)
-        If a Is Nothing Then Return
-        For Each vo As VisitOccasion In a.Occasions
+    Protected Overrides Sub ManageOccasionList(ByVal list As VisitOccasion.List)
+        For Each vo As VisitOccasion In list
             Send(vo, SolveZoApplicationBase.Singleton.GlobalSettings)
         Next
     End Sub
@@ -374,7 +372,7 @@ End Class
 ''' messaging asks for it, and marks the visit as messaged.
 ''' </summary>
 Public Class SendHostSMSCommand
-    Inherits AppCommand
+    Inherits ManageOccasionCommandBase
 
     Public Overloads Sub Execute(ByVal sender As Object, ByVal occasion As VisitOccasion)
         Dim args As New OccasionCommandArguments
@@ -382,10 +380,8 @@ Public Class SendHostSMSCommand
         MyBase.Execute(sender, args)
     End Sub
 
-    Protected Overrides Sub ExecuteCommand(ByVal sender As Object, ByVal args As AppCommandArguments)
-        Dim a As OccasionCommandArguments = TryCast(args, OccasionCommandArguments)
-        If a Is Nothing Then Return
-        For Each vo As VisitOccasion In a.Occasions
+    Protected Overrides Sub ManageOccasionList(ByVal list As VisitOccasion.List)
+        For Each vo As VisitOccasion In list
             Send(vo, SolveZoApplicationBase.Singleton.GlobalSettings)
         Next
     End Sub
