@@ -130,6 +130,7 @@ Partial Class AddEditGroupUI
         Me.tabUserSettings.Controls.Add(Me.tpgAdminCommands)
         Me.tabUserSettings.Controls.Add(Me.tpgScope)
         Me.tabUserSettings.Controls.Add(Me.tpgGroupUsers)
+        Me.tabUserSettings.ContextMenuStrip = Me.cmsRegions
         Me.tabUserSettings.Location = New System.Drawing.Point(19, 79)
         Me.tabUserSettings.Name = "tabUserSettings"
         Me.tabUserSettings.SelectedIndex = 0

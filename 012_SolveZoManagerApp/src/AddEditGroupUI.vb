@@ -178,6 +178,14 @@ Public Class AddEditGroupUI
         Helper.RadioButtonGroupClickCheckUncheck(rdo, New RadioButton() {radEnableAutoLogin, radEnableADSameLogon})
     End Sub
 
+    ''' <summary>
+    ''' The menu of the tabs checks all or no entries of the list on the shown tab, as the list's
+    ''' own select-all and select-none do.
+    ''' </summary>
+    Private Sub tsmSelectall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmSelectall.Click, tspSelectnone.Click
+        CObj(tabUserSettings.SelectedTab.Controls(0)).SelectAll(sender Is tsmSelectall)
+    End Sub
+
     Private Sub txtGroupName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGroupName.TextChanged
         SynchButtons()
     End Sub

@@ -305,7 +305,7 @@ Public Class CommandListControl
 #End Region
 
 #Region " Select all and none functionality "
-    Private Sub SelectAll(ByVal IsSelectAll As Boolean)
+    Public Sub SelectAll(ByVal IsSelectAll As Boolean)
 
         ' Checking the heading raises AfterCheck, which already applies the state to the editable
         ' commands; the loop below gives the same result.

@@ -145,7 +145,7 @@ Public Class LocationListControl
         Me.SelectAll(False)
     End Sub
 
-    Private Sub SelectAll(ByVal IsSelectAll As Boolean)
+    Public Sub SelectAll(ByVal IsSelectAll As Boolean)
 
         Me._generalNode.Checked = IsSelectAll
 

@@ -103,7 +103,7 @@ Public Class UserListControl
     Private Sub btnSelectNone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectNone.Click
         SelectAll(False)
     End Sub
-    Private Sub SelectAll(ByVal IsSelectAll As Boolean)
+    Public Sub SelectAll(ByVal IsSelectAll As Boolean)
         _generalNode.Checked = IsSelectAll
         For Each node As UserNode In _generalNode.Nodes
             ' Nodes with IsEditable False keep their check state.

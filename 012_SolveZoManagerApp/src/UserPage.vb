@@ -344,7 +344,7 @@ Public Class UserPage
 
     End Sub
 
-    Private Sub btnUserLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnViewUserLog.Click
+    Private Sub btnUserLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnViewUserLog.Click, tsmViewUserLog.Click
         Dim viewLog As New ViewUserLogUI
         viewLog.ShowDialog()
     End Sub

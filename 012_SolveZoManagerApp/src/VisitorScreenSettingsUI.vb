@@ -32,7 +32,11 @@ Public Class VisitorScreenSettingsUI
         For Each loc As Location In ManagerApplication.Singleton.GetLocations()
             Dim id As Long = loc.ID.Number
             Dim settings As LocationVisitorScreenSettings = GlobalSettings.LocationVisitorScreen.FirstOrDefault(Function(l) l.LocationID = id)
-            If settings Is Nothing Then Continue For
+            ' A location without kiosk screen settings gets the default ones.
+            If settings Is Nothing Then
+                settings = New LocationVisitorScreenSettings With {.LocationID = id, .LocationGuid = loc.ID.UniqueGUID}
+                GlobalSettings.LocationVisitorScreen.Add(settings)
+            End If
             Dim tab As New KioskLocation.KioskLocationTab(settings)
             tab.Text = loc.LocationName
             tabLocations.TabPages.Add(tab)

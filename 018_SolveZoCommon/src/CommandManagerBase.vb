@@ -23,6 +23,23 @@ Public Class CommandManagerBase
     Public SendHostSMS As New SendHostSMSCommand
     Public SendGDPRMail As New SendGDPRMailCommand
 
+    ''' <summary>
+    ''' Writes one entry of the user activity log: the signed-in user (the given one at login),
+    ''' this computer's name and address, the table and id the action touched.
+    ''' </summary>
+    Public Shared Sub WriteUserLog(ByVal user As User, ByVal action As UserLog.UserLogActions, ByVal type As UserLog.UserLogTypes, ByVal tableName As String, ByVal tableID As Long, ByVal description As String)
+        Dim entry As New UserLog With {.LogAction = action, .UserLogType = type, .TableName = tableName, .TableID = tableID, .LogDescription = description}
+        If user IsNot Nothing Then entry.User = user
+        Call New BsUserLogSave(entry).Execute()
+    End Sub
+
+    Friend Shared Sub WriteUserLog(ByVal action As UserLog.UserLogActions, ByVal occasions As IEnumerable(Of VisitOccasion))
+        Dim app As SolveZoApplicationBase = SolveZoApplicationBase.Singleton
+        For Each vo As VisitOccasion In occasions
+            WriteUserLog(If(app Is Nothing, Nothing, app.SelectedUser), action, UserLog.UserLogTypes.VisitOccasion, "visitoccasion", vo.ID.Number, vo.Visitor.FullName)
+        Next
+    End Sub
+
 End Class
 
 ''' <summary>
@@ -79,6 +96,7 @@ Public Class CheckInCommand
 
         Dim vo As VisitOccasion = SavedOccasion
         If vo Is Nothing OrElse request.IsStaffLogon Then Return
+        CommandManagerBase.WriteUserLog(UserLog.UserLogActions.SignIn, {vo})
         ' The survey answers of the sign-in are stored with the saved visit, one row per question.
         If request.UserAnswerList IsNot Nothing AndAlso VisitBadgePrintDoc.Survey IsNot Nothing Then
             Dim history As New VisitorSurveyHistory.List
@@ -178,6 +196,7 @@ Public Class CheckOutCommand
         Dim service As New BsApplicationCheckout(args.SourceType, app.GlobalSettings, app.GDPRSettings)
         service.OccasionList.AddRange(args.Occasions)
         service.Execute()
+        CommandManagerBase.WriteUserLog(UserLog.UserLogActions.SignOut, args.Occasions)
     End Sub
 
 End Class
@@ -231,6 +250,7 @@ Public Class PrebookedCommand
         Dim service As New BsOccasionPrebooked(a.SourceType, SolveZoApplicationBase.Singleton.GlobalSettings)
         service.OccasionList.AddRange(a.Occasions)
         service.Execute()
+        CommandManagerBase.WriteUserLog(UserLog.UserLogActions.Prebook, a.Occasions)
     End Sub
 
 End Class

@@ -303,6 +303,7 @@ Public MustInherit Class SolveZoApplicationBase
         _allowedUserCommandList = GetAllowedCommandList(user, "__user")
         _allowedAdminCommandList = GetAllowedCommandList(user, "__admin")
         _allowedLocationList = GetAllowedLocationList(user)
+        CommandManagerBase.WriteUserLog(user, UserLog.UserLogActions.UserLogin, UserLog.UserLogTypes.User, "user", user.ID.Number, user.UserName)
     End Sub
 
     Public ReadOnly Property SelectedLocationID() As Long
