@@ -125,6 +125,7 @@ Public Class EmergencyListSettingsUI
         Me._locationBasedEmergencyListControl = New LocationBasedEmergencyListControl
         Me._locationBasedEmergencyListControl.Dock = DockStyle.Fill
         Me.pnlLocationTab.Controls.Add(Me._locationBasedEmergencyListControl)
+        Me._locationBasedEmergencyListControl.ContextMenuStrip = Me.mnuVisitContext
         Me._locationBasedEmergencyListControl.Init(Me._localSettings, Me._globalSettings.EmergencyListLocationSettings)
     End Sub
     Protected Overrides Sub UpdateSettings()
@@ -268,6 +269,44 @@ Public Class EmergencyListSettingsUI
             End Try
         End If
     End Sub
+
+    ''' <summary>
+    ''' The list's Select Fields menu offers every field of the emergency list, the shown ones
+    ''' checked, as the field menu of the visit lists does.
+    ''' </summary>
+    Private Sub mnuVisitContext_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles mnuVisitContext.Opening
+        Dim shown As VisitOccasionListColumnManager.ColumnTypeEnumList = EmergencyColumns()
+        Me.mnuVisitSelectFields.DropDownItems.Clear()
+        For Each col As VisitOccasionListColumnManager.ColumnTypeEnum In VisitOccasionListColumnManager.GetAllColumns()
+            Me.mnuVisitSelectFields.DropDownItems.Add(New ToolStripMenuItem(VisitOccasionListColumnManager.GetColumnText(col, Nothing)) With {.Tag = col, .Checked = shown.Contains(col)})
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A field picked is shown in the emergency list or taken out of it, and the workstation's
+    ''' user settings are saved, as a pick in the visit lists does.
+    ''' </summary>
+    Private Sub mnuVisitSelectFields_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles mnuVisitSelectFields.DropDownItemClicked
+        Dim userSettings As SolveZoLocalUserSettings = ManagerApplication.Singleton.LocalUserSettings
+        Dim shown As VisitOccasionListColumnManager.ColumnTypeEnumList = EmergencyColumns()
+        Dim col As VisitOccasionListColumnManager.ColumnTypeEnum = CType(e.ClickedItem.Tag, VisitOccasionListColumnManager.ColumnTypeEnum)
+        If shown.Contains(col) Then shown.Remove(col) Else shown.Add(col)
+        userSettings.SelectedEmergencyOccasionColumn = shown
+        userSettings.EmergencyOccasionColumnList.Clear()
+        For Each c As VisitOccasionListColumnManager.ColumnTypeEnum In shown
+            userSettings.EmergencyOccasionColumnList.Add(New SolveZoLocalUserSettings.OccasionColumn With {.ID = c, .OrderIndex = userSettings.EmergencyOccasionColumnList.Count, .Width = 140})
+        Next
+        userSettings.Save()
+    End Sub
+
+    ''' <summary>
+    ''' The fields the emergency list shows: the saved ones, else its defaults.
+    ''' </summary>
+    Private Shared Function EmergencyColumns() As VisitOccasionListColumnManager.ColumnTypeEnumList
+        Dim userSettings As SolveZoLocalUserSettings = ManagerApplication.Singleton.LocalUserSettings
+        Dim shown As VisitOccasionListColumnManager.ColumnTypeEnumList = userSettings.GetSortedOccasionColumns(OccasionListViewType.EmergencyOccasion)
+        Return If(shown.Count = 0, userSettings.CreateDefaultColumnList(OccasionListViewType.EmergencyOccasion), shown)
+    End Function
 
     ''' <summary>
     ''' Modern Authentication and password Authentication exclude each other. The OAuth2 panel is

@@ -256,4 +256,159 @@ Public Class AdministrationTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Group_AddedAndEditedWithTheTabMenu()
+        WithMainWindow(
+            Sub(app)
+                Call New BsLocationSave(New Location With {.LocationName = "Annex"}).Execute()
+                app.Pages.TryShowPage(UserFunctionUI.Provider)
+                Dim tabs As TabControl = Find(Of TabControl)(app.Pages.ActivePage, "tabUserFunction")
+                tabs.SelectedTab = tabs.TabPages("tbpgGroups")
+                Dim page As GroupPage = Find(Of GroupPage)(tabs, "lstGroupPage")
+                Dim enter As Action(Of String, String, String) =
+                    Sub(button, name, menuItem) OnDialog(Of AddEditGroupUI)(Sub() Press(page, button),
+                        Sub(dlg)
+                            Find(Of TextBox)(dlg, "txtGroupName").Text = name
+                            Dim settings As TabControl = Find(Of TabControl)(dlg, "tabUserSettings")
+                            settings.SelectedTab = settings.TabPages("tpgScope")
+                            settings.ContextMenuStrip.Items(menuItem).PerformClick()
+                            Press(dlg, "btnOK")
+                        End Sub)
+                enter("btnAdd", "Front desk", "tsmSelectall")
+                Dim group As Group = app.GetGroups().Single(Function(g) g.GroupName = "Front desk")
+                Assert.Equal(2, app.GetAllowedLocationList(group).Count)
+                Find(Of ListView)(page, "lvwGroups").Items(0).Selected = True
+                enter("btnEdit", "Back office", "tspSelectnone")
+                group = app.GetGroups().Single(Function(g) g.GroupName = "Back office")
+                Assert.Equal("Back office", group.GroupName)
+                Assert.Empty(app.GetAllowedLocationList(group))
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A sign-in form that asks for a walk-in visitor.
+    ''' </summary>
+    Private Class WalkIn
+        Implements CheckInCommand.ICheckinUI
+        Public Name As String
+        Public Sub PopulateRequest(ByVal request As BsApplicationCheckin.CheckinRequest) Implements CheckInCommand.ICheckinUI.PopulateRequest
+            request.NewVisitorName = Name
+        End Sub
+        Public Sub FingerpintManager_ApplyScannedVisitor(ByVal mVisitor As Visitor) Implements CheckInCommand.ICheckinUI.FingerpintManager_ApplyScannedVisitor
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub UserLog_HoldsLoginSignInSignOutAndPrebook()
+        WithMainWindow(
+            Sub(app)
+                Dim visits As New List(Of VisitOccasion)
+                For Each name As String In {"Anna Visitor", "Bo Visitor"}
+                    app.Commands.CheckIn.Execute(New WalkIn With {.Name = name})
+                    visits.Add(app.Commands.CheckIn.SavedOccasion)
+                Next
+                app.Commands.CheckOut.Execute(app.MainForm, visits, VisitOccasion.SourceType.Panel, False, "SolveZo")
+                app.Commands.PrebookedCommand.Execute(app.MainForm, visits, VisitOccasion.SourceType.OnHold)
+                Dim log As New BsUserLogGetList()
+                log.Execute()
+                Dim login As UserLog = log.Result.Single(Function(l) l.LogAction = UserLog.UserLogActions.UserLogin)
+                Assert.Equal(Environment.MachineName, login.SourceComputerName, ignoreCase:=True)
+                Assert.Equal("user", login.TableName)
+                For Each action As UserLog.UserLogActions In {UserLog.UserLogActions.SignIn, UserLog.UserLogActions.SignOut, UserLog.UserLogActions.Prebook}
+                    Assert.Equal(visits.Select(Function(v) v.ID.Number), log.Result.Where(Function(l) l.LogAction = action AndAlso l.TableName = "visitoccasion").Select(Function(l) l.TableID))
+                Next
+                app.Pages.TryShowPage(UserFunctionUI.Provider)
+                Dim page As UserPage = Find(Of UserPage)(app.Pages.ActivePage, "lstUserPage")
+                OnDialog(Of ViewUserLogUI)(Sub() Find(Of ListView)(page, "lvwUsers").ContextMenuStrip.Items("tsmViewUserLog").PerformClick(),
+                    Sub(dlg)
+                        Assert.Equal(7, dlg.Controls.OfType(Of ListView)().Single().Items.Count)
+                        dlg.Close()
+                    End Sub)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NewLocations_GetAKioskScreenTab()
+        WithMainWindow(
+            Sub(app)
+                For Each name As String In {"Annex", "Hall"}
+                    Call New BsLocationSave(New Location With {.LocationName = name}).Execute()
+                Next
+                app.Pages.TryShowPage(VisitorScreenSettingsUI.Provider)
+                Dim page As VisitorScreenSettingsUI = Assert.IsType(Of VisitorScreenSettingsUI)(app.Pages.ActivePage)
+                Dim tabs As TabControl = page.Controls.OfType(Of TabControl)().Single()
+                Assert.Contains("Annex", tabs.TabPages.Cast(Of TabPage)().Select(Function(t) t.Text))
+                Assert.Contains("Hall", tabs.TabPages.Cast(Of TabPage)().Select(Function(t) t.Text))
+                Assert.True(page.SavePage())
+                Dim reload As New BsGlobalSettingsGet()
+                reload.Execute()
+                For Each loc As Location In app.GetLocations()
+                    Assert.Single(reload.Result.LocationVisitorScreen, Function(l) l.LocationID = loc.ID.Number)
+                Next
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Cloud_CompanyRegisteredAndLocationsSynced()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "cloud_" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim cloud As New CloudApiStandIn.CloudApi("http://127.0.0.1:8097/", Path.Combine(folder, "messages.txt"))
+        cloud.Start()
+        Try
+            WithMainWindow(
+                Sub(app)
+                    BsAsyncUpdateAPIurlLastSyncRowVersion.UpdateSyncRowVersion(0, "http://127.0.0.1:8097", "100")
+                    For Each name As String In {"Annex", "Hall"}
+                        Call New BsLocationSave(New Location With {.LocationName = name}).Execute()
+                    Next
+                    app.Pages.TryShowPage(CloudSettingsUI.Provider)
+                    OnDialog(Of EditCloudSettingsUI)(Sub() Press(DirectCast(app.Pages.ActivePage, Control), "btnEdit"),
+                        Sub(dlg)
+                            Find(Of TextBox)(dlg, "txtCloudID").Text = "acme"
+                            Find(Of TextBox)(dlg, "txtCompanyName").Text = "ACME"
+                            Find(Of TextBox)(dlg, "txtContactPerson").Text = "Anna"
+                            Find(Of TextBox)(dlg, "txtContactEmail").Text = "anna@example.org"
+                            Find(Of CheckBox)(dlg, "chkAutoFillSmsSetting").Checked = False
+                            OnDialog(Of Form)(Sub() Press(dlg, "btnOK"), Sub(message) message.Close())
+                        End Sub)
+                    Assert.Equal(1L, app.GlobalSettings.CloudCompanySettings.ID)
+                    Assert.Equal(ResponseTypes.CloudIdNotAvailable, CloudManager.SaveCompany(New CloudCompanySetting With {.CloudID = "acme"}).ResponseType)
+                    Dim manager As New CloudManager(app.GlobalSettings.CloudCompanySettings)
+                    Assert.Equal(ResponseTypes.Success, manager.Update(app.GlobalSettings).ResponseType)
+                    manager.Commit(app.GlobalSettings)
+                    Dim last As New BsAsyncGetLastSyncRowVersion()
+                    last.Execute()
+                    Assert.Equal(app.GetLocations().Count, CInt(last.Result.Location))
+                End Sub)
+        Finally
+            cloud.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EmergencyListFields_PickedFromTheListMenu()
+        WithMainWindow(
+            Sub(app)
+                app.Pages.TryShowPage(EmergencyListSettingsUI.Provider)
+                Dim page As Control = DirectCast(app.Pages.ActivePage, Control)
+                Dim menu As ContextMenuStrip = Find(Of Panel)(page, "pnlLocationTab").Controls(0).ContextMenuStrip
+                Dim fields As ToolStripMenuItem = DirectCast(menu.Items("mnuVisitSelectFields"), ToolStripMenuItem)
+                For Each column As VisitOccasionListColumnManager.ColumnTypeEnum In {VisitOccasionListColumnManager.ColumnTypeEnum.Host, VisitOccasionListColumnManager.ColumnTypeEnum.HostDepartment}
+                    menu.Show(page, Point.Empty)
+                    Dim item As ToolStripMenuItem = fields.DropDownItems.OfType(Of ToolStripMenuItem)().Single(Function(i) column.Equals(i.Tag))
+                    Assert.Equal(column = VisitOccasionListColumnManager.ColumnTypeEnum.Host, item.Checked)
+                    item.PerformClick()
+                    menu.Close()
+                Next
+                Dim shown As VisitOccasionListColumnManager.ColumnTypeEnumList = SolveZoLocalUserSettings.Load().GetSortedOccasionColumns(OccasionListViewType.EmergencyOccasion)
+                Assert.DoesNotContain(VisitOccasionListColumnManager.ColumnTypeEnum.Host, shown)
+                Assert.Contains(VisitOccasionListColumnManager.ColumnTypeEnum.HostDepartment, shown)
+                Using list As New EmergencyListUI
+                    list.Show()
+                    Assert.Contains(VisitOccasionListColumnManager.GetColumnText(VisitOccasionListColumnManager.ColumnTypeEnum.HostDepartment, Nothing),
+                                    Find(Of ListView)(list, "lvwOccasions").Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text))
+                End Using
+            End Sub)
+    End Sub
+
 End Class
