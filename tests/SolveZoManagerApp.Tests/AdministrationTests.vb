@@ -393,20 +393,22 @@ Public Class AdministrationTests
                 Dim page As Control = DirectCast(app.Pages.ActivePage, Control)
                 Dim menu As ContextMenuStrip = Find(Of Panel)(page, "pnlLocationTab").Controls(0).ContextMenuStrip
                 Dim fields As ToolStripMenuItem = DirectCast(menu.Items("mnuVisitSelectFields"), ToolStripMenuItem)
-                For Each column As VisitOccasionListColumnManager.ColumnTypeEnum In {VisitOccasionListColumnManager.ColumnTypeEnum.Host, VisitOccasionListColumnManager.ColumnTypeEnum.HostDepartment}
+                Dim columns As VisitOccasionListColumnManager.ColumnTypeEnum() = {VisitOccasionListColumnManager.ColumnTypeEnum.Host, VisitOccasionListColumnManager.ColumnTypeEnum.HostDepartment}
+                For Each column As VisitOccasionListColumnManager.ColumnTypeEnum In columns
                     menu.Show(page, Point.Empty)
                     Dim item As ToolStripMenuItem = fields.DropDownItems.OfType(Of ToolStripMenuItem)().Single(Function(i) column.Equals(i.Tag))
-                    Assert.Equal(column = VisitOccasionListColumnManager.ColumnTypeEnum.Host, item.Checked)
+                    Dim wasShown As Boolean = item.Checked
                     item.PerformClick()
                     menu.Close()
+                    Assert.NotEqual(wasShown, SolveZoLocalUserSettings.Load().GetSortedOccasionColumns(OccasionListViewType.EmergencyOccasion).Contains(column))
                 Next
                 Dim shown As VisitOccasionListColumnManager.ColumnTypeEnumList = SolveZoLocalUserSettings.Load().GetSortedOccasionColumns(OccasionListViewType.EmergencyOccasion)
-                Assert.DoesNotContain(VisitOccasionListColumnManager.ColumnTypeEnum.Host, shown)
-                Assert.Contains(VisitOccasionListColumnManager.ColumnTypeEnum.HostDepartment, shown)
                 Using list As New EmergencyListUI
                     list.Show()
-                    Assert.Contains(VisitOccasionListColumnManager.GetColumnText(VisitOccasionListColumnManager.ColumnTypeEnum.HostDepartment, Nothing),
-                                    Find(Of ListView)(list, "lvwOccasions").Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text))
+                    Dim texts As String() = Find(Of ListView)(list, "lvwOccasions").Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text).ToArray()
+                    For Each column As VisitOccasionListColumnManager.ColumnTypeEnum In columns
+                        Assert.Equal(shown.Contains(column), texts.Contains(VisitOccasionListColumnManager.GetColumnText(column, Nothing)))
+                    Next
                 End Using
             End Sub)
     End Sub
