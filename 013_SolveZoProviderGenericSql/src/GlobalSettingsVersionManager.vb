@@ -100,6 +100,10 @@ Partial Public Class GlobalSettingsVersionManager
 	''' </summary>
 	Public Function UpdateMe() As SolveZoGlobalSettings
 		_globalSettings = LoadGlobalSettings()
+		' A new store starts from the two languages that the steps below extend (they add the others).
+		With _globalSettings.VisitorScreenLanguage
+			If .LanguageList.Count = 0 Then .LanguageList.AddRange({.AddMissingLanguage(VisitorScreenLanguageSettings.LANGID_SWE), .AddMissingLanguage(VisitorScreenLanguageSettings.LANGID_ENG)})
+		End With
 
 		Dim updated As Boolean = False
 

@@ -104,6 +104,20 @@ Public Class CommonTests
     End Sub
 
     <Fact>
+    Public Sub NewDatabase_KioskHasTheEnglishCourierLogin_AndTheEnglishTextsHaveNoPlaceholder()
+        Dim app = NewApplication()
+        Dim english = app.GlobalSettings.VisitorScreenLanguage.LanguageList.Single(Function(l) l.ID = VisitorScreenLanguageSettings.LANGID_ENG)
+        Assert.Equal("Courier Login", english.GetElementValue("Courier Login"))
+
+        Dim strings = New ManagerResources().Strings
+        Dim placeholders = {"Header", "Info", "Info text", "Info header text", "Top info text", "Top info header text", "Page close"}
+        For Each f In GetType(ManagerStringTable).GetFields().Where(Function(x) x.FieldType Is GetType(String))
+            Dim text = CStr(f.GetValue(strings))
+            Assert.False(placeholders.Contains(text) OrElse text.StartsWith("User confirm"), f.Name & ": " & text)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub GlobalSettings_AreReloaded_OnlyAfterAnotherPcSavedThem()
         Dim app = NewApplication()
         Dim loaded = app.GlobalSettings
