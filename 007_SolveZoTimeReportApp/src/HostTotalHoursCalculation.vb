@@ -7,9 +7,10 @@ Public Class HostTotalHoursCalculation
     ''' calculate total hours per visitor & each visit hours
     ''' </summary>
     Public Sub CalculationTotalHours(ByVal list As List(Of VisitOccasion), ByVal isSummary As Boolean)
-        ' Expects the list grouped by Host.ID.Number. Every visit gets its own time string, and
-        ' the rows after the first in a group get a running total. The last row of a group
-        ' therefore holds the full total, which the renderer reads.
+        ' The list comes by sign-in time and is first grouped by Host.ID.Number. Every visit gets
+        ' its own time string, and the rows after the first in a group get a running total. The
+        ' last row of a group therefore holds the full total, which the renderer reads.
+        list = list.OrderBy(Function(v) v.Host.ID.Number).ThenBy(Function(v) v.LoginTime.Value).ToList()
         Dim i As Integer = 0
         Dim j As Integer = 0
         Dim intPerhoursTotal As Integer = 0

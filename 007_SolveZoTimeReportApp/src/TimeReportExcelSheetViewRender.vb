@@ -19,6 +19,7 @@ Public Class TimeReportExcelSheetViewRender
             Dim excelSheet As New WorkBook
 
             Dim savePath As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & EXCELSHEET_NAME & DateTime.Now.ToString("yyyyMMdd_HHmmss") & ".xls"
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(savePath))
             excelSheet.setSheetName(0, VisitorTimeReportApplication.Singleton.Resources.Strings.VisitorTimeReport_hdrTopInfoHeaderText)
             excelSheet.Sheet = 0
 

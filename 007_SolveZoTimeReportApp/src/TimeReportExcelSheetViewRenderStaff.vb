@@ -17,6 +17,7 @@ Public Class TimeReportExcelSheetViewRenderStaff
             ' The timestamp in the name gives each run its own file under the user's local data
             ' folder.
             Dim savePath As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & EXCELSHEET_NAME & DateTime.Now.ToString("yyyyMMdd_HHmmss") & ".xls"
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(savePath))
             excelSheet.setSheetName(0, VisitorTimeReportApplication.Singleton.Resources.Strings.VisitorTimeReport_hdrTopInfoHeaderText)
             excelSheet.Sheet = 0
 

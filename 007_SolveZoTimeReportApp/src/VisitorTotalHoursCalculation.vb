@@ -23,10 +23,11 @@ Public Class VisitorTotalHoursCalculation
     ''' <summary>
     ''' Sets each visit's duration and its visitor's total, then renders the sheet with the
     ''' grand total. Visits are summed only while the next entry has the same visitor, so the
-    ''' list must be grouped by visitor ID. An empty list still renders, with a grand total of
-    ''' "00:00:00".
+    ''' list, which comes by sign-in time, is first grouped by visitor ID. An empty list still
+    ''' renders, with a grand total of "00:00:00".
     ''' </summary>
     Public Sub CalculationTotalHours(ByVal list As System.Collections.Generic.List(Of VisitOccasion))
+        list = list.OrderBy(Function(v) v.Visitor.ID.Number).ThenBy(Function(v) v.LoginTime.Value).ToList()
 
         Dim cnt, j As Integer
         Dim hours As Integer = 0

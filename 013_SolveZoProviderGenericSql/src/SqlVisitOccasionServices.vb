@@ -1917,9 +1917,9 @@ Friend Class SqlVisitOccasionServices
 					vo.SurveyFailureText = dr.GetString(FIELD_SURVEYFAILURETEXT)
 					vo.SurveyResultBadgeText = dr.GetString(FIELD_SURVEYRESULTBADGETEXT)
 					vo.ValidToTime = dr.GetNullableDateTime(FIELD_VALIDTOTIME)
-					' Duration is set only when logout is not before login. Otherwise
-					' VisitorSecPerVisit keeps its default.
-					If options.DateFilter = IVisitOccasionServices.DateFilterType.PrebookedHistory Then
+					' Duration is set for the history and the time report's period only when logout
+					' is not before login. Otherwise VisitorSecPerVisit keeps its default.
+					If options.DateFilter = IVisitOccasionServices.DateFilterType.PrebookedHistory OrElse options.DateFilter = IVisitOccasionServices.DateFilterType.Period Then
 						If vo.LogoutTime.Value >= vo.LoginTime.Value Then
 							vo.VisitorSecPerVisit = vo.LogoutTime.Value.Subtract(vo.LoginTime.Value)
 						End If

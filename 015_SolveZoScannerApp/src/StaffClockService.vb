@@ -21,7 +21,7 @@ Public Class StaffClockService
 		_notifyIcon = notifyIcon
 		' With the staff module off, nothing is created and SerialPortManager stays Nothing.
 		If controller.LocalSettings.ActivateStaffModule Then
-			_staffClockManager = New StaffClockManager()
+			_staffClockManager = New StaffClockManager() With {.Source = VisitOccasion.SourceType.Scanner}
 			_serialPortManager = New SerialPortManager(controller.LocalSettings.StaffRFIDCOMPort)
 			AddHandler _serialPortManager.ReceivedSerialData, AddressOf ReceivedSerialData
 			_pipeManager = New NamedPipeManager()
@@ -67,8 +67,9 @@ Public Class StaffClockService
 		If _hostId > 0 Then
 			Dim selectedHost = _staffClockManager.GetHostByID(_hostId)
 			If selectedHost IsNot Nothing Then
-				Dim editDialog = New EditHostRFIDCodeDialog(selectedHost.FullName)
-				Dim result = editDialog.ShowDialog()
+				' Shown on the UI thread, as the notices are, not on the serial port's.
+				Dim result As DialogResult
+				ScannerController.Singleton.MainUI.Invoke(Sub() result = New EditHostRFIDCodeDialog(selectedHost.FullName).ShowDialog())
 				If result = DialogResult.Yes Then
 					Dim np As NamedPipeManager = New NamedPipeManager()
 					np.Send("rfid:" & data, _responseServer, 1000)

@@ -7,6 +7,11 @@ Imports SolveZo.BusinessServices
 ''' </summary>
 Public Class StaffClockManager
 
+    ''' <summary>
+    ''' The source the clock rows name: the kiosk's by default, the Scanner sets its own.
+    ''' </summary>
+    Public Source As VisitOccasion.SourceType = VisitOccasion.SourceType.Kiosk
+
     Public Function GetHostByID(ByVal hostID As Long) As Host
         Dim service As New BsHostGet(hostID, New IHostServices.GetListOptions)
         service.Execute()
@@ -42,7 +47,7 @@ Public Class StaffClockManager
         request.IsStaffLogon = True
         request.Host = host
         request.NewHostName = host.FullName
-        request.SourceType = VisitOccasion.SourceType.Kiosk
+        request.SourceType = Source
         request.GlobalSettings = globalSettings
         request.LocalSettings = localSettings
         request.LocationID = localSettings.LocationId
@@ -57,7 +62,7 @@ Public Class StaffClockManager
     Public Function CheckOut(ByVal host As Host, ByVal globalSettings As SolveZoGlobalSettings, ByVal localSettings As SolveZoLocalSettings, ByVal gdprSettings As GDPRSettings) As Boolean
         Dim vo As VisitOccasion = GetLastVisitOccasion(host.ID.Number, globalSettings)
         If vo Is Nothing Then Return False
-        Dim service As New BsApplicationCheckout(VisitOccasion.SourceType.Kiosk, globalSettings, gdprSettings, vo)
+        Dim service As New BsApplicationCheckout(Source, globalSettings, gdprSettings, vo)
         service.Execute()
         Return True
     End Function
