@@ -39,6 +39,11 @@ Public Class StaffClockTests
 
             File.AppendAllText(reads, "RF1001" & vbCrLf)
             Assert.True(WaitFor(Function() LastVisit(host) IsNot Nothing AndAlso Not LastVisit(host).LogoutTime.HasValue))
+            Assert.Equal(VisitOccasion.SourceType.Scanner.ToString().ToLower(), LastVisit(host).CheckInSource.SourceID)
+
+            ' An unknown card is named in the notice.
+            File.AppendAllText(reads, "RF9999" & vbCrLf)
+            Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of SolveZo.Scanner.App.NotifyDialog)().Any(Function(n) FormText(n).Contains("RF9999"))))
 
             File.AppendAllText(reads, "RF1001" & vbCrLf)
             Assert.True(WaitFor(Function() LastVisit(host) Is Nothing OrElse LastVisit(host).LogoutTime.HasValue))
@@ -72,6 +77,7 @@ Public Class StaffClockTests
                                     dialog = Application.OpenForms.OfType(Of SolveZo.Scanner.App.EditHostRFIDCodeDialog)().FirstOrDefault()
                                     Return dialog IsNot Nothing
                                 End Function))
+            Assert.Contains("Staff One", FormText(dialog))
             dialog.Invoke(Sub() CType(dialog.Controls.Find("btnYes", True)(0), Button).PerformClick())
             Assert.True(WaitFor(Function() replies.Contains("rfid:RF2002")))
             Assert.Equal(2, Visits(host))
@@ -97,6 +103,10 @@ Public Class StaffClockTests
                 Return CInt(cmd.ExecuteScalar())
             End Using
         End Using
+    End Function
+
+    Private Shared Function FormText(ByVal form As Form) As String
+        Return String.Join(" ", form.Controls.Find("lblInfo", True).Concat(form.Controls.Find("lblVisitorInfo", True)).Select(Function(c) c.Text))
     End Function
 
     Private Shared Function WaitFor(ByVal condition As Func(Of Boolean?)) As Boolean
