@@ -145,10 +145,7 @@ Public Class PassageSystemSettings
         Model3 = Rco
         Model4 = Arx
         RcoRCardM5 = Rco
-        Honeywell_M5_Rco = Rco
         RcoFL80 = Rco
-        Onguard = Rco
-        CardAccess = Rco
         RCOSetting = Rco
         RcoSystemSetting = Rco
         RcoRCardM5SystemSetting = Rco

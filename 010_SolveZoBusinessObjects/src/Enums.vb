@@ -24,7 +24,7 @@ Public Enum FormSizePercentages
     OneFourth
     ' Names the callers use; most stand for the same values as those above.
     Percentage100 = Full
-    Percentage75 = OneThird
+    Percentage75 = 4
     Percentage50 = Half
     Percentage25 = OneFourth
 End Enum
@@ -183,10 +183,8 @@ Public Enum GDPRLegalStates
     LegitimateInterests
     ' Names the callers use; most stand for the same values as those above.
     PersonConsentActive = Consent
-    Annonymize = Consent
     PersonConsentInactive = LegitimateInterests
     LegalInterest = LegitimateInterests
-    Delete = LegitimateInterests
 End Enum
 
 ''' <summary>
@@ -242,7 +240,7 @@ Public Enum DirectoryTypes
     AD = ActiveDirectory
     ACTIVE_DIRECTORY = ActiveDirectory
     LDS = ActiveDirectoryLDS
-    LDAP_OPENLDAP = ActiveDirectoryLDS
+    LDAP_OPENLDAP = 7
     ADSSL = ActiveDirectorySSL
     Tivoli = TivoliDirectory
     TivoliDirectoy = TivoliDirectory

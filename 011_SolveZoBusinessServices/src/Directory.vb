@@ -86,6 +86,8 @@ Public Class Directory
                         Case SolveZo.BusinessObjects.DirectoryTypes.ACTIVE_DIRECTORY, SolveZo.BusinessObjects.DirectoryTypes.LDAP_OPENLDAP
                             Dim importHostManager As New ImportHostListManager
                             importHostList = GetHostFromOU(ad, False)
+                        Case SolveZo.BusinessObjects.DirectoryTypes.LDS
+                            importHostList = GetHostFromOULDS(ad, False)
                         Case SolveZo.BusinessObjects.DirectoryTypes.NOVELL_EDIRECTORY
                             Dim getHostException As Exception = Nothing
                             importHostList = eDirectoryListManager.GetHost(ad, False, getHostException)
@@ -149,7 +151,7 @@ Public Class Directory
     End Function
 
     ''' <summary>
-    ''' Collects hosts from all AD, OpenLDAP and eDirectory settings into one list, without removing
+    ''' Collects hosts from all AD, OpenLDAP, AD LDS and eDirectory settings into one list, without removing
     ''' duplicates across settings. Tivoli settings and failed reads add nothing.
     ''' </summary>
     Private Function ReadExternalHostList() As SolveZo.BusinessObjects.Host.List
@@ -160,6 +162,8 @@ Public Class Directory
                 Case SolveZo.BusinessObjects.DirectoryTypes.ACTIVE_DIRECTORY, SolveZo.BusinessObjects.DirectoryTypes.LDAP_OPENLDAP
                     Dim importHostManager As New ImportHostListManager
                     hostList = GetHostFromOU(ad, False)
+                Case SolveZo.BusinessObjects.DirectoryTypes.LDS
+                    hostList = GetHostFromOULDS(ad, False)
                 Case SolveZo.BusinessObjects.DirectoryTypes.NOVELL_EDIRECTORY
                     Dim getHostException As Exception = Nothing
                     hostList = eDirectoryListManager.GetHost(ad, False, getHostException)

@@ -117,7 +117,7 @@ Public Class CommandListControl
                 If cmd = nodeCmd.NodeCommand.CommandID Then
                     'We will check first if the visitor is using the passagesystem and HTTP COMMUNICATION then we will
                     'disable the "checked" property of it
-                    If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Honeywell_M5_Rco AndAlso ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
+                    If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Rco AndAlso ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
                         ' With passage integration on, the M5 RCO model and HTTP enabled, the node
                         ' stays locked but checked; in every other case it is locked unchecked.
                         nodeCmd.Checked = True 'We keep it checked because the mobile available functions that will
@@ -149,7 +149,7 @@ Public Class CommandListControl
                     Case RoleCommand.MobileCommand.PrebookVisitor
                         For Each nodeCmdchild As CommandNode In nodeCmd.Nodes
                             'Of course is our visitor is using the passagesystem and HTTP COMM,the prebook's function should be enable
-                            If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Honeywell_M5_Rco AndAlso ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
+                            If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Rco AndAlso ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
                                 'We will check if the given command "cmd" is = to the prebook function cmd
                                 If cmd = nodeCmdchild.NodeCommand.CommandID Then
                                     'If YES!!

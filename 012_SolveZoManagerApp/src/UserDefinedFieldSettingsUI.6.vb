@@ -305,9 +305,9 @@ Partial Public Class UserDefinedFieldSettingsUI
             .cmbLocation.Enabled = .chkSetVisitortToLocation.Checked
 
             ' Access groups are offered only for list 1, when passage integration is on, the model
-            ' is CardAccess and the RCO HTTP setting is enabled. The same test is used in
+            ' is RCO and the RCO HTTP setting is enabled. The same test is used in
             ' EditValue.
-            If (ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = BusinessObjects.PassageSystemSettings.PassageSystemModelTypes.CardAccess AndAlso ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable) AndAlso udfID = "L1" Then
+            If (ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = BusinessObjects.PassageSystemSettings.PassageSystemModelTypes.Rco AndAlso ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable) AndAlso udfID = "L1" Then
                 .lblAccessgroupVisitor.Visible = True
                 .cmbAccessGroupVisitor.Visible = True
                 .LoadAccessgroup()
@@ -378,7 +378,7 @@ Partial Public Class UserDefinedFieldSettingsUI
                 ' and is not added again.
                 .UserDefinedListValue = listValue
                 .imgLOGO.Image = listValue.Logoimage
-                If (ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = BusinessObjects.PassageSystemSettings.PassageSystemModelTypes.CardAccess AndAlso ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable) AndAlso udfID = "L1" Then
+                If (ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = BusinessObjects.PassageSystemSettings.PassageSystemModelTypes.Rco AndAlso ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable) AndAlso udfID = "L1" Then
                     .lblAccessgroupVisitor.Visible = True
                     .cmbAccessGroupVisitor.Visible = True
                     .LoadAccessgroup()
