@@ -1,7 +1,8 @@
 // A stand-in for the HR time-stamping web API that 008 caltenoAppService imports staff attendance from,
 // because that service can't be had here. It serves, on this machine only, the users and time rows
-// kept in a JSON data file: { "Authorization": "...", "Users": [ {Id, CardBadgeId, Employee:{...}} ],
-// "TimeRows": { "<Id>": [ {FromTime, TomTime} ] } }.
+// kept in a JSON data file: { "Authorization": "...", "Users": [ {Id, CardBadgeId, Active, Employee:{...}} ],
+// "TimeRows": { "<Id>": [ {FromTime, TomTime} ] } }. A user without Active counts as active. A time row
+// with dates is answered for its own day only; a row of times alone ("08:00:00") for every asked day.
 using System;
 using System.IO;
 using System.Linq;
@@ -58,14 +59,18 @@ namespace HrApiStandIn
             }
             else if (path.Length == 1 && path[0] == "users")
             {
-                var users = ((JArray)data["Users"]).ToList();
+                string active = ctx.Request.QueryString["active"];
+                var users = ((JArray)data["Users"]).Where(u => active == null || ((bool?)u["Active"] ?? true) == Convert.ToBoolean(active)).ToList();
                 int page = Convert.ToInt32(ctx.Request.QueryString["pageIndex"] ?? "0");
                 body = new JObject(new JProperty("TotalItemCount", users.Count),
                     new JProperty("Result", new JArray(users.Skip(page * PageSize).Take(PageSize)))).ToString();
             }
             else if (path.Length == 3 && path[0] == "Stamping" && path[2] == "timeRows" && data["TimeRows"][path[1]] != null)
             {
-                body = data["TimeRows"][path[1]].ToString();
+                DateTime day = DateTime.Parse(ctx.Request.QueryString["dateTime"]).Date;
+                body = new JArray(data["TimeRows"][path[1]].Select(r => new JObject(
+                        new JProperty("FromTime", OnDay(r["FromTime"], day)), new JProperty("TomTime", OnDay(r["TomTime"], day))))
+                    .Where(r => r["FromTime"].Type == JTokenType.Date && ((DateTime)r["FromTime"]).Date == day)).ToString();
             }
             else
             {
@@ -76,6 +81,14 @@ namespace HrApiStandIn
             ctx.Response.ContentType = "application/json";
             ctx.Response.OutputStream.Write(bytes, 0, bytes.Length);
             ctx.Response.Close();
+        }
+
+        // A time alone is taken on the asked day; a date and time, or an empty time, stays as it is.
+        private static JToken OnDay(JToken time, DateTime day)
+        {
+            TimeSpan clock;
+            if (time.Type == JTokenType.String && TimeSpan.TryParse((string)time, out clock)) return new JValue(day + clock);
+            return time;
         }
     }
 }

@@ -5,12 +5,12 @@ Imports SolveZo.BusinessServices
 
 ''' <summary>
 ''' The sync runs as the program runs it, on a new stand-in database, against the HR API stand-in
-''' serving users and today's time rows from a file.
+''' serving the active users and the asked day's time rows from a file: rows of times alone are
+''' answered for every day, a user marked inactive is not asked for.
 ''' </summary>
 Public Class SyncOccasionTests
 
     Private ReadOnly _dir As String = Path.Combine(Path.GetTempPath(), "calteno" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly _today As String = Date.Today.ToString("yyyy-MM-dd")
 
     Public Sub New()
         IO.Directory.CreateDirectory(_dir)
@@ -29,15 +29,16 @@ Public Class SyncOccasionTests
     End Sub
 
     Private Function Row(ByVal fromTime As String, ByVal toTime As String) As String
-        Return "[ { ""FromTime"": """ & _today & "T" & fromTime & """, ""TomTime"": """ & If(toTime = "", "", _today & "T" & toTime) & """ } ]"
+        Return "[ { ""FromTime"": """ & fromTime & """, ""TomTime"": """ & toTime & """ }, { ""FromTime"": ""2020-01-01T07:00:00"", ""TomTime"": ""2020-01-01T08:00:00"" } ]"
     End Function
 
     Private Sub Sync(ByVal annaRows As String, ByVal erikRows As String)
         Dim data = Path.Combine(_dir, "hr.json")
         File.WriteAllText(data, "{ ""Authorization"": ""Bearer hr-stand-in"", ""Users"": [" &
             "{ ""Id"": ""1001"", ""CardBadgeId"": ""B1"", ""Employee"": { ""Name"": ""Anna Berg"", ""AddressRow2"": """", ""Phone1"": """", ""Phone2"": """", ""EmailWork"": ""anna@example.com"", ""PostalCode"": """" } }," &
-            "{ ""Id"": ""1002"", ""CardBadgeId"": ""B2"", ""Employee"": { ""Name"": ""Erik Lund"", ""AddressRow2"": """", ""Phone1"": """", ""Phone2"": """", ""EmailWork"": ""erik@example.com"", ""PostalCode"": """" } } ]," &
-            """TimeRows"": { ""1001"": " & annaRows & ", ""1002"": " & erikRows & " } }")
+            "{ ""Id"": ""1002"", ""CardBadgeId"": ""B2"", ""Employee"": { ""Name"": ""Erik Lund"", ""AddressRow2"": """", ""Phone1"": """", ""Phone2"": """", ""EmailWork"": ""erik@example.com"", ""PostalCode"": """" } }," &
+            "{ ""Id"": ""1003"", ""CardBadgeId"": ""B3"", ""Active"": false, ""Employee"": { ""Name"": ""Olle Gammal"", ""AddressRow2"": """", ""Phone1"": """", ""Phone2"": """", ""EmailWork"": ""olle@example.com"", ""PostalCode"": """" } } ]," &
+            """TimeRows"": { ""1001"": " & annaRows & ", ""1002"": " & erikRows & ", ""1003"": " & annaRows & " } }")
         Dim api As New HrApiStandIn.HrApi("http://127.0.0.1:8086/", data)
         api.Start()
         Try
