@@ -1,7 +1,9 @@
 ' Stand-in for the Exchange Web Services client (Microsoft.Exchange.WebServices.Data), because
 ' neither the library nor an Exchange server can be had here. It holds what the callers set and
-' lets the code run; sending or saving reports that no Exchange server is reachable, which the
-' callers turn into their mail error message.
+' delivers a sent message or a saved appointment (sender, recipients or attendees, subject, body,
+' attachments) as a mail file (.eml) into the pickup folder named by the environment setting
+' ExchangeStandIn_PickupFolder. Without that setting, sending or saving reports that no Exchange
+' server is reachable, which the callers turn into their mail error message.
 Namespace Microsoft.Exchange.WebServices.Data
 
     Public Enum ExchangeVersion
@@ -55,8 +57,26 @@ Namespace Microsoft.Exchange.WebServices.Data
             Me.RequestedServerVersion = requestedServerVersion
         End Sub
 
-        Friend Sub Submit(item As Object)
-            Throw New ServiceRequestException("No Exchange server is reachable at " & If(Url Is Nothing, "(no URL)", Url.ToString()) & ".")
+        Friend Sub Submit(item As Item, from As String, recipients As List(Of String), cc As List(Of String))
+            Dim folder As String = Environment.GetEnvironmentVariable("ExchangeStandIn_PickupFolder")
+            If String.IsNullOrEmpty(folder) Then
+                Throw New ServiceRequestException("No Exchange server is reachable at " & If(Url Is Nothing, "(no URL)", Url.ToString()) & ".")
+            End If
+            Using mail As New System.Net.Mail.MailMessage(), client As New System.Net.Mail.SmtpClient()
+                mail.From = New System.Net.Mail.MailAddress(from)
+                recipients.ForEach(Sub(r) mail.To.Add(r))
+                cc.ForEach(Sub(r) mail.CC.Add(r))
+                mail.Subject = item.Subject
+                mail.Body = item.Body
+                ' Exchange takes a message body as HTML unless told otherwise.
+                mail.IsBodyHtml = True
+                For Each attachment As FileAttachment In item.Attachments
+                    mail.Attachments.Add(New System.Net.Mail.Attachment(New MemoryStream(attachment.Content), attachment.Name))
+                Next
+                client.DeliveryMethod = System.Net.Mail.SmtpDeliveryMethod.SpecifiedPickupDirectory
+                client.PickupDirectoryLocation = folder
+                client.Send(mail)
+            End Using
         End Sub
     End Class
 
@@ -102,7 +122,7 @@ Namespace Microsoft.Exchange.WebServices.Data
             MyBase.New(service)
         End Sub
         Public Sub Send()
-            Service.Submit(Me)
+            Service.Submit(Me, From, ToRecipients, CcRecipients)
         End Sub
     End Class
 
@@ -115,7 +135,7 @@ Namespace Microsoft.Exchange.WebServices.Data
             MyBase.New(service)
         End Sub
         Public Sub Save(sendInvitationsMode As SendInvitationsMode)
-            Service.Submit(Me)
+            Service.Submit(Me, Service.ImpersonatedUserId.Id, RequiredAttendees, New List(Of String))
         End Sub
     End Class
 
