@@ -25,7 +25,7 @@ Public Class AssignAccessGroupRightsToHost
 
     Public Sub StopMe()
         ' The flag is cleared first so the loop ends at its next check even if Abort fails. The
-        ' worker's Catch runs for the ThreadAbortException, so stopping can write a log entry.
+        ' worker's Catch lets the ThreadAbortException pass, so the thread ends at once.
         _run = False
         Try
             If Not _AssignAccessgrouprightstohostThread Is Nothing AndAlso _AssignAccessgrouprightstohostThread.IsAlive() Then
@@ -96,7 +96,7 @@ Public Class AssignAccessGroupRightsToHost
                     Thread.Sleep(1800000) ' 30 min
                 End If
 
-            Catch ex As Exception
+            Catch ex As Exception When Not TypeOf ex Is System.Threading.ThreadAbortException
                 ' Failures in loading settings or fetching the list end the pass here. The next
                 ' try comes after 10 minutes.
                 LogEvent.AddEventLog(Me, "AssinAccessGroupRightsToHost:AsignAccessGroupRightsToHost:" & ex.Message)

@@ -66,7 +66,7 @@ Public Class AsyncCleanupService
                 bs.Execute()
                 ' 60000 ms × 30 = 1,800,000 ms, 30 minutes between passes.
                 Thread.Sleep(60000 * 30)
-            Catch ex As Exception
+            Catch ex As Exception When Not TypeOf ex Is System.Threading.ThreadAbortException
                 LogEvent.AddEventLog(Me, "AsyncCleanupManager:AsyncCleanupTable:" & ex.Message, "SolveZo", EventLogEntryType.Information, 0)
                 ' After a failure the next attempt comes after 100,000 ms, about 1 minute 40
                 ' seconds.

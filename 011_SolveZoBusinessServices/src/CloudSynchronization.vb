@@ -82,7 +82,7 @@ Public Class CloudSynchronization
                 End If
 
                 System.Threading.Thread.Sleep(_interval)
-            Catch ex As Exception
+            Catch ex As Exception When Not TypeOf ex Is System.Threading.ThreadAbortException
                 ' Any failure backs off 60 seconds and the loop keeps going.
                 System.Threading.Thread.Sleep(60000)
                 AddEventLog(Me, "CloudSync:CloudSynchronization:" & ex.Message, "SolveZo", EventLogEntryType.Information, 0)

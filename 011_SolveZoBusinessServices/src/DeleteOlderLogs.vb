@@ -54,7 +54,7 @@ Public Class DeleteOlderLogs
                 ' one before.
                 Thread.Sleep(90000000)
 
-            Catch ex As Exception
+            Catch ex As Exception When Not TypeOf ex Is System.Threading.ThreadAbortException
                 Thread.Sleep(90000000)
                 LogEvent.AddEventLog(Me, "DeleteOlderLogs:DeleteOlderLogs:" & ex.Message, "SolveZo", EventLogEntryType.Error)
             End Try

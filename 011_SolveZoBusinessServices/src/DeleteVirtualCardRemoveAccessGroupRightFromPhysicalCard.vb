@@ -143,7 +143,7 @@ Public Class DeleteVirtualCardRemoveAccessGroupRightFromPhysicalCard
                     Thread.Sleep(1800000) ' wait for 30 min
                 End If
 
-            Catch ex As Exception
+            Catch ex As Exception When Not TypeOf ex Is System.Threading.ThreadAbortException
                 LogEvent.AddEventLog(Me, "DeleteVirtualCardRemoveAccessGroupRightFromCard:AsignAccessGroupRightsToHost:" & ex.Message)
                 ' Errors from the settings load, list fetch or cast end the pass. The next try
                 ' comes after 10 minutes.

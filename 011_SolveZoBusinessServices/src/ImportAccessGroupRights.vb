@@ -96,7 +96,7 @@ Public Class ImportAccessGroupRights
 
                 ' check again every 1/2 day
                 System.Threading.Thread.Sleep(12 * 60 * 60000)
-            Catch ex As Exception
+            Catch ex As Exception When Not TypeOf ex Is System.Threading.ThreadAbortException
                 LogEvent.AddEventLog(Me, "ImportAccessGroupRights:" & ex.Message, "SolveZo", EventLogEntryType.Information, 0)
                 ' Failures also wait 12 * 60 * 60000 ms = 43,200,000 ms (12 hours), so a failing
                 ' call is not retried in a tight loop.

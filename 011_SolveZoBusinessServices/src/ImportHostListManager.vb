@@ -148,7 +148,7 @@ Public Class ImportHostListManager
                 Else
                     socontinue = False
                 End If
-            Catch ex As Exception
+            Catch ex As Exception When Not TypeOf ex Is System.Threading.ThreadAbortException
                 ' The exception is logged only after the hour has passed, and then the loop tries
                 ' again.
                 Thread.Sleep(3600000) ' SLeep 1 Hour if throw exception

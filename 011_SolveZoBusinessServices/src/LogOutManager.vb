@@ -43,8 +43,8 @@ Public Class LogOutManager
         Try
             If Not _autoLogutThread Is Nothing AndAlso _autoLogutThread.IsAlive Then
                 ' Abort interrupts a pending Sleep, so stopping does not wait out the
-                ' interval. The ThreadAbortException lands in the loop's Catch, is logged, and
-                ' is rethrown by the runtime at the end of that block, which ends the thread.
+                ' interval. The loop's Catch lets the ThreadAbortException pass (Mono aborts the
+                ' background threads when the program ends), so the thread ends at once.
                 _autoLogutThread.Abort()
             End If
         Catch ex As Exception
@@ -71,7 +71,7 @@ Public Class LogOutManager
                     ' 3,000,000 ms is 50 minutes before the settings are checked again.
                     System.Threading.Thread.Sleep(3000000)
                 End If
-            Catch ex As Exception
+            Catch ex As Exception When Not TypeOf ex Is System.Threading.ThreadAbortException
                 ' Waiting before logging limits a lasting failure to one retry and one log
                 ' entry every 50 minutes.
                 System.Threading.Thread.Sleep(3000000)

@@ -32,8 +32,8 @@ Public Class MakeAnonymousVisitorInfo
         _run = False
         Try
             If Not _makeAnonymousVisitorInfoThread Is Nothing AndAlso _makeAnonymousVisitorInfoThread.IsAlive Then
-                ' Abort interrupts the 50-minute Sleep. The ThreadAbortException is logged by
-                ' the loop's Catch and rethrown by the runtime, ending the thread.
+                ' Abort interrupts the 50-minute Sleep. The loop's Catch lets the
+                ' ThreadAbortException pass, so the thread ends at once.
                 _makeAnonymousVisitorInfoThread.Abort()
             End If
         Catch ex As Exception
@@ -61,7 +61,7 @@ Public Class MakeAnonymousVisitorInfo
                 Else
                     System.Threading.Thread.Sleep(3000000)
                 End If
-            Catch ex As Exception
+            Catch ex As Exception When Not TypeOf ex Is System.Threading.ThreadAbortException
                 ' Waiting before logging limits a repeated failure to one attempt and one log
                 ' entry every 50 minutes.
                 System.Threading.Thread.Sleep(3000000)
