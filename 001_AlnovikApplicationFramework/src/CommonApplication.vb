@@ -81,11 +81,12 @@ Public MustInherit Class CommonApplication
     End Property
 
     ''' <summary>
-    ''' Whether the application's licence is activated. Without a licence it is not.
+    ''' Whether the application is the activated (foreground) one: one of its windows is the
+    ''' active window, or holds the keyboard focus where no window manager marks one active.
     ''' </summary>
     Public Overridable ReadOnly Property IsApplicationActivated() As Boolean
         Get
-            Return False
+            Return Form.ActiveForm IsNot Nothing OrElse Application.OpenForms.Cast(Of Form)().Any(Function(f) f.ContainsFocus)
         End Get
     End Property
 

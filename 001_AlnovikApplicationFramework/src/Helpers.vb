@@ -14,7 +14,7 @@ Public Class Helpers
     End Function
 
     ''' <summary>
-    ''' Whether the running application holds an activated licence.
+    ''' Whether the running application is the activated one: one of its windows is active.
     ''' </summary>
     Public Shared Function ApplicationIsActivated() As Boolean
         Return CommonApplication.Singleton IsNot Nothing AndAlso CommonApplication.Singleton.IsApplicationActivated

@@ -25,11 +25,13 @@ Public Class LoginOnHoldOccasionCommand
 
 
             ' An empty badge id is passed in place of a remembered one. The badge prints only
-            ' when a printer is configured for it.
+            ' when the local settings say so for visits activated by scan code (the main window's
+            ' barcode runs this command) and a printer is configured for it.
             Dim badge As Badge = BadgeHandler.GetStandardBadge(app.GlobalSettings,
                                                             app.LocalSettings,
                                                             "")
-            If BadgeHandler.HasPrinter(ManagerApplication.Singleton.LocalSettings, badge.ID) Then
+            If app.LocalSettings.IsPrintBadgeIfPrebookVisitorActivateByScanCodeOn AndAlso Not app.LocalSettings.DoNotPrintBadgeIfPrebookVisitorActivateByScanCodeOn AndAlso
+               BadgeHandler.HasPrinter(ManagerApplication.Singleton.LocalSettings, badge.ID) Then
                 app.Commands.PrintBadge.Execute(Me, vo, badge, False)
             End If
 

@@ -288,7 +288,6 @@ Partial Class MainUI
         Me.tsbSettings.Name = "tsbSettings"
         Me.tsbSettings.Size = New System.Drawing.Size(131, 40)
         Me.tsbSettings.Text = "Administration"
-        Me.tsbSettings.Visible = False
         '
         'ToolStripSeparator3
         '
@@ -917,7 +916,6 @@ Partial Class MainUI
         Me.pbAdministration.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.pbAdministration.TabIndex = 67
         Me.pbAdministration.TabStop = False
-        Me.pbAdministration.Visible = False
         '
         'lnkAdministration
         '
@@ -938,7 +936,6 @@ Partial Class MainUI
         Me.lnkAdministration.TabStop = True
         Me.lnkAdministration.Text = "Administration"
         Me.lnkAdministration.UseCompatibleTextRendering = True
-        Me.lnkAdministration.Visible = False
         '
         'lnkSignIn
         '

@@ -121,6 +121,7 @@ Partial Public Class MainUI
         ChangeUser()
         AddHandler app.Status.StatusUpdated, AddressOf OnStatusUpdated
         AddHandler app.Pages.AfterPageShown, AddressOf OnPageShown
+        AddHandler BarcodeDetected, AddressOf OnBarcodeDetected
         kbHook = New KeyboardHook
         barcodeTimer = New Timer With {.Interval = 200}
         bwLicenceCheck.RunWorkerAsync()
@@ -129,6 +130,7 @@ Partial Public Class MainUI
     Private Sub MainUI_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         RemoveHandler ManagerApplication.Singleton.Status.StatusUpdated, AddressOf OnStatusUpdated
         RemoveHandler ManagerApplication.Singleton.Pages.AfterPageShown, AddressOf OnPageShown
+        RemoveHandler BarcodeDetected, AddressOf OnBarcodeDetected
         If kbHook IsNot Nothing Then kbHook.Dispose()
         kbHook = Nothing
     End Sub
@@ -174,6 +176,7 @@ Partial Public Class MainUI
 
     Public Sub Localize() Implements ILocalizable.Localize
         Dim st As ManagerStringTable = ManagerApplication.Singleton.Resources.Strings
+        Text = st.MainUI_Text
         lnkSignIn.Text = st.MainUI_lnkSignIn
         lnkSignInOnHold.Text = st.MainUI_lnkSignInOnHold
         lnkVisitors.Text = st.MainUI_lnkVisitors
@@ -196,6 +199,7 @@ Partial Public Class MainUI
         UpdateLocation(True, False)
         lnkSolvezoTimeReport.Enabled = app.IsTimeReportActivated
         pbTimeReport.Enabled = app.IsTimeReportActivated
+        DirectCast(StartPageUI.Provider.GetPage(), StartPageUI).InitCommandControls(False)
         app.Commands.ViewStartPage.Execute(Me)
         UpdateStatus()
     End Sub
@@ -230,7 +234,8 @@ Partial Public Class MainUI
         ManagerApplication.Singleton.SetSelecteLocationID(loc.ID.Number)
         lblUserLocation.Text = loc.LocationName
         UpdatePageInfo()
-        UpdateStatus()
+        ' The counts of the new location are read; StatusUpdated then shows them.
+        ManagerApplication.Singleton.Status.Update()
     End Sub
 
     Private Sub lblMyLocation_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lblMyLocation.LinkClicked
@@ -283,8 +288,15 @@ Partial Public Class MainUI
         lblOnLunchVisitCount.Text = _OnLunchVisitCount.ToString
         lblOldVisitCount.Text = _OldVisitCount.ToString
         lblStaffLoggedInCount.Text = status.StaffLoggedInCount.ToString
-        lblWifiStatus.Text = status.WifiCount.ToString
-        lblSyncStatus.Text = status.SyncStatus.ToString
+        ' WiFi: the unused scratch codes, while the WiFi module is on. Sync: a warning while cloud
+        ' sync is on and the sync computer has not synchronized for over five minutes.
+        Dim app As ManagerApplication = ManagerApplication.Singleton
+        lblWifiStatus.Text = app.Resources.Strings.EditManageWiFiScratchCode_lblInfoTextHeader & ": " & status.WifiCount.ToString
+        lblWifiStatus.Visible = app.GlobalSettings.WiFiModule.IsEnable AndAlso app.IsWIFIActivated
+        picWIFI.Visible = lblWifiStatus.Visible
+        lblSyncStatus.Text = VisitorLanguage.ElemId_CloudSyncStatus.Replace("PCNAME", app.GlobalSettings.SyncPcName)
+        lblSyncStatus.Visible = status.SyncStatus <> 0 AndAlso app.GlobalSettings.CloudCompanySettings.ID > 0 AndAlso app.GlobalSettings.CloudCompanySettings.ActiveCloudNSMS
+        picSyncStatus.Visible = lblSyncStatus.Visible
         pnlOldVisits.Visible = ManagerApplication.Singleton.GlobalSettings.ForceManualLogOut
         pnlLoggedInStaff.Visible = ManagerApplication.Singleton.LocalSettings.ActivateStaffModule
     End Sub
@@ -332,11 +344,31 @@ Partial Public Class MainUI
     Private Sub previewHost_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles previewHost.KeyDown
         If e.KeyCode = Keys.Enter Then
             e.Handled = True
-            ManagerApplication.Singleton.Commands.ViewHostList.Execute(Me)
+            SearchHost()
         End If
     End Sub
 
+    Private Sub linkFastSearchHost_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles linkFastSearchHost.LinkClicked
+        SearchHost()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the host list filtered on the typed name.
+    ''' </summary>
+    Private Sub SearchHost()
+        ManagerApplication.Singleton.Commands.ViewHostList.Execute(Me)
+        Dim page As HostListUI = TryCast(ManagerApplication.Singleton.Pages.ActivePage, HostListUI)
+        If page IsNot Nothing Then page.txtSearch.Text = previewHost.Text.Trim
+    End Sub
+
 #End Region
+
+    ''' <summary>
+    ''' Runs what the start page's time report link runs.
+    ''' </summary>
+    Private Sub lnkSolvezoTimeReport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lnkSolvezoTimeReport.Click, pbTimeReport.Click
+        DirectCast(StartPageUI.Provider.GetPage(), StartPageUI).StartTimeReport()
+    End Sub
 
 #Region " User "
 
@@ -354,13 +386,15 @@ Partial Public Class MainUI
         Dim registration As New RegistrationUI()
         registration.SaveLicenceIfNotExist()
         _isValidLicence = registration.CheckLic() AndAlso registration.IsValidLicence()
+        If _isValidLicence Then registration.CheckModulActivated()
     End Sub
 
     ''' <summary>
     ''' Without a valid licence the registration dialog opens; cancelling it closes the program.
+    ''' With one, the windows follow the licence's modules.
     ''' </summary>
     Private Sub bwLicenceCheck_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwLicenceCheck.RunWorkerCompleted
-        If Not _isValidLicence Then ShowRegistration()
+        If Not _isValidLicence Then ShowRegistration() Else ChangeUser()
     End Sub
 
     Private Sub tsbLicense_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbLicense.Click
@@ -408,6 +442,20 @@ Partial Public Class MainUI
     Private Sub barcodeTimer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles barcodeTimer.Tick
         barcodeTimer.Stop()
         RaiseEvent BarcodeDetected(CStr(barcodeTimer.Tag))
+    End Sub
+
+    ''' <summary>
+    ''' A scanned code of a prebooked visit (its card id, e.g. "VL123") activates that visit; its
+    ''' badge prints as the local settings for activation by scan code say.
+    ''' </summary>
+    Private Sub OnBarcodeDetected(ByVal barcode As String)
+        Dim options As New SolveZo.BusinessServices.IVisitOccasionServices.GetListOptions With {
+            .Scope = SolveZo.BusinessServices.IVisitOccasionServices.GetListOptions.ScopeType.OnHold,
+            .FieldFilter = SolveZo.BusinessServices.IVisitOccasionServices.FieldFilterType.VisitorCardID,
+            .FieldFilterOp = SolveZo.BusinessServices.IVisitOccasionServices.FieldFilterOperation.Equal, .FieldFilterValue = barcode}
+        Dim bs As New SolveZo.BusinessServices.BsOccasionGetList(ManagerApplication.Singleton.GlobalSettings.UserDefinedFields, options)
+        bs.Execute()
+        ManagerApplication.Singleton.Commands.LoginOnHoldOccasion.Execute(Me, bs.Result)
     End Sub
 
 #End Region

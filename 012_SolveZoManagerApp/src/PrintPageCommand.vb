@@ -52,11 +52,6 @@ Public Class PrintPageCommand
     Private Sub PrintPage(ByVal page As IPrintablePage, ByVal preview As Boolean)
         Dim localSets As SolveZo.BusinessObjects.SolveZoLocalSettings = ManagerApplication.Singleton.LocalSettings
 
-        'If not use standrd printing, e.g pdf printing. Print via printing events.
-        If Not localSets.UseStandardPrinting Then
-            Return
-        End If
-
         If page Is Nothing Then
             Throw New ArgumentNullException("page")
         End If
@@ -64,11 +59,15 @@ Public Class PrintPageCommand
         ' A page may return no document; then nothing is shown.
         Dim printDoc As Printing.PrintDocument = page.CreatePrintDocument()
         If printDoc IsNot Nothing Then
-            'Set the printer to be used at runtime
-            Dim printSets As PrinterSettings = GetPrinterSets(localSets)
-            ' Replaces the document's printer settings completely, so any settings the page
-            ' made on them are discarded.
-            printDoc.PrinterSettings = printSets 'Fix printing
+            'If not use standrd printing, e.g pdf printing: the document keeps its own printer
+            'settings and prints via its printing events.
+            If localSets.UseStandardPrinting Then
+                'Set the printer to be used at runtime
+                Dim printSets As PrinterSettings = GetPrinterSets(localSets)
+                ' Replaces the document's printer settings completely, so any settings the page
+                ' made on them are discarded.
+                printDoc.PrinterSettings = printSets 'Fix printing
+            End If
 
             ' Set after the assignment so landscape applies to the new settings' default page
             ' settings.

@@ -68,6 +68,7 @@ Public Class StartPageUI
             cmds.ViewCheckInOnHold.AddControl(lnkSignInOnHold)
             ' This is the second link registered with the on-hold command, next to lnkViewOnHold.
             cmds.ViewOnHoldVisits.AddControl(lnkShowPrebookedVisitor)
+            ' A bound link runs its command on Click; no LinkClicked handler runs it again.
             cmds.QuickAddGroup.AddControl(lnkQuickAddGroup)
             cmds.ViewImportVisitorList.AddControl(lnkImportVisitor)
             cmds.ViewImportPrebookedList.AddControl(lnkImportPrebookedVisits)
@@ -140,11 +141,13 @@ Public Class StartPageUI
         End If
     End Sub
 
-    Private Sub lnkImportVisitor_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkImportVisitor.LinkClicked
-        ManagerApplication.Singleton.Commands.ViewImportVisitorList.Execute(Me)
-    End Sub
     Private Sub lnkShowTimeReport_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTimeReport.LinkClicked
-
+        StartTimeReport()
+    End Sub
+    ''' <summary>
+    ''' Starts the time report; the main window's time report link and picture run it too.
+    ''' </summary>
+    Public Sub StartTimeReport()
         ' The restart sleeps five seconds, so it runs on its own thread to keep the page
         ' responsive. As a background thread it does not keep the application alive on exit.
         Dim trstartThread As New System.Threading.Thread(New Threading.ThreadStart(AddressOf RestartTimeReport))
@@ -166,7 +169,7 @@ Public Class StartPageUI
             System.Threading.Thread.Sleep(5000)
             SwitchToThisWindow(TimeReport.MainWindowHandle, True)
         Catch ex As Exception
-            Return
+            Alnovik.BusinessServices.LogEvent.AddEventLog(Me, "StartPageUI:RestartTimeReport:" & GetTimerReportPath() & ": " & ex.Message, "SolveZo", EventLogEntryType.Error, 0)
         End Try
     End Sub
     ''' <summary>
@@ -217,14 +220,9 @@ Public Class StartPageUI
     ''' <remarks></remarks>
     Private Function GetTimerReportPath() As String
         Dim servicePath As String = System.Windows.Forms.Application.StartupPath
-        ' This gives "SolveZo.TimeReport.App.exe" in the application's own startup folder.
+        ' This gives "SolveZo.TimeReport.App.exe" in the application's own startup folder, where the
+        ' Manager's build puts the TimeReport.
         servicePath = IO.Path.Combine(servicePath, TIMEREPORTFILENAME & ".exe")
         Return servicePath
     End Function
-    Private Sub lnkImportPrebookedVisits_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkImportPrebookedVisits.LinkClicked
-        ManagerApplication.Singleton.Commands.ViewImportPrebookedList.Execute(Me)
-    End Sub
-    Private Sub lnkQuickAddGroup_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkQuickAddGroup.LinkClicked
-        ManagerApplication.Singleton.Commands.QuickAddGroup.Execute(Me)
-    End Sub
 End Class

@@ -145,7 +145,7 @@ Public Class StatusManager
     ''' <summary>
     ''' Updates the status. MUST RUN WITHIN AN UI THREAD
     ''' </summary>
-    Private Sub Update(Optional ByVal session As ServiceSession = Nothing)
+    Friend Sub Update(Optional ByVal session As ServiceSession = Nothing)
         ' Returns at once if an update is already in progress, so a property read or save
         ' notification during an update gets the current values without a refresh.
         If Me._isRunning Then Exit Sub
@@ -263,8 +263,8 @@ Public Class StatusManager
 
     Private Sub _timer_Elapsed(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs) Handles _timer.Elapsed
         Dim ApplicationIsActivated As Boolean = Helpers.ApplicationIsActivated()
-        ' Ticks are ignored while the application is not activated. Otherwise each tick starts a
-        ' new worker.
+        ' Ticks are ignored while none of this program's windows is the active one. Otherwise
+        ' each tick starts a new worker.
         If ApplicationIsActivated Then
             Dim wk As New System.ComponentModel.BackgroundWorker()
             AddHandler wk.DoWork, AddressOf WorkerUpdate

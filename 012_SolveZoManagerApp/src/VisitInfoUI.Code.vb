@@ -44,6 +44,15 @@ Partial Public Class VisitInfoUI
         lblTimeIn.Text = vo.LoginTime.ToFormatString(True)
         lblTimeOutt.Text = vo.LogoutTime.ToFormatString(True)
         lblValidTime.Text = vo.ValidToTime.ToFormatString(True)
+        ' A new valid-to or sign-in time starts from the visit's own.
+        If vo.ValidToTime.HasValue Then
+            dtpNewDate.Value = vo.ValidToTime.Value
+            dtpNewTime.Value = vo.ValidToTime.Value
+        End If
+        If vo.LoginTime.HasValue Then
+            dtpCreateDate.Value = vo.LoginTime.Value
+            dtpCreateTime.Value = vo.LoginTime.Value
+        End If
         lblSourceInName.Text = vo.CheckInSource.FullUserName
         lblSourceOutName.Text = vo.CheckOutSource.FullUserName
         imgVisitor.Image = If(vo.ImageSnapshot, vo.Visitor.VisitorImage)
@@ -67,6 +76,12 @@ Partial Public Class VisitInfoUI
             GetUserFieldLabel(i).Visible = False
         Next
         lnkCheckOut.Enabled = Not vo.LogoutTime.HasValue
+        ' The badges offered for printing: visible, active and with a printer, as on activation.
+        cmbBadge.Items.Clear()
+        For Each badge As Badge In _globalSettings.BadgeList
+            If badge.IsVisible AndAlso badge.IsActive AndAlso BadgeHandler.HasPrinter(ManagerApplication.Singleton.LocalSettings, badge.ID) Then cmbBadge.Items.Add(badge)
+        Next
+        If cmbBadge.Items.Count <> 0 Then cmbBadge.SelectedIndex = 0
         For Each chk As CheckBox In EditChecks()
             chk.Checked = False
         Next

@@ -899,6 +899,7 @@ Public Class ManagerStringTable
     Public LoginUI_txtPassword As String = String.Empty
     Public LoginUI_txtUsername As String = String.Empty
     Public LogonMsgSettingAtKiosk_Text As String = String.Empty
+    Public MainUI_Text As String = String.Empty
     Public MainUI_lnkSignIn As String = String.Empty
     Public MainUI_lnkSignInOnHold As String = String.Empty
     Public MainUI_lnkVisitors As String = String.Empty
