@@ -881,8 +881,8 @@ Partial Class MainUI
         '
         Me.pnlShortcuts.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.pnlShortcuts.Controls.Add(Me.pbAdministration)
         Me.pnlShortcuts.Controls.Add(Me.lnkAdministration)
+        Me.pnlShortcuts.Controls.Add(Me.pbAdministration)
         Me.pnlShortcuts.Controls.Add(Me.lnkSignIn)
         Me.pnlShortcuts.Controls.Add(Me.lnkStatistics)
         Me.pnlShortcuts.Controls.Add(Me.lnkSignInOnHold)
@@ -901,7 +901,7 @@ Partial Class MainUI
         Me.pnlShortcuts.Location = New System.Drawing.Point(0, 378)
         Me.pnlShortcuts.Margin = New System.Windows.Forms.Padding(0)
         Me.pnlShortcuts.Name = "pnlShortcuts"
-        Me.pnlShortcuts.Size = New System.Drawing.Size(240, 323)
+        Me.pnlShortcuts.Size = New System.Drawing.Size(240, 367)
         Me.pnlShortcuts.TabIndex = 101
         '
         'pbAdministration
@@ -910,9 +910,9 @@ Partial Class MainUI
         Me.pbAdministration.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Center
         Me.pbAdministration.Cursor = System.Windows.Forms.Cursors.Hand
         Me.pbAdministration.Image = My.Resources.Resources.w8_admin
-        Me.pbAdministration.Location = New System.Drawing.Point(15, 336)
+        Me.pbAdministration.Location = New System.Drawing.Point(15, 320)
         Me.pbAdministration.Name = "pbAdministration"
-        Me.pbAdministration.Size = New System.Drawing.Size(32, 32)
+        Me.pbAdministration.Size = New System.Drawing.Size(215, 40)
         Me.pbAdministration.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.pbAdministration.TabIndex = 67
         Me.pbAdministration.TabStop = False
@@ -928,7 +928,7 @@ Partial Class MainUI
         Me.lnkAdministration.LinkArea = New System.Windows.Forms.LinkArea(0, 99)
         Me.lnkAdministration.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
         Me.lnkAdministration.LinkColor = System.Drawing.Color.White
-        Me.lnkAdministration.Location = New System.Drawing.Point(31, 342)
+        Me.lnkAdministration.Location = New System.Drawing.Point(52, 322)
         Me.lnkAdministration.Name = "lnkAdministration"
         Me.lnkAdministration.Padding = New System.Windows.Forms.Padding(20, 0, 0, 0)
         Me.lnkAdministration.Size = New System.Drawing.Size(110, 20)
