@@ -36,6 +36,25 @@ Public Class DatabaseMaintenanceTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' With settings for SQL Server (as CreateLocalProvider writes them) the provider is found
+    ''' beside the program; only the connection fails, as no server listens here.
+    ''' </summary>
+    <Fact>
+    Public Sub PingWithSqlServerSettings_LoadsTheSqlServerProvider()
+        Dim dir = Path.Combine(Path.GetTempPath(), "svcapp" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim info As New ProviderInfo With {.ProviderAssembly = "SolveZo.Provider.MsSqlServer.dll", .ProviderClass = "MsSqlServerSolveZoProvider",
+            .ProviderConnectionString = New Crpthlp().pack("Data Source=127.0.0.1,1; Initial Catalog=solvezo; Integrated Security=False; User ID=sa; Password=x; Connect Timeout=2", "YOUR_CONNECTION_KEY")}
+        Environment.CurrentDirectory = dir
+        Using fs = File.Create(Path.Combine(dir, ProviderInfo.GetProviderSettingsFileName()))
+            Call New XmlSerializer(GetType(ProviderInfo)).Serialize(fs, info)
+        End Using
+        Using form As New DatabaseMaintenance
+            Assert.IsAssignableFrom(Of Data.Common.DbException)(Record.Exception(Sub() CallPrivate(form, "PingDatabase")))
+        End Using
+    End Sub
+
     Private Shared Sub CallPrivate(ByVal form As Object, ByVal name As String)
         Try
             form.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, Nothing)
