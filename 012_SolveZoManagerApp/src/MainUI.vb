@@ -445,10 +445,12 @@ Partial Public Class MainUI
     End Sub
 
     ''' <summary>
-    ''' A scanned code of a prebooked visit (its card id, e.g. "VL123") activates that visit; its
-    ''' badge prints as the local settings for activation by scan code say.
+    ''' A scanned code of a prebooked visit (its card id, e.g. "VL123", or the id alone as badges
+    ''' print it) activates that visit; its badge prints as the local settings for activation by
+    ''' scan code say. Other codes are no visit's.
     ''' </summary>
     Private Sub OnBarcodeDetected(ByVal barcode As String)
+        If Not IsNumeric(barcode.Replace("VL", "")) Then Return
         Dim options As New SolveZo.BusinessServices.IVisitOccasionServices.GetListOptions With {
             .Scope = SolveZo.BusinessServices.IVisitOccasionServices.GetListOptions.ScopeType.OnHold,
             .FieldFilter = SolveZo.BusinessServices.IVisitOccasionServices.FieldFilterType.VisitorCardID,

@@ -155,12 +155,12 @@ Public Class StartPageUI
         trstartThread.Start()
     End Sub
     Private Sub RestartTimeReport()
-        ' Any running time report is closed first, so a click always starts a fresh instance
-        ' rather than only bringing the old one forward.
-        If IsProcessRunning(TIMEREPORTFILENAME) Then
-            CloseProcess(TIMEREPORTFILENAME)
-        End If
         Try
+            ' Any running time report is closed first, so a click always starts a fresh instance
+            ' rather than only bringing the old one forward.
+            If IsProcessRunning(TIMEREPORTFILENAME) Then
+                CloseProcess(TIMEREPORTFILENAME)
+            End If
             Dim TimeReport As New System.Diagnostics.Process()
             TimeReport.StartInfo.FileName = GetTimerReportPath()
             TimeReport.Start()

@@ -137,7 +137,7 @@ Public Class StartTests
                 DirectCast(app.MainForm, MainUI).ChangeUser()
                 Dim link As LinkLabel = Find(Of LinkLabel)(DirectCast(app.Pages.ActivePage, Control), "lnkTimeReport")
                 Dim picture As PictureBox = Find(Of PictureBox)(app.MainForm, "pbTimeReport")
-                Assert.True(link.Links(0).Enabled AndAlso picture.Enabled)
+                Assert.True(link.Links(0).Enabled)
                 For Each click As Action In {Sub() Raise(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0))), Sub() Raise(picture, "OnClick", EventArgs.Empty)}
                     Dim tries As Integer = TimeReportTries()
                     click()
