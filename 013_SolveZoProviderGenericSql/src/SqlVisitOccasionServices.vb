@@ -1396,6 +1396,9 @@ Friend Class SqlVisitOccasionServices
 				' Leaves the method early so that the shared block below does not add
 				' @filterfieldvalue and a second clause.
 				Exit Sub
+			Case IVisitOccasionServices.FieldFilterType.VisitorNumber
+				' The number a scanned badge or invitation code carries: the visit's own id.
+				clause = "id" & GetOperationString(options.FieldFilterOp) & "@filterfieldvalue"
 			Case IVisitOccasionServices.FieldFilterType.UniqueGUID
 				clause = "uniqueGUID" & GetOperationString(options.FieldFilterOp) & "@uniqueGUID"
 				cmd.AddNamedParameter("uniqueGUID", options.FieldFilterValue.ToString())
@@ -1681,6 +1684,16 @@ Friend Class SqlVisitOccasionServices
 						End Select
 				End Select
 
+			Case GetListOptions.ScopeType.ByVoID
+				' nothing extra to add: the field filter names the visit by its id
+			Case GetListOptions.ScopeType.Prebooked
+				' Visits booked for a day from DateFilterFrom to DateFilterTo and not signed in yet.
+				builder.AddWhereClause("(Not preebookvisitdate Is NULL) And starttime2 Is NULL And DATEDIFF(day, preebookvisitdate, @prebookfrom)<=0 And DATEDIFF(day, preebookvisitdate, @prebookto)>=0")
+				cmd.AddNamedParameter("prebookfrom", options.DateFilterFrom)
+				cmd.AddNamedParameter("prebookto", options.DateFilterTo)
+			Case GetListOptions.ScopeType.PresentAndAfterwards
+				' Visits booked for today or a later day.
+				builder.AddWhereClause("DATEDIFF(day, GETDATE(), preebookvisitdate) >= 0")
 			Case GetListOptions.ScopeType.APrioriValid
 				' valid AND currently NOT in room (logged out)
 				builder.AddWhereClause("(Not starttime2 Is NULL) And (Not endtime Is NULL) And (vaildtotime >  GETDATE())")

@@ -438,7 +438,7 @@ Partial Public Class VisitorBaseUI
             If _signoutPage IsNot Nothing Then _signoutPage.Visible = False
             If _staffClockPage IsNot Nothing Then _staffClockPage.Visible = False
             SetVisitorLoginPage(_localSettings.ActivateVisitorLoginFunctionAtKiosk OrElse (_localSettings.ActivateCourierSecurityModule AndAlso Not _localSettings.ActivateCourierPinCodeSecurityModule))
-            _selectedvisitorHost = _visitorHostList.Where(Function(vh) vh.VisitorID = visitoccasion.Visitor.ID.Number).FirstOrDefault()
+            _selectedvisitorHost = _visitorHostList.Where(Function(vh) vh.VisitOccassionID = visitoccasion.ID.Number).FirstOrDefault()
             ' This stays True after the scan and drives the automatic sign-in check below.
             _scanBarcodeLogin = True
             Me.LockAllInputs(_scanBarcodeLogin)
@@ -490,7 +490,7 @@ Partial Public Class VisitorBaseUI
             txtHostName.Text = visitoccasion.Host.FullName
 
             If _localSettings.UseAutoFill AndAlso _localSettings.HideHostField = False AndAlso Not _localSettings.ActivateCourierSecurityModule Then
-                Dim visitorHostLastVisit = From o In _visitorHostList Where o.VisitorID = visitoccasion.ID.Number Select o Order By o.VisitOccassionID Descending
+                Dim visitorHostLastVisit = From o In _visitorHostList Where o.VisitOccassionID = visitoccasion.ID.Number Select o Order By o.VisitOccassionID Descending
                 Dim tmpVisitorHost As VisitorHost = visitorHostLastVisit.FirstOrDefault()
                 If tmpVisitorHost IsNot Nothing Then
                     txtHostName.Text = tmpVisitorHost.HostName

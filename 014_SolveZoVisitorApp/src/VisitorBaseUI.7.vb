@@ -33,7 +33,7 @@ Partial Public Class VisitorBaseUI
             cbPrebookedVisitors.Items.Clear()
 
             Dim opts As New IVisitOccasionServices.GetListOptions
-            opts.DateFilter = IVisitOccasionServices.DateFilterType.Today
+            opts.DateFilter = IVisitOccasionServices.DateFilterType.None
             ' From and To are both today's date, so only visits booked for today are listed.
             opts.DateFilterFrom = Date.Now.Date
             opts.DateFilterTo = Date.Now.Date
