@@ -407,9 +407,9 @@ Partial Public Class VisitorBaseUI
     Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBack.Click
         ClearUI(True, False, False)
         udfVisitorIDNumber.SelectionStart = udfVisitorIDNumber.Text.Length
-        ' Moving the last scan time 10 seconds earlier makes any window measured from it count as
-        ' that much further elapsed.
-        _lastScanIDTime = _lastScanIDTime.AddSeconds(-10)
+        ' Setting the last scan time 10 seconds back from now lets the same ID be scanned again at
+        ' once (the field starts at Date.MinValue, which cannot be moved earlier).
+        _lastScanIDTime = DateTime.Now.AddSeconds(-10)
     End Sub
 
     Private Shared Function GetOperand(ByVal filterCondition As FilterCondition) As String
