@@ -241,7 +241,8 @@ Public Sub SetLanguage(ByVal langauge As VisitorLanguage)
 
     Private Sub pbVisitor_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The logo page is used when the first list field is active and any of its values has a
-        ' logo image. Otherwise the normal visitor flow runs. The flag is reset on every click.
+        ' logo image, unless the pass check is on: that check comes first, as on every other
+        ' sign-in tile. Otherwise the normal visitor flow runs. The flag is reset on every click.
         islogopage = False
         If VisitorApplication.Singleton.GlobalSettings.UserDefinedFields.ListField1.Active Then
             For Each item As UserDefinedListValue In VisitorApplication.Singleton.GlobalSettings.UserDefinedFields.ListField1.List.Values
@@ -250,7 +251,7 @@ Public Sub SetLanguage(ByVal langauge As VisitorLanguage)
                 End If
             Next
         End If
-        If islogopage = True Then
+        If islogopage = True AndAlso Not _localSettings.ActivateCovidPassCheckAtKiosk Then
             RaiseEvent ShowLogoPage()
             Exit Sub
         Else
@@ -272,7 +273,7 @@ Public Sub SetLanguage(ByVal langauge As VisitorLanguage)
                 End If
             Next
         End If
-        If islogopage = True Then
+        If islogopage = True AndAlso Not _localSettings.ActivateCovidPassCheckAtKiosk Then
             RaiseEvent ShowLogoPage()
             Exit Sub
         Else
