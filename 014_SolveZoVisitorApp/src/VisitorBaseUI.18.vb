@@ -245,8 +245,12 @@ Partial Public Class VisitorBaseUI
 
     End Sub
 
+    ''' <summary>
+    ''' The queue PIN is the one saved in the local settings for the visit queue server (the
+    ''' Manager stores "0" when that server refused it).
+    ''' </summary>
     Private Sub VisitQueuePINValidate(ByVal PINcode As String)
-
+        _PINCodePage.PINValidated = _localSettings.VisitQueueAddress <> String.Empty AndAlso PINcode = _localSettings.VisitQueuePin
     End Sub
 
     Private Sub ShowEnterPinCodePage(ByVal PinCodesecurity As Boolean, ByVal isFromStartPage As Boolean)
