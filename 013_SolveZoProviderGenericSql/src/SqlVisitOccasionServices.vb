@@ -1350,6 +1350,12 @@ Friend Class SqlVisitOccasionServices
 					If options.HostID > 0 Then
 						builder.AddWhereClause("hostid = " & options.HostID)
 					End If
+				ElseIf options.DateFilter = IVisitOccasionServices.DateFilterType.MonthToDate Then
+					' The host's own clock-ins of this month (staff "My logs history").
+					builder.AddWhereClause("visitorid = 0")
+					builder.AddWhereClause("hostid = @monthhostid")
+					builder.AddWhereClause("DATEDIFF(month, starttime2, GETDATE()) = 0")
+					cmd.AddNamedParameter("monthhostid", options.HostID)
 				Else
 					' LastLoggedInHost lists host-only rows. Every other scope lists visitor
 					' rows, optionally only validated ones.
