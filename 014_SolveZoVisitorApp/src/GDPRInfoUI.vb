@@ -18,6 +18,7 @@ Public Class GDPRInfoUI
     Public IsConsentAgreed As Boolean = False
     Dim _isConsent As Boolean = False
     Dim _isfromstartpage As Boolean = False
+    Dim _plainText As Label
 #End Region
 
 #Region " Public Methods "
@@ -41,9 +42,16 @@ Public Class GDPRInfoUI
         ' Navigating to about:blank first gives the browser a document to open and write into;
         ' before any navigation Document can be Nothing.
         WebBrowser1.Navigate("about:blank")
-        WebBrowser1.Document.OpenNew(False)
-        WebBrowser1.Document.Write((text))
-        WebBrowser1.Refresh()
+        If WebBrowser1.Document Is Nothing Then
+            ' A WebBrowser without an engine (Mono) opens no document: the notice is shown as
+            ' plain text in the browser's place instead.
+            If _plainText Is Nothing Then _plainText = New Label With {.Bounds = WebBrowser1.Bounds, .Anchor = WebBrowser1.Anchor, .BackColor = Color.White} : ShadowPanel1.Controls.Add(_plainText) : _plainText.BringToFront()
+            _plainText.Text = Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(text, "<[^>]*>", String.Empty)).Trim()
+        Else
+            WebBrowser1.Document.OpenNew(False)
+            WebBrowser1.Document.Write((text))
+            WebBrowser1.Refresh()
+        End If
 
         If isConsent = True Then
             btnAgree.Visible = True
