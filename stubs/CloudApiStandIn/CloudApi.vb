@@ -1,6 +1,7 @@
 ' A stand-in for the SolveZo cloud web API, because that service can't be had here. It listens on
 ' this machine only (the address stored as the API url of the async settings points at it) and
-' keeps each chat SMS posted to /Cloud/v2/SendChatSMS as one JSON line in its messages file.
+' keeps each chat SMS posted to /Cloud/v2/SendChatSMS, and each SMS posted to /Cloud/v2/SendSMS (the
+' kiosk's help message to reception), as one JSON line in its messages file.
 
 ''' <summary>
 ''' The chat SMS end point of the cloud web API.
@@ -43,7 +44,7 @@ Public Class CloudApi
         _listener.BeginGetContext(AddressOf OnRequest, Nothing)
 
         Dim reply As String
-        If ctx.Request.HttpMethod = "POST" AndAlso ctx.Request.Url.AbsolutePath = "/Cloud/v2/SendChatSMS" Then
+        If ctx.Request.HttpMethod = "POST" AndAlso (ctx.Request.Url.AbsolutePath = "/Cloud/v2/SendChatSMS" OrElse ctx.Request.Url.AbsolutePath = "/Cloud/v2/SendSMS") Then
             Dim body As String
             Using reader As New StreamReader(ctx.Request.InputStream, Text.Encoding.UTF8)
                 body = reader.ReadToEnd().Replace(vbCr, "").Replace(vbLf, "")
