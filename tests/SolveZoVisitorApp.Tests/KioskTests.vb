@@ -25,6 +25,9 @@ Public Class KioskTests
                                                 End Sub
         Dim app As New VisitorApplication()
         Invoke(app, GetType(SolveZo.Common.SolveZoApplicationBase), "OnProviderLoaded")
+        ' A new database turns scan sign-in on, and each kiosk form then listens on the scan pipe
+        ' until the process ends; only the scan tests turn it on, so no closed form takes a scan.
+        app.LocalSettings.IsShouldLogin = False
         Return app
     End Function
 
@@ -97,7 +100,185 @@ Public Class KioskTests
         Field(Of TextBox)("txtVisitorName").Text = visitor
         Field(Of Control)("txtVisitorCompany").Text = "ACME"
         Field(Of TextBox)("txtHostName").Text = host
+        Field(Of Control)("btnAccept").Select()
         Run("TryApply")
+    End Sub
+
+    ''' <summary>Books a visit of the visitor in so many minutes, as the Manager does; returns its id.</summary>
+    Private Shared Function Prebook(ByVal visitor As String, ByVal host As String, ByVal minutes As Integer) As Long
+        Dim booking As New BsApplicationCheckin(New BsApplicationCheckin.CheckinRequest With {.NewVisitorName = visitor, .NewVisitorCompany = "ACME",
+            .NewHostName = host, .IsOnHoldRequest = True, .PrebookedTime = New NullableDate(Date.Now.AddMinutes(minutes))})
+        booking.Execute()
+        Return booking.SavedOccasion.ID.Number
+    End Function
+
+    ''' <summary>A value of the visit with the id.</summary>
+    Private Shared Function Visit(ByVal id As Long, ByVal column As String) As Object
+        Dim tran = _provider.BeginNoTransaction()
+        Try
+            Dim cmd As New Alnovik.Provider.GenericSql.SqlTransactionCommand(tran, _provider, "SELECT " & column & " FROM visitoccasion WHERE id = @id")
+            cmd.AddNamedParameter("id", id)
+            Dim value = cmd.ExecuteScalar()
+            Return If(TypeOf value Is DBNull, Nothing, value)
+        Finally
+            tran.Finish()
+        End Try
+    End Function
+
+    ''' <summary>Sends the text on the kiosk's pipe as the scanner program does and lets the kiosk take it.</summary>
+    Private Sub Scan(ByVal pipe As String, ByVal text As String)
+        Call New SolveZo.Common.NamedPipeManager().Send(text, pipe, 2000)
+        Pump(3000)
+    End Sub
+
+    Private Shared Sub Pump(ByVal milliseconds As Integer)
+        Dim until = Date.Now.AddMilliseconds(milliseconds)
+        While Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+    <Fact>
+    Public Sub J2_AScannedCodeSignsInTheScannedPrebookingOfTheVisitor()
+        AddHost("Bo Barcode")
+        AddHost("Britt Barcode")
+        Dim sven = Prebook("Sven Scan", "Bo Barcode", 30)
+        ' The later booking is made first, so that neither the first row nor the last one is the scanned one.
+        Dim second = Prebook("Rita Repeat", "Britt Barcode", 60), first = Prebook("Rita Repeat", "Bo Barcode", 10)
+        _app.LocalSettings.IsShouldLogin = True
+        Try
+            OpenKiosk()
+            Scan("SolveZo_Pipe_Manager_Server_VLKiosk", sven.ToString())
+            Scan("SolveZo_Pipe_Manager_Server_VLKiosk", second.ToString())
+            Assert.NotNull(Visit(sven, "starttime2"))
+            Assert.NotNull(Visit(second, "starttime2"))
+            Assert.Null(Visit(first, "starttime2"))
+            Assert.Equal("Britt Barcode", Visit(second, "(SELECT fullname FROM host WHERE host.id = hostid)"))
+        Finally
+            _app.LocalSettings.IsShouldLogin = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J3_AnIDNumberTypedOrSentOnThePipeSignsInItsVisitor()
+        AddHost("Ivar Ident")
+        For Each v In {"Ida Ident", "Ola Ident"}
+            Call New BsApplicationCheckin(New BsApplicationCheckin.CheckinRequest With {.NewVisitorName = v, .NewVisitorCompany = "ACME", .NewHostName = "Ivar Ident",
+                .NewVisitorIDNumber = If(v = "Ida Ident", "800101-1234", "900202-5678"), .IsOnHoldRequest = True, .PrebookedTime = New NullableDate(Date.Now.AddMinutes(30))}).Execute()
+        Next
+        _app.LocalSettings.ActivateIDScanFunctionAtKiosk = True
+        _app.LocalSettings.ActivateStartScreenAtKiosk = True
+        Try
+            OpenKiosk()
+            Run("btnBack_Click", Nothing, EventArgs.Empty)
+            Invoke(Field(Of StartPageUI)("_startPage"), GetType(StartPageUI), "pbVisitor_Click", Nothing, EventArgs.Empty)
+            Field(Of Control)("udfVisitorIDNumber").Text = "800101-1234"
+            Run("udfVisitorIDNumber_KeyPress", Nothing, New KeyPressEventArgs(ChrW(13)))
+            Assert.Equal("Ida Ident", Field(Of TextBox)("txtVisitorName").Text)
+            Run("btnAccept_Click", Nothing, EventArgs.Empty)
+            Assert.NotNull(LastVisit("Ida Ident", "o.starttime2"))
+
+            ' Back on the start page, the ID scanner sends the next visitor's number.
+            Assert.True(Field(Of Control)("_startPage").Visible)
+            Scan("SolveZo_Pipe_Manager_IDScan_VLKiosk", "900202-5678")
+            Assert.Equal("Ola Ident", Field(Of TextBox)("txtVisitorName").Text)
+            Run("btnAccept_Click", Nothing, EventArgs.Empty)
+            Assert.NotNull(LastVisit("Ola Ident", "o.starttime2"))
+        Finally
+            _app.LocalSettings.ActivateIDScanFunctionAtKiosk = False
+            _app.LocalSettings.ActivateStartScreenAtKiosk = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J8_ThePurposeTappedOnTheLogoPageIsStoredInListField1_ThePassCheckComesFirst()
+        AddHost("Lotta Logo")
+        Dim list1 = _app.GlobalSettings.UserDefinedFields.ListField1
+        Dim values = {"Meeting", "Delivery"}.Select(Function(v) New UserDefinedListValue With {.Value = v, .Logoimage = New System.Drawing.Bitmap(8, 8)}).ToList()
+        list1.Active = True
+        list1.List.Values.AddRange(values)
+        _app.GlobalSettings.UserDefinedFields.FieldOrderIDList.Add("L1")
+        Try
+            OpenKiosk()
+            For Each pick In {"Delivery", "Meeting"}
+                Invoke(Field(Of LoginWithLogoUI)("_LoginWithLogoUi"), GetType(LoginWithLogoUI), "btnDynamicButton_Click", New Label With {.Tag = pick}, EventArgs.Empty)
+                SignIn("Leo " & pick, "Lotta Logo")
+                Assert.Equal(values.First(Function(v) v.Value = pick).ID, LastVisit("Leo " & pick, "o.udflistvalueid1"))
+            Next
+
+            CloseKiosk()
+            _app.LocalSettings.ActivateStartScreenAtKiosk = True
+            _app.LocalSettings.ActivateCovidPassCheckAtKiosk = True
+            OpenKiosk()
+            Invoke(Field(Of StartPageUI)("_startPage"), GetType(StartPageUI), "pbVisitor_Click", Nothing, EventArgs.Empty)
+            Assert.True(Field(Of Control)("_CovidPassCheck").Visible)
+            Assert.False(Field(Of Control)("_LoginWithLogoUi").Visible)
+        Finally
+            list1.Active = False
+            list1.List.Values.RemoveAll(AddressOf values.Contains)
+            _app.GlobalSettings.UserDefinedFields.FieldOrderIDList.Remove("L1")
+            _app.LocalSettings.ActivateStartScreenAtKiosk = False
+            _app.LocalSettings.ActivateCovidPassCheckAtKiosk = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J20_TheVisitQueuePinOfTheLocalSettingsIsAccepted()
+        _app.LocalSettings.ActivateGetPinCodeSecurityModule = True
+        _app.LocalSettings.VisitQueueAddress = "http://127.0.0.1:8089"
+        _app.LocalSettings.VisitQueuePin = "4321"
+        Try
+            OpenKiosk()
+            Run("ShowEnterPinCodePage", False, True)
+            Dim page = Field(Of PinCodeUI)("_PINCodePage")
+            For Each pin In {"1234", "4321"}
+                page.txtPin1.Text = pin(0) : page.txtPin2.Text = pin(1) : page.txtPin3.Text = pin(2) : page.txtPin4.Text = pin(3)
+                Invoke(page, GetType(PinCodeUI), "OK_Button_Click", Nothing, EventArgs.Empty)
+                Assert.Equal(pin = "4321", page.PINValidated)
+            Next
+        Finally
+            _app.LocalSettings.ActivateGetPinCodeSecurityModule = False
+            _app.LocalSettings.VisitQueueAddress = String.Empty
+            _app.LocalSettings.VisitQueuePin = String.Empty
+        End Try
+    End Sub
+
+    <Runtime.InteropServices.DllImport("libX11")>
+    Private Shared Function XOpenDisplay(ByVal name As IntPtr) As IntPtr
+    End Function
+    <Runtime.InteropServices.DllImport("libX11")>
+    Private Shared Function XSetInputFocus(ByVal display As IntPtr, ByVal window As IntPtr, ByVal revertTo As Integer, ByVal time As IntPtr) As Integer
+    End Function
+    <Runtime.InteropServices.DllImport("libX11")>
+    Private Shared Function XCloseDisplay(ByVal display As IntPtr) As Integer
+    End Function
+
+    <Fact>
+    Public Sub J26_TouchKeysTypeIntoTheNameBox()
+        _app.LocalSettings.UseTouchKeybooard = True
+        _app.LocalSettings.UseInbuiltKeybooard = True
+        Try
+            OpenKiosk()
+            ' The keys send to the active window; no window manager runs here to make the kiosk
+            ' active, so the test gives it the X input focus as a window manager would.
+            Dim display = XOpenDisplay(IntPtr.Zero)
+            XSetInputFocus(display, _ui.Handle, 2, IntPtr.Zero)
+            XCloseDisplay(display)
+            Dim name = Field(Of TextBox)("txtVisitorName")
+            name.Focus()
+            Pump(200)
+            For Each key In {"a", "b"}
+                Dim keyboard = FindAll(_ui).OfType(Of TouchKeyboard)().Single(Function(k) k.Visible)
+                Dim tap = FindAll(keyboard).OfType(Of KeyButton)().First(Function(k) k.ActionText.ToLower() = key)
+                GetType(Button).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tap, {EventArgs.Empty})
+                Pump(200)
+            Next
+            Assert.Equal("Ab", name.Text)
+        Finally
+            _app.LocalSettings.UseTouchKeybooard = False
+            _app.LocalSettings.UseInbuiltKeybooard = False
+        End Try
     End Sub
 
     <Fact>
@@ -229,20 +410,59 @@ Public Class KioskTests
     End Sub
 
     <Fact>
+    Public Sub J10_TheConsentPageShowsTheNoticeAndAgreeSignsTheVisitorIn()
+        AddHost("Gerd GDPR")
+        Dim gdpr = _app.GDPRSettings
+        gdpr.GDPRActivated = True
+        Dim rule As New GDPRRule With {.GDPRLegalState = GDPRLegalStates.Consent}
+        Dim notice As New GDPRDocument With {.GDPRDocumentText = "<p>We keep your name &amp; company.</p>"}
+        gdpr.GDPRRuleList.Add(rule)
+        Dim shown As New List(Of String)
+        Dim visitor As New Timer With {.Interval = 300}
+        AddHandler visitor.Tick, Sub()
+                                     Dim page = Field(Of GDPRInfoUI)("_mGDPRInfoPage")
+                                     If page Is Nothing OrElse Not page.Visible Then Return
+                                     shown.AddRange(FindAll(page).OfType(Of Label)().Select(Function(l) l.Text))
+                                     Member(Of Button)(page, "btnAgree").PerformClick()
+                                 End Sub
+        visitor.Start()
+        Try
+            OpenKiosk()
+            notice.LanguageID = Field(Of VisitorLanguage)("_language").ID
+            gdpr.GDPRDocumentList.Insert(0, notice)
+            SignIn("Greta Consent", "Gerd GDPR")
+            SignIn("Gunnar Consent", "Gerd GDPR")
+        Finally
+            visitor.Stop()
+            gdpr.GDPRActivated = False
+            gdpr.GDPRRuleList.Remove(rule)
+            gdpr.GDPRDocumentList.Remove(notice)
+        End Try
+
+        Assert.Contains("We keep your name & company.", shown)
+        Assert.NotNull(LastVisit("Greta Consent", "o.starttime2"))
+        Assert.NotNull(LastVisit("Gunnar Consent", "o.starttime2"))
+    End Sub
+
+    <Fact>
     Public Sub J16_SignOutEndsTheVisit()
         AddHost("Olga Out")
         _app.LocalSettings.ActivateManuallySignOutAtKiosk = True
-        OpenKiosk()
-        SignIn("Otto Outgoing", "Olga Out")
-        Assert.Null(LastVisit("Otto Outgoing", "o.endtime"))
+        Try
+            OpenKiosk()
+            SignIn("Otto Outgoing", "Olga Out")
+            Assert.Null(LastVisit("Otto Outgoing", "o.endtime"))
 
-        Run("ShowSignoutPage", False)
-        Dim page = Field(Of SignoutUI)("_signoutPage")
-        Dim names = Member(Of Alnovik.ApplicationFramework.AutoCompleteTextBox)(page, "txtVisitorName")
-        names.Text = names.Items.OfType(Of VisitorHost)().First(Function(v) v.VisitorFullName = "Otto Outgoing").ToString()
-        Invoke(page, GetType(SignoutUI), "btnSignout_Click", Nothing, EventArgs.Empty)
+            Run("ShowSignoutPage", False)
+            Dim page = Field(Of SignoutUI)("_signoutPage")
+            Dim names = Member(Of Alnovik.ApplicationFramework.AutoCompleteTextBox)(page, "txtVisitorName")
+            names.Text = names.Items.OfType(Of VisitorHost)().First(Function(v) v.VisitorFullName = "Otto Outgoing").ToString()
+            Invoke(page, GetType(SignoutUI), "btnSignout_Click", Nothing, EventArgs.Empty)
 
-        Assert.NotNull(LastVisit("Otto Outgoing", "o.endtime"))
+            Assert.NotNull(LastVisit("Otto Outgoing", "o.endtime"))
+        Finally
+            _app.LocalSettings.ActivateManuallySignOutAtKiosk = False
+        End Try
     End Sub
 
     <Fact>
@@ -268,6 +488,34 @@ Public Class KioskTests
     End Sub
 
     <Fact>
+    Public Sub J18_MyLogsHistoryListsTheStaffMembersOwnClockIns()
+        AddHost("Mia Mine", "S-18")
+        AddHost("Otto Other", "S-19")
+        _app.LocalSettings.ActivateStaffModule = True
+        _app.LocalSettings.ActivateStaffDetailsAtKiosk = True
+        Try
+            OpenKiosk()
+            SignIn("Vic Visiting", "Mia Mine")
+            Dim page = Field(Of StaffClockUI)("_staffClockPage")
+            For Each action In {"btnCheckIn_Click", "btnDetails_Click"}
+                For Each no In {"S-18", "S-19"}
+                    Run("ShowStaffPage", False)
+                    Member(Of TextBox)(page, "txtEmployeeNo").Text = no
+                    Invoke(page, GetType(StaffClockUI), action, Nothing, EventArgs.Empty)
+                    If action = "btnCheckIn_Click" Then Continue For
+                    Dim details = Member(Of StaffDetailsUI)(page, "_staffDetailsPage")
+                    Invoke(details, GetType(StaffDetailsUI), "btnMyLogsHistory_Click", Nothing, EventArgs.Empty)
+                    Dim rows = Member(Of Control)(details, "pnlStaffLogList").Controls.OfType(Of StaffLogTemplate)()
+                    Assert.Equal({If(no = "S-18", "Mia Mine", "Otto Other")}, rows.Select(Function(r) Member(Of Label)(r, "lblHostName").Text))
+                Next
+            Next
+        Finally
+            _app.LocalSettings.ActivateStaffModule = False
+            _app.LocalSettings.ActivateStaffDetailsAtKiosk = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J19_QueueNumbersCountUpForTheQueueHost()
         Dim host = AddHost("Quentin Queue")
         _app.LocalSettings.ActivateQueueModule = True
@@ -284,6 +532,42 @@ Public Class KioskTests
             _app.LocalSettings.ActivateQueueModule = False
             _app.LocalSettings.ActivateSimpleQueueModule = False
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub J22_HelpSendsTheVisitorsMessageToReceptionThroughTheCloudApi()
+        Dim messages = Path.Combine(Path.GetTempPath(), "help_" & Guid.NewGuid().ToString("N") & ".txt")
+        Dim cloud As New CloudApiStandIn.CloudApi("http://127.0.0.1:8131/", messages)
+        cloud.Start()
+        Dim tran = _provider.BeginNoTransaction()
+        Call New Alnovik.Provider.GenericSql.SqlTransactionCommand(tran, _provider, "UPDATE xmlconfigdata SET configdata = 'http://127.0.0.1:8131' WHERE configkey = 'apiURL'").ExecuteNonQuery()
+        tran.Finish()
+        Dim screen = _app.GlobalSettings.LocationVisitorScreen.First(Function(l) l.LocationID = _app.LocalSettings.LocationId)
+        screen.IsShowHelpMessageAtKiosk = True
+        screen.ActivateHelpSms = True
+        screen.ActivateHelpSmsVisitorMobNo = True
+        screen.ActivateHelpSmsReceiverMobileNo = "0709999999"
+        screen.ActivateHelpSmsReceiverMessage = "Visitor at the kiosk needs help"
+        Try
+            OpenKiosk()
+            Dim help = Field(Of MessageDialogUI)("_HelpMessagePage")
+            For Each mobile In {"0701111111", "0702222222"}
+                Run("btnHelpMessage_Click", Nothing, EventArgs.Empty)
+                Dim send = Member(Of Button)(help, "btnOK")
+                Assert.True(send.Visible)
+                Member(Of TextBox)(help, "txtVisitorMobNo").Text = mobile
+                Invoke(help, GetType(MessageDialogUI), "btnOK_Click", send, EventArgs.Empty)
+                Pump(1000)
+            Next
+        Finally
+            cloud.Stop()
+            screen.IsShowHelpMessageAtKiosk = False
+            screen.ActivateHelpSms = False
+        End Try
+        Dim sent = File.ReadAllLines(messages)
+        Assert.Equal(2, sent.Length)
+        Assert.Contains("0702222222", sent(1))
+        Assert.Contains("0709999999", sent(1))
     End Sub
 
     <Fact>
