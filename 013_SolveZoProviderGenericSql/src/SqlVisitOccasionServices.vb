@@ -1350,6 +1350,12 @@ Friend Class SqlVisitOccasionServices
 					If options.HostID > 0 Then
 						builder.AddWhereClause("hostid = " & options.HostID)
 					End If
+				ElseIf options.DateFilter = IVisitOccasionServices.DateFilterType.MonthToDate Then
+					' The host's own clock-ins of this month (staff "My logs history").
+					builder.AddWhereClause("visitorid = 0")
+					builder.AddWhereClause("hostid = @monthhostid")
+					builder.AddWhereClause("DATEDIFF(month, starttime2, GETDATE()) = 0")
+					cmd.AddNamedParameter("monthhostid", options.HostID)
 				Else
 					' LastLoggedInHost lists host-only rows. Every other scope lists visitor
 					' rows, optionally only validated ones.
@@ -1396,6 +1402,9 @@ Friend Class SqlVisitOccasionServices
 				' Leaves the method early so that the shared block below does not add
 				' @filterfieldvalue and a second clause.
 				Exit Sub
+			Case IVisitOccasionServices.FieldFilterType.VisitorNumber
+				' The number a scanned badge or invitation code carries: the visit's own id.
+				clause = "id" & GetOperationString(options.FieldFilterOp) & "@filterfieldvalue"
 			Case IVisitOccasionServices.FieldFilterType.UniqueGUID
 				clause = "uniqueGUID" & GetOperationString(options.FieldFilterOp) & "@uniqueGUID"
 				cmd.AddNamedParameter("uniqueGUID", options.FieldFilterValue.ToString())
@@ -1681,6 +1690,16 @@ Friend Class SqlVisitOccasionServices
 						End Select
 				End Select
 
+			Case GetListOptions.ScopeType.ByVoID
+				' nothing extra to add: the field filter names the visit by its id
+			Case GetListOptions.ScopeType.Prebooked
+				' Visits booked for a day from DateFilterFrom to DateFilterTo and not signed in yet.
+				builder.AddWhereClause("(Not preebookvisitdate Is NULL) And starttime2 Is NULL And DATEDIFF(day, preebookvisitdate, @prebookfrom)<=0 And DATEDIFF(day, preebookvisitdate, @prebookto)>=0")
+				cmd.AddNamedParameter("prebookfrom", options.DateFilterFrom)
+				cmd.AddNamedParameter("prebookto", options.DateFilterTo)
+			Case GetListOptions.ScopeType.PresentAndAfterwards
+				' Visits booked for today or a later day.
+				builder.AddWhereClause("DATEDIFF(day, GETDATE(), preebookvisitdate) >= 0")
 			Case GetListOptions.ScopeType.APrioriValid
 				' valid AND currently NOT in room (logged out)
 				builder.AddWhereClause("(Not starttime2 Is NULL) And (Not endtime Is NULL) And (vaildtotime >  GETDATE())")
