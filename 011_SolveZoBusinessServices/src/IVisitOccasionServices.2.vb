@@ -131,15 +131,15 @@ Partial Public Interface IVisitOccasionServices
             StaffAll
             Today
             TodayAndOnhold = OnHoldToday
-            APrioriValid
+            APrioriValid = 7
             LastLoggedInHost
             AllVisits = OnHold
             TodaysPrebookings = OnHoldToday
-            ByVoID
+            ByVoID = 9
             HostVisits = LastLoggedInHost
             Logged = LastLoggedInHost
             NoConstraint = All
-            Prebooked
+            Prebooked = 10
             PresentAndAfterwards
         End Enum
         Enum OnHoldScopeType
@@ -206,22 +206,22 @@ Partial Public Interface IVisitOccasionServices
         PrebookedByDelayDays
         CurrentVisit = AllNotLoggedOut
         CurrentVisitInToday = LoggedInTodayAndNotLoggedOut
-        CurrentVisitInTimeRange
+        CurrentVisitInTimeRange = 23
         HistoricalAll
-        Today
-        Yesterday
-        DateRange
-        NextDayNotLoggented
-        PrebookedDelete
-        PrebookConfirmation
+        Today = LoggedInToday
+        Yesterday = LoggedInYesterday
+        DateRange = LoggedInWithinDateRange
+        NextDayNotLoggented = LoggedInOlderAndNotLoggedOut
+        PrebookedDelete = PrebookedByOlderDays
+        PrebookConfirmation = 25
         PrebookEmail
         InValidOccasions
         PrebookWebEmail
         PrebookedHistory
         DemonstratorHistoryDetele
-        PastPrebooked
-        VirtualCardDelete
-        VirtualCardSignoutMessage
+        PastPrebooked = PrebookAccessGroup
+        VirtualCardDelete = DeleteVirtualRemoveAccessGroupRights
+        VirtualCardSignoutMessage = 31
         VirtualCardSigninMessage
         Prebooked
         InHostRoom
@@ -246,8 +246,8 @@ Partial Public Interface IVisitOccasionServices
         Contains
         NotEqualTo = NotEquals
         Equal = Equals
-        StartsWith
-        None
+        StartsWith = 3
+        None = Equals
     End Enum
 
     ''' <summary>
@@ -299,7 +299,7 @@ Partial Public Interface IVisitOccasionServices
         All = AllField
         MatchCode = AllField
         ShowAll = None
-        UserDefinedOnly
+        UserDefinedOnly = 41
         OccasionID = VisitOccassionID
         VoID = VisitOccassionID
         VisitOccasionGUID = VisitOccassionUniqueGUID
@@ -325,7 +325,7 @@ Partial Public Interface IVisitOccasionServices
         Udf5 = UdfList2
         Udf6 = UdfList3
         VisitorCitizenship = Citizenship
-        HostUsername
+        HostUsername = 42
         RegionSearch
         VisitorCardID
         VisitorHostCellphone

@@ -1516,10 +1516,12 @@ Friend Class SqlVisitOccasionServices
 		End Select
 
 		If Not String.IsNullOrEmpty(clause) Then
-			' Contains wraps the text in % for LIKE. For example, "ann" becomes "%ann%". The
-			' other operations bind the raw value.
+			' Contains wraps the text in % for LIKE, StartsWith ends it with one. For example, "ann" becomes
+			' "%ann%" or "ann%". The other operations bind the raw value.
 			If options.FieldFilterOp = IVisitOccasionServices.FieldFilterOperation.Contains Then
 				cmd.AddNamedParameter("filterfieldvalue", "%" & options.FieldFilterValueAsString & "%")
+			ElseIf options.FieldFilterOp = IVisitOccasionServices.FieldFilterOperation.StartsWith Then
+				cmd.AddNamedParameter("filterfieldvalue", options.FieldFilterValueAsString & "%")
 			Else
 				cmd.AddNamedParameter("filterfieldvalue", options.FieldFilterValue)
 			End If
@@ -1795,11 +1797,11 @@ Friend Class SqlVisitOccasionServices
 	End Function
 
 	''' <summary>
-	''' Contains becomes LIKE, so the caller must add the % wildcards to the value.
+	''' Contains and StartsWith become LIKE, so the caller must add the % wildcards to the value.
 	''' </summary>
 	Private Function GetOperationString(ByVal op As IVisitOccasionServices.FieldFilterOperation) As String
 		Select Case op
-			Case IVisitOccasionServices.FieldFilterOperation.Contains
+			Case IVisitOccasionServices.FieldFilterOperation.Contains, IVisitOccasionServices.FieldFilterOperation.StartsWith
 				Return " Like "
 			Case IVisitOccasionServices.FieldFilterOperation.Equals
 				Return " = "
