@@ -131,6 +131,32 @@ Public Class ProviderTests
         Assert.Equal("Sales", readSettings.HostFilterListAtWebPrebook.Single().Value)
     End Sub
 
+    ''' <summary>
+    ''' The old-visits list takes the visits signed in on an earlier day and still open, as the
+    ''' main window counts them; the today list's search takes names that start with the text.
+    ''' </summary>
+    <Fact>
+    Public Sub VisitLists_TakeTheDayAndTheNamePrefixTheyAskFor()
+        Dim visits As New Dictionary(Of String, VisitOccasion)
+        Run(Sub(s)
+                For Each name In {"Ann Older", "Annika Today", "Joanna Today"}
+                    Dim vo As New VisitOccasion With {.Visitor = SaveVisitor(s, name)}
+                    vo.LoginTime = New NullableDate(If(name.EndsWith("Older"), Date.Now.AddDays(-2), Date.Now))
+                    Provider.VisitOccasion.Save(s, vo)
+                    visits(name) = vo
+                Next
+            End Sub)
+        Dim names = Function(options As IVisitOccasionServices.GetListOptions)
+                        Dim result As List(Of VisitOccasion) = Nothing
+                        Run(Sub(s) result = Provider.VisitOccasion.GetList(New UserDefinedFieldSettings(), s, options))
+                        Return result.Where(Function(v) visits.ContainsKey(v.Visitor.FullName)).Select(Function(v) v.Visitor.FullName).ToArray()
+                    End Function
+        Assert.Equal({"Ann Older"}, names(New IVisitOccasionServices.GetListOptions With {.DateFilter = IVisitOccasionServices.DateFilterType.OldVisitOccasions}))
+        Assert.Equal({"Annika Today"}, names(New IVisitOccasionServices.GetListOptions With {
+            .DateFilter = IVisitOccasionServices.DateFilterType.DayVisitsFilter, .FieldFilter = IVisitOccasionServices.FieldFilterType.VisitorName,
+            .FieldFilterOp = IVisitOccasionServices.FieldFilterOperation.StartsWith, .FieldFilterValue = "Ann"}))
+    End Sub
+
     <Fact>
     Public Sub SoftDeletedRows_AreHiddenFromReads()
         Dim host As New Host With {.FullName = "Deleted Host"}
