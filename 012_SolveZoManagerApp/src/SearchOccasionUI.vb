@@ -51,7 +51,9 @@ Public Class SearchOccasionUI
 
     Protected Overrides Function GetSearchOptions() As IVisitOccasionServices.GetListOptions
         _options.GetImages = True
-        If txtSearch.Text <> String.Empty Then
+        ' Text the user typed (not the value the command came with, e.g. a host's name) is a
+        ' visitor-name search.
+        If txtSearch.Text <> _options.FieldFilterValueAsString Then
             _options.FieldFilter = IVisitOccasionServices.FieldFilterType.VisitorName
             _options.FieldFilterOp = IVisitOccasionServices.FieldFilterOperation.Contains
         End If

@@ -124,8 +124,7 @@ Public Class SignInPreebookFromList
             txtHostName.Items.AddRange(.Lists.GetHostList(True, Nothing))
         End With
 
-        ' Leaves the company of the last selected visitor in the field, which becomes the company
-        ' of every visitor checked in.
+        ' Leaves the company of the last selected visitor in the field.
         For Each objVisitorList As VisitorListUI.VisitorListViewItem In _objVisitorList.SelectedItems
             txtVisitorCompany.Text = objVisitorList.Visitor.Company
         Next
@@ -632,17 +631,12 @@ Public Class SignInPreebookFromList
             'sort visitor
             Call _visitor.SortByName()
 
-            ' A stored visitor is attached only if full name, typed company and ID number all
-            ' match. If the company field was changed away from the visitor's stored company,
-            ' Visitor stays unset and only the new name and company are sent.
+            ' Each selected visitor keeps its own stored record, matched by ID number; the typed
+            ' company is sent for a visitor that has none.
             For Each _objVisitor As Visitor In _visitor
-                If objVisitorList.Visitor.FullName.ToLower = _objVisitor.FullName.ToLower.Trim Then
-                    If _visitorCompany.ToLower = _objVisitor.Company.ToLower.Trim Then
-                        If objVisitorList.Visitor.ID.Number = _objVisitor.ID.Number Then
-                            _checkinRequest.Visitor = _objVisitor
-                            _checkinRequest.ImageSnapshot = _objVisitor.VisitorImage
-                        End If
-                    End If
+                If objVisitorList.Visitor.ID.Number = _objVisitor.ID.Number Then
+                    _checkinRequest.Visitor = _objVisitor
+                    _checkinRequest.ImageSnapshot = _objVisitor.VisitorImage
                 End If
             Next
 

@@ -16,6 +16,7 @@ Public Class StaffOccasionUI
         Dim options As New IVisitOccasionServices.GetListOptions()
         options.GetImages = True
         options.DateFilter = IVisitOccasionServices.DateFilterType.LoggedInStaff
+        options.Scope = IVisitOccasionServices.GetListOptions.ScopeType.LastLoggedInHost
         Return options
     End Function
 

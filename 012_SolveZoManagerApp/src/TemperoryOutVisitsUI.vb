@@ -96,7 +96,7 @@ Public Class TemperoryOutVisitsUI
 
     Protected Overrides Function GetOccasionListViewType() As OccasionListViewType
 
-        Return OccasionListViewType.TodaysOccasion
+        Return OccasionListViewType.OnLunchOccasion
 
     End Function
 

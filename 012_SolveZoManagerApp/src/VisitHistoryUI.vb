@@ -24,6 +24,9 @@ Public Class VisitHistoryUI
         options.DateFilter = BusinessServices.IVisitOccasionServices.DateFilterType.NoDateFilter
         ' vo must not be Nothing here; its ID number limits the list to this one visit occasion.
         options.VisitOccasionID = _vo.ID.Number
+        options.FieldFilter = BusinessServices.IVisitOccasionServices.FieldFilterType.OccasionID
+        options.FieldFilterOp = BusinessServices.IVisitOccasionServices.FieldFilterOperation.Equals
+        options.FieldFilterValue = _vo.ID.Number
 
         ' The history is loaded in the constructor, before the form is shown.
         VisitHistoryControl1.ShowLocationHistoryList(options)

@@ -483,6 +483,7 @@ Public Class VisitOccasionList
                 With ManagerApplication.Singleton.Commands
 
                     mnuActivatePrebooked.Visible = .ActivateOnHoldOccasion.Enabled AndAlso selectedItem.PrebookedTime.HasValue
+                    mnuLogIn.Visible = .LoginOnHoldOccasion.Enabled AndAlso selectedItem.PrebookedTime.HasValue
                     tsbActivatePrebooked.Enabled = .ActivateOnHoldOccasion.Enabled AndAlso selectedItem.PrebookedTime.HasValue
                     mnuPrintBadge.Visible = (ManagerApplication.Singleton.SelectedUser.IsSuperUser OrElse ManagerApplication.Singleton.AllowedUserCommandList.IsCommandAllowed(RoleCommand.UserRoleCommand.EnablePrint)) AndAlso CType(.ActivateOnHoldOccasion, AppCommand).Enabled AndAlso selectedItem.PrebookedTime.HasValue
                     tsbPrintBadge.Enabled = (ManagerApplication.Singleton.SelectedUser.IsSuperUser OrElse ManagerApplication.Singleton.AllowedUserCommandList.IsCommandAllowed(RoleCommand.UserRoleCommand.EnablePrint)) AndAlso CType(.ActivateOnHoldOccasion, AppCommand).Enabled AndAlso selectedItem.PrebookedTime.HasValue
@@ -575,7 +576,7 @@ Public Class VisitOccasionList
             tsbViewDetails.Enabled = onlyOneSelected AndAlso c.ViewVisitInfo.Enabled
             tsbVisitHistory.Enabled = onlyOneSelected
             mnuVisitView.Enabled = onlyOneSelected AndAlso c.ViewVisitInfo.Enabled
-            mnuLogIn.Visible = isOnLunch
+            mnuLogIn.Visible = isOnLunch OrElse (allIsPrebooked AndAlso c.LoginOnHoldOccasion.Enabled)
             ' This depends on tsbLogOut.Enabled set just above; in the prebooked view that is
             ' still False from the reset.
             tsbOnLunch.Enabled = Not isOnLunch AndAlso Not allIsPrebooked AndAlso tsbLogOut.Enabled
@@ -1237,8 +1238,18 @@ Public Class VisitOccasionList
         OnLunchSelected()
     End Sub
 
+    ''' <summary>
+    ''' Prebooked rows are signed in at once, without the activation dialogs; other rows come
+    ''' back from lunch.
+    ''' </summary>
     Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLogIn.Click
-        OnOffLunchSelected()
+        Dim onHoldList As VisitOccasion.List = GetOnHoldSelectedOccasions()
+        If onHoldList.Count > 0 Then
+            ManagerApplication.Singleton.Commands.LoginOnHoldOccasion.Execute(Me, onHoldList)
+            RaiseEvent RefreshList()
+        Else
+            OnOffLunchSelected()
+        End If
     End Sub
 
     Public Function IsSurveyActive() As Boolean

@@ -1216,6 +1216,12 @@ Friend Class SqlVisitOccasionServices
 				builder.AddWhereClause("starttime2 Is Not NULL ")
 				builder.AddWhereClause("endtime Is NULL ")
 				builder.AddWhereClause("preebookvisitdate Is NULL ")
+			Case IVisitOccasionServices.DateFilterType.LoggedInStaff
+				' Staff signed in and not out, as the status count takes them; the host-only
+				' rows (visitorid 0) come with the LastLoggedInHost scope.
+				builder.AddWhereClause("starttime2 Is Not NULL ")
+				builder.AddWhereClause("endtime Is NULL ")
+				builder.AddWhereClause("preebookvisitdate Is NULL ")
 			Case IVisitOccasionServices.DateFilterType.CurrentVisitInToday
 				' Open visits whose sign-in falls on the server's current calendar day.
 				builder.AddWhereClause("endtime Is NULL And  DATEDIFF(day, starttime2, GETDATE())=0")
@@ -1400,7 +1406,8 @@ Friend Class SqlVisitOccasionServices
 				clause = "uniqueGUID" & GetOperationString(options.FieldFilterOp) & "@uniqueGUID"
 				cmd.AddNamedParameter("uniqueGUID", options.FieldFilterValue.ToString())
 				builder.AddWhereClause(clause)
-			Case IVisitOccasionServices.FieldFilterType.VisitorID,
+			Case IVisitOccasionServices.FieldFilterType.OccasionID,
+				 IVisitOccasionServices.FieldFilterType.VisitorID,
 				 IVisitOccasionServices.FieldFilterType.HostID,
 				 IVisitOccasionServices.FieldFilterType.SourceMachineIN,
 				 IVisitOccasionServices.FieldFilterType.SourceMachineOut,
@@ -1453,6 +1460,8 @@ Friend Class SqlVisitOccasionServices
 
 			Case IVisitOccasionServices.FieldFilterType.VisitorLocation
 				clause = "locationid In (Select id FROM location WHERE " & GetFieldFilterColumn(options.FieldFilter) & GetOperationString(options.FieldFilterOp) & "@filterfieldvalue)"
+			Case IVisitOccasionServices.FieldFilterType.UserDefinedOnly
+				' No row filter: the emergency list takes every visit of its date filter.
 			' Free-text search over visitor, host and location columns and several columns of
 			' this table. Every column goes through Convert, and all comparisons use the one
 			' shared parameter.
@@ -1555,6 +1564,8 @@ Friend Class SqlVisitOccasionServices
 				Return FIELD_UDFTEXT3
 			Case IVisitOccasionServices.FieldFilterType.VisitorID
 				Return FIELD_VISITORID
+			Case IVisitOccasionServices.FieldFilterType.OccasionID
+				Return "id"
 			Case Else
 				Throw New System.ArgumentOutOfRangeException("filterField")
 		End Select

@@ -1,4 +1,4 @@
-Imports System.Reflection
+﻿Imports System.Reflection
 Imports Alnovik.ApplicationFramework
 Imports Alnovik.BusinessServices
 Imports SolveZo.BusinessObjects
@@ -351,9 +351,19 @@ Public MustInherit Class SolveZoApplicationBase
         Return service.Result
     End Function
 
+    ''' <summary>
+    ''' The user's own locations and those of the user's groups. A superuser, and a user whose
+    ''' scope names no location, may use every location.
+    ''' </summary>
     Public Function GetAllowedLocationList(ByVal user As User) As AllowedLocationList
         Dim service As New BsUserLocationGetAllowedLocationList(user)
         service.Execute()
+        For Each grp As Group In GetAllowedGroupList(user)
+            service.Result.AddRange(GetAllowedLocationList(grp).Where(Function(l) Not service.Result.IsLocationAllowed(l)).ToList())
+        Next
+        If user.IsSuperUser OrElse service.Result.Count = 0 Then
+            service.Result.AddRange(GetLocations().Where(Function(l) Not service.Result.IsLocationAllowed(l)).ToList())
+        End If
         Return service.Result
     End Function
 

@@ -32,7 +32,7 @@ Public Class ReceptionTests
         Dim failure As Exception = Nothing
         Dim idle As EventHandler =
             Sub(s, e)
-                Dim dlg As T = OpenForm(Of T)()
+                Dim dlg As T = Application.OpenForms.OfType(Of T)().LastOrDefault()
                 If answered OrElse dlg Is Nothing OrElse Not dlg.Visible Then Return
                 answered = True
                 Try
@@ -59,11 +59,35 @@ Public Class ReceptionTests
         Return dlg.Controls.OfType(Of TableLayoutPanel)().Single().Controls.OfType(Of TextBox)().ToArray()
     End Function
 
-    Private Shared Sub CheckIn(ByVal app As ManagerApplication, ByVal visitor As String, ByVal host As String)
-        Dim request As New BsApplicationCheckin.CheckinRequest With {.NewVisitorName = visitor, .NewHostName = host,
-            .LocationID = app.SelectedLocationID, .IsSendNotificationToHost = False}
+    Private Shared Sub CheckIn(ByVal app As ManagerApplication, ByVal visitor As String, ByVal host As String, Optional ByVal company As String = "", Optional ByVal staff As Boolean = False)
+        Dim request As New BsApplicationCheckin.CheckinRequest With {.NewVisitorName = visitor, .NewHostName = host, .NewVisitorCompany = company,
+            .IsStaffLogon = staff, .LocationID = app.SelectedLocationID, .IsSendNotificationToHost = False}
         Call New BsApplicationCheckin(request).Execute()
     End Sub
+
+    ''' <summary>
+    ''' Selects the one row of the page's list whose visit matches.
+    ''' </summary>
+    Private Shared Sub SelectOnly(ByVal page As Control, ByVal match As Func(Of VisitOccasion, Boolean))
+        For Each row As VisitOccasionListViewControl.OccasionListViewReportItem In Find(Of ListView)(ListOf(page), "lvwOccasions").Items
+            row.Selected = match(row.Occasion)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Shows the page and selects every row of its list.
+    ''' </summary>
+    Private Shared Function SelectAll(ByVal app As ManagerApplication, ByVal provider As Alnovik.ApplicationFramework.PageManager.IPageProvider) As Control
+        ' RefreshList is a Shared event: the pages of the earlier runs in this process still
+        ' listen to it, on their own threads. The test shows the page again itself.
+        GetType(VisitOccasionList).GetField("RefreshListEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
+        app.Pages.TryShowPage(provider)
+        Dim page As Control = DirectCast(app.Pages.ActivePage, Control)
+        For Each row As ListViewItem In Find(Of ListView)(ListOf(page), "lvwOccasions").Items
+            row.Selected = True
+        Next
+        Return page
+    End Function
 
     <Fact>
     Public Sub SignIn_VisitShowsInActiveAndTodaysLists()
@@ -278,6 +302,169 @@ Public Class ReceptionTests
                 Dim visits As List(Of VisitOccasion) = ListOf(app.Pages.ActivePage).CurrentList.ToList()
                 Assert.Equal(2, visits.Count)
                 Assert.All(visits, Sub(vo) Assert.Equal(kept.ID.Number, vo.Visitor.ID.Number))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Locations_TheSuperuserGetsEveryLocation_ListTabsAndQuickAddGroup()
+        WithMainWindow(
+            Sub(app)
+                CheckIn(app, "Anna Visitor", "Hugo Host")
+                Call New BsLocationSave(New Location With {.LocationName = "Annex"}).Execute()
+                app.SetSelectedUser(app.SelectedUser)
+                app.Pages.TryShowPage(ActiveVisitsUI.Provider)
+                Assert.Equal(2, DirectCast(app.Pages.ActivePage, Control).Controls.Find("pnlControl", True).First().Controls.OfType(Of TabControl)().Single().TabCount)
+                Answering(Of QuickAddGroupUI)(
+                    Sub(dlg)
+                        Find(Of TextBox)(dlg, "txtGroupVisitor").Text = "Bo Visitor" & vbCrLf & "Cy Visitor"
+                        Dim host As SolveZo.Common.HostNameTextboxDT = Find(Of SolveZo.Common.HostNameTextboxDT)(dlg, "txtHostName")
+                        host.Focus()
+                        Dim until As Date = Now.AddSeconds(10)
+                        Do While host.GetDataTable() Is Nothing AndAlso Now < until
+                            Application.DoEvents()
+                        Loop
+                        host.Text = "Hugo Host"
+                        Find(Of Button)(dlg, "btnPrebook").PerformClick()
+                        Assert.Equal(DialogResult.OK, dlg.DialogResult)
+                    End Sub,
+                    Sub() app.Commands.QuickAddGroup.Execute(app.MainForm))
+                app.Pages.TryShowPage(OnHoldVisitsUI.Provider)
+                Assert.Equal({"Bo Visitor", "Cy Visitor"}, ListOf(app.Pages.ActivePage).CurrentList.Select(Function(v) v.Visitor.FullName).OrderBy(Function(n) n))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub VisitInfoAndHistory_ShowTheSelectedVisit()
+        WithMainWindow(
+            Sub(app)
+                CheckIn(app, "Anna Visitor", "Hugo Host")
+                CheckIn(app, "Bo Visitor", "Ina Host")
+                For Each name As String In {"Anna Visitor", "Bo Visitor"}
+                    app.Pages.TryShowPage(ActiveVisitsUI.Provider)
+                    Dim page As Control = DirectCast(app.Pages.ActivePage, Control)
+                    SelectOnly(page, Function(vo) vo.Visitor.FullName = name)
+                    Item(page, "tsbViewDetails").PerformClick()
+                    Dim info As VisitInfoUI = OpenForm(Of VisitInfoUI)()
+                    Assert.Equal(name, Find(Of Control)(info, "txtVisitorName").Text)
+                    info.Close()
+                    Answering(Of VisitHistoryUI)(
+                        Sub(dlg)
+                            Dim row As ListViewItem = Find(Of ListView)(dlg, "lvwHosts").Items.Cast(Of ListViewItem)().Single()
+                            Assert.Equal(If(name = "Anna Visitor", "Hugo Host", "Ina Host"), row.SubItems(5).Text)
+                            dlg.Close()
+                        End Sub,
+                        Sub() Item(page, "tsbVisitHistory").PerformClick())
+                Next
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TemporarilyOut_DeleteRemovesTheEntries()
+        WithMainWindow(
+            Sub(app)
+                CheckIn(app, "Anna Visitor", "Hugo Host")
+                CheckIn(app, "Bo Visitor", "Hugo Host")
+                app.Pages.TryShowPage(ActiveVisitsUI.Provider)
+                app.Commands.OnLunch.Execute(app.MainForm, ListOf(app.Pages.ActivePage).CurrentList, VisitOccasion.SourceType.Panel, False, "SolveZo")
+                Dim page As Control = SelectAll(app, TemperoryOutVisitsUI.Provider)
+                Assert.True(Item(page, "tsbDelete").Visible)
+                Answering(Of Form)(Sub(question) question.DialogResult = DialogResult.Yes, Sub() Item(page, "tsbDelete").PerformClick())
+                app.Pages.TryShowPage(TemperoryOutVisitsUI.Provider)
+                Assert.Empty(ListOf(app.Pages.ActivePage).CurrentList)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StaffList_ShowsTheStaffTheStatusCounts()
+        WithMainWindow(
+            Sub(app)
+                CheckIn(app, "", "Hugo Host", staff:=True)
+                CheckIn(app, "", "Ina Host", staff:=True)
+                Dim count As New BsOccasionGetVisitStatusCount(New IVisitOccasionServices.GetVisitStatusCountOptions)
+                count.Execute()
+                Assert.Equal(2, count.Result.StaffLoggedInCount)
+                app.Commands.ViewStaffLoggedIn.Execute(app.MainForm)
+                Assert.Equal({"Hugo Host", "Ina Host"}, ListOf(app.Pages.ActivePage).CurrentList.Select(Function(v) v.Host.FullName).OrderBy(Function(n) n))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SearchHost_FromTheList_FindsTheHostsVisits()
+        WithMainWindow(
+            Sub(app)
+                CheckIn(app, "Anna Visitor", "Hugo Host")
+                CheckIn(app, "Bo Visitor", "Hugo Host")
+                CheckIn(app, "Cy Visitor", "Ina Host")
+                app.Pages.TryShowPage(ActiveVisitsUI.Provider)
+                Dim page As Control = DirectCast(app.Pages.ActivePage, Control)
+                SelectOnly(page, Function(vo) vo.Visitor.FullName = "Anna Visitor")
+                Item(page, "mnuVisitSearchHost").PerformClick()
+                Assert.IsType(Of SearchOccasionUI)(app.Pages.ActivePage)
+                Assert.Equal({"Anna Visitor", "Bo Visitor"}, ListOf(app.Pages.ActivePage).CurrentList.Select(Function(v) v.Visitor.FullName).OrderBy(Function(n) n))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PrebookedList_LoginSignsTheSelectedIn()
+        WithMainWindow(
+            Sub(app)
+                For Each name As String In {"Anna Visitor", "Bo Visitor"}
+                    app.Pages.TryShowPage(SignInOnHoldUI.ConcreteProvider)
+                    Find(Of Control)(DirectCast(app.Pages.ActivePage, Control), "txtVisitorName").Text = name
+                    DirectCast(app.Pages.ActivePage, SignInOnHoldUI).SignIn()
+                Next
+                Dim page As Control = SelectAll(app, OnHoldVisitsUI.Provider)
+                Dim login As ToolStripItem = Item(page, "mnuLogIn")
+                Assert.True(login.Available OrElse login.Visible)
+                login.PerformClick()
+                app.Pages.TryShowPage(OnHoldVisitsUI.Provider)
+                Assert.Empty(ListOf(app.Pages.ActivePage).CurrentList)
+                app.Pages.TryShowPage(ActiveVisitsUI.Provider)
+                Assert.Equal(2, ListOf(app.Pages.ActivePage).CurrentList.Count)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PrebookFromTheVisitorRegister_KeepsEachVisitorsRecord()
+        WithMainWindow(
+            Sub(app)
+                CheckIn(app, "Anna Visitor", "Hugo Host", "ACME")
+                CheckIn(app, "Bo Visitor", "Hugo Host", "Globex")
+                app.Commands.ViewVisitorList.Execute(app.MainForm)
+                Dim page As VisitorListUI = Assert.IsType(Of VisitorListUI)(app.Pages.ActivePage)
+                For Each row As ListViewItem In Find(Of ListView)(page, "lvwVisitors").Items
+                    row.Selected = True
+                Next
+                Answering(Of SignInPreebookFromList)(
+                    Sub(dlg)
+                        Find(Of Control)(dlg, "txtHostName").Text = "Hugo Host"
+                        Find(Of Button)(dlg, "btnOk").PerformClick()
+                    End Sub,
+                    Sub() Item(page, "tsbPrebook").PerformClick())
+                Dim search As New BsVisitorGetSearchList(New IVisitorServices.GetListOptions With {.LocationID = "0"})
+                search.Execute()
+                Assert.Equal(2, search.Result.Count)
+                app.Pages.TryShowPage(OnHoldVisitsUI.Provider)
+                Dim visits As List(Of VisitOccasion) = ListOf(app.Pages.ActivePage).CurrentList.OrderBy(Function(v) v.Visitor.FullName).ToList()
+                Assert.Equal({"ACME", "Globex"}, visits.Select(Function(v) v.Visitor.Company))
+                Assert.Equal(search.Result.Select(Function(v) v.ID.Number).OrderBy(Function(n) n), visits.Select(Function(v) v.Visitor.ID.Number).OrderBy(Function(n) n))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ImportPrebooked_TheSampleFile_TakesTheDefaultValidTime()
+        WithMainWindow(
+            Sub(app)
+                CheckIn(app, "Anna Visitor", "Hugo Host")
+                Using dlg As New ImportPrebookedListUI
+                    Assert.Equal(2, dlg.Import(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TestData", "prebooked.csv")))
+                End Using
+                app.Pages.TryShowPage(OnHoldVisitsUI.Provider)
+                Find(Of CheckBox)(DirectCast(app.Pages.ActivePage, Control), "chkViewToDaysPrebooked").Checked = False
+                Dim visits As List(Of VisitOccasion) = ListOf(app.Pages.ActivePage).CurrentList.OrderBy(Function(v) v.Visitor.FullName).ToList()
+                Assert.Equal({"Anna Visitor", "Bo Visitor"}, visits.Select(Function(v) v.Visitor.FullName))
+                Assert.Equal("Hugo Host", visits(0).Host.FullName)
+                Assert.All(visits, Sub(v) Assert.Equal(v.PrebookedTime.Value.Date.AddMinutes(23 * 60 + 59), v.ValidToTime.Value))
             End Sub)
     End Sub
 
