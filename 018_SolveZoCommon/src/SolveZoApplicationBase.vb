@@ -1,4 +1,4 @@
-﻿Imports System.Reflection
+Imports System.Reflection
 Imports Alnovik.ApplicationFramework
 Imports Alnovik.BusinessServices
 Imports SolveZo.BusinessObjects
