@@ -367,7 +367,7 @@ Public Class ReceptionTests
                 app.Pages.TryShowPage(ActiveVisitsUI.Provider)
                 app.Commands.OnLunch.Execute(app.MainForm, ListOf(app.Pages.ActivePage).CurrentList, VisitOccasion.SourceType.Panel, False, "SolveZo")
                 Dim page As Control = SelectAll(app, TemperoryOutVisitsUI.Provider)
-                Assert.True(Item(page, "tsbDelete").Visible)
+                Assert.True(Item(page, "tsbDelete").Available)
                 Answering(Of Form)(Sub(question) question.DialogResult = DialogResult.Yes, Sub() Item(page, "tsbDelete").PerformClick())
                 app.Pages.TryShowPage(TemperoryOutVisitsUI.Provider)
                 Assert.Empty(ListOf(app.Pages.ActivePage).CurrentList)
