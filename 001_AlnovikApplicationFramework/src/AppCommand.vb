@@ -18,7 +18,7 @@ Public MustInherit Class AppCommand
         Set(ByVal value As Boolean)
             _enabled = value
             For Each c In _controls
-                c.Enabled = value
+                OnControlThread(c, Sub() c.Enabled = value)
             Next
         End Set
     End Property
@@ -33,10 +33,19 @@ Public MustInherit Class AppCommand
         Set(ByVal value As Boolean)
             _available = value
             For Each c In _controls
-                c.Visible = value
+                OnControlThread(c, Sub() c.Visible = value)
             Next
         End Set
     End Property
+
+    ''' <summary>
+    ''' Sets a bound control on the thread that owns it: a command's state may change on a
+    ''' worker (the status manager's timer).
+    ''' </summary>
+    Private Shared Sub OnControlThread(ByVal control As Object, ByVal setter As Action)
+        Dim owner As Control = If(TypeOf control Is ToolStripItem, DirectCast(control, ToolStripItem).Owner, TryCast(control, Control))
+        If owner IsNot Nothing AndAlso owner.IsHandleCreated AndAlso owner.InvokeRequired Then owner.BeginInvoke(setter) Else setter()
+    End Sub
 
     ''' <summary>
     ''' Binds a control or tool strip item: its Click runs the command.

@@ -83,9 +83,12 @@ Public MustInherit Class CommonApplication
     ''' <summary>
     ''' Whether the application is the activated (foreground) one: one of its windows is the
     ''' active window, or holds the keyboard focus where no window manager marks one active.
+    ''' Asked from another thread (a timer's), the windows are asked on their own thread.
     ''' </summary>
     Public Overridable ReadOnly Property IsApplicationActivated() As Boolean
         Get
+            If MainForm Is Nothing OrElse Not MainForm.IsHandleCreated Then Return False
+            If MainForm.InvokeRequired Then Return CBool(MainForm.Invoke(New Func(Of Boolean)(Function() IsApplicationActivated)))
             Return Form.ActiveForm IsNot Nothing OrElse Application.OpenForms.Cast(Of Form)().Any(Function(f) f.ContainsFocus)
         End Get
     End Property
