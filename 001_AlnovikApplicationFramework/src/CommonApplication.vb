@@ -56,6 +56,8 @@ Public MustInherit Class CommonApplication
         End Get
     End Property
 
+    Private _isApplicationActivated As Boolean
+
     Public Property MainForm() As Form
         Get
             Return _mainForm
@@ -83,15 +85,18 @@ Public MustInherit Class CommonApplication
     ''' <summary>
     ''' Whether the application is the activated (foreground) one: one of its windows is the
     ''' active window, or holds the keyboard focus where no window manager marks one active.
-    ''' Asked from another thread (a timer's), the windows are asked on their own thread.
+    ''' It is taken on the windows' own thread whenever it idles, so that a timer's thread can read it.
     ''' </summary>
     Public Overridable ReadOnly Property IsApplicationActivated() As Boolean
         Get
-            If MainForm Is Nothing OrElse Not MainForm.IsHandleCreated Then Return False
-            If MainForm.InvokeRequired Then Return CBool(MainForm.Invoke(New Func(Of Boolean)(Function() IsApplicationActivated)))
-            Return Form.ActiveForm IsNot Nothing OrElse Application.OpenForms.Cast(Of Form)().Any(Function(f) f.ContainsFocus)
+            Return _isApplicationActivated
         End Get
     End Property
+
+    Private Sub TakeApplicationActivated(ByVal sender As Object, ByVal e As EventArgs)
+        _isApplicationActivated = Form.ActiveForm IsNot Nothing OrElse
+            Application.OpenForms.Cast(Of Form)().Any(Function(f) Not f.InvokeRequired AndAlso f.ContainsFocus)
+    End Sub
 
     ''' <summary>
     ''' Names the folders and the provider settings file of the application.
@@ -138,7 +143,13 @@ Public MustInherit Class CommonApplication
 
         MainForm = CreateNewMainDialog()
         OnMainFormCreated()
-        Application.Run(MainForm)
+        AddHandler Application.Idle, AddressOf TakeApplicationActivated
+        Try
+            Application.Run(MainForm)
+        Finally
+            RemoveHandler Application.Idle, AddressOf TakeApplicationActivated
+            _isApplicationActivated = False
+        End Try
     End Sub
 
     ''' <summary>

@@ -171,6 +171,11 @@ Public Class KioskTests
         _app.LocalSettings.ActivateStartScreenAtKiosk = True
         Try
             OpenKiosk()
+            ' The cache thread reads the visitors' ID numbers a moment after the start.
+            For i = 1 To 200
+                If Field(Of Object)("_visitorHostList") IsNot Nothing Then Exit For
+                Threading.Thread.Sleep(50)
+            Next
             Run("btnBack_Click", Nothing, EventArgs.Empty)
             Invoke(Field(Of StartPageUI)("_startPage"), GetType(StartPageUI), "pbVisitor_Click", Nothing, EventArgs.Empty)
             Field(Of Control)("udfVisitorIDNumber").Text = "800101-1234"
