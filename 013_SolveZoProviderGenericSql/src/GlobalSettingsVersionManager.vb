@@ -104,6 +104,13 @@ Partial Public Class GlobalSettingsVersionManager
 		With _globalSettings.VisitorScreenLanguage
 			If .LanguageList.Count = 0 Then .LanguageList.AddRange({.AddMissingLanguage(VisitorScreenLanguageSettings.LANGID_SWE), .AddMissingLanguage(VisitorScreenLanguageSettings.LANGID_ENG)})
 		End With
+		' It starts from the default badge layout too, which step 10 makes the standard badge's.
+		If _globalSettings.GlobalVersion = 0 AndAlso _globalSettings.BatchPrintSettings.ControlInfoList.Count = 0 Then
+			Dim layout As New SolveZo.BusinessObjects.BatchPrintSettingsDefault With {.TextFieldVistorText = "Visitor", .LabelVistorNameText = "Visitor name",
+				.TextFieldCompanyText = "Company", .LabelVistorCompanyText = "Visitor company", .TextFieldHostText = "Host", .LabelVistorHostNameText = "Host name", .DateText = "Date"}
+			layout.LoadDeafult()
+			_globalSettings.BatchPrintSettings.ControlInfoList.AddRange(layout.ControlInfoList)
+		End If
 
 		Dim updated As Boolean = False
 

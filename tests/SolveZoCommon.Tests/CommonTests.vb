@@ -118,6 +118,13 @@ Public Class CommonTests
     End Sub
 
     <Fact>
+    Public Sub NewDatabase_TheStandardBadgeDrawsTheVisitsNames()
+        Dim app = NewApplication()
+        Dim badge = BadgeHandler.GetStandardBadge(app.GlobalSettings, app.LocalSettings, "")
+        Assert.Equal({"Visitor.FullName", "Visitor.Company", "Host.FullName"}, badge.BadgePrintSetting.ControlInfoList.Where(Function(c) c.DBColumnMapping <> "").Select(Function(c) c.DBColumnMapping))
+    End Sub
+
+    <Fact>
     Public Sub GlobalSettings_AreReloaded_OnlyAfterAnotherPcSavedThem()
         Dim app = NewApplication()
         Dim loaded = app.GlobalSettings
