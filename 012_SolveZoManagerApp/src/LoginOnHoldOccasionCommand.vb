@@ -9,6 +9,11 @@ Imports SolveZo.Common
 Public Class LoginOnHoldOccasionCommand
     Inherits ManageOccasionCommandBase
 
+    ''' <summary>
+    ''' True while a scanned code of a prebooked visit runs the command.
+    ''' </summary>
+    Public ByScanCode As Boolean
+
 
     Protected Overrides Sub ManageOccasionList(ByVal list As VisitOccasion.List)
 
@@ -25,12 +30,12 @@ Public Class LoginOnHoldOccasionCommand
 
 
             ' An empty badge id is passed in place of a remembered one. The badge prints only
-            ' when the local settings say so for visits activated by scan code (the main window's
-            ' barcode runs this command) and a printer is configured for it.
+            ' when a printer is configured for it, and for a scanned code (the main window's
+            ' barcode) when the local settings say so for visits activated by scan code.
             Dim badge As Badge = BadgeHandler.GetStandardBadge(app.GlobalSettings,
                                                             app.LocalSettings,
                                                             "")
-            If app.LocalSettings.IsPrintBadgeIfPrebookVisitorActivateByScanCodeOn AndAlso Not app.LocalSettings.DoNotPrintBadgeIfPrebookVisitorActivateByScanCodeOn AndAlso
+            If (Not ByScanCode OrElse (app.LocalSettings.IsPrintBadgeIfPrebookVisitorActivateByScanCodeOn AndAlso Not app.LocalSettings.DoNotPrintBadgeIfPrebookVisitorActivateByScanCodeOn)) AndAlso
                BadgeHandler.HasPrinter(ManagerApplication.Singleton.LocalSettings, badge.ID) Then
                 app.Commands.PrintBadge.Execute(Me, vo, badge, False)
             End If

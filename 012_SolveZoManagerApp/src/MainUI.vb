@@ -457,7 +457,11 @@ Partial Public Class MainUI
             .FieldFilterOp = SolveZo.BusinessServices.IVisitOccasionServices.FieldFilterOperation.Equal, .FieldFilterValue = barcode}
         Dim bs As New SolveZo.BusinessServices.BsOccasionGetList(ManagerApplication.Singleton.GlobalSettings.UserDefinedFields, options)
         bs.Execute()
-        ManagerApplication.Singleton.Commands.LoginOnHoldOccasion.Execute(Me, bs.Result)
+        With ManagerApplication.Singleton.Commands.LoginOnHoldOccasion
+            .ByScanCode = True
+            .Execute(Me, bs.Result)
+            .ByScanCode = False
+        End With
     End Sub
 
 #End Region
