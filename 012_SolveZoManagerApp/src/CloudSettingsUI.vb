@@ -168,11 +168,12 @@ Public Class CloudSettingsUI
 
 
                     For Each Loc As Location In objLoc
-                        objMsgSetting.Add(GetMessageSetting(Loc.ID.Number))
+                        Dim locationSetting As MessagingSetting = GetMessageSetting(Loc.ID.Number)
+                        If locationSetting IsNot Nothing Then objMsgSetting.Add(locationSetting)
                     Next
 
                     ' The whole list is replaced, so settings for locations the service does not
-                    ' return are dropped.
+                    ' return, or that have none, are dropped.
                     Me.GlobalSettings.HostMessagingSettings = objMsgSetting
                 End If
 
@@ -193,7 +194,7 @@ Public Class CloudSettingsUI
     Private Function GetMessageSetting(ByVal LocationId As Long) As MessagingSetting
         Dim objMsgSetting As MessagingSetting
         ' This is Nothing when the location has no messaging setting; the repair is then skipped
-        ' and Nothing is returned.
+        ' and Nothing is returned, which the caller leaves out of the list.
         objMsgSetting = (From msg In Me.GlobalSettings.HostMessagingSettings Where msg.LocationID = LocationId).FirstOrDefault
 
         'Repair bad sms data (Bug #14818) Ubuntu - Cloud - SMS API: "An Invalid URL was supplied." in Manager not updated at Cloud

@@ -303,6 +303,14 @@ Public MustInherit Class SolveZoApplicationBase
         _allowedUserCommandList = GetAllowedCommandList(user, "__user")
         _allowedAdminCommandList = GetAllowedCommandList(user, "__admin")
         _allowedLocationList = GetAllowedLocationList(user)
+        ' The signed-in user may use the locations of the user's groups too. A superuser, and a user
+        ' whose scope names no location, may use every location.
+        For Each grp As Group In GetAllowedGroupList(user)
+            _allowedLocationList.AddRange(GetAllowedLocationList(grp).Where(Function(l) Not _allowedLocationList.IsLocationAllowed(l)).ToList())
+        Next
+        If user.IsSuperUser OrElse _allowedLocationList.Count = 0 Then
+            _allowedLocationList.AddRange(GetLocations().Where(Function(l) Not _allowedLocationList.IsLocationAllowed(l)).ToList())
+        End If
         CommandManagerBase.WriteUserLog(user, UserLog.UserLogActions.UserLogin, UserLog.UserLogTypes.User, "user", user.ID.Number, user.UserName)
     End Sub
 
@@ -352,19 +360,9 @@ Public MustInherit Class SolveZoApplicationBase
         Return service.Result
     End Function
 
-    ''' <summary>
-    ''' The user's own locations and those of the user's groups. A superuser, and a user whose
-    ''' scope names no location, may use every location.
-    ''' </summary>
     Public Function GetAllowedLocationList(ByVal user As User) As AllowedLocationList
         Dim service As New BsUserLocationGetAllowedLocationList(user)
         service.Execute()
-        For Each grp As Group In GetAllowedGroupList(user)
-            service.Result.AddRange(GetAllowedLocationList(grp).Where(Function(l) Not service.Result.IsLocationAllowed(l)).ToList())
-        Next
-        If user.IsSuperUser OrElse service.Result.Count = 0 Then
-            service.Result.AddRange(GetLocations().Where(Function(l) Not service.Result.IsLocationAllowed(l)).ToList())
-        End If
         Return service.Result
     End Function
 

@@ -368,7 +368,7 @@ Public Class AdministrationTests
                             Find(Of TextBox)(dlg, "txtCompanyName").Text = "ACME"
                             Find(Of TextBox)(dlg, "txtContactPerson").Text = "Anna"
                             Find(Of TextBox)(dlg, "txtContactEmail").Text = "anna@example.org"
-                            Find(Of CheckBox)(dlg, "chkAutoFillSmsSetting").Checked = False
+                            Find(Of CheckBox)(dlg, "chkAutoFillSmsSetting").Checked = True
                             OnDialog(Of Form)(Sub() Press(dlg, "btnOK"), Sub(message) message.Close())
                         End Sub)
                     Assert.Equal(1L, app.GlobalSettings.CloudCompanySettings.ID)
