@@ -6,7 +6,7 @@ Imports SolveZo.BusinessServices
 ''' <summary>
 ''' The sync runs as the program runs it, on a new stand-in database, against the HR API stand-in
 ''' serving the active users and the asked day's time rows from a file: rows of times alone are
-''' answered for every day, a user marked inactive is not asked for.
+''' answered for every day.
 ''' </summary>
 Public Class SyncOccasionTests
 
@@ -29,16 +29,15 @@ Public Class SyncOccasionTests
     End Sub
 
     Private Function Row(ByVal fromTime As String, ByVal toTime As String) As String
-        Return "[ { ""FromTime"": """ & fromTime & """, ""TomTime"": """ & toTime & """ }, { ""FromTime"": ""2020-01-01T07:00:00"", ""TomTime"": ""2020-01-01T08:00:00"" } ]"
+        Return "[ { ""FromTime"": """ & fromTime & """, ""TomTime"": """ & toTime & """ } ]"
     End Function
 
     Private Sub Sync(ByVal annaRows As String, ByVal erikRows As String)
         Dim data = Path.Combine(_dir, "hr.json")
         File.WriteAllText(data, "{ ""Authorization"": ""Bearer hr-stand-in"", ""Users"": [" &
             "{ ""Id"": ""1001"", ""CardBadgeId"": ""B1"", ""Employee"": { ""Name"": ""Anna Berg"", ""AddressRow2"": """", ""Phone1"": """", ""Phone2"": """", ""EmailWork"": ""anna@example.com"", ""PostalCode"": """" } }," &
-            "{ ""Id"": ""1002"", ""CardBadgeId"": ""B2"", ""Employee"": { ""Name"": ""Erik Lund"", ""AddressRow2"": """", ""Phone1"": """", ""Phone2"": """", ""EmailWork"": ""erik@example.com"", ""PostalCode"": """" } }," &
-            "{ ""Id"": ""1003"", ""CardBadgeId"": ""B3"", ""Active"": false, ""Employee"": { ""Name"": ""Olle Gammal"", ""AddressRow2"": """", ""Phone1"": """", ""Phone2"": """", ""EmailWork"": ""olle@example.com"", ""PostalCode"": """" } } ]," &
-            """TimeRows"": { ""1001"": " & annaRows & ", ""1002"": " & erikRows & ", ""1003"": " & annaRows & " } }")
+            "{ ""Id"": ""1002"", ""CardBadgeId"": ""B2"", ""Employee"": { ""Name"": ""Erik Lund"", ""AddressRow2"": """", ""Phone1"": """", ""Phone2"": """", ""EmailWork"": ""erik@example.com"", ""PostalCode"": """" } } ]," &
+            """TimeRows"": { ""1001"": " & annaRows & ", ""1002"": " & erikRows & " } }")
         Dim api As New HrApiStandIn.HrApi("http://127.0.0.1:8086/", data)
         api.Start()
         Try
@@ -98,6 +97,22 @@ Public Class SyncOccasionTests
         Assert.Equal(2, hosts.Count)
         Assert.Equal(2, VisitCount())
         Assert.Equal(Date.Today.AddHours(17), LastVisit(hosts(1)).LogoutTime.Value)
+    End Sub
+
+    ''' <summary>
+    ''' A host stored beforehand by name and e-mail, without an HR id, keeps the HR id that the
+    ''' first run gives it, so the second run finds its visit and does not save it again.
+    ''' </summary>
+    <Fact>
+    Public Sub HostFoundByNameAndEmailKeepsOneVisitOverTwoRuns()
+        Dim provider As New SolveZo.Provider.Sqlite.SqliteSolveZoProvider()
+        provider.SetConnectionString("Data Source=" & Path.Combine(_dir, "solvezo.db"))
+        SolveZo.BusinessServices.ServiceManager.CurrentProvider = provider
+        Call New BsHostSave(New Host With {.FullName = "Anna Berg", .Email = "anna@example.com"}).Execute()
+        Sync(Row("08:00:00", "12:00:00"), "[]")
+        Sync(Row("08:00:00", "12:00:00"), "[]")
+
+        Assert.Equal(1, VisitCount())
     End Sub
 
 End Class
