@@ -296,7 +296,8 @@ Public Class MailMessage
             ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls11 Or SecurityProtocolType.Tls12
         Catch ex As Exception
         End Try
-        Dim url As String = "https://login.microsoftonline.com/" & TenantID & "/oauth2/v2.0/token"
+        ' The sign-in service's address comes from the environment setting SolveZo_SignInAddress, if set.
+        Dim url As String = If(Environment.GetEnvironmentVariable("SolveZo_SignInAddress"), "https://login.microsoftonline.com/") & TenantID & "/oauth2/v2.0/token"
         Dim request As HttpWebRequest = DirectCast(HttpWebRequest.Create(url), HttpWebRequest)
         Try
             ' The 5000 ms limit covers both the request and the response. A timeout ends in the
