@@ -143,6 +143,7 @@ Public Class ActivateOnHoldOccasionCommand
 
                 Dim activaterequest = New BsApplicationActivateOnHoldVisit(vo, VisitOccasion.SourceType.SOFTWAREAPP, app.GlobalSettings, app.LocalSettings, app.GDPRSettings)
                 session.ExecuteService(activaterequest)
+                CommandManagerBase.WriteUserLog(UserLog.UserLogActions.SignIn, {vo})
 
                 ' The no-notification flag is set only after the activation request has
                 ' executed.

@@ -29,6 +29,7 @@ Public Class ImportPrebookedListUI
         Dim gs As SolveZoGlobalSettings = app.GlobalSettings
         Dim svc As New BsOccasionListSave(_visits, False, String.Empty, False, False, False, gs.BookingIDFormat, gs.BookingIDPINFormat)
         svc.Execute()
+        SolveZo.Common.CommandManagerBase.WriteUserLog(UserLog.UserLogActions.Prebook, _visits)
     End Sub
 
     Protected Overrides Sub ShowFileFormatInfo()

@@ -25,6 +25,7 @@ Public Class LoginOnHoldOccasionCommand
 
             Dim activaterequest = New BsApplicationActivateOnHoldVisit(vo, VisitOccasion.SourceType.SOFTWAREAPP, app.GlobalSettings, app.LocalSettings, app.GDPRSettings)
             session.ExecuteService(activaterequest)
+            CommandManagerBase.WriteUserLog(UserLog.UserLogActions.SignIn, {vo})
             app.Commands.SendHostMail.Execute(Me, vo)
             app.Commands.SendHostSMS.Execute(Me, vo)
 

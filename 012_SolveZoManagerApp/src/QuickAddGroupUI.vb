@@ -264,6 +264,7 @@ Public Class QuickAddGroupUI
                 Dim csItem As New BsOccasionListSave(occasionList, True, "Group Visit", rad1stSend.Checked, chkHostMsg.Checked, chkVisitorMsg.Checked, _globalSetting.BookingIDFormat, _globalSetting.BookingIDPINFormat)
                 Dim ss As New Alnovik.BusinessServices.ServiceSession
                 ss.ExecuteService(csItem)
+                CommandManagerBase.WriteUserLog(UserLog.UserLogActions.Prebook, occasionList)
                 Me.DialogResult = DialogResult.OK
             End If
 

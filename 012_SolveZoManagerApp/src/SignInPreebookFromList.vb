@@ -722,6 +722,7 @@ Public Class SignInPreebookFromList
             ' If this throws, the loop ends and visitors earlier in the selection stay checked in.
             _serviceSession.ExecuteService(_checkin)
             Dim _vo As VisitOccasion = _checkin.SavedOccasion
+            CommandManagerBase.WriteUserLog(If(_isPreebook, UserLog.UserLogActions.Prebook, UserLog.UserLogActions.SignIn), {_vo})
 
 
             _newVos.Add(_vo)

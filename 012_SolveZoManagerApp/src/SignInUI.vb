@@ -335,6 +335,7 @@ Partial Public Class SignInUI
         Dim session As New ServiceSession
         session.ExecuteService(checkin)
         Dim vo As VisitOccasion = checkin.SavedOccasion
+        CommandManagerBase.WriteUserLog(If(request.IsOnHoldRequest, UserLog.UserLogActions.Prebook, UserLog.UserLogActions.SignIn), {vo})
         Dim cmds As SolveZoCommandManager = ManagerApplication.Singleton.Commands
         If PageType() = PageTypes.SignIn AndAlso cmbBadge.SelectedItem IsNot Nothing AndAlso
             DirectCast(cmbBadge.SelectedItem, Badge).BadgeType <> BatchPrintSettings.BadgeTypes.DoNotPrint Then

@@ -33,7 +33,7 @@ Public Class CommandManagerBase
         Call New BsUserLogSave(entry).Execute()
     End Sub
 
-    Friend Shared Sub WriteUserLog(ByVal action As UserLog.UserLogActions, ByVal occasions As IEnumerable(Of VisitOccasion))
+    Public Shared Sub WriteUserLog(ByVal action As UserLog.UserLogActions, ByVal occasions As IEnumerable(Of VisitOccasion))
         Dim app As SolveZoApplicationBase = SolveZoApplicationBase.Singleton
         For Each vo As VisitOccasion In occasions
             WriteUserLog(If(app Is Nothing, Nothing, app.SelectedUser), action, UserLog.UserLogTypes.VisitOccasion, "visitoccasion", vo.ID.Number, vo.Visitor.FullName)

@@ -328,6 +328,24 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
+    Public Sub UserLog_HoldsTheSignInAndPrebookOfTheManagersPages()
+        WithMainWindow(
+            Sub(app)
+                Dim visits As New List(Of VisitOccasion)
+                For Each provider As Alnovik.ApplicationFramework.PageManager.IPageProvider In {SignInUI.Provider, SignInOnHoldUI.ConcreteProvider}
+                    app.Pages.TryShowPage(provider)
+                    Find(Of Control)(app.Pages.ActivePage, "txtVisitorName").Text = "Anna Visitor"
+                    visits.Add(DirectCast(app.Pages.ActivePage, SignInUI).SignIn())
+                Next
+                Dim log As New BsUserLogGetList()
+                log.Execute()
+                Dim rows = log.Result.Where(Function(l) l.TableName = "visitoccasion")
+                Assert.Equal({"SignIn", "Prebook"}, rows.Select(Function(l) l.LogAction.ToString()))
+                Assert.Equal(visits.Select(Function(v) v.ID.Number), rows.Select(Function(l) l.TableID))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub NewLocations_GetAKioskScreenTab()
         WithMainWindow(
             Sub(app)
