@@ -49,7 +49,6 @@ Public Class BsOccasionListSave
         For Each occasion As VisitOccasion In _occasionList
             If groupVisit IsNot Nothing Then
                 occasion.GroupVisitID = groupVisit.ID.Number
-                occasion.GroupName = _groupName
             End If
             If _bookingIDFormat Then
                 occasion.PinCode = New BsApplicationCheckin().GetPinCode(_bookingIDPINFormat)
