@@ -68,6 +68,7 @@ Public Class SearchOccasionUI
     Protected Overrides Sub LocalizePage(ByVal strings As ManagerStringTable)
         MyBase.LocalizePage(strings)
         hdrInfo.InfoHeaderText = strings.StartPageUI_lnkSearchOccasions
+        hdrInfo.InfoText = strings.ApplyMacros(strings.SearchOccasionUI_hdrInfoInfoTextLine)
     End Sub
 
     Private Sub txtSearch_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtSearch.KeyDown

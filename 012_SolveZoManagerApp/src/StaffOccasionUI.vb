@@ -20,6 +20,12 @@ Public Class StaffOccasionUI
         Return options
     End Function
 
+    Protected Overrides Sub LocalizePage(ByVal strings As ManagerStringTable)
+        MyBase.LocalizePage(strings)
+        hdrInfo.InfoHeaderText = strings.StaffOccasionUI_hdrInfoInfoHeaderText
+        hdrInfo.InfoText = strings.ApplyMacros(strings.StaffOccasionUI_hdrInfoInfoTextLine)
+    End Sub
+
     Protected Overrides Function GetOccasionListViewType() As OccasionListViewType
         Return OccasionListViewType.LoggedInStaffOccasion
     End Function

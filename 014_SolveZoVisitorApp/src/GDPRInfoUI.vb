@@ -45,7 +45,7 @@ Public Class GDPRInfoUI
         If WebBrowser1.Document Is Nothing Then
             ' A WebBrowser without an engine (Mono) opens no document: the notice is shown as
             ' plain text in the browser's place instead.
-            If _plainText Is Nothing Then _plainText = New Label With {.Bounds = WebBrowser1.Bounds, .Anchor = WebBrowser1.Anchor, .BackColor = Color.White} : ShadowPanel1.Controls.Add(_plainText) : _plainText.BringToFront()
+            If _plainText Is Nothing Then _plainText = New Label With {.Bounds = WebBrowser1.Bounds, .Anchor = WebBrowser1.Anchor, .BackColor = Color.White, .UseMnemonic = False} : ShadowPanel1.Controls.Add(_plainText) : _plainText.BringToFront()
             _plainText.Text = Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(text, "<[^>]*>", String.Empty)).Trim()
         Else
             WebBrowser1.Document.OpenNew(False)

@@ -1012,6 +1012,7 @@ Public Class ManagerStringTable
     Public SearchOccasionUI_GroupSummaryTextTotalDuration As String = String.Empty
     Public SearchOccasionUI_GroupSummaryTextTotalUnique As String = String.Empty
     Public SearchOccasionUI_GroupSummaryTextTotalVisits As String = String.Empty
+    Public SearchOccasionUI_hdrInfoInfoTextLine As String = String.Empty
     Public SelectLocationBasedMessagingTemplateUI_Text As String = String.Empty
     Public SelectLocationBasedMessagingTemplateUI_lblExistingTemplate As String = String.Empty
     Public SelectLocationUI_lblTitle As String = String.Empty
@@ -1100,6 +1101,8 @@ Public Class ManagerStringTable
     Public SingleSelectQuestionTypeUI_lblQuestionText As String = String.Empty
     Public SingleSelectQuestionTypeUI_lblQuestionType As String = String.Empty
     Public SingleSelectQuestionTypeUI_lblVertical As String = String.Empty
+    Public StaffOccasionUI_hdrInfoInfoHeaderText As String = String.Empty
+    Public StaffOccasionUI_hdrInfoInfoTextLine As String = String.Empty
     Public StartPageUI_InfoHeaderText As String = String.Empty
     Public StartPageUI_lblAdministration As String = String.Empty
     Public StartPageUI_lblPrebookVisit As String = String.Empty

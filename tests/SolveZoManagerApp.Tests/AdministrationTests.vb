@@ -413,4 +413,22 @@ Public Class AdministrationTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Group_DeletePromptCaptionHoldsNoPlaceholder()
+        WithMainWindow(
+            Sub(app)
+                Call New BsGroupSaveAll(New Group With {.GroupName = "Front desk"}, New AllowedUserList).Execute()
+                app.Pages.TryShowPage(UserFunctionUI.Provider)
+                Dim tabs As TabControl = Find(Of TabControl)(app.Pages.ActivePage, "tabUserFunction")
+                tabs.SelectedTab = tabs.TabPages("tbpgGroups")
+                Dim page As GroupPage = Find(Of GroupPage)(tabs, "lstGroupPage")
+                Find(Of ListView)(page, "lvwGroups").Items(0).Selected = True
+                OnDialog(Of Form)(Sub() Press(page, "btnRemove"),
+                    Sub(dlg)
+                        Assert.DoesNotContain("%s", dlg.Text)
+                        dlg.Close()
+                    End Sub)
+            End Sub)
+    End Sub
+
 End Class

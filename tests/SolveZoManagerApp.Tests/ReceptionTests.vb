@@ -468,4 +468,17 @@ Public Class ReceptionTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub StaffAndSearchPages_ShowTheirHeaderTexts()
+        WithMainWindow(
+            Sub(app)
+                For Each provider As Alnovik.ApplicationFramework.PageManager.IPageProvider In {StaffOccasionUI.Provider, New SearchOccasionUI.ProviderClass(Nothing)}
+                    app.Pages.TryShowPage(provider)
+                    Dim header As PageHeader = Find(Of PageHeader)(DirectCast(app.Pages.ActivePage, Control), "hdrInfo")
+                    Assert.DoesNotContain(header.InfoHeaderText, {"_header", ""})
+                    Assert.DoesNotContain(header.InfoText, {"_text", ""})
+                Next
+            End Sub)
+    End Sub
+
 End Class

@@ -427,7 +427,8 @@ Public Class KioskTests
         AddHandler visitor.Tick, Sub()
                                      Dim page = Field(Of GDPRInfoUI)("_mGDPRInfoPage")
                                      If page Is Nothing OrElse Not page.Visible Then Return
-                                     shown.AddRange(FindAll(page).OfType(Of Label)().Select(Function(l) l.Text))
+                                     ' What each label draws: one that takes mnemonics drops each "&".
+                                     shown.AddRange(FindAll(page).OfType(Of Label)().Select(Function(l) If(l.UseMnemonic, l.Text.Replace("&", ""), l.Text)))
                                      Member(Of Button)(page, "btnAgree").PerformClick()
                                  End Sub
         visitor.Start()
