@@ -26,6 +26,7 @@ Public Class ActiveVisitsUI
     Protected Overrides Sub LocalizePage(ByVal strings As ManagerStringTable)
         MyBase.LocalizePage(strings)
         hdrInfo.InfoHeaderText = strings.StartPageUI_lnkViewCurrentlyLoggedIn
+        hdrInfo.InfoText = strings.ApplyMacros(strings.ActiveVisitsUI_hdrInfoInfoTextLine)
     End Sub
 
     Protected Overrides Function GetOccasionListViewType() As OccasionListViewType

@@ -17,6 +17,7 @@ Public Class ManagerStringTable
     Public ActivateOnHoldOccasionCommand_UserConfirmSingle As String = String.Empty
     Public ActivateSyncPcUI_lblInfoText As String = String.Empty
     Public ActivateSyncPcUI_lvwcolSyncPc As String = String.Empty
+    Public ActiveVisitsUI_hdrInfoInfoTextLine As String = String.Empty
     Public AddEditUserGroupUI_Text As String = String.Empty
     Public AddEditUserGroupUI_chkMobileUserOnly As String = String.Empty
     Public AddEditUserGroupUI_lblGroupName As String = String.Empty

@@ -493,10 +493,10 @@ Public Class ReceptionTests
     End Sub
 
     <Fact>
-    Public Sub StaffAndSearchPages_ShowTheirHeaderTexts()
+    Public Sub ActiveStaffAndSearchPages_ShowTheirHeaderTexts()
         WithMainWindow(
             Sub(app)
-                For Each provider As Alnovik.ApplicationFramework.PageManager.IPageProvider In {StaffOccasionUI.Provider, New SearchOccasionUI.ProviderClass(Nothing)}
+                For Each provider As Alnovik.ApplicationFramework.PageManager.IPageProvider In {ActiveVisitsUI.Provider, StaffOccasionUI.Provider, New SearchOccasionUI.ProviderClass(Nothing)}
                     app.Pages.TryShowPage(provider)
                     Dim header As PageHeader = Find(Of PageHeader)(DirectCast(app.Pages.ActivePage, Control), "hdrInfo")
                     Assert.DoesNotContain(header.InfoHeaderText, {"_header", ""})
