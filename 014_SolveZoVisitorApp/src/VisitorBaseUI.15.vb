@@ -19,7 +19,7 @@ Partial Public Class VisitorBaseUI
                 ' Blank data and data starting with "VL" are ignored here.
                 If Me._localSettings.ActivateIDScanFunctionAtKiosk AndAlso Not data.StartsWith("VL") AndAlso data.Trim() <> String.Empty Then
                     ' A scan on the start page opens the visitor page first, as a badge scan does.
-                    If _startPage IsNot Nothing AndAlso _startPage.Visible Then ShowVisitorPage()
+                    If _startPage IsNot Nothing AndAlso _startPage.Visible Then _startPage.Visible = False : ShowVisitorPage()
                     ' This branch applies only when the prebooked list is hidden and the ID mask
                     ' contains at least one dash and something besides dashes. In every other case
                     ' the scan is used as it arrives.

@@ -187,6 +187,7 @@ Public Class KioskTests
             ' Back on the start page, the ID scanner sends the next visitor's number.
             Assert.True(Field(Of Control)("_startPage").Visible)
             Scan("SolveZo_Pipe_Manager_IDScan_VLKiosk", "900202-5678")
+            Assert.False(Field(Of Control)("_startPage").Visible)
             Assert.Equal("Ola Ident", Field(Of TextBox)("txtVisitorName").Text)
             Run("btnAccept_Click", Nothing, EventArgs.Empty)
             Assert.NotNull(LastVisit("Ola Ident", "o.starttime2"))
