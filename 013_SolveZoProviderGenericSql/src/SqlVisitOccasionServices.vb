@@ -2478,7 +2478,7 @@ Friend Class SqlVisitOccasionServices
 
 		' Same row shape as GetLastByHostID but for a visitor. Rows that were closed at or
 		' after vaildtotime are excluded.
-		Query = "SELECT TOP(1) * FROM visitoccasion WHERE isrowdeleted = 0 AND (endtime Is Null Or endtime < vaildtotime) And (visitorid = @visitorid)"
+		Query = "SELECT TOP(1) * FROM visitoccasion WHERE isrowdeleted = 0 AND (endtime Is Null Or endtime < vaildtotime) And (visitorid = @visitorid) ORDER BY id DESC"
 
 		Dim cmd As SqlTransactionCommand = New SqlTransactionCommand(session.Transaction, _provider)
 		cmd.QueryText = Query

@@ -472,6 +472,30 @@ Public Class KioskTests
     End Sub
 
     <Fact>
+    Public Sub J16_SignOutEndsTheSignedInVisitAndNotALaterPrebooking()
+        AddHost("Olle Out")
+        Dim booked = Prebook("Stig Signout", "Olle Out", 120)
+        _app.LocalSettings.ActivateManuallySignOutAtKiosk = True
+        Try
+            OpenKiosk()
+            SignIn("Stig Signout", "Olle Out")
+            Dim signedIn = CLng(LastVisit("Stig Signout", "o.id"))
+            Assert.Equal(Visit(booked, "visitorid"), Visit(signedIn, "visitorid"))
+
+            Run("ShowSignoutPage", False)
+            Dim page = Field(Of SignoutUI)("_signoutPage")
+            Dim names = Member(Of Alnovik.ApplicationFramework.AutoCompleteTextBox)(page, "txtVisitorName")
+            names.Text = names.Items.OfType(Of VisitorHost)().First(Function(v) v.VisitorFullName = "Stig Signout").ToString()
+            Invoke(page, GetType(SignoutUI), "btnSignout_Click", Nothing, EventArgs.Empty)
+
+            Assert.NotNull(Visit(signedIn, "endtime"))
+            Assert.Null(Visit(booked, "endtime"))
+        Finally
+            _app.LocalSettings.ActivateManuallySignOutAtKiosk = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J17_StaffClocksInAndOutByEmployeeNumber()
         AddHost("Stina Staff", "S-17")
         _app.LocalSettings.ActivateStaffModule = True
