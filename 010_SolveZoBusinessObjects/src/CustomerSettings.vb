@@ -146,6 +146,7 @@ Public Class PassageSystemSettings
         Model4 = Arx
         RcoRCardM5 = Rco
         RcoFL80 = Rco
+        Onguard = Rco
         RCOSetting = Rco
         RcoSystemSetting = Rco
         RcoRCardM5SystemSetting = Rco

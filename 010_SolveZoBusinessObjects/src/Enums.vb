@@ -182,9 +182,11 @@ Public Enum GDPRLegalStates
     Consent
     LegitimateInterests
     ' Names the callers use; most stand for the same values as those above.
+    Annonymize = Consent
     PersonConsentActive = Consent
     PersonConsentInactive = LegitimateInterests
     LegalInterest = LegitimateInterests
+    Delete = LegitimateInterests
 End Enum
 
 ''' <summary>

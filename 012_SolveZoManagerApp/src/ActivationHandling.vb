@@ -67,7 +67,7 @@ Public Class ActivateOnHoldOccasionCommand
         ' CreateVirtualCard set and a non-zero visitor id. If creation fails, a warning is
         ' shown and the method returns before any occasion is activated.
         If app.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso
-           app.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Rco AndAlso
+           app.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Onguard AndAlso
            app.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable AndAlso
            app.GlobalSettings.RcoRCardM5SystemSetting.CreateVirtualCard AndAlso
            VisitorId <> 0 Then
@@ -94,7 +94,7 @@ Public Class ActivateOnHoldOccasionCommand
         ' virtual card's pin and id. Any dialog result other than Yes keeps the earlier
         ' values.
         If app.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso
-           app.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Rco AndAlso
+           app.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Onguard AndAlso
            app.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable AndAlso
            app.GlobalSettings.RcoRCardM5SystemSetting.ActivatePhisicalCard AndAlso VisitorId <> 0 Then
 

@@ -553,14 +553,14 @@ Partial Public Class VisitorBaseUI
             If request.GDPRState Then
                 'if annonymized get information 
 
-                Dim gdpruleData As GDPRRule = _mGDPRSettings.GDPRRuleList.Where(Function(a) a.GDPRLegalState = GDPRLegalStates.Consent).FirstOrDefault
+                Dim gdpruleData As GDPRRule = _mGDPRSettings.GDPRRuleList.Where(Function(a) a.GDPRLegalState = GDPRLegalStates.Annonymize).FirstOrDefault
                 If Not gdpruleData Is Nothing Then
                     request.GDPRDeleteDays = GDPRSettings.GetHistoryDeleteDays(gdpruleData.DeletePeriod)
                 End If
 
 
             Else
-                Dim gdpruleData As GDPRRule = _mGDPRSettings.GDPRRuleList.Where(Function(a) a.GDPRLegalState = GDPRLegalStates.LegitimateInterests).FirstOrDefault
+                Dim gdpruleData As GDPRRule = _mGDPRSettings.GDPRRuleList.Where(Function(a) a.GDPRLegalState = GDPRLegalStates.Delete).FirstOrDefault
 
                 If Not gdpruleData Is Nothing Then
                     request.GDPRDeleteDays = GDPRSettings.GetHistoryDeleteDays(gdpruleData.DeletePeriod)
