@@ -187,6 +187,7 @@ Public Class KioskTests
             ' Back on the start page, the ID scanner sends the next visitor's number.
             Assert.True(Field(Of Control)("_startPage").Visible)
             Scan("SolveZo_Pipe_Manager_IDScan_VLKiosk", "900202-5678")
+            Assert.False(Field(Of Control)("_startPage").Visible)
             Assert.Equal("Ola Ident", Field(Of TextBox)("txtVisitorName").Text)
             Run("btnAccept_Click", Nothing, EventArgs.Empty)
             Assert.NotNull(LastVisit("Ola Ident", "o.starttime2"))
@@ -466,6 +467,30 @@ Public Class KioskTests
             Invoke(page, GetType(SignoutUI), "btnSignout_Click", Nothing, EventArgs.Empty)
 
             Assert.NotNull(LastVisit("Otto Outgoing", "o.endtime"))
+        Finally
+            _app.LocalSettings.ActivateManuallySignOutAtKiosk = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J16_SignOutEndsTheSignedInVisitAndNotALaterPrebooking()
+        AddHost("Olle Out")
+        Dim booked = Prebook("Stig Signout", "Olle Out", 120)
+        _app.LocalSettings.ActivateManuallySignOutAtKiosk = True
+        Try
+            OpenKiosk()
+            SignIn("Stig Signout", "Olle Out")
+            Dim signedIn = CLng(LastVisit("Stig Signout", "o.id"))
+            Assert.Equal(Visit(booked, "visitorid"), Visit(signedIn, "visitorid"))
+
+            Run("ShowSignoutPage", False)
+            Dim page = Field(Of SignoutUI)("_signoutPage")
+            Dim names = Member(Of Alnovik.ApplicationFramework.AutoCompleteTextBox)(page, "txtVisitorName")
+            names.Text = names.Items.OfType(Of VisitorHost)().First(Function(v) v.VisitorFullName = "Stig Signout").ToString()
+            Invoke(page, GetType(SignoutUI), "btnSignout_Click", Nothing, EventArgs.Empty)
+
+            Assert.NotNull(Visit(signedIn, "endtime"))
+            Assert.Null(Visit(booked, "endtime"))
         Finally
             _app.LocalSettings.ActivateManuallySignOutAtKiosk = False
         End Try
