@@ -1,3 +1,4 @@
+Imports Newtonsoft.Json.Linq
 Imports SolveZo.BusinessObjects
 Imports SolveZo.BusinessServices
 Imports SolveZo.Common
@@ -349,18 +350,19 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
-    Public Sub Cloud_CompanyRegisteredAndLocationsSynced()
+    Public Sub Cloud_CompanyRegisteredAndAVisitSyncedByTheSyncLoop()
         Dim folder As String = Path.Combine(Path.GetTempPath(), "cloud_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
-        Dim cloud As New CloudApiStandIn.CloudApi("http://127.0.0.1:8097/", Path.Combine(folder, "messages.txt"))
+        Dim cloud As New CloudApiStandIn.CloudApi("http://127.0.0.1:19220/", Path.Combine(folder, "messages.txt"))
         cloud.Start()
         Try
             WithMainWindow(
                 Sub(app)
-                    BsAsyncUpdateAPIurlLastSyncRowVersion.UpdateSyncRowVersion(0, "http://127.0.0.1:8097", "100")
+                    BsAsyncUpdateAPIurlLastSyncRowVersion.UpdateSyncRowVersion(0, "http://127.0.0.1:19220", "100")
                     For Each name As String In {"Annex", "Hall"}
                         Call New BsLocationSave(New Location With {.LocationName = name}).Execute()
                     Next
+                    app.Commands.CheckIn.Execute(New WalkIn With {.Name = "Anna Visitor"})
                     app.Pages.TryShowPage(CloudSettingsUI.Provider)
                     OnDialog(Of EditCloudSettingsUI)(Sub() Press(DirectCast(app.Pages.ActivePage, Control), "btnEdit"),
                         Sub(dlg)
@@ -368,17 +370,25 @@ Public Class AdministrationTests
                             Find(Of TextBox)(dlg, "txtCompanyName").Text = "ACME"
                             Find(Of TextBox)(dlg, "txtContactPerson").Text = "Anna"
                             Find(Of TextBox)(dlg, "txtContactEmail").Text = "anna@example.org"
+                            Find(Of CheckBox)(dlg, "chkActiveCloudNSMS").Checked = True
                             Find(Of CheckBox)(dlg, "chkAutoFillSmsSetting").Checked = True
                             OnDialog(Of Form)(Sub() Press(dlg, "btnOK"), Sub(message) message.Close())
                         End Sub)
                     Assert.Equal(1L, app.GlobalSettings.CloudCompanySettings.ID)
-                    Assert.Equal(ResponseTypes.CloudIdNotAvailable, CloudManager.SaveCompany(New CloudCompanySetting With {.CloudID = "acme"}).ResponseType)
-                    Dim manager As New CloudManager(app.GlobalSettings.CloudCompanySettings)
-                    Assert.Equal(ResponseTypes.Success, manager.Update(app.GlobalSettings).ResponseType)
-                    manager.Commit(app.GlobalSettings)
-                    Dim last As New BsAsyncGetLastSyncRowVersion()
-                    last.Execute()
-                    Assert.Equal(app.GetLocations().Count, CInt(last.Result.Location))
+                    Dim visits As Func(Of JToken) =
+                        Function()
+                            Try
+                                Return JObject.Parse(File.ReadAllText(Path.Combine(folder, "messages.txt.cloud.json"))).SelectToken("Tables.acme.visitoccasion")
+                            Catch ex As Exception
+                                Return Nothing
+                            End Try
+                        End Function
+                    Dim until As Date = Date.Now.AddSeconds(60)
+                    While visits() Is Nothing AndAlso Date.Now < until
+                        Threading.Thread.Sleep(500)
+                    End While
+                    Dim visit As JProperty = Assert.Single(Assert.IsType(Of JObject)(visits()).Properties())
+                    Assert.Equal(Environment.MachineName, CStr(visit.Value("sourcecomputername")), ignoreCase:=True)
                 End Sub)
         Finally
             cloud.Stop()

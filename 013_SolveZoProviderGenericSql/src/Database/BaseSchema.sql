@@ -48,3 +48,5 @@ CREATE TABLE [dbo].[binaryconfigdata](
  [configversion] [int] NULL)
 /*EXECUTE*/
 INSERT INTO [dbo].[xmlconfigdata] ([configkey], [configparentkey], [configdata], [lastupdated], [configversion]) VALUES (N'globalsettings', NULL, N'<SolveZoGlobalSettings />', GETDATE(), 0)
+/*EXECUTE*/
+INSERT INTO [dbo].[xmlconfigdata] ([configkey], [configparentkey], [configdata], [lastupdated], [configversion]) VALUES (N'cloudsync', NULL, NULL, GETDATE(), 0)
