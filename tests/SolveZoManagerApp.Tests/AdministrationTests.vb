@@ -281,7 +281,6 @@ Public Class AdministrationTests
                 Find(Of ListView)(page, "lvwGroups").Items(0).Selected = True
                 enter("btnEdit", "Back office", "tspSelectnone")
                 group = app.GetGroups().Single(Function(g) g.GroupName = "Back office")
-                Assert.Equal("Back office", group.GroupName)
                 Assert.Empty(app.GetAllowedLocationList(group))
             End Sub)
     End Sub
