@@ -316,6 +316,7 @@ Public Class ReceptionTests
                 Assert.Equal(2, DirectCast(app.Pages.ActivePage, Control).Controls.Find("pnlControl", True).First().Controls.OfType(Of TabControl)().Single().TabCount)
                 Answering(Of QuickAddGroupUI)(
                     Sub(dlg)
+                        Find(Of TextBox)(dlg, "txtGroupname").Text = "Board meeting"
                         Find(Of TextBox)(dlg, "txtGroupVisitor").Text = "Bo Visitor" & vbCrLf & "Cy Visitor"
                         Dim host As SolveZo.Common.HostNameTextboxDT = Find(Of SolveZo.Common.HostNameTextboxDT)(dlg, "txtHostName")
                         host.Focus()
@@ -330,29 +331,6 @@ Public Class ReceptionTests
                     Sub() app.Commands.QuickAddGroup.Execute(app.MainForm))
                 app.Pages.TryShowPage(OnHoldVisitsUI.Provider)
                 Assert.Equal({"Bo Visitor", "Cy Visitor"}, ListOf(app.Pages.ActivePage).CurrentList.Select(Function(v) v.Visitor.FullName).OrderBy(Function(n) n))
-            End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub QuickAddGroup_EveryVisitKeepsTheTypedGroupName()
-        WithMainWindow(
-            Sub(app)
-                CheckIn(app, "Anna Visitor", "Hugo Host")
-                Answering(Of QuickAddGroupUI)(
-                    Sub(dlg)
-                        Find(Of TextBox)(dlg, "txtGroupname").Text = "Board meeting"
-                        Find(Of TextBox)(dlg, "txtGroupVisitor").Text = "Bo Visitor" & vbCrLf & "Cy Visitor"
-                        Dim host As SolveZo.Common.HostNameTextboxDT = Find(Of SolveZo.Common.HostNameTextboxDT)(dlg, "txtHostName")
-                        host.Focus()
-                        Dim until As Date = Now.AddSeconds(10)
-                        Do While host.GetDataTable() Is Nothing AndAlso Now < until
-                            Application.DoEvents()
-                        Loop
-                        host.Text = "Hugo Host"
-                        Find(Of Button)(dlg, "btnPrebook").PerformClick()
-                    End Sub,
-                    Sub() app.Commands.QuickAddGroup.Execute(app.MainForm))
-                app.Pages.TryShowPage(OnHoldVisitsUI.Provider)
                 Assert.Equal({"Board meeting", "Board meeting"}, ListOf(app.Pages.ActivePage).CurrentList.Select(Function(v) v.GroupName))
             End Sub)
     End Sub

@@ -452,41 +452,21 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J16_SignOutEndsTheVisit()
+    Public Sub J16_SignOutEndsTheSignedInVisitAndNotALaterPrebooking()
         AddHost("Olga Out")
+        Dim booked = Prebook("Otto Outgoing", "Olga Out", 120)
         _app.LocalSettings.ActivateManuallySignOutAtKiosk = True
         Try
             OpenKiosk()
             SignIn("Otto Outgoing", "Olga Out")
-            Assert.Null(LastVisit("Otto Outgoing", "o.endtime"))
+            Dim signedIn = CLng(LastVisit("Otto Outgoing", "o.id"))
+            Assert.Equal(Visit(booked, "visitorid"), Visit(signedIn, "visitorid"))
+            Assert.Null(Visit(signedIn, "endtime"))
 
             Run("ShowSignoutPage", False)
             Dim page = Field(Of SignoutUI)("_signoutPage")
             Dim names = Member(Of Alnovik.ApplicationFramework.AutoCompleteTextBox)(page, "txtVisitorName")
             names.Text = names.Items.OfType(Of VisitorHost)().First(Function(v) v.VisitorFullName = "Otto Outgoing").ToString()
-            Invoke(page, GetType(SignoutUI), "btnSignout_Click", Nothing, EventArgs.Empty)
-
-            Assert.NotNull(LastVisit("Otto Outgoing", "o.endtime"))
-        Finally
-            _app.LocalSettings.ActivateManuallySignOutAtKiosk = False
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub J16_SignOutEndsTheSignedInVisitAndNotALaterPrebooking()
-        AddHost("Olle Out")
-        Dim booked = Prebook("Stig Signout", "Olle Out", 120)
-        _app.LocalSettings.ActivateManuallySignOutAtKiosk = True
-        Try
-            OpenKiosk()
-            SignIn("Stig Signout", "Olle Out")
-            Dim signedIn = CLng(LastVisit("Stig Signout", "o.id"))
-            Assert.Equal(Visit(booked, "visitorid"), Visit(signedIn, "visitorid"))
-
-            Run("ShowSignoutPage", False)
-            Dim page = Field(Of SignoutUI)("_signoutPage")
-            Dim names = Member(Of Alnovik.ApplicationFramework.AutoCompleteTextBox)(page, "txtVisitorName")
-            names.Text = names.Items.OfType(Of VisitorHost)().First(Function(v) v.VisitorFullName = "Stig Signout").ToString()
             Invoke(page, GetType(SignoutUI), "btnSignout_Click", Nothing, EventArgs.Empty)
 
             Assert.NotNull(Visit(signedIn, "endtime"))
