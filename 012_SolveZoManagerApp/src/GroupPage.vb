@@ -139,7 +139,7 @@ Public Class GroupPage
             mesg = ManagerApplication.Singleton.Resources.Strings.ApplyMacros(ManagerApplication.Singleton.Resources.Strings.UserFunctionUI_TextDeleteGroupQuestion, GroupItem.GroupName)
         End If
 
-        If ManagerApplication.Singleton.Resources.ShowQuestionYesNo(mesg, ManagerApplication.Singleton.Resources.Strings.HostListUI_TextConfirmDelete) Then
+        If ManagerApplication.Singleton.Resources.ShowQuestionYesNo(mesg, ManagerApplication.Singleton.Resources.Strings.TextConfirmDelete) Then
             ' Selected IDs are joined with commas. For example, groups 3, 7 and 12 give "3,7,12"
             ' once the trailing comma is trimmed.
             Dim groupIDsStr As String = String.Empty

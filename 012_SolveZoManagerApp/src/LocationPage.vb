@@ -171,7 +171,7 @@ Public Class LocationPage : Implements ILocalizable
                 dialogMsg = ManagerApplication.Singleton.Resources.Strings.ApplyMacros(ManagerApplication.Singleton.Resources.Strings.UserFunctionUI_TextDeleteLocationQuestion, selectedLocation.LocationName)
             End If
 
-            If ManagerApplication.Singleton.Resources.ShowQuestionYesNo(dialogMsg, ManagerApplication.Singleton.Resources.Strings.HostListUI_TextConfirmDelete) Then
+            If ManagerApplication.Singleton.Resources.ShowQuestionYesNo(dialogMsg, ManagerApplication.Singleton.Resources.Strings.TextConfirmDelete) Then
 
                 Dim strLocationsIdList As String = String.Empty
                 Dim foundCurrentLocation As Boolean = False

@@ -207,7 +207,7 @@ Public Class UserPage
         End If
         If ManagerApplication.Singleton.Resources.ShowQuestionYesNo( _
                 strMsg, _
-                ManagerApplication.Singleton.Resources.Strings.HostListUI_TextConfirmDelete) Then
+                ManagerApplication.Singleton.Resources.Strings.TextConfirmDelete) Then
             Try
                 Me.Cursor = Cursors.WaitCursor
                 ManagerApplication.Singleton.BeginTimelyOperation(True)
@@ -250,7 +250,7 @@ Public Class UserPage
         strMsg = ManagerApplication.Singleton.Resources.Strings.ApplyMacros(strMsg, Me.lvwUsers.Items.Count & " users")
 
         If ManagerApplication.Singleton.Resources.ShowQuestionYesNo(strMsg, _
-            ManagerApplication.Singleton.Resources.Strings.HostListUI_TextConfirmDelete) Then
+            ManagerApplication.Singleton.Resources.Strings.TextConfirmDelete) Then
             Try
                 Me.Cursor = Cursors.WaitCursor
                 ManagerApplication.Singleton.BeginTimelyOperation(True)
