@@ -116,12 +116,13 @@ namespace Solvezo.caltenoAppService
                     {
                         Host h = hostList.Where(a => a.FullName.Equals(ev.Host.FullName) && a.Email.Equals(ev.Host.Email)).FirstOrDefault();
                         // A host matched by name and email gets the HR ID only when it has none,
-                        // so an existing ExternalID is never overwritten; the host is saved with it,
+                        // so an existing ExternalID is never overwritten; the columns the import maps
+                        // are saved with it (not the picture, which the host list is read without),
                         // so the next run finds the host and its visits by it.
                         if (h.ExternalID == null || h.ExternalID == "")
                         {
                             h.ExternalID = ev.Host.ExternalID;
-                            new BsHostSave(h).Execute();
+                            new BsHostRcoImportMappedFieldSave(h).Execute();
                         }
                         vo = voList.Where(a => (a.Host.ExternalID == ev.Host.ExternalID && a.LoginTime.Value == ev.LoginTime.Value)).FirstOrDefault();
                         if (vo != null)

@@ -61,11 +61,15 @@ Public Class SyncOccasionTests
     End Function
 
     Private Function VisitCount() As Integer
+        Return CInt(Scalar("SELECT count(*) FROM visitoccasion"))
+    End Function
+
+    Private Function Scalar(ByVal sql As String) As Object
         Using con As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Path.Combine(_dir, "solvezo.db"))
             con.Open()
             Using cmd = con.CreateCommand()
-                cmd.CommandText = "SELECT count(*) FROM visitoccasion"
-                Return CInt(cmd.ExecuteScalar())
+                cmd.CommandText = sql
+                Return cmd.ExecuteScalar()
             End Using
         End Using
     End Function
@@ -101,18 +105,21 @@ Public Class SyncOccasionTests
 
     ''' <summary>
     ''' A host stored beforehand by name and e-mail, without an HR id, keeps the HR id that the
-    ''' first run gives it, so the second run finds its visit and does not save it again.
+    ''' first run gives it, so the second run finds its visit and does not save it again; its
+    ''' picture stays as it was, byte for byte.
     ''' </summary>
     <Fact>
     Public Sub HostFoundByNameAndEmailKeepsOneVisitOverTwoRuns()
         Dim provider As New SolveZo.Provider.Sqlite.SqliteSolveZoProvider()
         provider.SetConnectionString("Data Source=" & Path.Combine(_dir, "solvezo.db"))
         SolveZo.BusinessServices.ServiceManager.CurrentProvider = provider
-        Call New BsHostSave(New Host With {.FullName = "Anna Berg", .Email = "anna@example.com"}).Execute()
+        Call New BsHostSave(New Host With {.FullName = "Anna Berg", .Email = "anna@example.com", .HostImage = New Drawing.Bitmap(2, 2)}).Execute()
+        Dim picture = Scalar("SELECT hostimage FROM host")
         Sync(Row("08:00:00", "12:00:00"), "[]")
         Sync(Row("08:00:00", "12:00:00"), "[]")
 
         Assert.Equal(1, VisitCount())
+        Assert.Equal(picture, Scalar("SELECT hostimage FROM host"))
     End Sub
 
 End Class
