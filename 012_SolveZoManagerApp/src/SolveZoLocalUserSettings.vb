@@ -80,28 +80,36 @@ Public Class SolveZoLocalUserSettings
         End Using
     End Function
 
-    Private Function GetColumnList(ByVal viewType As OccasionListViewType) As OccasionColumnList
+    Private Function GetColumnList(ByVal viewType As OccasionListViewType, Optional ByRef selected As VisitOccasionListColumnManager.ColumnTypeEnumList = Nothing) As OccasionColumnList
         Select Case viewType
             Case OccasionListViewType.PrebookedOccasion
+                selected = SelectedPrebookedOccasionColumns
                 Return PrebookedOccasionColumnsList
             Case OccasionListViewType.TodaysOccasion
+                selected = SelectedTodaysOccasionColumn
                 Return TodaysOccasionColumnList
             Case OccasionListViewType.EmergencyOccasion
+                selected = SelectedEmergencyOccasionColumn
                 Return EmergencyOccasionColumnList
             Case OccasionListViewType.LoggedInStaffOccasion
+                selected = SelectedLoggedInStaffOccasionColumn
                 Return LoggedInStaffOccasionColumnList
             Case Else
+                selected = SelectedOccasionColumns
                 Return OccasionColumnsList
         End Select
     End Function
 
     ''' <summary>
-    ''' The saved columns of the list in their order; empty when none are saved.
+    ''' The Selected columns of the list in their saved order; one not saved yet (a default, before
+    ''' the first save) keeps its place among them. Empty when none are selected.
     ''' </summary>
     Public Function GetSortedOccasionColumns(ByVal viewType As OccasionListViewType) As VisitOccasionListColumnManager.ColumnTypeEnumList
         Dim result As New VisitOccasionListColumnManager.ColumnTypeEnumList
-        For Each col As OccasionColumn In GetColumnList(viewType).OrderBy(Function(c) c.OrderIndex)
-            result.Add(col.ID)
+        Dim selected As VisitOccasionListColumnManager.ColumnTypeEnumList = Nothing
+        Dim saved As OccasionColumnList = GetColumnList(viewType, selected)
+        For Each col As ColumnTypeEnum In selected.OrderBy(Function(c) If(saved.Find(Function(s) s.ID = c)?.OrderIndex, selected.IndexOf(c)))
+            result.Add(col)
         Next
         Return result
     End Function

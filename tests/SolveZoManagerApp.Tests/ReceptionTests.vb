@@ -1,5 +1,6 @@
 Imports SolveZo.BusinessObjects
 Imports SolveZo.BusinessServices
+Imports ColumnTypeEnum = SolveZo.Manager.App.VisitOccasionListColumnManager.ColumnTypeEnum
 
 ''' <summary>
 ''' The daily jobs of the reception in the started Manager, on a new database.
@@ -423,6 +424,23 @@ Public Class ReceptionTests
                 Assert.Empty(ListOf(app.Pages.ActivePage).CurrentList)
                 app.Pages.TryShowPage(ActiveVisitsUI.Provider)
                 Assert.Equal(2, ListOf(app.Pages.ActivePage).CurrentList.Count)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PrebookedList_SelectColumns_APickJoinsTheShownColumns()
+        Dim settings As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "SolveZo", "SolveZoLocalUserSettings.dat")
+        If File.Exists(settings) Then File.Delete(settings)
+        WithMainWindow(
+            Sub(app)
+                app.Pages.TryShowPage(OnHoldVisitsUI.Provider)
+                Dim page As Control = DirectCast(app.Pages.ActivePage, Control)
+                Dim pick As ToolStripDropDownItem = DirectCast(Item(page, "mnuVisitSelectFields1"), ToolStripDropDownItem)
+                Dim shown As Func(Of ColumnTypeEnum()) = Function() Find(Of ListView)(ListOf(page), "lvwOccasions").Columns.Cast(Of VisitOccasionListColumnManager.VisitOccasionColumnHeader)().Select(Function(c) c.ColumnType).ToArray()
+                pick.DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) i.Text = VisitOccasionListColumnManager.GetColumnText(ColumnTypeEnum.GroupName, Nothing)).PerformClick()
+                Assert.Equal({ColumnTypeEnum.Visitor, ColumnTypeEnum.VisitorsCompany, ColumnTypeEnum.Host, ColumnTypeEnum.VisitorPrebooked, ColumnTypeEnum.GroupName}, shown())
+                pick.DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) i.Text = VisitOccasionListColumnManager.GetColumnText(ColumnTypeEnum.Host, Nothing)).PerformClick()
+                Assert.Equal({ColumnTypeEnum.Visitor, ColumnTypeEnum.VisitorsCompany, ColumnTypeEnum.VisitorPrebooked, ColumnTypeEnum.GroupName}, shown())
             End Sub)
     End Sub
 
