@@ -28,9 +28,8 @@ Public Class CloudApi
     Public Shared Sub Main(ByVal args() As String)
         Dim api As New CloudApi(If(args.Length > 1, args(1), "http://127.0.0.1:8087/"), args(0))
         api.Start()
-        Console.WriteLine("Cloud API stand-in listening; press Enter to stop.")
-        Console.ReadLine()
-        api.Stop()
+        Console.WriteLine("Cloud API stand-in listening until it is ended.")
+        Threading.Thread.Sleep(Threading.Timeout.Infinite)
     End Sub
 
     Public Sub Start()

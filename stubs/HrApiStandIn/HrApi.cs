@@ -28,9 +28,8 @@ namespace HrApiStandIn
         {
             var api = new HrApi(args.Length > 1 ? args[1] : "http://127.0.0.1:8085/", args[0]);
             api.Start();
-            Console.WriteLine("HR API stand-in listening; press Enter to stop.");
-            Console.ReadLine();
-            api.Stop();
+            Console.WriteLine("HR API stand-in listening until it is ended.");
+            System.Threading.Thread.Sleep(System.Threading.Timeout.Infinite);
         }
 
         public void Start()

@@ -21,9 +21,8 @@ Public Class TokenService
     Public Shared Sub Main(ByVal args() As String)
         Dim service As New TokenService(If(args.Length > 0, args(0), "http://127.0.0.1:8088/"))
         service.Start()
-        Console.WriteLine("Sign-in token stand-in listening; press Enter to stop.")
-        Console.ReadLine()
-        service.Stop()
+        Console.WriteLine("Sign-in token stand-in listening until it is ended.")
+        Threading.Thread.Sleep(Threading.Timeout.Infinite)
     End Sub
 
     Public Sub Start()
