@@ -55,6 +55,10 @@ Partial Public Class VisitInfoUI
         End If
         lblSourceInName.Text = vo.CheckInSource.FullUserName
         lblSourceOutName.Text = vo.CheckOutSource.FullUserName
+        lblSourceInComputer.Text = vo.CheckInSource.ComputerName
+        lblSourceInTime.Text = vo.CheckInSource.ActionTime.ToFormatString(True)
+        lblSourceOutComputer.Text = vo.CheckOutSource.ComputerName
+        lblSourceOutTime.Text = vo.CheckOutSource.ActionTime.ToFormatString(True)
         imgVisitor.Image = If(vo.ImageSnapshot, vo.Visitor.VisitorImage)
         chkHideVisitor.Checked = vo.DontShowAtWeb
         cmbLocation.Items.Clear()

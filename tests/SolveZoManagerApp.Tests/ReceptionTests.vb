@@ -348,6 +348,8 @@ Public Class ReceptionTests
                     Item(page, "tsbViewDetails").PerformClick()
                     Dim info As VisitInfoUI = OpenForm(Of VisitInfoUI)()
                     Assert.Equal(name, Find(Of Control)(info, "txtVisitorName").Text)
+                    Assert.Equal(Environment.MachineName, Find(Of Control)(info, "lblSourceInComputer").Text)
+                    Assert.Equal("", Find(Of Control)(info, "lblSourceOutTime").Text)
                     info.Close()
                     Answering(Of VisitHistoryUI)(
                         Sub(dlg)
