@@ -6,7 +6,7 @@ Public Class OpenImageFileDialog
         ' Cleared so a cancelled pick leaves no earlier name behind.
         _selectedFileName = String.Empty
 
-        Dim openImageFileDlg As New OpenFileDialog()
+        Using openImageFileDlg As New OpenFileDialog()
         ' Must follow the filter pattern, such as "Images|*.png", or setting it throws.
         openImageFileDlg.Filter = _extName
         Dim dlgResult As DialogResult = openImageFileDlg.ShowDialog()
@@ -14,6 +14,7 @@ Public Class OpenImageFileDialog
             _selectedFileName = openImageFileDlg.FileName
         End If
         Return dlgResult
+        End Using
     End Function
 
     Public ReadOnly Property SelectedImageFileName() As String
