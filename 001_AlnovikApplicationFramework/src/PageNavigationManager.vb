@@ -94,6 +94,12 @@ Public Class PageNavigationManager
             CType(_forward.Pop(), PageManager.IPageProvider)
         ' activate it
         CommonApplication.Singleton.Pages.TryShowPage(page)
+        ' no page was closed, so the navigation did not happen
+        If _isNavigating Then
+            _isNavigating = False
+            _back.Pop()
+            _forward.Push(page)
+        End If
     End Sub
 
     ''' <summary>
@@ -114,6 +120,12 @@ Public Class PageNavigationManager
             CType(_back.Pop(), PageManager.IPageProvider)
         ' activate it
         CommonApplication.Singleton.Pages.TryShowPage(page)
+        ' no page was closed, so the navigation did not happen
+        If _isNavigating Then
+            _isNavigating = False
+            _forward.Pop()
+            _back.Push(page)
+        End If
     End Sub
 
 #End Region
