@@ -61,13 +61,14 @@ Public Class PhotoBox
     MyBase.OnPaint(e)
     If _showUnavailable Then
       GraphicUtils.DrawPhotoImage(_noPhotoImage, New Rectangle(0, 0, Width, Height), Color.Gray, False, e.Graphics)
-      Dim format As New StringFormat
-      format.Alignment = StringAlignment.Center
-      format.LineAlignment = StringAlignment.Center
-      ' A 16 px text band sits 24 px above the bottom, inset 4 px on each side. A 100x120
-      ' control gives (4, 96, 92, 16).
-      Dim textRect As New Rectangle(4, Me.Height - 24, Me.Width - 8, 16)
-      e.Graphics.DrawString(_noPhotoText, Font, Brushes.Gray, textRect, format)
+      Using format As New StringFormat
+        format.Alignment = StringAlignment.Center
+        format.LineAlignment = StringAlignment.Center
+        ' A 16 px text band sits 24 px above the bottom, inset 4 px on each side. A 100x120
+        ' control gives (4, 96, 92, 16).
+        Dim textRect As New Rectangle(4, Me.Height - 24, Me.Width - 8, 16)
+        e.Graphics.DrawString(_noPhotoText, Font, Brushes.Gray, textRect, format)
+      End Using
     Else
       GraphicUtils.DrawPhotoImage(BackgroundImage, New Rectangle(0, 0, Width, Height), Color.Gray, True, e.Graphics)
     End If
