@@ -29,6 +29,7 @@ Public Class ToolStripSearchTextbox
             Return _searchText
         End Get
         Set(ByVal value As String)
+            If MyBase.Text = _searchText Then MyBase.Text = _realText
             _searchText = value
             ShowSearchText()
         End Set
