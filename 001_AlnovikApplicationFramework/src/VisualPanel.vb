@@ -185,8 +185,8 @@ Public Class VisualPanel
     Protected Overrides ReadOnly Property CreateParams() As System.Windows.Forms.CreateParams
         Get
             Dim cpr As CreateParams = MyBase.CreateParams
-            cpr.ExStyle = &H20
-            Return MyBase.CreateParams
+            cpr.ExStyle = cpr.ExStyle Or &H20
+            Return cpr
         End Get
 
     End Property
