@@ -119,14 +119,19 @@ Public Partial Class WebCamDirectShow
         ' these steps.
         sourceFilter = FindCaptureDevice()
 
-        ' Add Capture filter to our graph.
-        hr = Me.GraphBuilder.AddFilter(sourceFilter, "Video Capture")
-        ' The capture filter must be in the graph before RenderStream can connect its preview pin.
-        DsError.ThrowExceptionForHR(hr)
+        Try
+            ' Add Capture filter to our graph.
+            hr = Me.GraphBuilder.AddFilter(sourceFilter, "Video Capture")
+            ' The capture filter must be in the graph before RenderStream can connect its preview pin.
+            DsError.ThrowExceptionForHR(hr)
 
-        ' Render the preview pin on the video capture filter
-        hr = Me.CaptureGraphBuilder.RenderStream(PinCategory.Preview, MediaType.Video, sourceFilter, Nothing, Nothing)
-        DsError.ThrowExceptionForHR(hr)
+            ' Render the preview pin on the video capture filter
+            hr = Me.CaptureGraphBuilder.RenderStream(PinCategory.Preview, MediaType.Video, sourceFilter, Nothing, Nothing)
+            DsError.ThrowExceptionForHR(hr)
+        Catch
+            Marshal.ReleaseComObject(sourceFilter)
+            Throw
+        End Try
 
         ' Now that the filter has been added to the graph and we have
         ' rendered its stream, we can release it.
@@ -155,6 +160,11 @@ Public Partial Class WebCamDirectShow
     ''' <summary> Get the interfaces. </summary>
     Private Sub GetInterfaces()
         Dim hr As Integer = 0
+
+        ' An earlier graph is released before a new one is built.
+        If Not (Me.MediaEventEx Is Nothing) Then
+            closeinterfaces()
+        End If
 
         ' An exception is thrown if cast fail
         Me.GraphBuilder = DirectCast(New FilterGraph(), IGraphBuilder)
@@ -221,6 +231,7 @@ Public Partial Class WebCamDirectShow
 
         Else
 
+            Marshal.ReleaseComObject(devices)
             Throw New ApplicationException("Unable to access video capture device!")
         End If
 
@@ -276,9 +287,11 @@ Public Partial Class WebCamDirectShow
             Dim g As Guid = GetType(IBaseFilter).GUID
 
             mons(0).BindToObject(Nothing, Nothing, g, filter)
+            Marshal.ReleaseComObject(filter)
 
         Else
 
+            Marshal.ReleaseComObject(devices)
             Return False
 
         End If
@@ -313,7 +326,7 @@ Public Partial Class WebCamDirectShow
 
 
     ''' <summary> Look for some particular events. </summary>
-    Protected Sub WndProc(ByRef m As Message)
+    Protected Overrides Sub WndProc(ByRef m As Message)
         Select Case m.Msg
             Case WM_GRAPHNOTIFY
                 HandleGraphEvent()
@@ -454,7 +467,7 @@ Public Partial Class WebCamDirectShow
         If Not (Me.VideoWindow Is Nothing) Then
             ' This does nothing until StartPreview has created the interfaces, and nothing in this
             ' class calls it on resize.
-            Me.VideoWindow.SetWindowPosition(0, 0, Me.Width, Me.ClientSize.Height)
+            Me.VideoWindow.SetWindowPosition(0, 0, Me.ClientSize.Width, Me.ClientSize.Height)
         End If
     End Sub
 
