@@ -75,6 +75,7 @@ Public Class WebCamView2
             DestroyWindow(_captureHwnd)
             _captureHwnd = 0
         End If
+        _active = False
     End Sub
 
     Public Shared Function GetVideoSourceList() As System.Collections.Specialized.StringCollection
@@ -120,6 +121,8 @@ Public Class WebCamView2
             Exit Sub
         End If
 
+        StopPreview()
+
         ' Created at zero size. SetWindowPos sizes it once the driver is connected.
         _captureHwnd = capCreateCaptureWindowA("my_capture_window", WS_VISIBLE Or WS_CHILD, 0, 0, 0, 0, Me.Handle.ToInt32, 0)
 
@@ -131,6 +134,7 @@ Public Class WebCamView2
             End Try
 
             DestroyWindow(_captureHwnd)
+            _captureHwnd = 0
             Exit Sub
         End If
 
