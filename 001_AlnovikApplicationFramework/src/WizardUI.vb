@@ -143,6 +143,7 @@ Public Class WizardUI
                 btnPrev.Enabled = False
             Else
                 btnNext.Text = .ButtonNext
+                btnNext.DialogResult = DialogResult.None
                 btnCancel.Enabled = True
                 btnPrev.Enabled = Not (IsFirstPage())
             End If
