@@ -123,6 +123,7 @@ Public Class ChatViewUI
         Dim chatSMSObj As New SolveZo.BusinessObjects.ChatSMS()
         ' Messages go only to the party whose tab is selected, matched by tab name. The message is
         ' added to that chat view before the cloud send runs.
+        If Me.TabControl1.SelectedTab Is Nothing Then Return
         Select Case Me.TabControl1.SelectedTab.Name
             Case HostMessagesTabPage.Name 'Host
                 chatSMSObj.SendType = "Host"
