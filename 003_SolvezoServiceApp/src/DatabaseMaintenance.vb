@@ -64,7 +64,7 @@ Public Class DatabaseMaintenance
         Dim solveZoProvider As ProviderInfo = ProviderInfo.Load("SolveZo")
 
 
-        ' With nothing saved under "SolveZo", nothing is pinged and no error is raised.
+        ' With nothing saved under "SolveZo", Load throws, and the click reports that error.
         If Not solveZoProvider Is Nothing Then
             Dim providerLoader As New ProviderAssemblyLoader
             Dim crpt As New Crpthlp
@@ -144,7 +144,7 @@ Public Class DatabaseMaintenance
         Dim solveZoProvider As ProviderInfo = ProviderInfo.Load("SolveZo")
         Dim connString As String = New Crpthlp().unpack(solveZoProvider.ProviderConnectionString, "YOUR_CONNECTION_KEY")
 
-        Dim con As New SqlClient.SqlConnection(connString)
+        Using con As New SqlClient.SqlConnection(connString)
         con.Open()
 
         ' Example: " Data Source=srv; Initial Catalog=Visits; ..." gives segment " Initial
@@ -159,10 +159,12 @@ Public Class DatabaseMaintenance
         Dim targetFile As String = System.IO.Path.Combine(targetDirectory, databaseName & "_" & timeString & ".bak")
 
         ' BACKUP DATABASE accepts variables for both the database name and the disk path.
-        Dim cm As New SqlClient.SqlCommand("backup database @databaseName to disk=@targetFile", con)
+        Using cm As New SqlClient.SqlCommand("backup database @databaseName to disk=@targetFile", con)
         cm.Parameters.AddWithValue("@databaseName", databaseName.Trim())
         cm.Parameters.AddWithValue("@targetFile", targetFile)
         cm.ExecuteNonQuery()
+        End Using
+        End Using
 
     End Sub
 
