@@ -153,11 +153,16 @@ Public Class VisitorTimeReport
 
     Private Sub btnShowReport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnShowReport.Click
         Me.Cursor = Cursors.WaitCursor
-        SearchVisitor()
-        ' The name and company filters are cleared after every report, so each search starts
-        ' unfiltered unless retyped.
-        DoAfterExcute()
-        Me.Cursor = Cursors.Default
+        Try
+            SearchVisitor()
+            ' The name and company filters are cleared after every report, so each search starts
+            ' unfiltered unless retyped.
+            DoAfterExcute()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     Private Sub btnShowReportSummaryStaff_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnShowReportSummaryStaff.Click
