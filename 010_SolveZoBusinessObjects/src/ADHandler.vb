@@ -86,19 +86,21 @@ Public Class ADHandler
         Dim adUser As [String] = "CN=" & adUserName
         Dim adPath As [String] = ldap
 
-        Dim folder As New DirectoryEntry(adPath)
+        Using folder As New DirectoryEntry(adPath)
         folder.Username = userName
         folder.Password = password
 
         Dim folderMembers As DirectoryEntries = folder.Children
         ' The new child exists only locally until the first CommitChanges below. The properties
         ' are collected on it until then.
-        Dim mb As DirectoryEntry = folderMembers.Add(adUser, "user")
+        Using mb As DirectoryEntry = folderMembers.Add(adUser, "user")
         '
         ' Add properties loaded with data from the Visit occasion object.
         '
         mb.Properties("displayName").Add(vo.Visitor.FullName)
-        mb.Properties("company").Add(vo.Visitor.Company)
+        If Not String.IsNullOrEmpty(vo.Visitor.Company) Then
+            mb.Properties("company").Add(vo.Visitor.Company)
+        End If
         If Not String.IsNullOrEmpty(vo.Visitor.Email) Then
             mb.Properties("mail").Add(vo.Visitor.Email)
         End If
@@ -141,6 +143,8 @@ Public Class ADHandler
         ' Active the account
         '
         EnableAccount(mb)
+        End Using
+        End Using
     End Sub
 
     Private Shared Sub SetPassword(dEntry As DirectoryEntry, sPassword As String)
@@ -175,8 +179,8 @@ Public Class ADHandler
     Public Shared Function GetUser(UserName As String) As DirectoryEntry
         ' Searches from ADFullPath + "/" + the DN built from ADServer. It matches on cn, not the
         ' logon name, and returns only the first hit or Nothing.
-        Dim oDE As DirectoryEntry = GetDirectoryObject("/" + GetLDAPDomain())
-        Dim oSearch As New DirectorySearcher(oDE)
+        Using oDE As DirectoryEntry = GetDirectoryObject("/" + GetLDAPDomain())
+        Using oSearch As New DirectorySearcher(oDE)
         oSearch.SearchRoot = oDE
         '
         ' Set filters
@@ -191,13 +195,15 @@ Public Class ADHandler
         Else
             Return Nothing
         End If
+        End Using
+        End Using
     End Function
 
     Public Shared Function GetUser(UserName As [String], Password As [String]) As DirectoryEntry
         ' The search binds with the caller's own credentials.
-        Dim oRoot As DirectoryEntry = ADHandler.GetDirectoryObject(UserName, Password)
+        Using oRoot As DirectoryEntry = ADHandler.GetDirectoryObject(UserName, Password)
 
-        Dim dSearch As New DirectorySearcher()
+        Using dSearch As New DirectorySearcher()
 
         dSearch.SearchRoot = oRoot
         dSearch.Filter = "(&(objectClass=user)(cn=" + EscapeLdapFilterValue(UserName) + "))"
@@ -208,12 +214,13 @@ Public Class ADHandler
         If Not (results Is Nothing) Then
             ' The found entry is reopened with the admin credentials, so the returned object acts
             ' with admin rights, not the caller's.
-            oRoot = New DirectoryEntry(results.Path, ADAdminUser, ADAdminPassword, _
+            Return New DirectoryEntry(results.Path, ADAdminUser, ADAdminPassword, _
                 AuthenticationTypes.Secure)
-            Return oRoot
         Else
             Return Nothing
         End If
+        End Using
+        End Using
     End Function
 
     '
