@@ -24,7 +24,7 @@ Public Class ARXSetting
 			webRequest = System.Net.HttpWebRequest.Create(Me.APIUrl.Replace("import", "export_accesscategory"))
 		Else
 
-			webRequest = System.Net.HttpWebRequest.Create(Me.APIUrl.Replace("import", "export_accesscategory" + "?filter=" + Accessgroupfilter))
+			webRequest = System.Net.HttpWebRequest.Create(Me.APIUrl.Replace("import", "export_accesscategory" + "?filter=" + Uri.EscapeDataString(Accessgroupfilter)))
 		End If
 
 		Try
@@ -48,12 +48,12 @@ Public Class ARXSetting
 				End Try
 			End If
 			webRequest.Headers.Add(HttpRequestHeader.Authorization, "Basic " & System.Convert.ToBase64String(Encoding.GetEncoding("ISO-8859-1").GetBytes(UserName + ":" + Password)))
-			Dim sendMultiVisitorRequest = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
-
-			Dim stream As StreamReader = New StreamReader(sendMultiVisitorRequest.GetResponseStream())
-
-
-			Dim myxml = stream.ReadToEnd
+			Dim myxml As String
+			Using sendMultiVisitorRequest = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
+				Using stream As StreamReader = New StreamReader(sendMultiVisitorRequest.GetResponseStream())
+					myxml = stream.ReadToEnd
+				End Using
+			End Using
 
 			Dim responsexml As XmlNode
 			If myxml.Substring(0, 1) = "<" Then
@@ -151,10 +151,11 @@ Public Class ARXSetting
 			End Using
 
 			'Send Request and read response.
-			Dim httpresponse = CType(sendMultiVisitorRequest.GetResponse(), System.Net.HttpWebResponse)
-			Dim stream As StreamReader = New StreamReader(httpresponse.GetResponseStream())
-
-			Me.httpresponse = stream.ReadToEnd
+			Using httpresponse = CType(sendMultiVisitorRequest.GetResponse(), System.Net.HttpWebResponse)
+				Using stream As StreamReader = New StreamReader(httpresponse.GetResponseStream())
+					Me.httpresponse = stream.ReadToEnd
+				End Using
+			End Using
 
 			webServiceApiResponse.IsSuccess = True
 			webServiceApiResponse.CardIdentityNum = Me.CardIdentityNum
@@ -179,7 +180,7 @@ Public Class ARXSetting
 		retval = Me.SendHTTPReguestGetArxDetail
 		Dim ArxDetail As ARXDetail = New ARXDetail
 		Dim person_id As String = ""
-		If cardidnumber <> String.Empty Then
+		If cardidnumber <> String.Empty AndAlso retval IsNot Nothing AndAlso retval.Tables("card") IsNot Nothing Then
 			For Each row As DataRow In retval.Tables("card").Rows
 				If row("number").ToString = cardidnumber Then
 					ArxDetail.card_id = cardidnumber
@@ -245,11 +246,11 @@ Public Class ARXSetting
 				sendMultiVisitorRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
 			End If
 
-			Dim httpresponse = CType(sendMultiVisitorRequest.GetResponse(), System.Net.HttpWebResponse)
-			Dim stream As StreamReader = New StreamReader(httpresponse.GetResponseStream())
-
-
-			Me.httpresponse = stream.ReadToEnd
+			Using httpresponse = CType(sendMultiVisitorRequest.GetResponse(), System.Net.HttpWebResponse)
+				Using stream As StreamReader = New StreamReader(httpresponse.GetResponseStream())
+					Me.httpresponse = stream.ReadToEnd
+				End Using
+			End Using
 
 
 			Dim ds = New DataSet()
@@ -272,6 +273,9 @@ Public Class ARXSetting
 	Public Sub SendHTTPReguestDeleteVirtualCard(CardId As String)
 
 		Dim ArxDetail As ARXDetail = Me.SendHTTPReguestGetArxDetailByCardIdentity(CardId)
+		If ArxDetail.card_id Is Nothing Then
+			Exit Sub
+		End If
 		ArxDetail.person_deleted = "<deleted/>"
 		Dim xmlstringsend = Me.getRequestXml(ArxDetail)
 		Dim webServiceApiResponse As WebServiceApiResponse = New WebServiceApiResponse
@@ -325,10 +329,11 @@ Public Class ARXSetting
 			End Using
 
 			'Send Request and read response.
-			Dim httpresponse = CType(sendMultiVisitorRequest.GetResponse(), System.Net.HttpWebResponse)
-			Dim stream As StreamReader = New StreamReader(httpresponse.GetResponseStream())
-
-			Me.httpresponse = stream.ReadToEnd
+			Using httpresponse = CType(sendMultiVisitorRequest.GetResponse(), System.Net.HttpWebResponse)
+				Using stream As StreamReader = New StreamReader(httpresponse.GetResponseStream())
+					Me.httpresponse = stream.ReadToEnd
+				End Using
+			End Using
 
 		Catch e As Exception
 			LogEvent.AddEventLog(Me, "DeleteARXvirtualcard :" & e.Message, "SolveZo", Diagnostics.EventLogEntryType.Error, 0)
@@ -342,6 +347,13 @@ Public Class ARXSetting
 		ArxDetail.person_deleted = "<deleted/>"
 		Dim xmlstringsend = Me.getRequestXml(ArxDetail)
 		Dim webServiceApiResponse As WebServiceApiResponse = New WebServiceApiResponse
+		If ArxDetail.card_id Is Nothing Then
+			webServiceApiResponse.IsSuccess = False
+			webServiceApiResponse.CardIdentityNum = "0"
+			webServiceApiResponse.CardPinNum = "0"
+			webServiceApiResponse.ErrorMessage = "Card not found"
+			Return webServiceApiResponse
+		End If
 		Try
 			'Add the form data boundary 
 			Dim formDataBoundary As String = ("----------------------------" + DateTime.Now.Ticks.ToString("x"))
@@ -389,10 +401,11 @@ Public Class ARXSetting
 			End Using
 
 			'Send Request and read response.
-			Dim httpresponse = CType(sendMultiVisitorRequest.GetResponse(), System.Net.HttpWebResponse)
-			Dim stream As StreamReader = New StreamReader(httpresponse.GetResponseStream())
-
-			Me.httpresponse = stream.ReadToEnd
+			Using httpresponse = CType(sendMultiVisitorRequest.GetResponse(), System.Net.HttpWebResponse)
+				Using stream As StreamReader = New StreamReader(httpresponse.GetResponseStream())
+					Me.httpresponse = stream.ReadToEnd
+				End Using
+			End Using
 
 			webServiceApiResponse.IsSuccess = True
 			webServiceApiResponse.CardIdentityNum = cardidnumber
@@ -443,8 +456,8 @@ Public Class ARXSetting
 			webRequest.Headers.Add(HttpRequestHeader.Authorization, ("Basic " + logintoken))
 			Dim param = New StringBuilder()
 
-			param.AppendFormat("{0}={1}&", "username", Convert.ToBase64String(System.Text.Encoding.UTF8.GetBytes(userName)))
-			param.AppendFormat("{0}={1}", "password", Convert.ToBase64String(System.Text.Encoding.UTF8.GetBytes(passWord)))
+			param.AppendFormat("{0}={1}&", "username", Uri.EscapeDataString(Convert.ToBase64String(System.Text.Encoding.UTF8.GetBytes(userName))))
+			param.AppendFormat("{0}={1}", "password", Uri.EscapeDataString(Convert.ToBase64String(System.Text.Encoding.UTF8.GetBytes(passWord))))
 			Dim finalPostData As String = param.ToString()
 
 			'Write Post Data in RequestStream.
@@ -455,10 +468,11 @@ Public Class ARXSetting
 			End Using
 
 			'Send Request and read response.
-			Dim sendMultiVisitorRequest = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
-			Dim stream As StreamReader = New StreamReader(sendMultiVisitorRequest.GetResponseStream())
-
-			Me.httpresponse = stream.ReadToEnd()
+			Using sendMultiVisitorRequest = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
+				Using stream As StreamReader = New StreamReader(sendMultiVisitorRequest.GetResponseStream())
+					Me.httpresponse = stream.ReadToEnd()
+				End Using
+			End Using
 
 			Dim jsonResponse = JObject.Parse(Me.httpresponse)
 			Dim accessToken = jsonResponse("access_token").ToString()

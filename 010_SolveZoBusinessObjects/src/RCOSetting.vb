@@ -759,6 +759,8 @@ Public Class RCOSetting
             webResponse = DirectCast(request.GetResponse(), HttpWebResponse)
             httpReader = New StreamReader(webResponse.GetResponseStream())
             Dim json As String = httpReader.ReadToEnd()
+            httpReader.Close()
+            webResponse.Close()
             Dim xmlRecords As XmlNode
             ' The first character decides between XML and JSON. An empty response makes Substring
             ' throw, and the error is logged.
@@ -795,7 +797,7 @@ Public Class RCOSetting
 
     ''' <summary>
     ''' Returns the access-group table, or Nothing when any step fails. The Accessgroupfilter
-    ''' parameter hides the field of the same name and is inserted into the URL as given.
+    ''' parameter hides the field of the same name and is inserted into the URL escaped.
     ''' </summary>
     Public Function ImportWebApiServiceSendHTTPReguestRoom(Accessgroupfilter As String) As DataTable
         Dim AccessToken As String = Me.GetAccessToken()
@@ -805,7 +807,7 @@ Public Class RCOSetting
         If Accessgroupfilter = String.Empty Then
             request = DirectCast(HttpWebRequest.Create(APIUrl.Replace("login", "accessgroup")), HttpWebRequest)
         Else
-            request = DirectCast(HttpWebRequest.Create(APIUrl.Replace("login", "accessgroup?filter=" & Accessgroupfilter)), HttpWebRequest)
+            request = DirectCast(HttpWebRequest.Create(APIUrl.Replace("login", "accessgroup?filter=" & Uri.EscapeDataString(Accessgroupfilter))), HttpWebRequest)
         End If
 
         Try
@@ -837,6 +839,8 @@ Public Class RCOSetting
             webResponse = DirectCast(request.GetResponse(), HttpWebResponse)
             httpReader = New StreamReader(webResponse.GetResponseStream())
             Dim json As String = httpReader.ReadToEnd()
+            httpReader.Close()
+            webResponse.Close()
             Dim xmlRecords As XmlNode
             If json.Substring(0, 1) = "<" Then
                 Dim xdoc As XmlDocument = New XmlDocument
