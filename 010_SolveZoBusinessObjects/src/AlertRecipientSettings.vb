@@ -81,11 +81,11 @@ Public Class AlertRecipientSettings
             Case BusinessObjects.ConditionType.IsNotEqualTo
                 Return con.Value <> value.ToString()
             Case BusinessObjects.ConditionType.Contain
-                ' Contain compares in lower case. The other text comparisons below keep the case
-                ' as written.
+                ' Contain and DoesNotContain compare in lower case. The other text comparisons below
+                ' keep the case as written.
                 Return value.ToString().ToLower().Contains(con.Value.ToLower())
             Case BusinessObjects.ConditionType.DoesNotContain
-                Return Not value.ToString().Contains(con.Value)
+                Return Not value.ToString().ToLower().Contains(con.Value.ToLower())
             Case BusinessObjects.ConditionType.StartsWith
                 Return value.ToString().StartsWith(con.Value)
             Case BusinessObjects.ConditionType.EndsWith
