@@ -107,7 +107,7 @@ Public Class BatchPrintSettingsDefault
         _TextFieldComapny.ControlPositionX = 2
         _TextFieldComapny.ControlPositionY = 116
         _TextFieldComapny.ControlWidth = 151
-        _TextFieldComapny.ControlHeight = 22
+        _TextFieldComapny.ControlHeight = 21
         _TextFieldComapny.fontSetting = _TextSmallSetting
         Dim _LabelVistorCompany As New ControlInfo
         _LabelVistorCompany.ControlInput = LabelVistorCompanyText
