@@ -74,10 +74,12 @@ Public Class CovidPassCheckSetting
 
 
             'Send Request and read response.
-            Dim sendMultiVisitorRequest = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
-            Dim stream As StreamReader = New StreamReader(sendMultiVisitorRequest.GetResponseStream())
-
-            Dim responseStr As String = stream.ReadToEnd()
+            Dim responseStr As String
+            Using sendMultiVisitorRequest = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
+                Using stream As StreamReader = New StreamReader(sendMultiVisitorRequest.GetResponseStream())
+                    responseStr = stream.ReadToEnd()
+                End Using
+            End Using
             Dim jsonResponse = JObject.Parse(responseStr)
             returnvalue.status=jsonResponse("status").ToString
             returnvalue.message=jsonResponse("message").ToString 
