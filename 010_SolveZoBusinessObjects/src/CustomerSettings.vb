@@ -88,8 +88,12 @@ Public Class ParkingSystemHttpSetting
             ' GetResponse throws a WebException for non-success HTTP status codes. The error is
             ' then only logged, and callers get success False with an empty message.
             response = CType(request.GetResponse(), HttpWebResponse)
-            reader = New StreamReader(response.GetResponseStream())
-            responseText = reader.ReadToEnd()
+            Using response
+                reader = New StreamReader(response.GetResponseStream())
+                Using reader
+                    responseText = reader.ReadToEnd()
+                End Using
+            End Using
             ' JObject.Parse throws unless the body is a JSON object. A missing "success" or
             ' "message" key makes ToString throw, and the catch handles it. Success is assigned
             ' before message is read, so a reply without "message" still returns success True with
