@@ -35,7 +35,14 @@ Public Module ExtensionMethods
                 For Each [property] As Reflection.PropertyInfo In CType(rowInstance, Object).GetType.GetProperties
                     Try
                         Dim targetProperty As System.Reflection.PropertyInfo = CType(rowInstance, Object).GetType.GetProperty([property].Name)
-                        targetProperty.SetValue(rowInstance, Convert.ChangeType(row.Item([property].Name), targetProperty.PropertyType), Nothing)
+                        Dim targetType As Type = If(Nullable.GetUnderlyingType(targetProperty.PropertyType), targetProperty.PropertyType)
+                        Dim value As Object = row.Item([property].Name)
+                        If targetType.IsEnum Then
+                            value = If(TypeOf value Is String, [Enum].Parse(targetType, CStr(value)), [Enum].ToObject(targetType, value))
+                        Else
+                            value = Convert.ChangeType(value, targetType)
+                        End If
+                        targetProperty.SetValue(rowInstance, value, Nothing)
                     Catch
                     End Try
                 Next
