@@ -154,9 +154,9 @@ Public Class Question
 				' are no rows, the answers element stays empty.
 				If Choices.Count > 0 And Answers.Count = Choices.Count Then
 					While ctr < Choices.Count
-						builder.Append("<").Append(Choices.Item(ctr).ToString).Append(">")
-						builder.Append(Answers.Item(ctr).ToString)
-						builder.Append("</").Append(Choices.Item(ctr).ToString).Append(">")
+						builder.Append("<").Append(XmlConvert.EncodeLocalName(Choices.Item(ctr).ToString)).Append(">")
+						builder.Append(System.Security.SecurityElement.Escape(Answers.Item(ctr).ToString))
+						builder.Append("</").Append(XmlConvert.EncodeLocalName(Choices.Item(ctr).ToString)).Append(">")
 						ctr = ctr + 1
 					End While
 
@@ -173,7 +173,7 @@ Public Class Question
 	''' A Nothing or empty value gives an empty element, such as &lt;choice&gt;&lt;/choice&gt;.
 	''' </summary>
 	Public Function CreateElement(ByVal name As String, ByVal value As String) As String
-		Return String.Format(Element, name, If(String.IsNullOrEmpty(value), String.Empty, value))
+		Return String.Format(Element, name, If(String.IsNullOrEmpty(value), String.Empty, System.Security.SecurityElement.Escape(value)))
 	End Function
 
 	''' <summary>
@@ -250,7 +250,7 @@ Public Class Question
 
 				While ctr < Choices.Count
 					Dim answer As XmlNode
-					answer = rootElement.SelectSingleNode(Choices.Item(ctr).ToString)
+					answer = rootElement.SelectSingleNode(XmlConvert.EncodeLocalName(Choices.Item(ctr).ToString))
 					values.Add(answer.InnerText)
 
 
