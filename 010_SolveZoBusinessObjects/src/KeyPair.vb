@@ -69,7 +69,9 @@ Public Class SerializableHashtable
             Return List(index)
         End Get
         Set(ByVal value As SerializableHashtableEntry)
+            _hash.Remove(CType(List(index), SerializableHashtableEntry).Key.ToLower)
             List(index) = value
+            _hash(value.Key.ToLower) = value.Value
         End Set
     End Property
 
