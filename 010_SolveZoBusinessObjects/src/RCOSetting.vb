@@ -71,9 +71,9 @@ Public Class RCOSetting
     End Function
 
     ''' <summary>
-    ''' Shared across all instances and threads; only GetJson writes it.
+    ''' Shared across all instances, with one copy per thread; only GetJson writes it.
     ''' </summary>
-    Private Shared output As String
+    <System.ThreadStatic> Private Shared output As String
     ''' <summary>
     ''' With an AccessToken, this posts a new card to the card endpoint and optionally assigns an
     ''' access group. Without one, it posts the login body to APIUrl and returns success with card
@@ -149,9 +149,10 @@ Public Class RCOSetting
                 CardPinNumber = CreateRandomNumeric(4)
 
                 jsonStr = jsonStr.Replace("#fkusernumber#", RCOuserIDforaccessCards.ToString)
-                jsonStr = jsonStr.Replace("#RCOcardname#", rcocardname.ToString)
+                Dim escapedCardName As String = JsonConvert.ToString(rcocardname.ToString)
+                jsonStr = jsonStr.Replace("#RCOcardname#", escapedCardName.Substring(1, escapedCardName.Length - 2))
                 jsonStr = jsonStr.Replace("#RCOcardtype#", RCOCardType.ToString)
-                jsonStr = jsonStr.Replace("#cardidentity#", CardIdentityNum)
+                jsonStr = jsonStr.Replace("#cardidentity#", If(cardidnumber <> String.Empty, cardidnumber, CardIdentityNum))
                 jsonStr = jsonStr.Replace("#pincode#", CardPinNumber.ToString)
                 ' The template adds a comma after the value, so timebookings "" and
                 ' accessgroupvisitorid 12 produce "timebookings": "12,". Only the PIN-only
@@ -186,6 +187,8 @@ Public Class RCOSetting
             webResponse = DirectCast(request.GetResponse(), HttpWebResponse)
             httpReader = New StreamReader(webResponse.GetResponseStream())
             httpresponse = httpReader.ReadToEnd()
+            httpReader.Close()
+            webResponse.Close()
             Dim tempCardId As String = "0"
             ' For an Integer, Nothing is 0, so group 0 means no group is assigned. Otherwise the
             ' response must carry an "id" property, or the whole call reports failure.
@@ -259,6 +262,8 @@ Public Class RCOSetting
             webResponse = DirectCast(request.GetResponse(), HttpWebResponse)
             httpReader = New StreamReader(webResponse.GetResponseStream())
             httpresponse = httpReader.ReadToEnd()
+            httpReader.Close()
+            webResponse.Close()
 
         Catch e As Exception
             LogEvent.AddEventLog(Me, "AssignAccessGroupRightsTOCard:" & e.Message, "SolveZo", System.Diagnostics.EventLogEntryType.Error)
@@ -340,6 +345,8 @@ Public Class RCOSetting
             httpReader = New StreamReader(webResponse.GetResponseStream())
 
             httpresponse = httpReader.ReadToEnd()
+            httpReader.Close()
+            webResponse.Close()
             Dim json As JObject = JObject.Parse(httpresponse)
             ' The login response must have an "accesstoken" property. Without it the lookup throws
             ' and the error text is returned.
@@ -367,6 +374,14 @@ Public Class RCOSetting
         Dim AccessToken As String
         Dim Result As WebServiceApiResponse
         AccessToken = GetAccessToken()
+        If AccessToken.StartsWith("Error:") Then
+            Result = New WebServiceApiResponse
+            Result.IsSuccess = False
+            Result.CardIdentityNum = "0"
+            Result.CardPinNum = "0"
+            Result.ErrorMessage = AccessToken
+            Return Result
+        End If
         Result = SendHTTPReguestCreateRcoVirtualCard(AccessToken, cardidnumber, accessgroupvisitorid, rcocardname, timebookings)
         Return Result
     End Function
@@ -437,6 +452,8 @@ Public Class RCOSetting
             Dim id As String = "0"
             Dim IsblockedStatus As String = String.Empty
             httpresponse = httpReader.ReadToEnd()
+            httpReader.Close()
+            webResponse.Close()
             ' DeserializeXmlNode needs a single root, so the response is wrapped as the value of
             ' one Cards property. The card rows are then read from the DataSet's second table.
             Dim xmlReadstr As XmlNode = JsonConvert.DeserializeXmlNode("{Cards:" + httpresponse + "}")
@@ -543,6 +560,8 @@ Public Class RCOSetting
             Dim id As String = "0"
             Dim IsblockedStatus As String = String.Empty
             httpresponse = httpReader.ReadToEnd()
+            httpReader.Close()
+            webResponse.Close()
             Dim xmlReadstr As XmlNode = JsonConvert.DeserializeXmlNode("{Cards:" + httpresponse + "}")
             Dim xmlstr As New XmlDocument()
             xmlstr.LoadXml(xmlReadstr.InnerXml)
@@ -654,6 +673,8 @@ Public Class RCOSetting
             webResponse = DirectCast(request.GetResponse(), HttpWebResponse)
             httpReader = New StreamReader(webResponse.GetResponseStream())
             httpresponse = httpReader.ReadToEnd()
+            httpReader.Close()
+            webResponse.Close()
 
 
         Catch e As Exception
@@ -715,6 +736,8 @@ Public Class RCOSetting
             webResponse = DirectCast(request.GetResponse(), HttpWebResponse)
             httpReader = New StreamReader(webResponse.GetResponseStream())
             httpresponse = httpReader.ReadToEnd()
+            httpReader.Close()
+            webResponse.Close()
             SendHTTPReguestActivateScanCard(AccessToken, CardId, httpresponse)
         Catch e As Exception
             LogEvent.AddEventLog(Me, "GetRCOcardDetailsByCardId :" & e.Message, "SolveZo", System.Diagnostics.EventLogEntryType.Error)
@@ -873,7 +896,7 @@ Public Class RCOSetting
     End Function
 
     ''' <summary>
-    ''' Results travel through the Shared output field, which is not cleared per call. Nested calls
+    ''' Results travel through the Shared output field, which is cleared at each outer call. Nested calls
     ''' write into it, their return values are discarded, and the last match found wins.
     ''' </summary>
     Public Shared Function GetJson(jData As String, fieldName As String, Optional ByVal Top As Integer = Nothing, Optional ByVal ChildNode As String = "") As [String]
@@ -881,6 +904,7 @@ Public Class RCOSetting
 
         Dim properties As JToken() = Nothing
         If Top = Nothing Then
+            output = Nothing
             Dim parent As JToken() = parsedData.Children().ToArray()
 
             ' On the outer call Top is 0, so the search starts inside the value of the root's
@@ -968,6 +992,8 @@ Public Class RCOSetting
             webResponse = DirectCast(request.GetResponse(), HttpWebResponse)
             httpReader = New StreamReader(webResponse.GetResponseStream())
             httpresponse = httpReader.ReadToEnd()
+            httpReader.Close()
+            webResponse.Close()
         Catch e As Exception
             LogEvent.AddEventLog(Me, "Delete Virtual Card :" & e.Message.ToString(), "SolveZo", System.Diagnostics.EventLogEntryType.Error)
         End Try
@@ -1018,6 +1044,33 @@ Public Class RCOSetting
             LogEvent.AddEventLog(Me, "Remove AccessGroupRights From Card :" & e.Message.ToString(), "SolveZo", System.Diagnostics.EventLogEntryType.Error)
         End Try
     End Sub
+
+    Private Function GetRcoCardIdByCardIdentity(AccessToken As String, CardIdentity As String) As String
+        Dim id As String = "0"
+        Try
+            Dim request As HttpWebRequest = DirectCast(HttpWebRequest.Create(APIUrl.Replace("login", "card/?Filter=cardidentity:'" & CardIdentity & "'")), HttpWebRequest)
+            request.Timeout = 5000
+            request.KeepAlive = False
+            request.Method = "GET"
+            request.ContentType = If(CharSet <> "", ContentType & ";" & CharSet, ContentType)
+            request.UseDefaultCredentials = True
+            request.Credentials = CredentialCache.DefaultCredentials
+            request.Headers.Add("Access-Token", AccessToken)
+            Using webResponse As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
+                Using httpReader As New StreamReader(webResponse.GetResponseStream())
+                    Dim xmlReadstr As XmlNode = JsonConvert.DeserializeXmlNode("{Cards:" + httpReader.ReadToEnd() + "}")
+                    Dim ds As New DataSet()
+                    ds.ReadXml(New XmlNodeReader(xmlReadstr))
+                    For Each dr As DataRow In ds.Tables(1).Rows
+                        id = dr("id").ToString()
+                    Next
+                End Using
+            End Using
+        Catch e As Exception
+            LogEvent.AddEventLog(Me, "GetRCO card id by card identity :" & e.Message, "SolveZo", System.Diagnostics.EventLogEntryType.Error)
+        End Try
+        Return id
+    End Function
     ''' <summary>
     ''' Takes a card identity rather than a server id and resolves it through the lookup below
     ''' before the DELETE.
@@ -1033,10 +1086,9 @@ Public Class RCOSetting
         Dim AccessToken As String
         AccessToken = GetAccessToken()
         Dim result As New WebServiceApiResponse
-        ' This lookup deletes every card whose cardidentity matches CardId. Its CardIdentityNum
-        ' ("" on success, "0" on failure) becomes the card segment of the URL below.
-        result = SendHTTPReguestGetRcoDetailByCardIdentity(AccessToken, CardId)
-        CardId = result.CardIdentityNum
+        ' This lookup returns the server id of the card whose cardidentity matches CardId, or "0"
+        ' when none is found; it becomes the card segment of the URL below.
+        CardId = GetRcoCardIdByCardIdentity(AccessToken, CardId)
         If IsValidUri(APIUrl) = False Then
 
             Exit Sub
