@@ -68,9 +68,9 @@ Public MustInherit Class Router
     ''' A new entry is added only when no entry with this ID is in the list and Connection is set.
     ''' </summary>
     Public Sub SaveConnectionInfo(wifiModule As WiFiModule)
-        For Each info As RouterConnectionInfo In wifiModule.RouterConnectionList
-            If info.ID = ID Then
-                info = _connectionInfo
+        For i As Integer = 0 To wifiModule.RouterConnectionList.Count - 1
+            If wifiModule.RouterConnectionList(i).ID = ID Then
+                wifiModule.RouterConnectionList(i) = _connectionInfo
                 Return
             End If
         Next
