@@ -68,6 +68,8 @@ Public Class RouterAdtran
             If ex.Response IsNot Nothing Then
                 Dim stream_ As New IO.StreamReader(ex.Response.GetResponseStream())
                 Dim errorBody As String = stream_.ReadToEnd()
+                stream_.Close()
+                ex.Response.Close()
                 errors = errors & errorBody
                 LogEvent.AddEventLog(Me, "ResponsError2" & errorBody, "SolveZo", EventLogEntryType.Error)
             End If
@@ -86,6 +88,8 @@ Public Class RouterAdtran
 
         ' ToString on HttpStatusCode gives the enum name, such as "Created", not "201".
         Dim statusCode As String = response.StatusCode.ToString.Trim()
+        streamReader_.Close()
+        response.Close()
 
         LogEvent.AddEventLog(Me, statusCode & " Wifi error code:" & WifiErrorCodesCISCOISE.GetErrorCode(statusCode))
         Return True
@@ -121,7 +125,7 @@ Public Class RouterAdtran
                 requestQuery = requestQuery.Replace("#SETUSERNAME=OCCASSIONID#", String.Empty)
             End If
 
-            requestQuery = requestQuery.Replace("#DisplayName#", visitor.Visitor.FullName)
+            requestQuery = requestQuery.Replace("#DisplayName#", System.Security.SecurityElement.Escape(visitor.Visitor.FullName))
             requestQuery = requestQuery.Replace("#StartDate#", newVisitStartDate)
             requestQuery = requestQuery.Replace("#LastDate#", newVisitEndDate)
             requestQuery = requestQuery.Replace("#PassWord#", NewWIFIPassWord)
