@@ -42,9 +42,9 @@ Public Class RouterArubaClearPass
             If globalSettings.ForceManualLogOut Then
                 If visitOccasion.ValidToTime.HasValue Then
                     Dim val = visitOccasion.ValidToTime.Value
-                    Dim vald = New DateTime(val.Year, val.Month, val.Day, val.Hour, val.Minute, 0)
+                    Dim vald = New DateTime(val.Year, val.Month, val.Day, val.Hour, val.Minute, 0, DateTimeKind.Local).ToUniversalTime()
                     EndDate = vald.Subtract(New Date(1970, 1, 1, 0, 0, 0, DateTimeKind.Local)).TotalSeconds.ToString("0")
-                    DayVisitor = DateTime.Now.Date.Subtract(visitOccasion.ValidToTime.Value).Days
+                    DayVisitor = visitOccasion.ValidToTime.Value.Subtract(DateTime.Now.Date).Days
                 End If
 
             Else
@@ -52,7 +52,10 @@ Public Class RouterArubaClearPass
                 DayVisitor = 1
             End If
             Dim enddatex As DateTime
-            DateTime.TryParse(EndDate, enddatex)
+            Dim endSeconds As Double
+            If Double.TryParse(EndDate, endSeconds) Then
+                enddatex = New Date(1970, 1, 1, 0, 0, 0, DateTimeKind.Utc).AddSeconds(endSeconds).ToLocalTime()
+            End If
             Dim diff As TimeSpan = enddatex - DateTime.Now
             Dim Houres As Integer = diff.Hours
             If diff.Minutes > 0 Then
@@ -86,8 +89,12 @@ Public Class RouterArubaClearPass
                     strArray = Me.SendHTTPReguest(CombineURL(Me.Connection.IPAdress, "/api/guest"), strCommandText, "POST").Split(CType("""", Char()))
                 End If
 
-                If strArray IsNot String.Empty Then
+                If strArray.Length > 3 Then
                     ApplyCredentials(routerRes, type, visitOccasion, visitOccasion.Visitor.FullName, myRandomPassword, strArray(3))
+                Else
+                    routerRes.ErrorMessage = "Unexpected response from router"
+                    routerRes.IsSuccess = False
+                    Return routerRes
                 End If
             ElseIf type = RequestCommandType.Logout Then
                 If Me.Connection.Port.ToString() <> String.Empty Then
@@ -170,10 +177,13 @@ Public Class RouterArubaClearPass
             streamWriter.Close()
         End Using
 
-        Dim response = DirectCast(request.GetResponse(), Net.HttpWebResponse)
+        Dim result As String
+        Using response = DirectCast(request.GetResponse(), Net.HttpWebResponse)
 
-        Dim stream = New System.IO.StreamReader(response.GetResponseStream())
-        Dim result = stream.ReadToEnd()
+            Using stream = New System.IO.StreamReader(response.GetResponseStream())
+                result = stream.ReadToEnd()
+            End Using
+        End Using
         Dim jResults = Newtonsoft.Json.Linq.JObject.Parse(result)
 
         Dim access_token As String = jResults("access_token").ToString()
@@ -190,7 +200,7 @@ Public Class RouterArubaClearPass
         LogEvent.AddEventLog(Me, "Generate Token = " & If(access_token = String.Empty, "<empty>", "<received>"), "SolveZo", EventLogEntryType.Information, 0)
 
         If access_token = String.Empty Then
-            Return String.Empty
+            Throw New InvalidOperationException("Access token could not be obtained")
         End If
 
         If commandURL IsNot Nothing AndAlso commandURL.Contains("https") Then
@@ -220,10 +230,13 @@ Public Class RouterArubaClearPass
         End If
 
         LogEvent.AddEventLog(Me, "1)Try to executing the request:JSON:" + json, "SolveZo", EventLogEntryType.Information, 0)
-        Dim response = DirectCast(request.GetResponse(), Net.HttpWebResponse)
-        LogEvent.AddEventLog(Me, "try to Receiving stream from response stream", "SolveZo", EventLogEntryType.Information, 0)
-        Dim stream = New System.IO.StreamReader(response.GetResponseStream())
-        Dim result = stream.ReadToEnd()
+        Dim result As String
+        Using response = DirectCast(request.GetResponse(), Net.HttpWebResponse)
+            LogEvent.AddEventLog(Me, "try to Receiving stream from response stream", "SolveZo", EventLogEntryType.Information, 0)
+            Using stream = New System.IO.StreamReader(response.GetResponseStream())
+                result = stream.ReadToEnd()
+            End Using
+        End Using
         LogEvent.AddEventLog(Me, result, "SolveZo", EventLogEntryType.Information, 0)
         Return result
     End Function
