@@ -70,7 +70,7 @@ Public Class RouterArubaTelnet
                     counter = counter + 1
                     LogEvent.AddEventLog(Me, "Command " & counter & " has been Executing", "SolveZo")
                     Dim postData As String = ApplyVariables(visitor, globalSettings, username, password, _command)
-                    LogEvent.AddEventLog(Me, "Apply variables: " & postData, "SolveZo")
+                    LogEvent.AddEventLog(Me, "Apply variables for command " & counter, "SolveZo")
                     LogEvent.AddEventLog(Me, "Write variables", "SolveZo")
                     tc.WriteLine(postData)
                     LogEvent.AddEventLog(Me, "Successed write variables", "SolveZo")
@@ -93,6 +93,9 @@ Public Class RouterArubaTelnet
             response.Password = password
             response.UserName = username
             response.IsSuccess = True
+        Else
+            response.ErrorMessage = "Telnet connection to " & Connection.IPAdress & " and port:" & Connection.Port & " failed"
+            response.IsSuccess = False
         End If
         Return response
     End Function
