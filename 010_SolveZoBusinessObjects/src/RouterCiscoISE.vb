@@ -189,6 +189,8 @@ Public Class RouterCiscoISE
         LogEvent.AddEventLog(Me, "StatusCode = " & response.StatusCode.ToString(), "SolveZo", EventLogEntryType.Information, 0)
         Dim statusCode As String = response.StatusCode.ToString().Trim()
         LogEvent.AddEventLog(Me, statusCode & " Wifi error code:" & WifiErrorCodesCISCOISE.GetErrorCode(statusCode), "SolveZo", EventLogEntryType.Information, 0)
+        streamReader.Close()
+        response.Close()
 
         Dim url2 As String = String.Empty
         If url(url.Length - 1) = "/" Then
@@ -201,7 +203,7 @@ Public Class RouterCiscoISE
         LogEvent.AddEventLog(Me, "Try to getting url from response ask for password:" & url2, "SolveZo", EventLogEntryType.Information, 0)
 
         Dim request2 As HttpWebRequest = WebRequest.Create(url2)
-        request2.Headers("Authorization") = "Basic " & Me.Connection.UserName & ":" & Me.Connection.PassWord
+        request2.Headers("Authorization") = "Basic " & Convert.ToBase64String(Text.Encoding.UTF8.GetBytes(Me.Connection.UserName & ":" & Me.Connection.PassWord))
         request2.Timeout = 5000
         request2.Method = "GET"
         request2.KeepAlive = False
@@ -213,8 +215,10 @@ Public Class RouterCiscoISE
 
         Try
             Dim doc As XmlDocument = New XmlDocument()
-            doc.Load(CType(request2.GetResponse(), HttpWebResponse).GetResponseStream())
-            LogEvent.AddEventLog(Me, "Recived stream : " & doc.OuterXml, "SolveZo", EventLogEntryType.Information, 0)
+            Using response2 As HttpWebResponse = CType(request2.GetResponse(), HttpWebResponse)
+                doc.Load(response2.GetResponseStream())
+            End Using
+            LogEvent.AddEventLog(Me, "Recived stream", "SolveZo", EventLogEntryType.Information, 0)
             passWord = doc.GetElementsByTagName("password")(0).InnerText.Trim()
             LogEvent.AddEventLog(Me, "Recived Password : ********", "SolveZo", EventLogEntryType.Information, 0)
         Catch ex As Exception
@@ -222,6 +226,7 @@ Public Class RouterCiscoISE
             If ex.InnerException IsNot Nothing Then
                 LogEvent.AddEventLog(Me, "Error Recived Inner : " & ex.InnerException.Message, "SolveZo", EventLogEntryType.Error, 0)
             End If
+            Throw
         End Try
 
         Return True
@@ -288,13 +293,17 @@ Public Class RouterCiscoISE
         Catch ex As Exception
             LogEvent.AddEventLog(Me, "Outer error:" & ex.Message, "SolveZo", EventLogEntryType.Error, 0)
             If ex.Message.Contains("(505)") Then
-                If SendHTTPReguest(url, template, guestUserName, guestPassword, type) Then
+                Try
+                    If SendHTTPReguest(url, template, guestUserName, guestPassword, type) Then
 
-                    response.UserName = guestUserName
-                    response.Password = guestPassword
-                    response.IsSuccess = True
-                    Return response
-                End If
+                        response.UserName = guestUserName
+                        response.Password = guestPassword
+                        response.IsSuccess = True
+                        Return response
+                    End If
+                Catch ex3 As Exception
+                    LogEvent.AddEventLog(Me, "Retry error:" & ex3.Message, "SolveZo", EventLogEntryType.Error, 0)
+                End Try
 
             End If
 
