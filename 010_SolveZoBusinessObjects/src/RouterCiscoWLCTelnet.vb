@@ -35,7 +35,7 @@ Public Class RouterCiscoWLCTelnet
     End Sub
     Private Sub wodSSH2_DataReceivedEvent(ByVal Sender As Object, ByVal Args As SSH.DataReceivedArgs) Handles wodTelnet.DataReceivedEvent
         LogEvent.AddEventLog(Me, "RECEIVED: " & Args.BytesCount & " bytes" & vbCrLf, "SolveZo", EventLogEntryType.Information, 0)
-        _lastReceivedData = wodTelnet.Receive(Args.BytesCount) & vbCrLf
+        _lastReceivedData &= wodTelnet.Receive(Args.BytesCount) & vbCrLf
         LogEvent.AddEventLog(Me, _lastReceivedData, "SolveZo", EventLogEntryType.Information, 0)
     End Sub
 
@@ -97,6 +97,7 @@ Public Class RouterCiscoWLCTelnet
             wodTelnet.Protocol = SSH.SupportedProtocols.Telnet
             wodTelnet.LicenseKey = "YOUR-WODSSH-LICENSE-KEY"
 
+            _lastReceivedData = String.Empty
             wodTelnet.Connect(Connection.IPAdress, Connection.Port)
             wodTelnet.DataReady = 0
             LogEvent.AddEventLog(Me, "Cisco WLC Telnet : Connected", "SolveZo", EventLogEntryType.Information, 0)
@@ -109,20 +110,29 @@ Public Class RouterCiscoWLCTelnet
             If wifiCommand.Trim() <> String.Empty Then
 
                 WaitFor("User", 3)
+                If Not _lastReceivedData.Contains("User") Then Throw New Exception("Cisco WLC Telnet: no user prompt received")
                 wodTelnet.DataReady = 0
+                _lastReceivedData = String.Empty
                 wodTelnet.Send(Connection.UserName & vbCr)
                 LogEvent.AddEventLog(Me, "Send Command: User " & Connection.UserName, "SolveZo", EventLogEntryType.Information, 0)
                 WaitFor("Password", 3)
+                If Not _lastReceivedData.Contains("Password") Then Throw New Exception("Cisco WLC Telnet: no password prompt received")
                 wodTelnet.DataReady = 0
+                _lastReceivedData = String.Empty
                 wodTelnet.Send(Connection.PassWord & vbCr)
                 LogEvent.AddEventLog(Me, "Send Command: Password ********", "SolveZo", EventLogEntryType.Information, 0)
                 WaitFor("(Cisco Controller) >", 3)
+                If Not _lastReceivedData.Contains("(Cisco Controller) >") Then Throw New Exception("Cisco WLC Telnet: login failed")
                 wodTelnet.DataReady = 0
+                _lastReceivedData = String.Empty
                 wodTelnet.Send(wifiCommand & vbCr)
                 LogEvent.AddEventLog(Me, "Send Command: Command : " & wifiCommand, "SolveZo", EventLogEntryType.Information, 0)
                 WaitFor("(Cisco Controller) >", 3)
+                If Not _lastReceivedData.Contains("(Cisco Controller) >") Then Throw New Exception("Cisco WLC Telnet: command not confirmed")
                 wodTelnet.Disconnect()
                 LogEvent.AddEventLog(Me, "Disconnect :", "SolveZo", EventLogEntryType.Information, 0)
+            Else
+                Throw New Exception("Cisco WLC Telnet: empty command")
             End If
         Catch ex As Exception
 
@@ -140,6 +150,15 @@ Public Class RouterCiscoWLCTelnet
             response.ErrorMessage = errorMessage & errorMessageInner
             response.IsSuccess = False
             Return response
+        Finally
+            If wodTelnet IsNot Nothing Then
+                Try
+                    wodTelnet.Disconnect()
+                Catch
+                End Try
+                Dim disposable As IDisposable = TryCast(wodTelnet, IDisposable)
+                If disposable IsNot Nothing Then disposable.Dispose()
+            End If
         End Try
 
         ApplyCredentials(response, type, vo, newWIFIUserName, newWIFIPassword, String.Empty)
