@@ -56,17 +56,19 @@ Public Class RouterGeneralJSON
         LogEvent.AddEventLog(Me, "1)Try to executing the request", "SolveZo")
         ' Throws a WebException on a non-success status, which GetResponse turns into a failed
         ' response.
-        Dim response As HttpWebResponse = request.GetResponse()
-        LogEvent.AddEventLog(Me, "try to Receiving stream from response stream", "SolveZo")
-        Dim respStream As New StreamReader(response.GetResponseStream())
-        ' The body can be read only once, so it is kept for both the log and the return value.
-        Dim result = respStream.ReadToEnd()
-        LogEvent.AddEventLog(Me, "try to Reading data from Received stream", "SolveZo")
-        LogEvent.AddEventLog(Me, "===================================READ DATA===============================", "SolveZo")
-        LogEvent.AddEventLog(Me, result, "SolveZo")
-        LogEvent.AddEventLog(Me, "===================================READ END===============================", "SolveZo")
-        LogEvent.AddEventLog(Me, "StatusCode = " & response.StatusCode.ToString(), "SolveZo")
-        Return result
+        Using response As HttpWebResponse = request.GetResponse()
+            LogEvent.AddEventLog(Me, "try to Receiving stream from response stream", "SolveZo")
+            Using respStream As New StreamReader(response.GetResponseStream())
+                ' The body can be read only once, so it is kept for both the log and the return value.
+                Dim result = respStream.ReadToEnd()
+                LogEvent.AddEventLog(Me, "try to Reading data from Received stream", "SolveZo")
+                LogEvent.AddEventLog(Me, "===================================READ DATA===============================", "SolveZo")
+                LogEvent.AddEventLog(Me, result, "SolveZo")
+                LogEvent.AddEventLog(Me, "===================================READ END===============================", "SolveZo")
+                LogEvent.AddEventLog(Me, "StatusCode = " & response.StatusCode.ToString(), "SolveZo")
+                Return result
+            End Using
+        End Using
     End Function
     Public Overrides Function GetResponse(vo As VisitOccasion, globalSettings As SolveZoGlobalSettings, type As RequestCommandType) As RouterResponse
         Dim rResponse As New RouterResponse
