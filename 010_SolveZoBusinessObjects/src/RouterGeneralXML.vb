@@ -43,21 +43,24 @@ Public Class RouterGeneralXML
         request.PreAuthenticate = True
         request.KeepAlive = False
         LogEvent.AddEventLog(Me, "Try to write XML via Stream Writer", "SolveZo")
-        Dim oStream As New StreamWriter(request.GetRequestStream())
-        oStream.Write(xml)
-        oStream.Close()
+        Using oStream As New StreamWriter(request.GetRequestStream())
+            oStream.Write(xml)
+            oStream.Close()
+        End Using
         LogEvent.AddEventLog(Me, "1)Try to executing the request", "SolveZo")
         ' A non-success HTTP status throws a WebException here, so the status code logged below is
         ' only ever a success code.
-        Dim response As HttpWebResponse = request.GetResponse()
-        LogEvent.AddEventLog(Me, "try to Receiving stream from response stream", "SolveZo")
-        Dim respStream As New StreamReader(response.GetResponseStream())
+        Using response As HttpWebResponse = request.GetResponse()
+            LogEvent.AddEventLog(Me, "try to Receiving stream from response stream", "SolveZo")
+            Using respStream As New StreamReader(response.GetResponseStream())
 
-        LogEvent.AddEventLog(Me, "try to Reading data from Received stream", "SolveZo")
-        LogEvent.AddEventLog(Me, "===================================READ DATA===============================", "SolveZo")
-        LogEvent.AddEventLog(Me, respStream.ReadToEnd(), "SolveZo")
-        LogEvent.AddEventLog(Me, "===================================READ END===============================", "SolveZo")
-        LogEvent.AddEventLog(Me, "StatusCode = " & response.StatusCode.ToString(), "SolveZo")
+                LogEvent.AddEventLog(Me, "try to Reading data from Received stream", "SolveZo")
+                LogEvent.AddEventLog(Me, "===================================READ DATA===============================", "SolveZo")
+                LogEvent.AddEventLog(Me, respStream.ReadToEnd(), "SolveZo")
+                LogEvent.AddEventLog(Me, "===================================READ END===============================", "SolveZo")
+                LogEvent.AddEventLog(Me, "StatusCode = " & response.StatusCode.ToString(), "SolveZo")
+            End Using
+        End Using
 
         ' Always returns True; failures only surface as exceptions caught by GetResponse.
         Return True
@@ -176,25 +179,31 @@ Public Class RouterSWEDOLXML
         request.KeepAlive = False
 
         LogEvent.AddEventLog(Me, "Try to write XML via Stream Writer", "SolveZo")
-        Dim oStream As New StreamWriter(request.GetRequestStream())
-        oStream.Write(xml)
-        oStream.Close()
+        Using oStream As New StreamWriter(request.GetRequestStream())
+            oStream.Write(xml)
+            oStream.Close()
+        End Using
         LogEvent.AddEventLog(Me, "1)Try to executing the request", "SolveZo")
-        Dim response As HttpWebResponse = request.GetResponse()
-        LogEvent.AddEventLog(Me, "Try to Receiving stream from response stream", "SolveZo")
-        Dim respStream As New StreamReader(response.GetResponseStream())
-        Dim doc As New XmlDocument()
-        doc.Load(respStream)
-        LogEvent.AddEventLog(Me, "Try to GetElementsByTagName ", "SolveZo")
-        ' Each value comes from the first element with that tag. If the tag is missing, the
-        ' indexer gives Nothing and the exception makes GetResponse report failure.
-        routerResponse.UserName = doc.GetElementsByTagName("create_time")(0).InnerText.Trim()
-        routerResponse.Password = doc.GetElementsByTagName("code")(0).InnerText.Trim()
-        LogEvent.AddEventLog(Me, "try to Reading data from Received stream", "SolveZo")
-        LogEvent.AddEventLog(Me, "===================================READ DATA===============================", "SolveZo")
-        LogEvent.AddEventLog(Me, respStream.ReadToEnd(), "SolveZo")
-        LogEvent.AddEventLog(Me, "===================================READ END===============================", "SolveZo")
-        LogEvent.AddEventLog(Me, "StatusCode = " & response.StatusCode.ToString(), "SolveZo")
+        Using response As HttpWebResponse = request.GetResponse()
+            LogEvent.AddEventLog(Me, "Try to Receiving stream from response stream", "SolveZo")
+            Using respStream As New StreamReader(response.GetResponseStream())
+                Dim respText As String = respStream.ReadToEnd()
+                Dim doc As New XmlDocument()
+                doc.LoadXml(respText)
+                LogEvent.AddEventLog(Me, "Try to GetElementsByTagName ", "SolveZo")
+                ' Each value comes from the first element with that tag. If the tag is missing, the
+                ' indexer gives Nothing and the exception makes GetResponse report failure.
+                routerResponse.UserName = doc.GetElementsByTagName("create_time")(0).InnerText.Trim()
+                routerResponse.Password = doc.GetElementsByTagName("code")(0).InnerText.Trim()
+                LogEvent.AddEventLog(Me, "try to Reading data from Received stream", "SolveZo")
+                LogEvent.AddEventLog(Me, "===================================READ DATA===============================", "SolveZo")
+                ' The code is the guest password, so it is masked in the logged reply.
+                doc.GetElementsByTagName("code")(0).InnerText = "********"
+                LogEvent.AddEventLog(Me, doc.OuterXml, "SolveZo")
+                LogEvent.AddEventLog(Me, "===================================READ END===============================", "SolveZo")
+                LogEvent.AddEventLog(Me, "StatusCode = " & response.StatusCode.ToString(), "SolveZo")
+            End Using
+        End Using
         Return True
     End Function
 
