@@ -1,3 +1,4 @@
+Imports System.Globalization
 Imports System.IO
 Imports System.Net
 Imports System.Web
@@ -44,14 +45,14 @@ Public Class RouterMeru
             Dim group As String = "Default"
             Dim endDateS As String = String.Empty
             ' With forced manual logout, the end date is the visit's valid-to date, or empty when
-            ' there is none. Otherwise the account ends tomorrow. Dates use the current culture's
-            ' short date format.
+            ' there is none. Otherwise the account ends tomorrow. Dates use the yyyy-mm-dd
+            ' format.
             If globalSettings.ForceManualLogOut Then
                 If visitor.ValidToTime.HasValue Then
-                    endDateS = visitor.ValidToTime.Value.ToShortDateString()
+                    endDateS = visitor.ValidToTime.Value.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)
                 End If
             Else
-                endDateS = DateTime.Now.Date.AddDays(1).ToShortDateString()
+                endDateS = DateTime.Now.Date.AddDays(1).ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)
             End If
 
             '
@@ -60,10 +61,10 @@ Public Class RouterMeru
             Dim timezone As String = "Europe%2FStockholm"
             Dim timeProfile As String = "default"
 
-            Dim startDate As String = DateTime.Now.Date.ToShortDateString()
+            Dim startDate As String = DateTime.Now.Date.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture)
 
-            ' Only the visitor fields are URL-encoded. Surname is always sent as "no".
-            URL += "?username=" + Connection.UserName + "&password=" + Connection.PassWord + "&method=" + method + "&firstName=" + HttpUtility.UrlEncode(visitor.Visitor.FullName) + "&surname=no&email=" + HttpUtility.UrlEncode(visitor.Visitor.Email) + "&accountGroup=" + group + "&company=" + HttpUtility.UrlEncode(visitor.Visitor.Company) + "&mobileNumber=" + HttpUtility.UrlEncode(visitor.Visitor.CellPhone) + "&phoneCode=" + HttpUtility.UrlEncode(visitor.Visitor.Phone) + "&endTime=" + endDateS + "&startTime=" + startDate + "&timezone=" + timezone + "&timeProfile=" + timeProfile
+            ' The credentials and visitor fields are URL-encoded. Surname is always sent as "no".
+            URL += "?username=" + HttpUtility.UrlEncode(Connection.UserName) + "&password=" + HttpUtility.UrlEncode(Connection.PassWord) + "&method=" + method + "&firstName=" + HttpUtility.UrlEncode(visitor.Visitor.FullName) + "&surname=no&email=" + HttpUtility.UrlEncode(visitor.Visitor.Email) + "&accountGroup=" + group + "&company=" + HttpUtility.UrlEncode(visitor.Visitor.Company) + "&mobileNumber=" + HttpUtility.UrlEncode(visitor.Visitor.CellPhone) + "&phoneCode=" + HttpUtility.UrlEncode(visitor.Visitor.Phone) + "&endTime=" + endDateS + "&startTime=" + startDate + "&timezone=" + timezone + "&timeProfile=" + timeProfile
             ' ServicePointManager is process-wide, so this TLS setting also applies to later
             ' requests elsewhere in the process. A failure to set it is ignored.
             If URL IsNot Nothing AndAlso URL.Contains("https") Then
@@ -74,7 +75,7 @@ Public Class RouterMeru
             End If
             ' The password is masked only when another parameter follows it, which the order built
             ' above ensures.
-            LogEvent.AddEventLog(Me, String.Format("WIFI Create Request URL:{0}", URL.Replace("&password=" + Connection.PassWord + "&", "&password=*****&")), "SolveZo", EventLogEntryType.Information, 0)
+            LogEvent.AddEventLog(Me, String.Format("WIFI Create Request URL:{0}", URL.Replace("&password=" + HttpUtility.UrlEncode(Connection.PassWord) + "&", "&password=*****&")), "SolveZo", EventLogEntryType.Information, 0)
 
             '
             ' Create the Web request object
@@ -82,13 +83,16 @@ Public Class RouterMeru
             Dim wfRequest As HttpWebRequest = CType(WebRequest.Create(URL), HttpWebRequest)
             ' Execute the Web request.
             LogEvent.AddEventLog(Me, "WIFI Execute the Request", "SolveZo", EventLogEntryType.Information, 0)
-            Dim wfResponse As HttpWebResponse = CType(wfRequest.GetResponse(), HttpWebResponse)
-            LogEvent.AddEventLog(Me, "WIFI Read data via the response stream", "SolveZo", EventLogEntryType.Information, 0)
-            ' Read data via the response stream
-            Dim resStream As Stream = wfResponse.GetResponseStream()
-            LogEvent.AddEventLog(Me, "WIFI Read data via the response stream", "SolveZo", EventLogEntryType.Information, 0)
-            Dim reader As New StreamReader(resStream)
-            xmlString = reader.ReadToEnd()
+            Using wfResponse As HttpWebResponse = CType(wfRequest.GetResponse(), HttpWebResponse)
+                LogEvent.AddEventLog(Me, "WIFI Read data via the response stream", "SolveZo", EventLogEntryType.Information, 0)
+                ' Read data via the response stream
+                Using resStream As Stream = wfResponse.GetResponseStream()
+                    LogEvent.AddEventLog(Me, "WIFI Read data via the response stream", "SolveZo", EventLogEntryType.Information, 0)
+                    Using reader As New StreamReader(resStream)
+                        xmlString = reader.ReadToEnd()
+                    End Using
+                End Using
+            End Using
             LogEvent.AddEventLog(Me, "WIFI Get response", "SolveZo", EventLogEntryType.Information, 0)
             ' A body that does not deserialize into the nested response class ends in the catch,
             ' with the raw body logged.
