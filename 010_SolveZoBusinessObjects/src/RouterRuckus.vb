@@ -68,10 +68,10 @@ Public Class RouterRuckus
             '===============================
             'Declare object validHours
             Dim remainingTime As TimeSpan = visitEndDate - DateTime.Now
-            ' Hours is only the hours part (0-23), not TotalHours, so whole days are dropped. For
+            ' Whole hours are taken from TotalHours, so whole days are kept. For
             ' example, at 14:40 with a midnight end the remaining time is 9h20m, which gives 9,
             ' then 10 after rounding up.
-            Dim validHours As Integer = remainingTime.Hours
+            Dim validHours As Integer = CInt(Math.Floor(remainingTime.TotalHours))
             'Round USP minutes if start minutes are larger then 0
             If remainingTime.Minutes > 0 Then validHours += 1
 
@@ -205,6 +205,8 @@ Public Class RouterRuckus
 
         Dim streamReader_ As New IO.StreamReader(response.GetResponseStream())
         Dim responseString = streamReader_.ReadToEnd()
+        streamReader_.Close()
+        response.Close()
         LogEvent.AddEventLog(Me, "Get Service Ticket response received")
 
         Dim jsonResponse As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(responseString)
@@ -260,6 +262,8 @@ Public Class RouterRuckus
         LogEvent.AddEventLog(Me, returnData)
         LogEvent.AddEventLog(Me, "===================================READ END===============================")
         LogEvent.AddEventLog(Me, "StatusCode = " & response.StatusCode.ToString())
+        streamReader.Close()
+        response.Close()
 
         Return returnData
     End Function
