@@ -54,7 +54,7 @@ Public Class RouterSSH
 			wodSSH1.Login = Connection.UserName
 			wodSSH1.Password = Connection.PassWord
 			wodSSH1.Blocking = True
-			wodSSH1.Encryption = WeOnlyDo.Client.SSH.EncryptionMethods.None
+			wodSSH1.Encryption = WeOnlyDo.Client.SSH.EncryptionMethods.Auto
 			wodSSH1.Protocol = WeOnlyDo.Client.SSH.SupportedProtocols.SSH2
 			wodSSH1.Port = 22
 			wodSSH1.LicenseKey = "YOUR-LICENSE-KEY"
@@ -75,6 +75,11 @@ Public Class RouterSSH
                 LogEvent.AddEventLog(Me, ex.InnerException.Message, "SSH WIFI INNER ERROR: ", EventLogEntryType.Error)
                 exMsg = ex.InnerException.Message
             Catch exInnder As Exception
+
+            End Try
+            Try
+                If wodSSH1 IsNot Nothing Then wodSSH1.Disconnect()
+            Catch exDisconnect As Exception
 
             End Try
             response.ErrorMessage = ex.Message & exMsg & " " & logStr
