@@ -282,9 +282,10 @@ Public Class SMSMailSettings
         ' {#message#} = Created Message
         ' Note: removed url encoding since, Url encoding if set in API body settings
         If HTTPContentType.ToLower = "application/json" Then
-            ' For JSON bodies, each CR LF pair becomes the two characters \n, so the message stays
-            ' on one line inside a JSON string in the template.
-            value = value.Replace(MacroMessage, message.Replace(vbNewLine, "\n"))
+            ' For JSON bodies, the message is escaped as JSON string content and each CR LF pair
+            ' becomes the two characters \n, so the message stays on one line inside a JSON string
+            ' in the template.
+            value = value.Replace(MacroMessage, System.Web.HttpUtility.JavaScriptStringEncode(message.Replace(vbNewLine, vbLf)))
         Else
             value = value.Replace(MacroMessage, message)
         End If
@@ -309,7 +310,7 @@ Public Class SMSMailSettings
 
         ' The request URL is the template after placeholders are filled. For GET this is the only
         ' place parameters travel.
-        Dim command = ApplyMactroCommand(HTTPRequestCommand, mobileNumber, message, vo, companyName, globalSetting)
+        Dim command = ApplyMactroCommand(HTTPRequestCommand.Replace(MacroMessage, System.Web.HttpUtility.UrlEncode(message)), mobileNumber, message, vo, companyName, globalSetting, smsFromTo)
 
         ' Please refer to the follwing link if you found Error: Request was aborted - Could not create SSL/TLS secure channel
         ' https://techjourney.net/request-was-aborted-could-not-create-ssl-tls-secure-channel/
@@ -368,7 +369,7 @@ Public Class SMSMailSettings
                         ' left out.
                         For Each parameter As HTTPParameter In HTTPParameterList
                             Dim paramName = parameter.ParameterName
-                            Dim paramValue = ApplyMactroCommand(parameter.ParameterValue, mobileNumber, message, vo, companyName, globalSetting)
+                            Dim paramValue = ApplyMactroCommand(parameter.ParameterValue, mobileNumber, message, vo, companyName, globalSetting, smsFromTo)
                             paramValue = System.Web.HttpUtility.UrlEncode(paramValue)
                             If paramName.Trim <> String.Empty AndAlso paramValue.Trim <> String.Empty Then
                                 ' Whether a separator follows depends on the pair's position in
@@ -418,6 +419,7 @@ Public Class SMSMailSettings
 
         Catch ex As Exception
             ' ex.ToString includes the stack trace, so the returned text can be long.
+            If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
             Dim output = "Error! " & ex.ToString
             Return output
         Finally
