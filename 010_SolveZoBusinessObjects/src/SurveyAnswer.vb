@@ -117,11 +117,11 @@ Public Class SurveyAnswer
                     (Answers.Count = Choices.Count))
                 If type2 Then
                     While i < (Choices.Count)
-                        ' The row text becomes the element name here and the XPath in
-                        ' ParseAnswerXml, so it must be a valid XML name.
-                        sb.Append("<").Append(Choices.Item(i).ToString).Append(">")
-                        sb.Append(Answers.Item(i).ToString)
-                        sb.Append("</").Append(Choices.Item(i).ToString).Append(">")
+                        ' The row text, encoded as an XML name, becomes the element name here
+                        ' and the XPath in ParseAnswerXml.
+                        sb.Append("<").Append(XmlConvert.EncodeLocalName(Choices.Item(i).ToString)).Append(">")
+                        sb.Append(System.Security.SecurityElement.Escape(Answers.Item(i).ToString))
+                        sb.Append("</").Append(XmlConvert.EncodeLocalName(Choices.Item(i).ToString)).Append(">")
                         i = i + 1
                     End While
                 End If
@@ -136,7 +136,7 @@ Public Class SurveyAnswer
     Public Function CreateElement(ByVal name As String, _
         ByVal value As String) As String
         Return String.Format(Element, name, _
-            If(String.IsNullOrEmpty(value), String.Empty, value))
+            If(String.IsNullOrEmpty(value), String.Empty, System.Security.SecurityElement.Escape(value)))
     End Function
     ''' <summary>
     ''' Index must be set before calling, because it decides which element names are read. Choices
@@ -196,7 +196,7 @@ Public Class SurveyAnswer
             Case 3
                 For i As Integer = 0 To Choices.Count - 1
                     Dim answerNode As XmlNode = _
-                      rootNode.SelectSingleNode(Choices(i).ToString())
+                      rootNode.SelectSingleNode(XmlConvert.EncodeLocalName(Choices(i).ToString()))
                     ' Rows with no matching element are skipped. Answers then has fewer items than
                     ' Choices, and ToAnswerXml writes none of them.
                     If Not answerNode Is Nothing Then answerList.Add(answerNode.InnerText)
