@@ -48,13 +48,17 @@ Public Class TrioConnectionSetting
 
                 Using client As New WebClient()
                     ' A new login is made for every case sent.
-                    client.Headers.Add("Authorization", "Bearer " & GetAccessTokenTrio())
-                    ' The placeholders are filled by plain text replacement with no JSON escaping,
-                    ' so a quote or backslash in a value changes the JSON.
+                    Dim accessTokenValue As String = GetAccessTokenTrio()
+                    If String.IsNullOrEmpty(accessTokenValue) OrElse accessTokenValue.StartsWith("Error:") Then
+                        Throw New Exception("No access token: " & accessTokenValue)
+                    End If
+                    client.Headers.Add("Authorization", "Bearer " & accessTokenValue)
+                    ' The placeholders are filled by plain text replacement with JSON-escaped
+                    ' values, so a quote or backslash in a value stays inside its string.
                     Dim jsonrequestbody As String = "{""taskProperties"":{""category"":""[str_HOST-NAME]"",""header"":""[str_VLQ-NO]"",""description"":""[str_VLQ-NO]"",""customParameters"":{""parameters"":{""queueno"":""[str_VLQ-NO]""},""persistentParameters"":{""queueno"":""[str_VLQ-NO]"" ,""name"":""[str_HOST-NAME]"",""createddate"":""[str_CREATEDDATE]""}}}}"
-                    jsonrequestbody = jsonrequestbody.Replace("[str_HOST-NAME]", Name)
-                    jsonrequestbody = jsonrequestbody.Replace("[str_VLQ-NO]", visitorqueno)
-                    jsonrequestbody = jsonrequestbody.Replace("[str_CREATEDDATE]", currentdatetime)
+                    jsonrequestbody = jsonrequestbody.Replace("[str_HOST-NAME]", JsonText(Name))
+                    jsonrequestbody = jsonrequestbody.Replace("[str_VLQ-NO]", JsonText(visitorqueno))
+                    jsonrequestbody = jsonrequestbody.Replace("[str_CREATEDDATE]", JsonText(currentdatetime))
                     client.Headers(HttpRequestHeader.ContentType) = "application/json"
                     client.Encoding = Encoding.UTF8
                     ' UploadString sends a POST. A non-success status raises WebException, which
@@ -104,7 +108,7 @@ Public Class TrioConnectionSetting
             Dim trioapiloginurl As String = trioapiurl + "/login"
 
             Dim trioapiservicesurl As String = trioapiurl + "/cc/" + contactCenterIdValue + "/services/" + serviceIdValue + "/cases"
-            Dim trioDataPost As String = "username=" & trioUsername & " " + "&password=" & trioPassword 'Set The Data To Post
+            Dim trioDataPost As String = "username=" & Uri.EscapeDataString(trioUsername) & "&password=" & Uri.EscapeDataString(trioPassword) 'Set The Data To Post
 
             If ApiUrl.StartsWith("https") Then
                 Try
@@ -159,6 +163,11 @@ Public Class TrioConnectionSetting
             Return False
         End If
 
+    End Function
+
+    Private Shared Function JsonText(value As String) As String
+        Dim quoted As String = JsonConvert.ToString(value)
+        Return quoted.Substring(1, quoted.Length - 2)
     End Function
 
 End Class
