@@ -75,9 +75,12 @@ Public Class VisitQueueTicketSetting
       request.Credentials = CredentialCache.DefaultCredentials
       request.ContentLength = 0
 
-      Dim httpResponse As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
-      Dim reader As New StreamReader(httpResponse.GetResponseStream)
-      Dim s As String = reader.ReadToEnd()
+      Dim s As String
+      Using httpResponse As HttpWebResponse = DirectCast(request.GetResponse(), HttpWebResponse)
+        Using reader As New StreamReader(httpResponse.GetResponseStream)
+          s = reader.ReadToEnd()
+        End Using
+      End Using
       Dim json As JObject = JObject.Parse(s)
 
       If json IsNot Nothing Then
@@ -119,8 +122,9 @@ Public Class VisitQueueTicketSetting
 
 
     Dim camurl As String = visitqueueurl + "/api/value/GenerateTicket"
-    Dim request As HttpWebRequest = DirectCast(WebRequest.Create(camurl), HttpWebRequest)
+    Dim request As HttpWebRequest
     Try
+      request = DirectCast(WebRequest.Create(camurl), HttpWebRequest)
       request.Timeout = 5000
       request.PreAuthenticate = True
       request.KeepAlive = True
@@ -160,9 +164,12 @@ Public Class VisitQueueTicketSetting
             End Using
 
             'GetReponse
-            Dim httpResponse As System.Net.HttpWebResponse = CType(request.GetResponse, HttpWebResponse)
-            Dim reader As New StreamReader(httpResponse.GetResponseStream())
-            Dim objText As String = reader.ReadToEnd()
+            Dim objText As String
+            Using httpResponse As System.Net.HttpWebResponse = CType(request.GetResponse, HttpWebResponse)
+                Using reader As New StreamReader(httpResponse.GetResponseStream())
+                    objText = reader.ReadToEnd()
+                End Using
+            End Using
             Dim json As JObject = JObject.Parse(objText)
 
             If json IsNot Nothing Then
@@ -234,9 +241,12 @@ Public Class VisitQueueTicketSetting
       End Using
 
       'GetReponse
-      Dim httpResponse As System.Net.HttpWebResponse = CType(request.GetResponse, HttpWebResponse)
-      Dim reader As New StreamReader(httpResponse.GetResponseStream())
-      Dim objText As String = reader.ReadToEnd
+      Dim objText As String
+      Using httpResponse As System.Net.HttpWebResponse = CType(request.GetResponse, HttpWebResponse)
+        Using reader As New StreamReader(httpResponse.GetResponseStream())
+          objText = reader.ReadToEnd
+        End Using
+      End Using
       If objText.ToLower = "true" Then
         resultvisitqueu.message = "true"
         resultvisitqueu.data = "ValidPin" 'Pin is correct
@@ -298,9 +308,12 @@ Public Class VisitQueueTicketSetting
       End Using
 
       'GetReponse
-      Dim httpResponse As System.Net.HttpWebResponse = CType(request.GetResponse, HttpWebResponse)
-      Dim reader As New StreamReader(httpResponse.GetResponseStream())
-      Dim objText As String = reader.ReadToEnd()
+      Dim objText As String
+      Using httpResponse As System.Net.HttpWebResponse = CType(request.GetResponse, HttpWebResponse)
+        Using reader As New StreamReader(httpResponse.GetResponseStream())
+          objText = reader.ReadToEnd()
+        End Using
+      End Using
       Dim json As JObject = JObject.Parse(objText)
 
       If json IsNot Nothing Then
