@@ -122,11 +122,11 @@ Partial Public Class GlobalSettingsVersionManager
             .SetElementValue("VisitorIDNumberNotFound", "Systemet kunne ikke finne ID Nummeret ditt i databasen. Venligst kontakt en vert")
 
             .SetElementValue("FingerScanPromptDialogHeaderText", "Fingerprint Skann")
-            .SetElementValue("FingerScanPromptDialogInfoText", "Plasser fingeren din på fingerprint skanneren. Neste gang du blir innlogget i systemet trenger")
+            .SetElementValue("FingerScanPromptDialogInfoText", "Plasser fingeren din på fingerprint skanneren. Neste gang du blir innlogget i systemet trenger du bare å plassere fingeren din på fingerprint skanneren for å logge inn")
             .SetElementValue("FingerScanPromptDialogCloseText", "Vent, skjemaet vil lukkes")
             .SetElementValue("FailureTextFingerScanningPromptText", "Fingeravtrykk bilde ble ikke riktig tatt")
             .SetElementValue("FailLogonWithoutScanFingerPromptText", "Du kan ikke logge deg inn uten å skanne fingeravtrykket ditt")
-            .SetElementValue("FingerScanActivactionText", "Fingerprint skanner er aktivert. Viss du har registrert fingeravtrykket ditt før kan du logge deg")
+            .SetElementValue("FingerScanActivactionText", "Fingerprint skanner er aktivert. Viss du har registrert fingeravtrykket ditt før kan du logge deg inn ved å skanne fingeren din")
             .SetElementValue("AlreadyScannedIDNumberDialogText", "Du har allerede skannet ditt ID Kort")
 
             'Signature
