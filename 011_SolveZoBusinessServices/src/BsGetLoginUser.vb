@@ -53,7 +53,7 @@ Public Class BsGetLoginUser
                 If Convert.ToBoolean(gp.EnableADSameLogon) Then
                     For Each adsetting As ADSetting In _globalSettings.ADSList
                         If user.DNPath <> String.Empty Then
-                            If ValidateActiveDirectoryLoginLDS(adsetting.DomainPort, adsetting.DomainName, user.DNPath, adsetting.UserName, adsetting.Password) Then
+                            If ValidateActiveDirectoryLoginLDS(adsetting.DomainPort, adsetting.DomainName, user.DNPath, _username, _password) Then
                                 Result = user
                                 Exit Sub
                             End If
@@ -65,7 +65,7 @@ Public Class BsGetLoginUser
             If user.EnableADSameLogon Then
                 For Each adsetting As ADSetting In _globalSettings.ADSList
                     If user.DNPath <> String.Empty Then
-                        If ValidateActiveDirectoryLoginLDS(adsetting.DomainPort, adsetting.DomainName, user.DNPath, adsetting.UserName, adsetting.Password) Then
+                        If ValidateActiveDirectoryLoginLDS(adsetting.DomainPort, adsetting.DomainName, user.DNPath, _username, _password) Then
                             Result = user
                             Exit Sub
                         End If
@@ -108,6 +108,9 @@ Public Class BsGetLoginUser
         Catch ex As System.Exception
             LogEvent.AddEventLog("", "BsGetLoginUser:ValidateActiveDirectoryLoginLDS:" & ex.Message, "SolveZo", EventLogEntryType.Error, 0)
             _success = False
+        Finally
+            Searcher.Dispose()
+            entry.Dispose()
         End Try
         Return _success
     End Function
