@@ -87,7 +87,7 @@ Public Class DeleteVirtualCardRemoveAccessGroupRightFromPhysicalCard
 
                                 End If
                             Catch ex As Exception
-                                LogEvent.AddEventLog(Me, "RemoveAccessGroupRightsToHost: RFID Number : " + visitoccasionx.Host.RFIDCode + "," + ex.Message)
+                                LogEvent.AddEventLog(Me, "RemoveAccessGroupRightsToHost: RFID Number : " + If(visitoccasionx.Host IsNot Nothing, visitoccasionx.Host.RFIDCode, String.Empty) + "," + ex.Message)
                             End Try
                             ' The ID is added even when the calls above threw, so the occasion is
                             ' still passed to the service below.
@@ -118,7 +118,7 @@ Public Class DeleteVirtualCardRemoveAccessGroupRightFromPhysicalCard
                                     _globalSetting.ArxSystemSetting.SendHTTPReguestDeleteVirtualCard(visitoccasionx.VisitorRcoCardIdentity.ToString())
                                 End If
                             Catch ex As Exception
-                                LogEvent.AddEventLog(Me, "RemoveAccessGroupRightsToHost: RFID Number : " + visitoccasionx.Host.RFIDCode + "," + ex.Message)
+                                LogEvent.AddEventLog(Me, "RemoveAccessGroupRightsToHost: RFID Number : " + If(visitoccasionx.Host IsNot Nothing, visitoccasionx.Host.RFIDCode, String.Empty) + "," + ex.Message)
                             End Try
                             visitoccasionidlist = visitoccasionidlist + visitoccasionx.ID.Number.ToString() + ","
 
