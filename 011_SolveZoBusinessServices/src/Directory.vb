@@ -122,13 +122,15 @@ Public Class Directory
 
                 Next
             Catch ex As Exception
-
+                LogEvent.AddEventLog("Directory", "Directory:StartImport: " + ex.Message, "SolveZo", EventLogEntryType.Error, 0)
+                Return False
             Finally
                 ' This runs after success and after any exception, so the next scheduled time
                 ' advances even when a directory fails. An exception from one directory ends the
                 ' loop, and the remaining directories wait for the next run.
                 SetEndImport()
             End Try
+            Return True
         Else
             Return False
         End If
@@ -563,8 +565,9 @@ Public Class Directory
     Public Shared Function GetHostFromOUTivoli(ByVal ads As ADSetting, Optional ByVal managerApp As Boolean = True) As Host.List
         Dim hostList As New Host.List
 
+        Dim connTivoli As System.DirectoryServices.Protocols.LdapConnection = Nothing
         Try
-            Dim connTivoli As New System.DirectoryServices.Protocols.LdapConnection(New System.DirectoryServices.Protocols.LdapDirectoryIdentifier(ads.DomainName, ads.DomainPort))
+            connTivoli = New System.DirectoryServices.Protocols.LdapConnection(New System.DirectoryServices.Protocols.LdapDirectoryIdentifier(ads.DomainName, ads.DomainPort))
             If ads.UseSSLConnect Then
                 connTivoli.SessionOptions.SecureSocketLayer = True
             Else
@@ -708,7 +711,9 @@ Public Class Directory
             ' sync for this directory.
             Return Nothing
         Finally
-
+            If connTivoli IsNot Nothing Then
+                connTivoli.Dispose()
+            End If
         End Try
         Return hostList
     End Function
@@ -798,6 +803,7 @@ Public Class Directory
                     searchText = searchText + ads.HostImage + ","
                 End If
 
+                searchText = searchText + "objectGUID"
                 searchText = searchText.TrimEnd(","c)
                 searchAttributes = searchText.Split(New String() {","}, StringSplitOptions.None)
 
@@ -838,7 +844,10 @@ Public Class Directory
                                 End If
                             End If
 
-                            newHost.ADGUID = New Guid(ads.ID)
+                            Dim guidBytes As Byte() = GetGuidPropertyLDS(resultEntry, "objectGUID")
+                            If guidBytes IsNot Nothing Then
+                                newHost.ADGUID = New Guid(guidBytes)
+                            End If
                             newHost.ADSettingID = ads.ID
                             If Not String.IsNullOrEmpty(newHost.FullName) Then
                                 If Not hostList.Exists(Function(h) h.FullName = newHost.FullName AndAlso h.Email = newHost.Email) Then
@@ -1005,8 +1014,8 @@ Public Class Directory
     ''' </summary>
     Public Shared Function GetHostFromOU(ByVal ads As ADSetting, Optional ByVal managerApp As Boolean = True) As Host.List
         Dim hostList As New Host.List
+        Dim connLDAPD As DirectoryServices.Protocols.LdapConnection = Nothing
         Try
-            Dim connLDAPD As DirectoryServices.Protocols.LdapConnection
 
             ' A port after a colon in DomainName overrides DomainPort. Example: "dc01:3269" gives
             ' port 3269. A colon at index 0 is ignored.
@@ -1193,7 +1202,9 @@ Public Class Directory
             LogEvent.AddEventLog("Directory", "Directory:GetHostFromOU: " + ex.Message + innerMessage, "SolveZo", EventLogEntryType.Error, 0)
             Return Nothing
         Finally
-
+            If connLDAPD IsNot Nothing Then
+                connLDAPD.Dispose()
+            End If
         End Try
         Return hostList
     End Function
@@ -1312,7 +1323,12 @@ Public Class Directory
         Dim ade As DirectoryEntry = Nothing
         Try
             For Each ds As DirectoryClass In ads.OUList
-
+                If Not de Is Nothing Then
+                    de.Dispose()
+                End If
+                If Not ade Is Nothing Then
+                    ade.Dispose()
+                End If
 
                 ' Anonymous settings bind without credentials. With SSL the configured
                 ' AuthenticationType is passed; otherwise the default one is used.
@@ -1368,12 +1384,12 @@ Public Class Directory
                 de.PropertiesToLoad.Add(ads.HostImage)
                 de.PropertiesToLoad.Add("objectGUID")
 
-                Dim coll As SearchResultCollection = de.FindAll
+                Using coll As SearchResultCollection = de.FindAll
 
                 For Each dResult As SearchResult In coll
                     ' GetDirectoryEntry binds each result again, so values are read from the entry
                     ' itself and not only from PropertiesToLoad.
-                    Dim dirEntry As DirectoryEntry = dResult.GetDirectoryEntry
+                    Using dirEntry As DirectoryEntry = dResult.GetDirectoryEntry
                     Dim tmp As String = String.Empty
                     If ads.FullName = "Full name (First name + Last name)" Then
                         tmp = GetProperty(dirEntry, "givenname").Trim() + " " + GetProperty(dirEntry, "sn").Trim()
@@ -1410,7 +1426,9 @@ Public Class Directory
                             End If
                         End If
                     End If
+                    End Using
                 Next
+                End Using
             Next
 
         Catch ex As Exception
