@@ -38,7 +38,7 @@ Public Class DirectoryService
                 _directory = Nothing
             End If
         Catch eX As Exception
-            Call LogEvent.AddEventLog(Me, "Executer:" & eX.Message, "SolveZo Scanner", EventLogEntryType.Information, 0)
+            Call LogEvent.AddEventLog(Me, "Executer:" & eX.Message, "SolveZo Scanner", EventLogEntryType.Error, 0)
         End Try
     End Sub
 
