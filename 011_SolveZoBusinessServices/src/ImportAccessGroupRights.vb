@@ -42,6 +42,7 @@ Public Class ImportAccessGroupRights
             Try
                 ' Load the system settings, this is needed because another process (web application) is changing them
                 SettingsManager.LoadGlobalSettings(Me._globalSetting)
+                Dim nextRun As Date = Now.AddHours(12)
                 ' Only the door-access model with its web interface switched on is imported.
                 ' Otherwise the loop just waits for the next check.
                 If Me._globalSetting.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso Me._globalSetting.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.RcoRCardM5 AndAlso Me._globalSetting.RcoRCardM5SystemSetting.httpRcoEnable Then
@@ -51,6 +52,12 @@ Public Class ImportAccessGroupRights
                     ' the schedule at 02:30, a check at 02:30:45 counts as due and one at 02:29
                     ' does not.
                     Dim timeNow As Date = New DateTime(Now.Year, Now.Month, Now.Day, Now.Hour, Now.Minute, 0)
+                    ' wake up at the next scheduled time
+                    If timeNow >= fromTime Then
+                        nextRun = fromTime.AddDays(1)
+                    Else
+                        nextRun = fromTime
+                    End If
                     ' schedule Import
                     If timeNow >= fromTime Then
                         Dim table As DataTable
@@ -94,8 +101,8 @@ Public Class ImportAccessGroupRights
 
                 End If
 
-                ' check again every 1/2 day
-                System.Threading.Thread.Sleep(12 * 60 * 60000)
+                ' check again at the next scheduled time, or in 1/2 day when the import is off
+                System.Threading.Thread.Sleep(CInt(Math.Max(0, (nextRun - Now).TotalMilliseconds)))
             Catch ex As Exception When Not TypeOf ex Is System.Threading.ThreadAbortException
                 LogEvent.AddEventLog(Me, "ImportAccessGroupRights:" & ex.Message, "SolveZo", EventLogEntryType.Information, 0)
                 ' Failures also wait 12 * 60 * 60000 ms = 43,200,000 ms (12 hours), so a failing
