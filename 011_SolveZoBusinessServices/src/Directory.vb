@@ -278,9 +278,8 @@ Public Class Directory
                 'find other host id not existed in AD list for merge. if OK, then newhost name and displayname= host
                 For Each importHost As SolveZo.BusinessObjects.Host In newHostList
                     ' This is the fallback for stored hosts with no GUID, or with a GUID absent
-                    ' from the import list. The first matching import host that differs is merged
-                    ' and ends the search. A matching import host with equal fields does not end
-                    ' it, so a later match can still be merged.
+                    ' from the import list. The first matching import host ends the search; it
+                    ' is merged only when it differs.
                     If ImportHostListManager.HostCompare(importHost, oldHost) Then
                         mergedHost = oldHost
 
@@ -296,7 +295,7 @@ Public Class Directory
                                                             mergedHost.DNPath = importHost.DNPath AndAlso _
                                                                 mergedHost.ADGUID = importHost.ADGUID AndAlso _
                                                                     mergedHost.ExternalID = importHost.ExternalID Then
-
+                            Exit For
                         Else
                             mergedHost.ExternalID = oldHost.ExternalID
                             MergeHost(mergedHost, importHost)

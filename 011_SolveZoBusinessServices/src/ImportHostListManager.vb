@@ -117,12 +117,12 @@ Public Class ImportHostListManager
         Try
             _localSetting = localSetting
             LoadImportSettings()
+            _runAlways = runAlways
             ' The thread is a background thread, so it does not keep the process alive on
             ' shutdown.
             _importHostFromTextFileThread = New Thread(AddressOf StartImport)
             _importHostFromTextFileThread.IsBackground = True
             _importHostFromTextFileThread.Start()
-            _runAlways = runAlways
         Catch ex As Exception
             LogEvent.AddEventLog(Me, "ImportHostListManager:StartMe:" & ex.Message, "SolveZo", EventLogEntryType.Information, 0)
         End Try
@@ -213,7 +213,7 @@ Public Class ImportHostListManager
                             nhostitem.DNPath = hritem.DNPath AndAlso _
                             nhostitem.ADGUID = hritem.ADGUID AndAlso _
                             nhostitem.ExternalID = hritem.ExternalID) Then
-                            Continue For
+                            Exit For
                         End If
                         ' The file's ID is copied onto a host matched by name, so later passes can
                         ' match it by ID.
@@ -272,7 +272,7 @@ Public Class ImportHostListManager
                           nhostitem.DNPath = hritem.DNPath AndAlso _
                           nhostitem.ADGUID = hritem.ADGUID AndAlso _
                           nhostitem.ExternalID = hritem.ExternalID) Then
-                        Continue For
+                        Exit For
                     End If
                     matchHost.ExternalID = nhostitem.ExternalID
                     MergeHost(matchHost, nhostitem)
@@ -627,6 +627,7 @@ Public Class ImportHostListManager
     Private Sub SetEndImport()
         ' Example: if ImportAtTime is 02:30, EndTime becomes tomorrow at 02:30, whatever the
         ' current time. Seconds are always zero.
+        If _importSetting Is Nothing Then Return
         Dim importsetTime As DateTime = New DateTime(DateTime.Now.Year, DateTime.Now.Month, DateTime.Now.Day, _localSetting.ImportTextSetting.ImportAtTime.Hour, _localSetting.ImportTextSetting.ImportAtTime.Minute, 0)
         _importSetting.EndTime = importsetTime.AddDays(1)
         Dim isSvc As New BsImportSettingSave(ImportSettingKey, _importSetting)
@@ -637,7 +638,7 @@ Public Class ImportHostListManager
         If _runAlways = False Then Return True
         ' A missing EndTime means no pass has finished yet, so the first pass waits until today's
         ' ImportAtTime has been reached.
-        If Not _importSetting Is Nothing AndAlso _importSetting.EndTime Is Nothing Then
+        If _importSetting Is Nothing OrElse _importSetting.EndTime Is Nothing Then
             If DateTime.Now < New DateTime(DateTime.Now.Year, DateTime.Now.Month, DateTime.Now.Day, _localSetting.ImportTextSetting.ImportAtTime.Hour, _localSetting.ImportTextSetting.ImportAtTime.Minute, 0) Then
                 Return False
             Else

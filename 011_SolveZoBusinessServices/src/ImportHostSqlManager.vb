@@ -162,13 +162,12 @@ Public Class ImportHostSqlManager
                         AndAlso newHost.ADGUID = internalHost.ADGUID _
                         AndAlso newHost.ExternalID = internalHost.ExternalID Then
                         'nothing to change
+                        Exit For
                     Else
                         mergedHost.ExternalID = newHost.ExternalID
                         MergeHost(mergedHost, newHost)
                         mergedList.Add(mergedHost)
-                        ' The scan stops at the first match that needs changes. A match with
-                        ' nothing to change lets the scan continue, so a later matching source
-                        ' row can still merge.
+                        ' The scan stops at the first match.
                         Exit For
                     End If
                 End If
@@ -252,6 +251,7 @@ Public Class ImportHostSqlManager
                               AndAlso newHost.ADGUID = internalHost.ADGUID _
                               AndAlso newHost.ExternalID = internalHost.ExternalID Then
                             'nothing to change
+                            Exit For
                         Else
                             ' A host matched by name takes the source's external ID, so later
                             ' runs can match it by ID.

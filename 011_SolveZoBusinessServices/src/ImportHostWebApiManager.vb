@@ -789,10 +789,9 @@ Public Class ImportHostWebApiManager
                 If ImportHostListManager.HostComparename(newHost, h) Then
                     mergedHost = h
                     If newHost.FullName = h.FullName AndAlso newHost.Email = h.Email AndAlso newHost.Department = h.Department AndAlso newHost.Location = h.Location AndAlso newHost.PhoneNumber = h.PhoneNumber AndAlso newHost.CellPhone = h.CellPhone AndAlso newHost.State = h.State AndAlso newHost.Company = h.Company AndAlso newHost.UserName = h.UserName AndAlso newHost.DNPath = h.DNPath AndAlso newHost.ADGUID = h.ADGUID AndAlso newHost.ExternalID = h.ExternalID Then
-                        ' This Continue For belongs to the inner loop. An unchanged match
-                        ' therefore does not end the search, and a later imported host that also
-                        ' matches can still be merged.
-                        Continue For
+                        ' An unchanged match ends the search, so no later imported host with
+                        ' the same name is merged over it.
+                        Exit For
                     End If
                     ' Sees if there is a locally changed value wich should not be updated.
                     mergedHost.ExternalID = newHost.ExternalID
@@ -870,9 +869,8 @@ Public Class ImportHostWebApiManager
                         mergedHost = h
                         mergedHost.ID.Number = h.ID.Number
                         If newHost.FullName = h.FullName AndAlso newHost.Email = h.Email AndAlso newHost.Department = h.Department AndAlso newHost.Location = h.Location AndAlso newHost.PhoneNumber = h.PhoneNumber AndAlso newHost.CellPhone = h.CellPhone AndAlso newHost.State = h.State AndAlso newHost.Company = h.Company AndAlso newHost.UserName = h.UserName AndAlso newHost.DNPath = h.DNPath AndAlso newHost.ADGUID = h.ADGUID AndAlso newHost.ExternalID = h.ExternalID Then
-                            ' This one continues the inner loop, so the search goes on through the
-                            ' remaining imported hosts.
-                            Continue For
+                            ' An unchanged match ends the search through the imported hosts.
+                            Exit For
                         End If
 
 

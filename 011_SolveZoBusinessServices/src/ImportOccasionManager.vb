@@ -134,9 +134,8 @@ Public Class ImportOccasionManager
                 Continue For
             End If
 
-            ' This fallback runs only when no ExternalID match was found. The first differing
-            ' HostCompare match is merged and ends the search; an identical match moves on to
-            ' the next external record.
+            ' This fallback runs only when no ExternalID match was found. The first HostCompare
+            ' match ends the search; it is merged only when it differs.
             For Each oldHostFromList As Host In newHostList
                 If ImportHostListManager.HostCompare(oldHostFromList, newHostItem) Then
                     mergedHost = newHostItem
@@ -151,7 +150,7 @@ Public Class ImportOccasionManager
                         AndAlso oldHostFromList.DNPath = newHostItem.DNPath _
                         AndAlso oldHostFromList.ADGUID = newHostItem.ADGUID _
                         AndAlso oldHostFromList.ExternalID = newHostItem.ExternalID Then
-                        Continue For
+                        Exit For
                     End If
 
                     ' Taking the external ExternalID links the host, so later runs match it in
