@@ -96,6 +96,7 @@ Public Class ImportHostSqlManager
             Finally
                 SetEndImport()
             End Try
+            Return True
         Else
             Return False
         End If
@@ -401,7 +402,7 @@ Public Class ImportHostSqlManager
     Private Function NeedToImport() As Boolean
         If Not _runAlways Then Return True
         'if Not yet defined nextTime
-        If Not _importSetting Is Nothing AndAlso Not _importSetting.EndTime.HasValue Then
+        If _importSetting Is Nothing OrElse Not _importSetting.EndTime.HasValue Then
             If Date.Now < New Date(Date.Now.Year, Date.Now.Month, Date.Now.Day, _globalSettings.ImportHostSQLSetting.ImportAtTime.Hour, _globalSettings.ImportHostSQLSetting.ImportAtTime.Minute, 0) Then
                 Return False
             Else

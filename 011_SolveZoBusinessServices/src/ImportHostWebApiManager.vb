@@ -722,6 +722,7 @@ Public Class ImportHostWebApiManager
         Finally
             SetEndImport()
         End Try
+        Return True
     End Function
 
     ''' <summary>
