@@ -54,7 +54,7 @@ Public Class ImportHostWebApiManagerService
             End If
         Catch ex As Exception
             ' Errors are logged, not rethrown, so one failed pass does not end the loop.
-            Alnovik.BusinessServices.LogEvent.AddEventLog(Me, String.Concat("Executer:", ex.Message), "SolveZo Scanner", EventLogEntryType.Information, 0)
+            Alnovik.BusinessServices.LogEvent.AddEventLog(Me, String.Concat("Executer:", ex.Message), "SolveZo Scanner", EventLogEntryType.Error, 0)
         End Try
     End Sub
 
