@@ -438,7 +438,7 @@ Public Class ImportOccasionManager
                         bsOccasionUpdateLogOutAllOccasionsByHost.Execute()
 
                         If localSetting.RCOSettings.IsEnableLog Then
-                            LogEvent.AddEventLog("ImportOccasionManager", " Start SyncOccasion:SyncLogout:HostName: " & updateLogoutOccasion.Host.FullName & " LogOutTime:" & updateLogoutOccasion.LogoutTime.Value.ToString() _
+                            LogEvent.AddEventLog("ImportOccasionManager", " Start SyncOccasion:SyncLogout:HostName: " & dictOccasion.Item(logoutEvent.FkParam2.ToString()).Host.FullName & " LogOutTime:" & updateLogoutOccasion.LogoutTime.Value.ToString() _
                                                  , "SolveZo", EventLogEntryType.Information, 0)
                         End If
 
