@@ -413,7 +413,7 @@ Public Class ImportSqlManager
 
             ' A non-empty SQLQuery takes precedence. TableName is used only when no query is set,
             ' selecting every column of that table.
-            If importHostSQLSetting.SQLQuery = String.Empty Then
+            If Trim(importHostSQLSetting.SQLQuery) = String.Empty Then
                 If importHostSQLSetting.TableName <> String.Empty Then
                     query = "SELECT * FROM " & importHostSQLSetting.TableName
                 End If
