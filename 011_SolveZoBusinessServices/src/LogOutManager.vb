@@ -265,6 +265,9 @@ Public Class LogOutManager
                 End If
             Catch ex As Exception
                 LogEvent.AddEventLog(Me, "LogOutManager:AutoLogOutVisitorByHours:" & ex.Message, "SolveZo", EventLogEntryType.Information, 0)
+                If Not TypeOf ex Is System.Threading.ThreadAbortException Then
+                    System.Threading.Thread.Sleep(3000000)
+                End If
             End Try
         End While
     End Sub
@@ -330,6 +333,9 @@ Public Class LogOutManager
                 End If
             Catch ex As Exception
                 LogEvent.AddEventLog(Me, "LogOutManager:TemporaryLogOutVisitorByHours:" & ex.Message, "SolveZo", EventLogEntryType.Information, 0)
+                If Not TypeOf ex Is System.Threading.ThreadAbortException Then
+                    System.Threading.Thread.Sleep(3000000)
+                End If
             End Try
         End While
     End Sub
@@ -355,6 +361,9 @@ Public Class LogOutManager
                 End If
             Catch ex As Exception
                 LogEvent.AddEventLog(Me, "LogOutManager:AutoLogOutStaffByHours:" & ex.Message, "SolveZo", EventLogEntryType.Information, 0)
+                If Not TypeOf ex Is System.Threading.ThreadAbortException Then
+                    System.Threading.Thread.Sleep(3000000)
+                End If
             End Try
         End While
     End Sub
