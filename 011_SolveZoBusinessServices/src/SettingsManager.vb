@@ -72,7 +72,7 @@ Public Class SettingsManager
 
     ''' <summary>
     ''' mGDPRSettings is ByRef and follows the same rules as the other loaders, including
-    ''' silently keeping the old value when a load fails.
+    ''' silently keeping the old value when a reload fails. A failed first load is logged.
     ''' </summary>
     Public Shared Sub LoadGDPRSettings(ByRef mGDPRSettings As GDPRSettings)
 
@@ -96,7 +96,9 @@ Public Class SettingsManager
                 End If
             End If
         Catch ex As Exception
-
+            If mGDPRSettings Is Nothing Then
+                Alnovik.BusinessServices.LogEvent.AddEventLog("SettingsManager", "SettingsManager:LoadGDPRSettings:" & ex.Message, "SolveZo", EventLogEntryType.Error, 0)
+            End If
         End Try
 
     End Sub
