@@ -86,7 +86,7 @@ Public Class StartScannerApp
                                         prscan.Start()
                                     End If
                                 Catch ex As Exception
-
+                                    LogEvent.AddEventLog(Me, "StartScannerApp:StartScanner:" & ex.Message, "SolveZo", EventLogEntryType.Information, 0)
                                 End Try
                             Loop
                         Catch ex As Exception
