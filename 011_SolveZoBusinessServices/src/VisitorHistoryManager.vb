@@ -23,6 +23,7 @@ Public Class VisitorHistoryManager
     ''' </summary>
     Public Function StartJob() As Boolean
         SettingsManager.RunGDPRService(_mGDPRSettings)
+        Return True
     End Function
 
 End Class
