@@ -10,6 +10,7 @@ Public Class eDirectoryListManager
         LoginValidate = False
         Try
             'Creating a LDAP connection
+            If con IsNot Nothing AndAlso con.Connected Then con.Disconnect()
             con = New LdapConnection
 
             If useSSLConnect = True Then
@@ -29,6 +30,7 @@ Public Class eDirectoryListManager
             LoginValidate = True
         Catch ex As Exception
             LogEvent.AddEventLog("eDirectoryListManager : LoginValidate", "Error : " & ex.Message, "SolveZo", Diagnostics.EventLogEntryType.Error, 0)
+            If con IsNot Nothing AndAlso con.Connected Then con.Disconnect()
             erroMsg = ex
             Return False
         End Try
@@ -47,7 +49,7 @@ Public Class eDirectoryListManager
         Try
             Dim searchConstraints As New LdapSearchConstraints
             searchConstraints.MaxResults = 0
-            Dim colSearchResults As LdapSearchResults = con.Search(domainPath, LdapConnection.SCOPE_SUB, "(|(objectClass=*))", Nothing, False, searchConstraints)
+            Dim colSearchResults As LdapSearchResults = con.Search(domainPath, LdapConnection.SCOPE_ONE, "(|(objectClass=*))", Nothing, False, searchConstraints)
 
             Do
                 Try
@@ -206,7 +208,13 @@ Public Class eDirectoryListManager
 
                             'Gets the GUID column from the LDAP
                             If attributeName.ToLower.Contains("guid") Then
-                                ldapFields.ADGUID = New System.Guid(attributeVal)
+                                Dim parsedGuid As System.Guid
+                                Dim guidBytes As Byte() = DirectCast(CObj(ldapAttribute.ByteValue), Byte())
+                                If System.Guid.TryParse(attributeVal, parsedGuid) Then
+                                    ldapFields.ADGUID = parsedGuid
+                                ElseIf guidBytes IsNot Nothing AndAlso guidBytes.Length = 16 Then
+                                    ldapFields.ADGUID = New System.Guid(guidBytes)
+                                End If
                             End If
                         Next
 
