@@ -63,6 +63,12 @@ Public Class ActivateOnHoldOccasionCommand
             ScreenLanguage = ManagerApplication.Singleton.GlobalSettings.GetLanguageByLanguageCode(ManagerApplication.Singleton.LocalSettings.LanguageSpecificShortName)
         End If
 
+        ' The confirmation is asked before the card steps, so no card is created or scanned
+        ' unless the user answers Yes.
+        Dim dlg_onhold = New ActivatePrebookedVisitUI(list.Count)
+        Dim onholdResult As DialogResult = dlg_onhold.ShowDialog()
+        If onholdResult <> DialogResult.Yes Then Exit Sub
+
         ' A virtual card is created only with Onguard passage integration, RCO enabled,
         ' CreateVirtualCard set and a non-zero visitor id. If creation fails, a warning is
         ' shown and the method returns before any occasion is activated.
@@ -113,10 +119,9 @@ Public Class ActivateOnHoldOccasionCommand
         End If
 
 
-        ' The card steps above run before this confirmation, so any card is already created or
-        ' scanned when the user answers.
-        Dim dlg_onhold = New ActivatePrebookedVisitUI(list.Count)
-        If dlg_onhold.ShowDialog() = DialogResult.Yes Then
+        ' The card steps above run after the confirmation, so a card exists only when the user
+        ' answered Yes.
+        If onholdResult = DialogResult.Yes Then
 
             ' One session serves every service call for every occasion in the loop.
             Dim session As New ServiceSession
