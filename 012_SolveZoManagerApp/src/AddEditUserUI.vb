@@ -209,11 +209,12 @@ Public Class AddEditUserUI
 
 #Region "Browse user"
     Private Sub btnBrowseUser_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBrowseUser.Click
-        Dim ui As New SelectCompanyUserUI(False, Nothing, Nothing)
-        If ui.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Me._user = ui._selectedUser
-            Me.ShowUserInfo()
-        End If
+        Using ui As New SelectCompanyUserUI(False, Nothing, Nothing)
+            If ui.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Me._user = ui._selectedUser
+                Me.ShowUserInfo()
+            End If
+        End Using
     End Sub
 #End Region
 
@@ -245,6 +246,8 @@ Public Class AddEditUserUI
 
         End If
 
+        Me.tpgCommands.Enabled = True
+        Me.tpgAdminConsole.Enabled = True
         Me.ShowUserCommand()
         Me.ShowMobileCommand()
         Me.ShowAdminCommand()
