@@ -373,12 +373,12 @@ Public Class AddUserDefinedListValueUI
     End Property
 
     ''' <summary>
-    ''' In add mode, every location is added to the allowed list before the selector opens, so it
+    ''' In add mode, every location is added to the allowed list before the selector first opens, so it
     ''' starts with all locations allowed. _udfLocationset stops btnOk from adding them again.
     ''' </summary>
     Private Sub btnUserDefinedValueAllowedLocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUserDefinedValueAllowedLocation.Click
         Dim locationList As SolveZo.BusinessObjects.Location.List = ManagerApplication.Singleton.GetLocations()
-        If _udfMode = "add" Then
+        If _udfMode = "add" AndAlso Not _udfLocationset Then
             _udfLocationset = True
             For Each s As SolveZo.BusinessObjects.Location In locationList
                 Me._userDefinedListValue.UserDefinedValueAllowedLocationList.Add(s)
