@@ -85,12 +85,13 @@ Public Class AddVisitorExtraFieldsUI
   End Sub
 
   Private Sub btnAddUDFFieldFormat_Click(sender As Object, e As EventArgs) Handles btnAddUDFFieldFormat.Click
-    Dim form As New AddUDFFieldFormat()
+    Using form As New AddUDFFieldFormat()
     With ManagerApplication.Singleton.Resources.Strings
       form.Text = .GeneralGlobalSettingsUI_FormFormatUDFId
       form.lblInputMask.Text = .GeneralGlobalSettingsUI_lblInputMask
       form.lblOutput.Text = .GeneralGlobalSettingsUI_lblOutput
       Dim ToolTip1 As New ToolTip()
+      AddHandler form.Disposed, Sub(s As Object, ev As EventArgs) ToolTip1.Dispose()
       ' The resource text holds literal "\n" sequences, which are turned into real line breaks
       ' here.
       ToolTip1.SetToolTip(form.pbInputMaskinfo, .GeneralGlobalSettingsUI_pbInputMaskInfo.Replace("\n", Environment.NewLine))
@@ -129,6 +130,7 @@ Public Class AddVisitorExtraFieldsUI
 
       Me.txtOutput.Text = form.txtOutput.Text
     End If
+    End Using
   End Sub
 
 End Class
