@@ -180,7 +180,7 @@ Public Class AptusSettingsUI
                 Dim IsAlreadyExits As Boolean = False
                 ' A door whose name is already connected is still taken out of the available list,
                 ' but it is not added twice. Two doors with the same name merge into one.
-                For Each i As Door In lstDestination.Items
+                For Each i As Door In PsLocationSettings.ConnectedDoorList
                     If item.DoorName = i.DoorName Then
                         IsAlreadyExits = True
                     End If
