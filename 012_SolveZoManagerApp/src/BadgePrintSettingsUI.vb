@@ -504,7 +504,8 @@ Public Class BadgePrintSettingsUI
     ''' The dragged data is only the node text. The drop reads the tree's selected node instead.
     ''' </summary>
     Private Sub treeColumns_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles treeColumns.ItemDrag
-        Dim selectedNode As TreeNode = treeColumns.SelectedNode
+        Dim selectedNode As TreeNode = DirectCast(e.Item, TreeNode)
+        treeColumns.SelectedNode = selectedNode
         If selectedNode IsNot Nothing Then
             dropPanel.DoDragDrop(selectedNode.Text, DragDropEffects.Move)
         End If
@@ -522,6 +523,9 @@ Public Class BadgePrintSettingsUI
         Dim selectedNode As TreeNode = treeColumns.SelectedNode
         Dim name As String = selectedNode.Text
         Dim objTag As TagObject = DirectCast(selectedNode.Tag, TagObject)
+        If objTag Is Nothing Then
+            Return
+        End If
         ' Types are compared in lower case, so "TextField" and "UDF" from the tree match these
         ' cases.
         Select Case objTag.controlType.ToLower()
@@ -657,10 +661,9 @@ Public Class BadgePrintSettingsUI
 
         End Select
         control.ControlLocation = point
-        ' The control gets the tree node's own TagObject, not a copy. Every control dropped
-        ' from the same node shares that instance until LoadFieldTree recreates the tree
-        ' nodes.
-        draggedControl.Tag = objTag
+        ' The control gets its own copy of the tree node's TagObject, so controls dropped
+        ' from the same node do not share it.
+        draggedControl.Tag = CopyTagObject(objTag)
         With objTag.controlInfo.fontSetting
             draggedControl.Font = New Font(.NewFontName, .NewFontSize, .NewFontStyle)
         End With
@@ -818,6 +821,14 @@ Public Class BadgePrintSettingsUI
         objTag.controlInfo.fontSetting.NewTextAllign = ctrl.fontSetting.NewTextAllign
         Return objTag
 
+    End Function
+
+    Private Function CopyTagObject(source As TagObject) As TagObject
+        Dim objTag As TagObject = CreateTagObject(source.controlInfo)
+        objTag.controlId = source.controlId
+        objTag.controlType = source.controlType
+        objTag.dbColumnMapping = source.dbColumnMapping
+        Return objTag
     End Function
 
 
@@ -1112,6 +1123,7 @@ Public Class BadgePrintSettingsUI
     ''' badge's new image. Other pictures have no edit dialog.
     ''' </summary>
     Private Sub EditToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditToolStripMenuItem.Click
+        Dim edited As Boolean = False
         For Each frm As Form In Application.OpenForms
             If frm.Name = "EditControlUI" Then
                 frm.Close()
@@ -1121,10 +1133,12 @@ Public Class BadgePrintSettingsUI
         For Each ctrl As Control In dropPanel.Controls
             If ctrl Is Me.control.SelectedControl Then
                 If TypeOf ctrl Is Label Or TypeOf ctrl Is TextBox Then
-                    Dim frmEdit As New EditControlUI()
-                    If frmEdit.ShowDialog(Me, ctrl) Then
-                        LoadTextSettings()
-                    End If
+                    Using frmEdit As New EditControlUI()
+                        If frmEdit.ShowDialog(Me, ctrl) Then
+                            LoadTextSettings()
+                            edited = True
+                        End If
+                    End Using
                     Exit For
                 ElseIf TypeOf ctrl Is PictureBox Then
 
@@ -1137,12 +1151,13 @@ Public Class BadgePrintSettingsUI
                             ApplyPicture(badge, ctrl)
                             LoadBadgeTemplate(badge.BadgePrintSetting.ControlInfoList, dropPanel)
                             LoadTextSettings()
+                            edited = True
                         End If
                     End If
                 End If
             End If
         Next
-        Me.IsDirty = False
+        If edited Then Me.IsDirty = True
     End Sub
 
     ''' <summary>
@@ -1172,6 +1187,7 @@ Public Class BadgePrintSettingsUI
     ''' new type, since LoadBadgeTemplate shows barcode_Vertical for "verticalbarcode".
     ''' </summary>
     Private Sub RotateFlipBarcode(Optional ByVal isLandscape As Boolean = True)
+        Dim rotated As Boolean = False
         For Each ctrl As Control In dropPanel.Controls
             If TypeOf ctrl Is PictureBox Then
                 If ctrl Is Me.control.SelectedControl Then
@@ -1197,12 +1213,13 @@ Public Class BadgePrintSettingsUI
                         ApplyPicture(badge, ctrl)
                         LoadBadgeTemplate(badge.BadgePrintSetting.ControlInfoList, dropPanel)
                         LoadTextSettings()
+                        rotated = True
                     End If
 
                 End If
             End If
         Next
-        Me.IsDirty = False
+        If rotated Then Me.IsDirty = True
     End Sub
 #End Region
     ''' <summary>
@@ -1230,7 +1247,7 @@ Public Class BadgePrintSettingsUI
     ''' Add or a selection change). SaveBadgeLayout builds new ControlInfo objects, so the two
     ''' badges do not share entries. Showing the source's orientation and active state fires the
     ''' radio and check box handlers, and those write them into the selected badge. Edit and
-    ''' Delete are enabled from the source badge's rights.
+    ''' Delete keep the selected badge's rights.
     ''' </summary>
     Private Sub btnCopy_Click(sender As System.Object, e As System.EventArgs) Handles btnCopy.Click
         If cmbExistingBadge.SelectedItem IsNot Nothing Then
@@ -1240,7 +1257,9 @@ Public Class BadgePrintSettingsUI
             ChangeBadgeEditorDesign(badge)
             ViewBadgePrintLayOutSettings(badge)
             ViewBadgePrintActiveSettings(badge)
-            ApplyRights(badge)
+            If GetCurrentBadge() IsNot Nothing Then
+                ApplyRights(GetCurrentBadge())
+            End If
             LoadBadgeTemplate(badge.BadgePrintSetting.ControlInfoList, dropPanel)
             LoadTextSettings()
         End If
