@@ -250,7 +250,7 @@ Public Class CommandListControl
         Next
 
         'if there were no commands at all (licensing or so...) 
-        If Me.trvCommands.Nodes.Count = 0 Then
+        If _generalNode.Nodes.Count = 0 Then
             Me.lblGrant.Visible = True
             Me.btnSelectAll.Enabled = False
             Me.btnSelectNone.Enabled = False
