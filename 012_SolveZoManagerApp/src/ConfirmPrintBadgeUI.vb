@@ -92,7 +92,7 @@ Public Class ConfirmPrintBadgeUI
     End Sub
 
     Private Sub chkRememberSetting_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkRememberSetting.CheckedChanged
-        ManagerApplication.Singleton.LocalSettings.RemeberLastOptions.UseRemeberLastOptionSignIn = chkRememberSetting.Checked
+        ManagerApplication.Singleton.LocalSettings.RemeberLastOptions.UseRemeberLastOptionConfirmPrintBadge = chkRememberSetting.Checked
     End Sub
 
     ''' <summary>
@@ -249,7 +249,7 @@ Public Class ConfirmPrintBadgeUI
             If BadgeHandler.HasPrinter(ManagerApplication.Singleton.LocalSettings, b.ID) Then
                 ' Only the first visit in the list is checked for parking controls; the badge is
                 ' then printed for the whole list.
-                If BadgeHandler.HasParkingBadgeControls(b, selectedList(0)) Then
+                If selectedList.Count > 0 AndAlso BadgeHandler.HasParkingBadgeControls(b, selectedList(0)) Then
                     ' Errors are swallowed so a parking badge failure does not stop the wifi badge
                     ' that follows.
                     Try
