@@ -11,7 +11,7 @@ Public Class DoorOpenSettingUI
         InitializeComponent()
         ' Only the relay list is taken from the argument. The public doorContact field keeps the
         ' instance created above, and OK stores the edited list on it.
-        Me._relayipList = doorContact.RelayIpList
+        Me._relayipList = New List(Of SolveZoDoorOpenerWEB.RelayIp)(doorContact.RelayIpList)
         _udflistvalue1 = udflistvalue1
 
     End Sub
@@ -54,10 +54,14 @@ Public Class DoorOpenSettingUI
         Dim relay As New SolveZoDoorOpenerWEB.RelayIp
         relay.Relayname = txtRelayname.Text
         relay.IP = txtIP.Text
-        ' An empty box leaves Port at its default; non-numeric or out-of-range text makes
-        ' Convert.ToInt32 throw.
+        ' An empty box leaves Port at its default; non-numeric or out-of-range text is not
+        ' added.
         If txtPort.Text <> "" Then
-            relay.Port = Convert.ToInt32(txtPort.Text)
+            Dim port As Integer
+            If Not Integer.TryParse(txtPort.Text, port) Then
+                Return
+            End If
+            relay.Port = port
         End If
 
         _relayipList.Add(relay)
@@ -101,8 +105,9 @@ Public Class DoorOpenSettingUI
 
                     If relaysMag.IsSetSendDoorSignal AndAlso relaysMag.UdfRelayIp.Relayname = CType(dr.DataBoundItem, SolveZoDoorOpenerWEB.RelayIp).Relayname Then
                         ManagerApplication.Singleton.Resources.ShowMessage(ManagerApplication.Singleton.Resources.Strings.LocalSettingsUI_Relaysetting_DeleteWaring, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
-                        ' Return ends the whole delete: later selected rows are not removed, and
-                        ' the grid is not rebound.
+                        ' Return ends the whole delete: later selected rows are not removed; the
+                        ' grid is rebound first.
+                        Me.SetFilterList()
                         Return
 
                     End If
@@ -160,13 +165,14 @@ Public Class DoorOpenSettingUI
             Dim doorOpener As New SolveZoDoorOpenerWEB
             Dim upd As New SolveZoDoorOpenerWEB.RelayIp
             upd = dr.DataBoundItem
-            Dim f As New HostFilterConditionUI(upd.HostFilterList, "relay")
+            Using f As New HostFilterConditionUI(upd.HostFilterList, "relay")
 
-            ' The filter list is replaced only when the rule dialog returns OK.
-            If f.ShowDialog(Me) = DialogResult.OK Then
-                upd.HostFilterList.Clear()
-                upd.HostFilterList.AddRange(f.HostFilterList)
-            End If
+                ' The filter list is replaced only when the rule dialog returns OK.
+                If f.ShowDialog(Me) = DialogResult.OK Then
+                    upd.HostFilterList.Clear()
+                    upd.HostFilterList.AddRange(f.HostFilterList)
+                End If
+            End Using
         Next
     End Sub
 
