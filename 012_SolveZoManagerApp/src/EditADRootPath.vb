@@ -22,7 +22,7 @@ Public Class EditADRootPath
         cmbAuthenticationTypes.Items.Add(AuthenticationTypes.ReadonlyServer)
         cmbAuthenticationTypes.Items.Add(AuthenticationTypes.Sealing)
         cmbAuthenticationTypes.Items.Add(AuthenticationTypes.Secure)
-        cmbAuthenticationTypes.Items.Add(AuthenticationTypes.Encryption)
+        cmbAuthenticationTypes.Items.Add(AuthenticationTypes.SecureSocketsLayer)
         cmbAuthenticationTypes.Items.Add(AuthenticationTypes.ServerBind)
         cmbAuthenticationTypes.Items.Add(AuthenticationTypes.Signing)
 
