@@ -293,10 +293,9 @@ Partial Public Class EditADSettingUI
 
                     Dim readException As Exception = Nothing
 
-                    ' The port box must hold a number here. Unlike UpdateObject, this path has no
-                    ' fallback to 389.
+                    ' As in UpdateObject, a blank port box falls back to 389. Other text must be a number.
                     eDirectoryListManager.GetOrganizationalUnits(ArrList, _currentAD.LdapRootPath, _
-                                                                 CInt(txtDomainPort.Text), -1, txtUserName.Text, txtPassword.Text, readException)
+                                                                 If(txtDomainPort.Text <> String.Empty, CInt(txtDomainPort.Text), 389), -1, txtUserName.Text, txtPassword.Text, readException)
 
             End Select
 
@@ -345,9 +344,8 @@ Partial Public Class EditADSettingUI
             ' A Nothing result leaves the earlier property list on _currentAD in place.
             If _ADPropertylist IsNot Nothing Then
                 _currentAD.ADPropertylist = _ADPropertylist
+                _PreviousFilledDomain = directory.DirectoryPath
             End If
-
-            _PreviousFilledDomain = directory.DirectoryPath
         Else
             _currentAD.ADPropertylist = _ADPropertylist
         End If
@@ -458,7 +456,7 @@ Partial Public Class EditADSettingUI
     End Sub
 
     ''' <summary>
-    ''' The port box must hold a number here, or CInt throws.
+    ''' A blank port box falls back to 389. Other text must be a number, or CInt throws.
     ''' </summary>
     Private Sub GetEDProperty()
 
@@ -468,11 +466,11 @@ Partial Public Class EditADSettingUI
 
             Dim readException As Exception = Nothing
             _ADPropertylist = eDirectoryListManager.GetProperties(txtDomainName.Text, _
-                                                                  CInt(txtDomainPort.Text), txtUserName.Text, txtPassword.Text, readException)
+                                                                  If(txtDomainPort.Text <> String.Empty, CInt(txtDomainPort.Text), 389), txtUserName.Text, txtPassword.Text, readException)
 
 
-            ' The error is shown, but the returned list is still assigned and the domain is still
-            ' cached. Retrying the same domain reuses that result rather than reading again.
+            ' The error is shown and the returned list is still assigned, but the domain is cached
+            ' only after a successful read, so retrying the same domain reads again.
             If readException IsNot Nothing Then
                 DirectCast(ManagerApplication.Singleton.Resources, AppResources).ShowException(readException, _
                                                                                         ManagerApplication.Singleton.Resources.Strings.ImportHostListManager_TextErrorWhenReadingAD)
@@ -480,7 +478,9 @@ Partial Public Class EditADSettingUI
 
             _currentAD.ADPropertylist = _ADPropertylist
             'set to new domain value
-            _PreviousFilledDomain = txtDomainName.Text
+            If readException Is Nothing Then
+                _PreviousFilledDomain = txtDomainName.Text
+            End If
         Else
             _currentAD.ADPropertylist = _ADPropertylist
         End If

@@ -53,10 +53,9 @@ Partial Public Class EditADSettingUI
                     End If
                 Case BusinessObjects.DirectoryTypes.eDirectory
                     Dim ex As Exception = Nothing
-                    ' The port text is converted directly here, with no 389 fallback, so it
-                    ' must be numeric. On a failed login the exception passed back ByRef is
-                    ' shown with the AD read error text.
-                    If eDirectoryListManager.LoginValidate(txtDomainName.Text, CInt(txtDomainPort.Text), txtUserName.Text, txtPassword.Text, _currentAD.UseSSLConnect, True, ex) Then
+                    ' As in UpdateObject, a blank port box falls back to 389. On a failed login
+                    ' the exception passed back ByRef is shown with the AD read error text.
+                    If eDirectoryListManager.LoginValidate(txtDomainName.Text, If(txtDomainPort.Text <> String.Empty, CInt(txtDomainPort.Text), 389), txtUserName.Text, txtPassword.Text, _currentAD.UseSSLConnect, True, ex) Then
                         GetEDProperty()
                     Else
                         ManagerApplication.Singleton.Resources.ShowException(ex, ManagerApplication.Singleton.Resources.Strings.ImportHostListManager_TextErrorWhenReadingAD)
