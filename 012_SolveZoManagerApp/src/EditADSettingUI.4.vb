@@ -230,9 +230,9 @@ Partial Public Class EditADSettingUI
             SetSelectedItem(cbfullname, _currentAD.FullName, "displayname")
             SetSelectedItem(cbEmail, _currentAD.Email, "mail")
             SetSelectedItem(cbPhone, _currentAD.Phone, "telephoneNumber")
-            SetSelectedItem(cbDepartment, _currentAD.Department, "department")
+            SetSelectedItem(cbDepartment, _currentAD.Department.Replace("{%FIXED_VALUE%}", _useFixedValue), "department")
             SetSelectedItem(cbLocation, _currentAD.Location.Replace("{%FIXED_VALUE%}", _useFixedValue), String.Empty)
-            SetSelectedItem(cbCompany, _currentAD.Company, "company")
+            SetSelectedItem(cbCompany, _currentAD.Company.Replace("{%FIXED_VALUE%}", _useFixedValue), "company")
             SetSelectedItem(cbCellPhone, _currentAD.CellPhone, "mobile")
             SetSelectedItem(cbHostImage, _currentAD.HostImage, "[NONE]")
             SetSelectedItem(cbHostUserID, _currentAD.HostUserID, "userPrincipalName")
@@ -616,9 +616,10 @@ Partial Public Class EditADSettingUI
         ' cbADList_SelectedIndexChanged, which reloads the form before the visibility rules
         ' below run.
         cbADList.SelectedIndex = 0
-        ' The port box is shown for eDirectory and Active Directory.
-        lblDomainPort.Visible = (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.eDirectory) OrElse (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.AD)
-        txtDomainPort.Visible = (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.eDirectory) OrElse (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.AD)
+        ' The port box is shown for eDirectory and Active Directory, and for LDS and ADSSL, whose
+        ' LDAP path includes the port.
+        lblDomainPort.Visible = (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.eDirectory) OrElse (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.AD) OrElse (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.LDS) OrElse (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.ADSSL)
+        txtDomainPort.Visible = (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.eDirectory) OrElse (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.AD) OrElse (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.LDS) OrElse (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.ADSSL)
         chkSSLConnect.Visible = (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.AD)
         txtLDAPRootPath.Visible = (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.AD)
         lnkAddLdapRoot.Visible = ((GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.eDirectory) OrElse (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.LDS) OrElse (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.Tivoli)) OrElse (GetSelectedDirectoryType.DirectoryType = BOD.DirectoryTypes.ADSSL)
