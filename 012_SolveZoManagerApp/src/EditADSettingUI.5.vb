@@ -249,17 +249,21 @@ Partial Public Class EditADSettingUI
     Private Sub GetedirOUs(ByRef ouList As ArrayList, ByVal BaseDN As String, Optional ByVal level As Int32 = -1)
         Dim ouDirectory As DirectoryClass
         Dim strResults As New StringBuilder
-        Dim LdapHost As String = "ldap.forumsys.com"
+        Dim LdapHost As String = txtDomainName.Text
         Dim LdapPort As String = "389" ' "389" or "636" 
         Dim SearchFilter As String = "(|(objectClass=groupOfUniqueNames))"
         Dim Connect As Novell.Directory.Ldap.LdapConnection = New Novell.Directory.Ldap.LdapConnection
-        Connect.Connect(LdapHost, Convert.ToInt32(LdapPort))
+        Connect.Connect(LdapHost, Convert.ToInt32(If(txtDomainPort.Text <> String.Empty, txtDomainPort.Text, LdapPort)))
+        Try
+        If Not chkIsAnonymous.Checked Then
+            Connect.Bind(txtUserName.Text, txtPassword.Text)
+        End If
         level = level + 1
         Dim SearchResults As Novell.Directory.Ldap.LdapSearchResults = Nothing
         Dim Cons As New Novell.Directory.Ldap.LdapSearchConstraints
         Cons.MaxResults = 0  'Default is 1000. 0 equals no limit.
-        ' SCOPE_SUB searches the whole subtree below BaseDN, not just its direct children.
-        SearchResults = Connect.Search(BaseDN, Novell.Directory.Ldap.LdapConnection.SCOPE_SUB, SearchFilter, Nothing, False, Cons)
+        ' SCOPE_ONE searches only the direct children of BaseDN; deeper levels come from the recursive calls.
+        SearchResults = Connect.Search(BaseDN, Novell.Directory.Ldap.LdapConnection.SCOPE_ONE, SearchFilter, Nothing, False, Cons)
 
         ' Do...Loop While runs its body before testing hasMore, so the Count check is what
         ' keeps an empty result from calling next.
@@ -281,9 +285,12 @@ Partial Public Class EditADSettingUI
                 ouDirectory.DirectoryName = display
                 ouDirectory.DirectoryPath = Path
                 ouList.Add(ouDirectory)
-                GetedirOUs(ouList, BaseDN, level)
+                GetedirOUs(ouList, Path, level)
             Loop While SearchResults.hasMore()
         End If
+        Finally
+            Connect.Disconnect()
+        End Try
     End Sub
 #Region "View User"
     Private Sub btnViewUsers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnViewUsers.Click
