@@ -68,8 +68,10 @@ Public Class EditBewatorSettingUI
         End If
         If Me.ShowDialog(owner) = System.Windows.Forms.DialogResult.OK Then
             ' Reads the selected ids and states back into the same settings object.
-            UpdateInformation()
-            SetConnectionInfo()
+            If _localSettings IsNot Nothing Then
+                UpdateInformation()
+                SetConnectionInfo()
+            End If
             Return True
         Else
             Return False
@@ -146,6 +148,8 @@ Public Class EditBewatorSettingUI
         ' Clearing a list that has a selection raises SelectedIndexChanged with no item selected.
         ' SyncFields ignores that event.
         Me.cmbOrganizations.Items.Clear()
+        Me.cmbDepartments.Items.Clear()
+        Me.cmbPersonnelTypes.Items.Clear()
 
         Dim organizations = _manger.GetOrganizations()
 
@@ -267,11 +271,13 @@ Public Class EditBewatorSettingUI
 
     Private Sub UpdateInformation()
         With _localSettings.BewatorSettings
-            .Organization = GetOrganizations()
-            .Department = GetDepartment()
-            .PersonType = GetPersonalType()
-            .PersonState = GetPersonalStates()
-            .PersonStateLogout = GetPersonalStatesLogout()
+            If Me.cmbPersonalState.Items.Count > 0 Then
+                .Organization = GetOrganizations()
+                .Department = GetDepartment()
+                .PersonType = GetPersonalType()
+                .PersonState = GetPersonalStates()
+                .PersonStateLogout = GetPersonalStatesLogout()
+            End If
 
             .IsEnable = chkEnableBewator.Checked
             .IsCreateCode = chkCreatCode.Checked
