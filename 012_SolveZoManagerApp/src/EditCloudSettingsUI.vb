@@ -83,7 +83,7 @@ Public Class EditCloudSettingsUI
             ' The box is offered only while host prefill is not yet active.
             Me.chkAutoFillSmsSetting.Visible = Not .ActiveHostSMSPreFill
             ' It starts checked only when it is visible and the cloud is active.
-            Me.chkAutoFillSmsSetting.Checked = Me.chkAutoFillSmsSetting.Visible AndAlso Me.chkActiveCloudNSMS.Checked
+            Me.chkAutoFillSmsSetting.Checked = Not .ActiveHostSMSPreFill AndAlso Me.chkActiveCloudNSMS.Checked
 
 
         End With
@@ -200,11 +200,11 @@ Public Class EditCloudSettingsUI
                 ManagerApplication.Singleton.CloudSync.StartMe(Me.GlobalSettings, "manager")
                 Me.DialogResult = DialogResult.OK
                 Me.Close()
-            ' The dialog closes with OK, but the new settings are not applied and sync is not
+            ' The dialog closes with Cancel, and the new settings are not applied and sync is not
             ' restarted.
             Case ResponseTypes.SystemError
                 ManagerApplication.Singleton.Resources.ShowMessage(response.Message, "Cloud Error")
-                Me.DialogResult = DialogResult.OK
+                Me.DialogResult = DialogResult.Cancel
                 Me.Close()
             ' IsReserved stays False, so the Cloud ID remains editable for another attempt.
             Case ResponseTypes.CloudIdNotAvailable
