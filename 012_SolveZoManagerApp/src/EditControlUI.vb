@@ -76,6 +76,7 @@ Public Class EditControlUI
         ' The colours are stored as packed ARGB integers. UpdateObject writes them back with
         ' ToArgb.
         RT.ForeColor = Color.FromArgb(fs.NewFontColor)
+        RT.SelectAll()
         RT.SelectionBackColor = Color.FromArgb(fs.NewBackColorLabel)
         ' Near maps to Left and Far to Right. UpdateObject applies the reverse mapping. Any other
         ' value leaves RT's alignment as it is.
@@ -94,11 +95,14 @@ Public Class EditControlUI
     Private Sub UpdateObject(ByVal controlInfo As BusinessObjects.ControlInfo)
         ' Values are read from the current selection, so the text should share one font.
         ' RichTextBox returns Nothing for SelectionFont when the selection mixes fonts.
-        controlInfo.fontSetting.NewFontName = RT.SelectionFont.FontFamily.Name
-        controlInfo.fontSetting.NewFontSize = RT.SelectionFont.Size
+        ' In that case the stored font name, size and style are kept.
+        If RT.SelectionFont IsNot Nothing Then
+            controlInfo.fontSetting.NewFontName = RT.SelectionFont.FontFamily.Name
+            controlInfo.fontSetting.NewFontSize = RT.SelectionFont.Size
+            controlInfo.fontSetting.NewFontStyle = RT.SelectionFont.Style
+        End If
         controlInfo.fontSetting.NewFontColor = RT.SelectionColor.ToArgb
         controlInfo.fontSetting.NewBackColorLabel = RT.SelectionBackColor.ToArgb
-        controlInfo.fontSetting.NewFontStyle = RT.SelectionFont.Style
 
         Select Case RT.SelectionAlignment
             Case HorizontalAlignment.Center
