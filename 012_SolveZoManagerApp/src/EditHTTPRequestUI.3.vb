@@ -129,7 +129,7 @@ Partial Public Class EditHTTPRequestUI
             ' The text box needs CrLf to break lines, so bare Lf line feeds are widened on the way
             ' in. The getter returns the displayed text, so a body set with Lf comes back with
             ' CrLf line breaks.
-            txtBodyRowData.Text = value.Replace(ControlChars.Lf, ControlChars.CrLf)
+            txtBodyRowData.Text = value.Replace(ControlChars.CrLf, ControlChars.Lf).Replace(ControlChars.Lf, ControlChars.CrLf)
         End Set
     End Property
     Public Property HTTPCompanyName() As String
