@@ -55,6 +55,7 @@ Partial Public Class EditHTTPRequestUI
                 Me.txtBodyRowData.Text = String.Empty
 
             Case "Tele2"
+                Me.pnlBasicInfo.Visible = True
                 Me.TabControl1.Visible = True
                 Me.TabControl1.TabPages.Remove(Me.tpBody)
                 Me.TabControl1.TabPages.Remove(Me.tpHeaders)
@@ -218,7 +219,9 @@ Partial Public Class EditHTTPRequestUI
                     Me.Cursor = Cursors.Default
                 End If
             End If
-        Catch
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            ManagerApplication.Singleton.Resources.ShowMessage(ex.Message, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
         End Try
 
     End Sub
