@@ -10,7 +10,8 @@ Public Class EditImportTextFileSettingCommand
 
 
     Protected Overrides Sub ExecuteCommand(ByVal sender As Object, ByVal args As Alnovik.ApplicationFramework.AppCommandArguments)
-        Dim dlg As New ImportTextFileSettingUI
-        dlg.ShowDialog(ManagerApplication.Singleton.MainForm)
+        Using dlg As New ImportTextFileSettingUI
+            dlg.ShowDialog(ManagerApplication.Singleton.MainForm)
+        End Using
     End Sub
 End Class
