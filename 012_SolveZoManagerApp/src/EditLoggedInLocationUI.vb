@@ -124,15 +124,15 @@ Public Class EditLoggedInLocationUI
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbAdd.Click
         Dim selectedLocation As Location = CType(cmbLocation.SelectedItem, Location)
         Dim loggedinLocationSetting As New ChangeLocationSetting
-        If Not selectedLocation Is Nothing AndAlso txtLoggedInLocation.Text <> String.Empty Then
+        If Not selectedLocation Is Nothing AndAlso selectedLocation.ID.Number <> 0 AndAlso txtLoggedInLocation.Text <> String.Empty Then
             loggedinLocationSetting.LocationId = selectedLocation.ID.Number
             loggedinLocationSetting.SubLocationName = txtLoggedInLocation.Text
             _isChangeLocation = True
 
-            ' tsbEdit_Click leaves tsbEdit disabled, so during an edit the selected row with the
+            ' tsbEdit_Click leaves cmbLocation disabled, so during an edit the selected row with the
             ' same location is removed before the new setting is added, replacing it instead of
             ' duplicating it.
-            If Not tsbEdit.Enabled Then
+            If Not cmbLocation.Enabled Then
                 If Not lvwLoggedInLocation.SelectedItems Is Nothing Then
                     For Each lvwItem As LoggedInLocationListViewItem In lvwLoggedInLocation.SelectedItems
                         If lvwItem.Host.LocationId = loggedinLocationSetting.LocationId Then
