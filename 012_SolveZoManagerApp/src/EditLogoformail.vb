@@ -59,6 +59,7 @@ Public Class EditLogoformail
         UpdateObject(Me.picLogo)
     End Sub
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        UpdateObject(Me.picLogo)
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
