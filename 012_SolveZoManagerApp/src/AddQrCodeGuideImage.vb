@@ -57,6 +57,7 @@ Public Class AddQrCodeGuideImage
                 ' unchanged.
                 If FileSize > 1 Then
                     ManagerApplication.Singleton.Resources.ShowMessage(ManagerApplication.Singleton.Resources.Strings.MaxOneMBImageSize_MaxFileSizeMessage, ManagerApplication.Singleton.Resources.Strings.MaxOneMBImageSize_MaxFileSizeHeader)
+                    selectedImage.Dispose()
                 Else
 
                     If picQrCodeGuideImage.Name = Me.picQrCodeGuideImage.Name Then

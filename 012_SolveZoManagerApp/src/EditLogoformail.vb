@@ -33,6 +33,7 @@ Public Class EditLogoformail
                 ' its previous image.
                 If imageFileSizeInMB > 1 Then
                     ManagerApplication.Singleton.Resources.ShowMessage(ManagerApplication.Singleton.Resources.Strings.MaxOneMBImageSize_MaxFileSizeMessage, ManagerApplication.Singleton.Resources.Strings.MaxOneMBImageSize_MaxFileSizeHeader)
+                    image.Dispose()
                     Exit Sub
                 End If
                 pic.Image = image

@@ -115,6 +115,7 @@ Public Class EditPicture
                 ' 1 passes. On rejection the preview keeps its previous image.
                 If fileSizeMB > 1 Then
                     ManagerApplication.Singleton.Resources.ShowMessage(ManagerApplication.Singleton.Resources.Strings.MaxOneMBImageSize_MaxFileSizeMessage, ManagerApplication.Singleton.Resources.Strings.MaxOneMBImageSize_MaxFileSizeHeader)
+                    selectedImage.Dispose()
                     Exit Sub
                 End If
 

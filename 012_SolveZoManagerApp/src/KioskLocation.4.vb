@@ -340,6 +340,7 @@ Partial Public Class KioskLocation
                 ' message, and the current image is kept.
                 If fileSizeInMB > 1 Then
                     ManagerApplication.Singleton.Resources.ShowMessage(ManagerApplication.Singleton.Resources.Strings.MaxOneMBImageSize_MaxFileSizeMessage, ManagerApplication.Singleton.Resources.Strings.MaxOneMBImageSize_MaxFileSizeHeader)
+                    img.Dispose()
                     Exit Sub
                 End If
 
