@@ -2,6 +2,7 @@ Option Explicit On
 Option Strict On
 Imports SolveZo.BusinessObjects
 Imports System.Data.SqlClient
+Imports System.Collections.Generic
 Imports Alnovik.BusinessServices
 
 ''' <summary>
@@ -32,6 +33,18 @@ Public Class EditRCOSettingUI
     Public Overloads Function ShowDialog(ByVal owner As System.Windows.Forms.IWin32Window, ByVal localSettings As SolveZoLocalSettings) As Boolean
         Localize()
         _localSettings = localSettings
+        ' TryConnect writes into the settings while the dialog is open, so the values are kept
+        ' here and put back unless the dialog closes with OK.
+        Dim oldServerName As String = localSettings.RCOSettings.ServerName
+        Dim oldDatabaseName As String = localSettings.RCOSettings.DatabaseName
+        Dim oldUserID As String = localSettings.RCOSettings.UserID
+        Dim oldPassword As String = localSettings.RCOSettings.Password
+        Dim oldIsEnable As Boolean = localSettings.RCOSettings.IsEnable
+        Dim oldIsEnableLog As Boolean = localSettings.RCOSettings.IsEnableLog
+        Dim oldUnits As New List(Of RCOUnit)
+        For Each unit As RCOUnit In localSettings.RCOSettings.InOrOutUnitList
+            oldUnits.Add(unit)
+        Next
         ' set control
         Me.chkEnable.Checked = localSettings.RCOSettings.IsEnable
         Me.txtServerName.Text = localSettings.RCOSettings.ServerName
@@ -48,6 +61,18 @@ Public Class EditRCOSettingUI
             UpdateCheckedList()
             Return True
         Else
+            With localSettings.RCOSettings
+                .ServerName = oldServerName
+                .DatabaseName = oldDatabaseName
+                .UserID = oldUserID
+                .Password = oldPassword
+                .IsEnable = oldIsEnable
+                .IsEnableLog = oldIsEnableLog
+                .InOrOutUnitList.Clear()
+                For Each unit As RCOUnit In oldUnits
+                    .InOrOutUnitList.Add(unit)
+                Next
+            End With
             Return False
         End If
     End Function
