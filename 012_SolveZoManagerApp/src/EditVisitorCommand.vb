@@ -31,9 +31,9 @@ Public Class EditVisitorCommand
             Dim visitor As Visitor = CType(args, Arguments).Visitor
             If Not visitor Is Nothing Then
                 ' The visitor is marked TRANSC_ACTIVE while the dialog is open. It is set back
-                ' to TRANSC_FREE only after a save, so a cancelled dialog leaves it
-                ' TRANSC_ACTIVE.
+                ' to TRANSC_FREE when the dialog closes, whether or not it was saved.
                 visitor.State = StatefulBusinessObject.ObjectState.TRANSC_ACTIVE
+                Try
                 Dim dlg As New EditVisitorUI
                 If dlg.ShowDialog(ManagerApplication.Singleton.MainForm, visitor) Then
 
@@ -46,8 +46,10 @@ Public Class EditVisitorCommand
                     saveOptions.FingerPrintTemplate = False
                     Dim sr As New BsVisitorSave(visitor, saveOptions)
                     sr.Execute()
-                    visitor.State = StatefulBusinessObject.ObjectState.TRANSC_FREE
                 End If
+                Finally
+                    visitor.State = StatefulBusinessObject.ObjectState.TRANSC_FREE
+                End Try
 
             End If
         End If
