@@ -84,6 +84,14 @@ Public Class EmergencyListSettingsUI
         End If
 
 
+        Try
+            Dim port As Integer = CInt(Me.txtPort.Text)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Me.txtPort.Focus()
+            Return False
+        End Try
+
         ' The per-location control is asked only after the page-level checks pass.
         Return Me._locationBasedEmergencyListControl.ValidateSettings()
     End Function
@@ -239,15 +247,15 @@ Public Class EmergencyListSettingsUI
             MessageBox.Show(ManagerApplication.Singleton.Resources.Strings.HostMessagingSettingsUI_txtScope, "Information", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.txtScope.Focus()
         Else
-            ' Copies the form into the in-memory settings without saving, so the test uses what is
-            ' on screen. Those values stay in _globalSettings.
-            UpdateSettings()
-            ' The sender is the From address of the first location that has one, and the test mail
-            ' goes to that same address. With no such location eMailFrom is Nothing.
-            Dim queryLocations = From location In Me._globalSettings.EmergencyListLocationSettings Where Not location.EmergencyMail.From = String.Empty Select location.EmergencyMail.From
-            Dim eMailFrom As String = queryLocations.FirstOrDefault
-            Dim eMailTo As String = String.Empty
             Try
+                ' Copies the form into the in-memory settings without saving, so the test uses what is
+                ' on screen. Those values stay in _globalSettings.
+                UpdateSettings()
+                ' The sender is the From address of the first location that has one, and the test mail
+                ' goes to that same address. With no such location eMailFrom is Nothing.
+                Dim queryLocations = From location In Me._globalSettings.EmergencyListLocationSettings Where Not location.EmergencyMail.From = String.Empty Select location.EmergencyMail.From
+                Dim eMailFrom As String = queryLocations.FirstOrDefault
+                Dim eMailTo As String = String.Empty
                 Dim smtpMailSettings As SMTPMailSettings = Me._globalSettings.EmergencyListSMTPMailSettings
                 Dim _mailMessage As New MailMessage(eMailFrom, eMailFrom, Me._mailSentTestMailText, Me._mailSentTestMailText, System.Text.Encoding.UTF8)
 
