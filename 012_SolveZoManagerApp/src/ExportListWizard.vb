@@ -43,12 +43,13 @@ Partial Public Class ExportListWizard
     End Sub
 
     Private Sub btnSelectPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectPath.Click
-        Dim fldbDialog As New FolderBrowserDialog
-        If fldbDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' Cancel keeps the previous path. Setting Text raises ImagePathChanged through
-            ' TextChanged.
-            txtDirectoryPath.Text = fldbDialog.SelectedPath
-        End If
+        Using fldbDialog As New FolderBrowserDialog
+            If fldbDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+                ' Cancel keeps the previous path. Setting Text raises ImagePathChanged through
+                ' TextChanged.
+                txtDirectoryPath.Text = fldbDialog.SelectedPath
+            End If
+        End Using
     End Sub
 
     Private Sub txtDirectoryPath_TextChanged(sender As Object, e As EventArgs) Handles txtDirectoryPath.TextChanged
