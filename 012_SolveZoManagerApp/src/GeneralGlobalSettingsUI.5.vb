@@ -390,6 +390,7 @@ Partial Public Class GeneralGlobalSettingsUI
         ' Runs after SyncPcName is saved so that _SyncPcNameList now leaves out the newly chosen
         ' sync PC.
         FillPcName()
+        _initialValue = False
 
     End Sub
 

@@ -73,6 +73,7 @@ Partial Public Class GeneralGlobalSettingsUI
         If msgDialog.ShowDialog() = Windows.Forms.DialogResult.Yes Then
             Me.IsDirty = False
             Me.SavePage()
+            _initialValue = True
             FillPcName()
             Application.Restart()
         Else
