@@ -44,9 +44,9 @@ Partial Public Class GeneralGlobalSettingsUI
         NumericUpDownDays.Enabled = Not rbVaildDefaultTimeSameDay.Checked
         NumericUpDownHours.Enabled = Not rbVaildDefaultTimeSameDay.Checked
         chkMaxEndDate.Enabled = Not rbVaildDefaultTimeSameDay.Checked
-        ' Here noMaxYear follows the checkbox's Enabled state. Its Checked state is applied in
-        ' chkMaxEndDate_CheckedChanged.
-        noMaxYear.Enabled = chkMaxEndDate.Enabled
+        ' Here noMaxYear follows both the checkbox's Enabled and Checked states. Checked changes
+        ' are also applied in chkMaxEndDate_CheckedChanged.
+        noMaxYear.Enabled = chkMaxEndDate.Enabled AndAlso chkMaxEndDate.Checked
     End Sub
 
     Private Sub chkMaxEndDate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMaxEndDate.CheckedChanged
@@ -201,6 +201,7 @@ Partial Public Class GeneralGlobalSettingsUI
 
         Dim editSetting As EditADSettingUI = New EditADSettingUI(GlobalSettings)
         editSetting.ShowDialog(Me)
+        editSetting.Dispose()
         Me.BringToFront()
         LoadSettings()
 
@@ -218,6 +219,7 @@ Partial Public Class GeneralGlobalSettingsUI
     Private Sub btnSQLServerSettings_Click(sender As Object, e As EventArgs) Handles btnSQLServerSettings.Click
         Dim editSetting As ImportHostFromSQLSettingUI = New ImportHostFromSQLSettingUI(GlobalSettings)
         editSetting.ShowDialog(Me)
+        editSetting.Dispose()
         Me.BringToFront()
         LoadSettings()
     End Sub
@@ -230,6 +232,7 @@ Partial Public Class GeneralGlobalSettingsUI
         Cursor = Cursors.WaitCursor
         Dim editSetting As ImportHostfromWebSettingUI = New ImportHostfromWebSettingUI(GlobalSettings, "")
         editSetting.ShowDialog(Me)
+        editSetting.Dispose()
         Me.BringToFront()
         LoadSettings()
         Cursor = Cursors.Default
@@ -239,6 +242,7 @@ Partial Public Class GeneralGlobalSettingsUI
         Cursor = Cursors.WaitCursor
         Dim editSetting As ImportHostfromWebSettingUI = New ImportHostfromWebSettingUI(GlobalSettings, "Azure")
         editSetting.ShowDialog(Me)
+        editSetting.Dispose()
         Me.BringToFront()
         LoadSettings()
         Cursor = Cursors.Default
@@ -329,6 +333,7 @@ Partial Public Class GeneralGlobalSettingsUI
                 IsDirty = True
 
             End If
+            ui.Dispose()
         End If
 
         If cmbPassageSystemModelType.SelectedIndex = PassageSystemSettings.PassageSystemModelTypes.RcoRCardM5 Then
@@ -460,6 +465,7 @@ Partial Public Class GeneralGlobalSettingsUI
                     _RcoRCardM5Setting.httpRcoEnable = False
                 End If
             End If
+            ui.Dispose()
 
         End If
 
@@ -582,6 +588,7 @@ Partial Public Class GeneralGlobalSettingsUI
                     _ArxSetting.httpRcoEnable = False
                 End If
             End If
+            ui.Dispose()
 
         End If
 
