@@ -64,7 +64,7 @@ Public Class GroupListControl
         Next
 
         'Only the case when current user has no rights to assign commands and of course no groups
-        If trvGroups.Nodes.Count = 0 Then
+        If _generalNode.Nodes.Count = 0 Then
             lblGrant.Visible = True
             btnSelectAll.Enabled = False
             btnSelectNone.Enabled = False
