@@ -115,12 +115,13 @@ Public Class GroupPage
     Private Sub AddEditGroup(ByVal group As Group)
         Dim isAdd As Boolean = (group Is Nothing)
 
-        Dim addDlg As New AddEditGroupUI(group)
-        Dim result As DialogResult = addDlg.ShowDialog()
-        If result = Windows.Forms.DialogResult.OK Then
-            ShowGroupList()
-            ManagerApplication.Singleton.MainForm.UpdateLocation(True, True)
-        End If
+        Using addDlg As New AddEditGroupUI(group)
+            Dim result As DialogResult = addDlg.ShowDialog()
+            If result = Windows.Forms.DialogResult.OK Then
+                ShowGroupList()
+                ManagerApplication.Singleton.MainForm.UpdateLocation(True, True)
+            End If
+        End Using
     End Sub
 
 
