@@ -171,7 +171,12 @@ Public Class HelpMessageAtKioskUI
     ''' </summary>
     Private Sub TreeColumnsVisitorConfirmMail_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
         If TreeFields.SelectedNode IsNot Nothing Then
-            txtMsgAtKiosk.RTBText = txtMsgAtKiosk.RTBText & " " & TreeFields.SelectedNode.Tag.ToString() & " "
+            Using rtbAppend As New System.Windows.Forms.RichTextBox()
+                rtbAppend.Rtf = txtMsgAtKiosk.RTFText
+                rtbAppend.Select(rtbAppend.TextLength, 0)
+                rtbAppend.SelectedText = " " & TreeFields.SelectedNode.Tag.ToString() & " "
+                txtMsgAtKiosk.RTFText = rtbAppend.Rtf
+            End Using
         End If
     End Sub
 
