@@ -267,6 +267,7 @@ Public Class HostListUI
     ''' returns only active ones. Thumbnails are requested because they are used as row icons.
     ''' </summary>
     Private Sub LoadHostList()
+        ManagerApplication.Singleton.BeginTimelyOperation(True)
         Try
             Dim getListOptions As New IHostServices.GetListOptions()
             If chkShowUnactiveHosts.Checked Then
@@ -281,7 +282,6 @@ Public Class HostListUI
             session.ExecuteDataContextService(hostSvGetList)
             _hostList = hostSvGetList.Result
 
-            ManagerApplication.Singleton.BeginTimelyOperation(True)
             ShowHostList()
         Finally
             ' EndTimelyOperation always runs, even if the fetch throws.
@@ -333,7 +333,9 @@ Public Class HostListUI
         imgList.ImageSize = New Size(30, 30)
         imgList.ColorDepth = ColorDepth.Depth32Bit
         imgList.Images.Add(My.Resources.user_32_dis)
+        Dim oldImgList As ImageList = Me.lvwHosts.SmallImageList
         Me.lvwHosts.SmallImageList = imgList
+        If Not oldImgList Is Nothing Then oldImgList.Dispose()
 
         For Each listHost As Host In listHosts
             Dim listItem As HostListViewItem = Me.AddHostListItem(listHost)
@@ -342,6 +344,11 @@ Public Class HostListUI
                 listItem.EnsureVisible()
             End If
         Next
+
+        ' Sorting is restored once the rows are in, in the order it had.
+        If Not _lvwColumnSorter Is Nothing Then
+            lvwHosts.OrderBy(_lvwColumnSorter.SortColumn, _lvwColumnSorter)
+        End If
 
         ' Falls back to the previously selected index. If that was the last row and the list is
         ' now one shorter, it steps back one. For example, row 9 of 10 is deleted, leaving 9 rows,
@@ -928,7 +935,7 @@ Public Class HostListUI
                         If Not exportHost.HostImage Is Nothing Then
                             If exportHost.HostImage.Width > imgColAlign Then
                                 imgColAlign = exportHost.HostImage.Width
-                                wb.setColWidth(0, imgColAlign * 46)
+                                If exportResult.ExportPicturesToEachRow Then wb.setColWidth(0, imgColAlign * 46)
                             End If
                         End If
                     Next
@@ -950,9 +957,11 @@ Public Class HostListUI
 
                             ' The row height is the photo height scaled by 15. For example, 40 px
                             ' gives 600.
-                            wb.setRowHeight(count, exportHost.HostImage.Height * 15)
+                            If exportResult.ExportPicturesToEachRow Then
+                                wb.setRowHeight(count, exportHost.HostImage.Height * 15)
 
-                            wb.addPicture(0, count, 0, count, System.IO.Path.Combine(realPicPath, picName))
+                                wb.addPicture(0, count, 0, count, System.IO.Path.Combine(realPicPath, picName))
+                            End If
                         End If
                         count += 1
                     Next
@@ -1111,6 +1120,7 @@ Public Class HostListUI
                 End If
             Next
         End If
+        mergeDialog.Dispose()
     End Sub
 
     ''' <summary>
