@@ -50,6 +50,7 @@ Partial Public Class HostMessagingSettingsUI
 
         ' Each call builds a new control from the current settings and replaces the previous one.
         pnlLocationTab.Controls.Clear()
+        If _locationBasedMessagingControl IsNot Nothing Then _locationBasedMessagingControl.Dispose()
         _locationBasedMessagingControl = New LocationBasedMessagingControl()
         _locationBasedMessagingControl.Dock = DockStyle.Fill
         pnlLocationTab.Controls.Add(_locationBasedMessagingControl)
