@@ -75,9 +75,9 @@ Public Class ImageBox
         End Get
         Set(ByVal value As Boolean)
             _showButtonOptions = value
-            ' True shows the single Options button (row 3) and hides the side column of buttons.
-            ' False does the reverse. Row 3 and column 1 are always set opposite, so only one set
-            ' of controls shows.
+            ' True hides the Options button (row 3) and shows the side column of buttons, as the
+            ' wide, low boxes that set it expect. False does the reverse. Row 3 and column 1 are
+            ' always set opposite, so only one set of controls shows.
             If _showButtonOptions Then
                 TableLayoutPanel1.RowStyles(3).SizeType = SizeType.Absolute
                 TableLayoutPanel1.RowStyles(3).Height = 0
@@ -123,7 +123,7 @@ Public Class ImageBox
     End Sub
 
     Public Sub TakePhoto()
-        Dim captureUI As New CameraCapturePhotoUI()
+        Using captureUI As New CameraCapturePhotoUI()
         ' If the dialog is cancelled or no image comes back, the current photo and the change flag
         ' stay as they are.
         If captureUI.ShowDialog() = DialogResult.OK Then
@@ -136,6 +136,7 @@ Public Class ImageBox
                 lblPictureNotAvailable.Visible = ExPictureBox.Image Is Nothing
             End If
         End If
+        End Using
     End Sub
 
     Public Sub BrowsePhoto()
@@ -157,9 +158,9 @@ Public Class ImageBox
 #Region "Private Methods"
 
     Private Sub ClearPhoto()
-        ' This must run before the image is cleared. Clearing an empty box sets the flag to False,
-        ' even if an earlier change had set it True.
-        _imageChanged = ExPictureBox.Image IsNot Nothing
+        ' This must run before the image is cleared. Clearing an empty box leaves the flag as it
+        ' was.
+        _imageChanged = _imageChanged OrElse ExPictureBox.Image IsNot Nothing
         ExPictureBox.Image = Nothing
         ExPictureBox.Refresh()
         lblPictureNotAvailable.Visible = ExPictureBox.Image Is Nothing
@@ -200,8 +201,8 @@ Public Class ImageBox
 
 
     Private Sub btnShowPhotoOptions_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnShowPhotoOptions.Click
-        ' The point is in the button's own client coordinates. With the designer layout (Top 160,
-        ' menu height 118), y is 160 - 118 - 5 = 37.
-        Me.ExPictureBoxContextMenuStrip.Show(Me.btnShowPhotoOptions, New Point(Me.btnShowPhotoOptions.Left - 5, Me.btnShowPhotoOptions.Top - Me.ExPictureBoxContextMenuStrip.Height - 5))
+        ' The point is in the button's own client coordinates, so the menu opens just above the
+        ' button.
+        Me.ExPictureBoxContextMenuStrip.Show(Me.btnShowPhotoOptions, New Point(-5, -Me.ExPictureBoxContextMenuStrip.Height - 5))
     End Sub
 End Class
