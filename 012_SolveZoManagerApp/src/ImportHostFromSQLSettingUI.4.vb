@@ -235,7 +235,8 @@ Partial Public Class ImportHostFromSQLSettingUI
                 End Using
             End Using
         Catch ex As Exception
-            'do nothing
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(Me, ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -259,7 +260,8 @@ Partial Public Class ImportHostFromSQLSettingUI
                 End Using
             End Using
         Catch ex As Exception
-            'do nothing
+            Me.Cursor = Cursors.Default
+            MessageBox.Show(Me, ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             Me.Cursor = Cursors.Default
         End Try
