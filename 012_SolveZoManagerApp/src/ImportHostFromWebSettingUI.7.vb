@@ -436,7 +436,10 @@ Partial Public Class ImportHostfromWebSettingUI
         Catch ex As Exception
             Dim ResponseErrorMessage As String = ManagerApplication.Singleton.Resources.Strings.ImportWebApiSettingUI_ResponseFail.Replace("\n", Environment.NewLine)
             ManagerApplication.Singleton.Resources.ShowMessage(ResponseErrorMessage & ex.Message.Replace("\n", Environment.NewLine), "Web Service Api Alert:")
+            Me.Cursor = Cursors.Default
             LogEvent.AddEventLog(Me, ex.Message.Replace("\n", Environment.NewLine), "SolveZo", EventLogEntryType.[Error], 0)
+        Finally
+            dlg.Dispose()
         End Try
     End Sub
 
