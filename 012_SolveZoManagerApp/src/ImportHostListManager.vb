@@ -51,7 +51,7 @@ Public Class ImportHostListManager
             ' limit are then still returned.
             directorySearcher.PageSize = 1000
 
-            Dim allResults As SearchResultCollection = directorySearcher.FindAll
+            Using allResults As SearchResultCollection = directorySearcher.FindAll
             Dim allResultCount = allResults.Count
             Dim count As Integer = 0
             For Each result As SearchResult In allResults
@@ -86,6 +86,7 @@ Public Class ImportHostListManager
 
                 End If
             Next
+            End Using
         Catch ex As Exception
             ManagerApplication.Singleton.Resources.ShowException(ex, ManagerApplication.Singleton.Resources.Strings.ImportHostListManager_TextErrorWhenReadingAD)
             Return Nothing
@@ -473,7 +474,7 @@ Public Class ImportHostListManager
         Dim readHostList As New BusinessObjects.Host.List
         ' An extension that matches no Case leaves the empty list in place, and that list is
         ' returned rather than Nothing.
-        Dim fileType = Path.GetExtension(filePath)
+        Dim fileType = If(Path.GetExtension(filePath), String.Empty).ToLowerInvariant()
 
         ' The progress operation is opened before Try and closed in Finally. The nested imports
         ' only report progress into it.
@@ -564,10 +565,12 @@ Public Class ImportHostListManager
             ' below.
             directorySearcher.SearchScope = DirectoryServices.SearchScope.OneLevel
 
-            For Each result As SearchResult In directorySearcher.FindAll()
+            Using allResults As SearchResultCollection = directorySearcher.FindAll()
+            For Each result As SearchResult In allResults
+                Using childEntry As DirectoryEntry = result.GetDirectoryEntry()
                 Dim OrgUnit As New DirectoryClass
 
-                Dim childName = result.GetDirectoryEntry().Name
+                Dim childName = childEntry.Name
                 ' The entry name is a relative name such as "OU=Sales". Everything after the first
                 ' "=" is kept, giving "Sales".
                 childName = childName.Substring(childName.IndexOf("=") + 1)
@@ -580,17 +583,19 @@ Public Class ImportHostListManager
                     childName = childName.PadLeft(childName.Length + (3 * level), " ")
                 End If
                 OrgUnit.DirectoryName = childName
-                OrgUnit.DirectoryPath = result.GetDirectoryEntry().Path
+                OrgUnit.DirectoryPath = childEntry.Path
                 ' Each unit is added before its children are searched. The list therefore comes
                 ' out in depth-first tree order, with children directly below their parent.
                 ouList.Add(OrgUnit) 'add element to the Arraylist
 
                 'Recursive call to each child element with a new level value
 
-                GetOrgUnits(ouList, result.GetDirectoryEntry().Path, level, username, pwd, useSSLConnect, authenticationType)
+                GetOrgUnits(ouList, childEntry.Path, level, username, pwd, useSSLConnect, authenticationType)
+                End Using
 
 
             Next
+            End Using
 
         Catch ex As Exception
 
@@ -972,11 +977,11 @@ Public Class ImportHostListManager
             ' PageSize is left at 0, so paging is off and the server's size limit caps how many
             ' users are scanned.
             directorySearcher.SearchScope = DirectoryServices.SearchScope.Subtree
-            Dim allResults As SearchResultCollection = directorySearcher.FindAll
+            Using allResults As SearchResultCollection = directorySearcher.FindAll
             Dim AllPropertiesName As New List(Of String)
 
             For Each result As SearchResult In allResults
-                Dim DirEntry As DirectoryEntry = result.GetDirectoryEntry
+                Using DirEntry As DirectoryEntry = result.GetDirectoryEntry
 
                 ' Every property of every user is visited. Each name is stored only once.
                 Dim keys As IDictionaryEnumerator = DirEntry.Properties.GetEnumerator()
@@ -987,8 +992,10 @@ Public Class ImportHostListManager
 
                     Application.DoEvents()
                 End While
+                End Using
             Next
             Return AllPropertiesName
+            End Using
         Catch ex As Exception
             ManagerApplication.Singleton.Resources.ShowException(ex, ManagerApplication.Singleton.Resources.Strings.ImportHostListManager_TextErrorWhenReadingAD)
             Return Nothing
@@ -1027,14 +1034,14 @@ Public Class ImportHostListManager
             directorySearcher.Filter = "(&(objectClass=user)(objectCategory=user))"
             directorySearcher.PageSize = 1000
 
-            Dim allResults As SearchResultCollection = directorySearcher.FindAll
+            Using allResults As SearchResultCollection = directorySearcher.FindAll
             Dim allResultCount = allResults.Count
             Dim count As Integer = 0
             For Each result As SearchResult In allResults
                 count += 1
                 ManagerApplication.Singleton.SetTimelyOperationProgress(count, allResultCount)
 
-                Dim dirEntry As DirectoryEntry = result.GetDirectoryEntry
+                Using dirEntry As DirectoryEntry = result.GetDirectoryEntry
                 ' The name attribute, not displayName, decides whether a user is imported and
                 ' becomes FullName.
                 Dim name = GetProperty(dirEntry, "name")
@@ -1059,7 +1066,9 @@ Public Class ImportHostListManager
                     readHostList.Add(host)
 
                 End If
+                End Using
             Next
+            End Using
         Catch ex As Exception
             ManagerApplication.Singleton.Resources.ShowException(ex, ManagerApplication.Singleton.Resources.Strings.ImportHostListManager_TextErrorWhenReadingAD)
             Return Nothing
@@ -1146,9 +1155,11 @@ Public Class ImportHostListManager
             ' below handles, so it reaches the caller.
             If loc > 0 Then
                 port = CType(URL.Substring(loc + 1, URL.Length - (loc + 1)), Integer)
+                If con IsNot Nothing Then con.Dispose()
                 con = New LdapConnection(New LdapDirectoryIdentifier(URL, CInt(port)))
             Else
                 port = Domainport
+                If con IsNot Nothing Then con.Dispose()
                 con = New LdapConnection(New LdapDirectoryIdentifier(URL, CInt(port)))
             End If
             ' The version must be set before Bind. As the comments in the methods below note, the
@@ -1220,6 +1231,9 @@ Public Class ImportHostListManager
             If showError Then ManagerApplication.Singleton.Resources.ShowException(ex, ManagerApplication.Singleton.Resources.Strings.ImportHostListManager_TextErrorWhenReadingAD)
 
             Return False
+        Finally
+            mySearcher.Dispose()
+            dirEntry.Dispose()
         End Try
 
         Return res
@@ -1265,6 +1279,7 @@ Public Class ImportHostListManager
             ' Port must be numeric text. CInt throws InvalidCastException for anything else, and
             ' that exception is not among those caught below.
             Dim portNumber As Integer = CInt(Port)
+            If con IsNot Nothing Then con.Dispose()
             con = New LdapConnection(New LdapDirectoryIdentifier(URL, CInt(portNumber)))
             'LDAP protocol version used by the LdapConnection instance.
             'The DirectoryContext for the LdapConnection instance uses this to select the LDAP protocol version when creating a connection.
@@ -1336,6 +1351,7 @@ Public Class ImportHostListManager
             Dim pass As String = Password.Trim
             Dim URL As String = DNS.Trim
             Dim portNumber As Integer = CInt(Port)
+            If con IsNot Nothing Then con.Dispose()
             con = New LdapConnection(New LdapDirectoryIdentifier(URL, portNumber))
             'LDAP protocol version used by the LdapConnection instance.
             'The DirectoryContext for the LdapConnection instance uses this to select the LDAP protocol version when creating a connection.
@@ -1349,9 +1365,8 @@ Public Class ImportHostListManager
                 con.SessionOptions.VerifyServerCertificate = New System.DirectoryServices.Protocols.VerifyServerCertificateCallback(AddressOf ServerCallback)
             End If
 
-            ' The credential's domain part is built as host:port: DNS "dc01" with Port "636" gives
-            ' "dc01:636".
-            con.Credential = New System.Net.NetworkCredential(user, pass, URL & ":" & CStr(portNumber))
+            ' The credential carries no domain part; the user name is passed exactly as given.
+            con.Credential = New System.Net.NetworkCredential(user, pass)
             con.AuthType = System.DirectoryServices.Protocols.AuthType.Negotiate
             con.Bind()
 
@@ -1400,6 +1415,7 @@ Public Class ImportHostListManager
             Dim pass As String = Password.Trim
             Dim URL As String = DNS.Trim
             Dim portNumber As Integer = CInt(Port)
+            If con IsNot Nothing Then con.Dispose()
             con = New LdapConnection(New LdapDirectoryIdentifier(URL, portNumber))
             con.SessionOptions.ProtocolVersion = 3
 

@@ -64,7 +64,7 @@ Public Class ImportPrebookedListManager : Inherits ImportVisitorListManager
   ''' </summary>
   Public Function ReadVisitorListFromFile(ByVal filePath As String) As VisitOccasion.List
     Dim ResultList As New VisitOccasion.List
-    Dim VisitorFileExtenstion As String = Path.GetExtension(filePath)
+    Dim VisitorFileExtenstion As String = LCase(Path.GetExtension(filePath))
 
     ManagerApplication.Singleton.BeginTimelyOperation(False)
     Try
