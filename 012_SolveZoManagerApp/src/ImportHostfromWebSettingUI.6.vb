@@ -168,14 +168,15 @@ Partial Public Class ImportHostfromWebSettingUI
             End If
 
 
-        Catch
+        Catch ex As Exception
+            ManagerApplication.Singleton.Resources.ShowMessage(ex.Message, Me.Text)
         Finally
             Cursor = Cursors.Default
         End Try
 
 
         ' False is returned after a failed query, an empty result, a refusal, or any exception,
-        ' which the empty Catch swallows.
+        ' which the Catch shows to the user.
         Return False
     End Function
     Private Function ReadInternalHostList() As Host.List
