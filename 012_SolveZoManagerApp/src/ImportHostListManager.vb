@@ -316,16 +316,17 @@ Public Class ImportHostListManager
             'Check for header
             Dim headerLine = r.ReadLine
             Dim columns As String() = Nothing
+            Dim autoDelimiter As Char = ","c
             If methodType = MethodType.CSVcommon Then
                 columns = headerLine.Split(",")
             ElseIf methodType = MethodType.Tab Then
                 columns = headerLine.Split(ControlChars.Tab)
             ElseIf methodType = MethodType.Automatic Then
-                ' Automatic mode splits on tabs when the line contains a tab and on commas
-                ' otherwise. The choice is made again for every data line, not fixed by the
-                ' header.
+                ' Automatic mode splits on tabs when the header line contains a tab and on
+                ' commas otherwise. Every data line is split the same way.
                 If InStr(headerLine, ControlChars.Tab) > 0 Then
                     columns = headerLine.Split(ControlChars.Tab)
+                    autoDelimiter = ControlChars.Tab
                 Else
                     columns = headerLine.Split(",")
                 End If
@@ -365,11 +366,7 @@ Public Class ImportHostListManager
                     ElseIf methodType = MethodType.Tab Then
                         row = line.Split(ControlChars.Tab)
                     ElseIf methodType = MethodType.Automatic Then
-                        If InStr(line, ControlChars.Tab) > 0 Then
-                            row = line.Split(ControlChars.Tab)
-                        Else
-                            row = line.Split(",")
-                        End If
+                        row = line.Split(autoDelimiter)
                     End If
                     Dim name As String = String.Empty
                     Dim department As String = String.Empty

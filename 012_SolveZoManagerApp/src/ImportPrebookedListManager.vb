@@ -221,7 +221,7 @@ Public Class ImportPrebookedListManager : Inherits ImportVisitorListManager
       End If
 
       Dim VisitOccasion As New VisitOccasion
-      ' Excel rows need Name, Host and PrebookedDate. The text import needs only Name and Host.
+      ' Excel rows need Name, Host and PrebookedDate, as do rows of the text import.
       ' Rows that fail the test are skipped without a message.
       If Name <> String.Empty AndAlso Host <> String.Empty AndAlso PrebookedDate <> String.Empty Then
         Dim visitor As New Visitor
@@ -313,6 +313,7 @@ Public Class ImportPrebookedListManager : Inherits ImportVisitorListManager
       Dim numberOfRows As Integer = 2000
       Dim strLine As String
       Dim strHeaders() As String
+      Dim autoDelimiter As Char = ","c
 
       Dim HeaderSS As New StreamReader(fs, System.Text.Encoding.Default)
       ' An empty file leaves strLine as Nothing, and the Split below then throws. The caller
@@ -330,8 +331,10 @@ Public Class ImportPrebookedListManager : Inherits ImportVisitorListManager
         ' handling, so a delimiter inside a quoted value still splits it.
         If InStr(strLine, ControlChars.Tab) > 0 Then
           strHeaders = strLine.Split(New Char() {ControlChars.Tab})
+          autoDelimiter = ControlChars.Tab
         ElseIf InStr(strLine, ";") > 0 Then
           strHeaders = strLine.Split(New Char() {";"c})
+          autoDelimiter = ";"c
         Else
           strHeaders = strLine.Split(New Char() {","c})
         End If
@@ -370,15 +373,8 @@ Public Class ImportPrebookedListManager : Inherits ImportVisitorListManager
           ElseIf methodType = MethodType.Semicolon Then
             strLines = strLine.Split(New Char() {";"c})
           ElseIf methodType = MethodType.Automatic Then
-            ' The delimiter is detected again for every line, independently of the header. A
-            ' line whose delimiter differs from the header's is split differently.
-            If InStr(strLine, ControlChars.Tab) > 0 Then
-              strLines = strLine.Split(New Char() {ControlChars.Tab})
-            ElseIf InStr(strLine, ";") > 0 Then
-              strLines = strLine.Split(New Char() {";"c})
-            Else
-              strLines = strLine.Split(New Char() {","c})
-            End If
+            ' Every line is split on the delimiter detected from the header line.
+            strLines = strLine.Split(New Char() {autoDelimiter})
           End If
 
           Dim Name As String = String.Empty
@@ -456,7 +452,7 @@ Public Class ImportPrebookedListManager : Inherits ImportVisitorListManager
             ValidTime = strLines(HeadersList("validtime")).ToString.Trim
           End If
 
-          If Name <> String.Empty AndAlso Host <> String.Empty Then
+          If Name <> String.Empty AndAlso Host <> String.Empty AndAlso PrebookedDate <> String.Empty Then
             Dim visitor As New Visitor
             visitor.FullName = Name
             visitor.VisitorIDNumber = IDNumber

@@ -73,9 +73,11 @@ Public Class ImportVisitorListManager
                     lines.Add(dr.ItemArray.Select(Function(o) Convert.ToString(o)).ToArray)
                 Next
             Case Else
+                Dim sep As Char = ","c
                 For Each line As String In File.ReadAllLines(filePath, System.Text.Encoding.Default)
                     If line.Trim = String.Empty Then Continue For
-                    Dim sep As Char = If(line.Contains(ControlChars.Tab), ControlChars.Tab, If(line.Contains(";"), ";"c, ","c))
+                    ' The delimiter is taken from the header line and used for every line.
+                    If lines.Count = 0 Then sep = If(line.Contains(ControlChars.Tab), ControlChars.Tab, If(line.Contains(";"), ";"c, ","c))
                     lines.Add(line.Split(sep))
                 Next
         End Select
