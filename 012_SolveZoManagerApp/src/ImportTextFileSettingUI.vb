@@ -304,6 +304,12 @@ Public Class ImportTextFileSettingUI
     ''' </summary>
     Private Sub FillColumnNumber() Handles cbDataDelimiter.SelectedIndexChanged
 
+        ' When neither the path nor the delimiter changed and rows were already read, the file is
+        ' not read again and the lists, selections and previews are kept as they are.
+        If txtFileLocation.Text <> String.Empty AndAlso _textData.Count > 0 AndAlso _previousFileLocation = txtFileLocation.Text AndAlso _previousDataDelimiterType = CType(cbDataDelimiter.SelectedItem, DataDelimiter).DataDelimiterType Then
+            Exit Sub
+        End If
+
         cbFullNameColumnNo.Items.Clear()
         cbFullNameExColumnNo.Items.Clear()
         cbEmailColumnNo.Items.Clear()
@@ -336,11 +342,7 @@ Public Class ImportTextFileSettingUI
         txtExternalIdSourceColumnValue.Text = String.Empty
         txtUserIdSourceColumnValue.Text = String.Empty
 
-        ' When neither the path nor the delimiter changed, the file is not read again and
-        ' _textData keeps its earlier rows. The clearing above has already run.
-        If _previousFileLocation = txtFileLocation.Text AndAlso _previousDataDelimiterType = CType(cbDataDelimiter.SelectedItem, DataDelimiter).DataDelimiterType Then
-            Exit Sub
-        End If
+        _textData.Clear()
 
         If txtFileLocation.Text.Trim <> String.Empty AndAlso cbDataDelimiter.SelectedIndex <> -1 AndAlso File.Exists(txtFileLocation.Text) Then
 
@@ -427,34 +429,34 @@ Public Class ImportTextFileSettingUI
             ' "Anna;Berg" with columns 1 and 2 shows "Anna Berg".
             If (cbFullNameColumnNo.SelectedIndex > 0 AndAlso cbFullNameExColumnNo.SelectedIndex > 0) Then
                 If _textData.Count >= 1 Then
-                    tb.Text = _textData(0)(CType(cbFullNameColumnNo.SelectedItem, Integer) - 1) & " " & _textData(0)(CType(cbFullNameExColumnNo.SelectedItem, Integer) - 1)
+                    tb.Text = GetPreviewValue(_textData(0), CType(cbFullNameColumnNo.SelectedItem, Integer)) & " " & GetPreviewValue(_textData(0), CType(cbFullNameExColumnNo.SelectedItem, Integer))
                 End If
                 If _textData.Count >= 2 Then
-                    tb.Text = tb.Text & Environment.NewLine & _textData(1)(CType(cbFullNameColumnNo.SelectedItem, Integer) - 1) & " " & _textData(1)(CType(cbFullNameExColumnNo.SelectedItem, Integer) - 1)
+                    tb.Text = tb.Text & Environment.NewLine & GetPreviewValue(_textData(1), CType(cbFullNameColumnNo.SelectedItem, Integer)) & " " & GetPreviewValue(_textData(1), CType(cbFullNameExColumnNo.SelectedItem, Integer))
                 End If
                 If _textData.Count >= 3 Then
-                    tb.Text = tb.Text & Environment.NewLine & _textData(2)(CType(cbFullNameColumnNo.SelectedItem, Integer) - 1) & " " & _textData(2)(CType(cbFullNameExColumnNo.SelectedItem, Integer) - 1)
+                    tb.Text = tb.Text & Environment.NewLine & GetPreviewValue(_textData(2), CType(cbFullNameColumnNo.SelectedItem, Integer)) & " " & GetPreviewValue(_textData(2), CType(cbFullNameExColumnNo.SelectedItem, Integer))
                 End If
             Else
                 If (cbFullNameColumnNo.SelectedIndex > 0) Then
                     If _textData.Count >= 1 Then
-                        tb.Text = _textData(0)(CType(cbFullNameColumnNo.SelectedItem, Integer) - 1)
+                        tb.Text = GetPreviewValue(_textData(0), CType(cbFullNameColumnNo.SelectedItem, Integer))
                     End If
                     If _textData.Count >= 2 Then
-                        tb.Text = tb.Text & Environment.NewLine & _textData(1)(CType(cbFullNameColumnNo.SelectedItem, Integer) - 1)
+                        tb.Text = tb.Text & Environment.NewLine & GetPreviewValue(_textData(1), CType(cbFullNameColumnNo.SelectedItem, Integer))
                     End If
                     If _textData.Count >= 3 Then
-                        tb.Text = tb.Text & Environment.NewLine & _textData(2)(CType(cbFullNameColumnNo.SelectedItem, Integer) - 1)
+                        tb.Text = tb.Text & Environment.NewLine & GetPreviewValue(_textData(2), CType(cbFullNameColumnNo.SelectedItem, Integer))
                     End If
                 ElseIf (cbFullNameExColumnNo.SelectedIndex > 0) Then
                     If _textData.Count >= 1 Then
-                        tb.Text = _textData(0)(CType(cbFullNameExColumnNo.SelectedItem, Integer) - 1)
+                        tb.Text = GetPreviewValue(_textData(0), CType(cbFullNameExColumnNo.SelectedItem, Integer))
                     End If
                     If _textData.Count >= 2 Then
-                        tb.Text = tb.Text & Environment.NewLine & _textData(1)(CType(cbFullNameExColumnNo.SelectedItem, Integer) - 1)
+                        tb.Text = tb.Text & Environment.NewLine & GetPreviewValue(_textData(1), CType(cbFullNameExColumnNo.SelectedItem, Integer))
                     End If
                     If _textData.Count >= 3 Then
-                        tb.Text = tb.Text & Environment.NewLine & _textData(2)(CType(cbFullNameExColumnNo.SelectedItem, Integer) - 1)
+                        tb.Text = tb.Text & Environment.NewLine & GetPreviewValue(_textData(2), CType(cbFullNameExColumnNo.SelectedItem, Integer))
                     End If
                 End If
             End If
@@ -463,18 +465,25 @@ Public Class ImportTextFileSettingUI
                 If _textData.Count > 0 Then
                     Dim colNo As Integer = CType(cb.SelectedItem, Integer)
                     If _textData.Count >= 1 Then
-                        tb.Text = _textData(0)(colNo - 1)
+                        tb.Text = GetPreviewValue(_textData(0), colNo)
                     End If
                     If _textData.Count >= 2 Then
-                        tb.Text = tb.Text & Environment.NewLine & _textData(1)(colNo - 1)
+                        tb.Text = tb.Text & Environment.NewLine & GetPreviewValue(_textData(1), colNo)
                     End If
                     If _textData.Count >= 3 Then
-                        tb.Text = tb.Text & Environment.NewLine & _textData(2)(colNo - 1)
+                        tb.Text = tb.Text & Environment.NewLine & GetPreviewValue(_textData(2), colNo)
                     End If
                 End If
             End If
         End If
     End Sub
+
+    Private Function GetPreviewValue(row As String(), colNo As Integer) As String
+        If colNo <= row.Length Then
+            Return row(colNo - 1)
+        End If
+        Return String.Empty
+    End Function
 
     Private Sub cbColumnNumber_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
                 cbFullNameColumnNo.SelectedIndexChanged, cbEmailColumnNo.SelectedIndexChanged, _
