@@ -154,14 +154,14 @@ Public Class ImportWIFIScratchCodeListManager
         'extension of file:
         'txt - csv
         'excel
-        Dim extension As String = Path.GetExtension(filePath)
+        Dim extension As String = LCase(Path.GetExtension(filePath))
 
         ManagerApplication.Singleton.BeginTimelyOperation(False)
 
         Try
 
-            ' Extensions are matched as plain strings against the constants, which are all
-            ' lower case.
+            ' The extension is lowered before it is matched against the constants, which are
+            ' all lower case.
             Select Case extension
                 Case TXT_EXT
                     'tab delimeted
