@@ -190,14 +190,17 @@ Partial Public Class KioskLocation
             ' Integer.Parse throws FormatException or OverflowException for text that is not a
             ' whole number in Int32 range. The lost-focus handlers only turn blank text into "0",
             ' and the key filter accepts '-' in any position, so text such as "-" or "12-" reaches
-            ' this point as typed.
+            ' this point as typed. The location boxes are read with TryParse and keep their old
+            ' value on such text.
             .ButtonSize = Integer.Parse(cmbButtonSize.Text)
             .Font_Name = cmbFont.Text
             .ApartControl = Integer.Parse(cmbApartControl.Text)
             .FontSize = Integer.Parse(cmbFontSize.Text)
 
-            .LocationXWeb = Integer.Parse(txtLocationXweb.Text)
-            .LocationYWeb = Integer.Parse(txtLocationYweb.Text)
+            Dim locationXWeb As Integer
+            If Integer.TryParse(txtLocationXweb.Text, locationXWeb) Then .LocationXWeb = locationXWeb
+            Dim locationYWeb As Integer
+            If Integer.TryParse(txtLocationYweb.Text, locationYWeb) Then .LocationYWeb = locationYWeb
 
             ' The first checked button wins. If none is checked, OptSetting keeps its previous
             ' value.
@@ -216,8 +219,10 @@ Partial Public Class KioskLocation
             .RightAlignFields = rbManualAlignment.Checked
             .TopAlignFields = rbManualAlignment.Checked
             .WebCamAlignManual = Not rbTopWeb.Checked
-            .LocationX = Integer.Parse(txtLocationX.Text)
-            .LocationY = Integer.Parse(txtLocationY.Text)
+            Dim locationX As Integer
+            If Integer.TryParse(txtLocationX.Text, locationX) Then .LocationX = locationX
+            Dim locationY As Integer
+            If Integer.TryParse(txtLocationY.Text, locationY) Then .LocationY = locationY
             .IsShowAfterLogInMessageAtKiosk = chkShowMessageAtKiosk.Checked
             ' Convert.ToInt32 on a Decimal rounds half to even, so 2.5 becomes 2 and 3.5 becomes 4
             ' if the control allows decimals.
@@ -665,6 +670,7 @@ Partial Public Class KioskLocation
         ' The dialog receives the same settings object that this page saves from.
         dlg = New LogonMsgSettingAtKiosk(_locationVisitorScreenSettings)
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
     Private Sub chkShowMessageAtKiosk_CheckedChanged(sender As Object, e As EventArgs) Handles chkShowMessageAtKiosk.CheckedChanged
@@ -687,6 +693,7 @@ Partial Public Class KioskLocation
     Private Sub btnPopupBrowseHelpMessage_Click(sender As Object, e As EventArgs) Handles btnPopupBrowseHelpMessage.Click
         Dim dlgHelpMessageAtKiosk As New HelpMessageAtKioskUI(_locationVisitorScreenSettings)
         dlgHelpMessageAtKiosk.ShowDialog()
+        dlgHelpMessageAtKiosk.Dispose()
     End Sub
 
 #End Region
