@@ -86,6 +86,7 @@ Partial Public Class KioskLocation
                 txtDefaultHost.Text = String.Empty
             End If
         End If
+        _selectHostUI.Dispose()
     End Sub
 
     ''' <summary>
@@ -99,6 +100,7 @@ Partial Public Class KioskLocation
             _locationVisitorScreenSettings.HostFilterListAtWebKiosk.Clear()
             _locationVisitorScreenSettings.HostFilterListAtWebKiosk.AddRange(HostFilterConditionUI.HostFilterList)
         End If
+        HostFilterConditionUI.Dispose()
     End Sub
 
     Private Sub chkAutoSuggestHostListAtKiosk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAutoSuggestHostListAtKiosk.CheckedChanged
@@ -292,6 +294,7 @@ Partial Public Class KioskLocation
                 ' This can be Nothing when no user defined field is selected.
                 _locationVisitorScreenSettings.ParkingSystemSetting.ParkingSystemhttpsetting.UDFvalue = EditHTTPRequestUI.cmbUserDefinedFeild.SelectedItem
             End If
+            EditHTTPRequestUI.Dispose()
         End If
     End Sub
 
