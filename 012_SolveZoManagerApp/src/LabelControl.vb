@@ -39,9 +39,12 @@ Public Class LabelControl : Inherits AbstractControlFactory
     Private Sub label_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles label.MouseUp
         dragInProgress = False
         MouseClicked = False
-        ' Only the left edge is held at zero on release.
+        ' The left and top edges are held at zero on release.
         If label.Left < 0 Then
             label.Left = 0
+        End If
+        If label.Top < 0 Then
+            label.Top = 0
         End If
     End Sub
 

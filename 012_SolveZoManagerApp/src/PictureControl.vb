@@ -55,6 +55,7 @@ Public Class PictureControl : Inherits AbstractControlFactory
         dragInProgress = False
         MouseClicked = False
         If picture.Left < 0 Then picture.Left = 0
+        If picture.Top < 0 Then picture.Top = 0
     End Sub
 
     Private Sub picture_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles picture.MouseMove

@@ -39,9 +39,12 @@ Public Class TextboxControl : Inherits AbstractControlFactory
     Private Sub textbox_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles textbox.MouseUp
         dragInProgress = False
         MouseClicked = False
-        ' Only the left edge is held at zero on release.
+        ' The left and top edges are held at zero on release.
         If textbox.Left < 0 Then
             textbox.Left = 0
+        End If
+        If textbox.Top < 0 Then
+            textbox.Top = 0
         End If
 
     End Sub
