@@ -69,12 +69,13 @@ Partial Class LocalSettingsUI
     End If
 
     ' A location whose ID number is 0 counts as no real location chosen.
-    If CType(cmbLocation.SelectedItem, Location).ID.Number = 0 Then
+    If cmbLocation.SelectedItem Is Nothing OrElse CType(cmbLocation.SelectedItem, Location).ID.Number = 0 Then
       appRes.ShowMessage(ManagerApplication.Singleton.Resources.Strings.MainUI_msgPleaseSelectLocation, ManagerApplication.Singleton.Resources.Strings.LocationPage_msgLocation)
       Return False
     End If
-    ' Only emptiness is checked here. UpdateSettings converts this text with CInt.
-    If txtKeyboardBottomLocationY.Text = String.Empty Then
+    ' The text must be a whole number here. UpdateSettings converts this text with CInt.
+    Dim keyboardY As Integer
+    If txtKeyboardBottomLocationY.Text = String.Empty OrElse Not Integer.TryParse(txtKeyboardBottomLocationY.Text, keyboardY) Then
       appRes.ShowMessage("Keyboard loaction should not be empty", "Keyboard Location")
       Return False
     End If
@@ -118,7 +119,8 @@ Partial Class LocalSettingsUI
                 Return False
               End If
             Catch ex As Exception
-              ' Any failure during the server call blocks the save, and no message is shown.
+              ' Any failure during the server call blocks the save, and its message is shown.
+              appRes.ShowMessage(ex.Message, "VisitQ")
               Return False
             End Try
           Else
@@ -356,7 +358,7 @@ Partial Class LocalSettingsUI
     currentSetting.ShowSearchBoxAtKioskStaffModule = Me.chkShowSearchBoxAtKioskStaffModule.Checked
     currentSetting.ActivateStaffDetailsAtKiosk = Me.chkActivateStaffDetailsAtKiosk.Checked
     currentSetting.DoNotShowStaffIconAtKiosk = Me.chkDoNotShowStaffIconAtKiosk.Checked
-    currentSetting.StaffRFIDCOMPort = CInt(Me.cmbStaffRFIDCOMPort.Text)
+    currentSetting.StaffRFIDCOMPort = If(Me.cmbStaffRFIDCOMPort.Text = String.Empty, 0, CInt(Me.cmbStaffRFIDCOMPort.Text))
     currentSetting.ActivateVisitorLoginFunctionAtKiosk = chkActivateVisitorLoginFunctionAtKiosk.Checked
     ' Manual sign-out at the kiosk is saved as on only when the visitor login function is also on.
     currentSetting.ActivateManuallySignOutAtKiosk = chkActivateVisitorLoginFunctionAtKiosk.Checked AndAlso chkActivateManuallySignOutAtKiosk.Checked
