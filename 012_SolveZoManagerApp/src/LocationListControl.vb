@@ -40,7 +40,7 @@ Public Class LocationListControl
 
     Public ReadOnly Property HasLocations() As Boolean
         Get
-            Return Me.trvLocations.Nodes.Count > 0
+            Return Me._generalNode IsNot Nothing AndAlso Me._generalNode.Nodes.Count > 0
         End Get
     End Property
 
@@ -114,7 +114,7 @@ Public Class LocationListControl
             Me.AddGroupToTreeView(loc, allowedlist.IsLocationAllowed(loc))
         Next
 
-        If Me.trvLocations.Nodes.Count = 0 Then
+        If Me._generalNode.Nodes.Count = 0 Then
             lblGrant.Visible = True
 
             btnSelectAll.Enabled = False
