@@ -77,12 +77,16 @@ Public Class LocationPage : Implements ILocalizable
         Me.tsmRemove.Enabled = (Me.lvwLocations.SelectedItems.Count > 0)
 
         If Me.lvwLocations.SelectedItems.Count > 0 Then
-            Dim location As Location = CType(Me.lvwLocations.SelectedItems(0), LocationListViewItem).Location
+            For Each item As ListViewItem In Me.lvwLocations.SelectedItems
+                Dim location As Location = CType(item, LocationListViewItem).Location
 
-            ' Only the first selected item's IsDefault decides whether removal is allowed. This
-            ' overrides the count-based setting above.
-            Me.btnRemove.Enabled = (Not location.IsDefault)
-            Me.tsmRemove.Enabled = (Not location.IsDefault)
+                ' Any selected item with IsDefault stops removal. This overrides the count-based
+                ' setting above.
+                If location.IsDefault Then
+                    Me.btnRemove.Enabled = False
+                    Me.tsmRemove.Enabled = False
+                End If
+            Next
         End If
     End Sub
 
@@ -108,7 +112,7 @@ Public Class LocationPage : Implements ILocalizable
     Private Sub AddEditLocation(ByVal location As Location)
         ' A Nothing location means the dialog creates a new one.
         Dim isNewLocation As Boolean = (location Is Nothing)
-        Dim UI As New AddEditLocationUI(location)
+        Using UI As New AddEditLocationUI(location)
         If UI.ShowDialog() = DialogResult.OK Then
 
             ' Remove existing item
@@ -134,6 +138,7 @@ Public Class LocationPage : Implements ILocalizable
             ManagerApplication.Singleton.MainForm.UpdateLocation(True, True)
 
         End If
+        End Using
 
     End Sub
 
@@ -174,12 +179,14 @@ Public Class LocationPage : Implements ILocalizable
             If ManagerApplication.Singleton.Resources.ShowQuestionYesNo(dialogMsg, ManagerApplication.Singleton.Resources.Strings.TextConfirmDelete) Then
 
                 Dim strLocationsIdList As String = String.Empty
+                Dim deletedLocations As New List(Of Location)
                 Dim foundCurrentLocation As Boolean = False
                 Dim defaultLocationId As Long = 0
 
                 For Each item As System.Windows.Forms.ListViewItem In Me.lvwLocations.SelectedItems
                     Dim location As Location = CType(item, LocationListViewItem).Location
                     strLocationsIdList = strLocationsIdList & location.ID.Number.ToString & ","
+                    deletedLocations.Add(location)
                     If location.ID.Number = ManagerApplication.Singleton.LocalSettings.LocationId Then foundCurrentLocation = True
                 Next
 
@@ -227,38 +234,45 @@ Public Class LocationPage : Implements ILocalizable
                 Dim intCounter As Integer = 0
                 ' Matching here is by LocationName, not by ID. Exit For right after RemoveAt stops
                 ' the loop from indexing past the shortened list, so at most one entry per value
-                ' is removed.
+                ' is removed for each deleted location.
+                For Each deletedLocation As Location In deletedLocations
                 For Each userDefinedValue As UserDefinedListValue In ManagerApplication.Singleton.GlobalSettings.UserDefinedFields.ListField1.List.Values
                     For intCounter = 0 To userDefinedValue.UserDefinedValueAllowedLocationList.Count - 1
-                        If userDefinedValue.UserDefinedValueAllowedLocationList(intCounter).LocationName = selectedLocation.LocationName Then
+                        If userDefinedValue.UserDefinedValueAllowedLocationList(intCounter).LocationName = deletedLocation.LocationName Then
                             userDefinedValue.UserDefinedValueAllowedLocationList.RemoveAt(intCounter)
                             Exit For
                         End If
                     Next
                 Next
+                Next
 
+                For Each deletedLocation As Location In deletedLocations
                 For Each userDefinedValue As UserDefinedListValue In ManagerApplication.Singleton.GlobalSettings.UserDefinedFields.ListField2.List.Values
                     For intCounter = 0 To userDefinedValue.UserDefinedValueAllowedLocationList.Count - 1
-                        If userDefinedValue.UserDefinedValueAllowedLocationList(intCounter).LocationName = selectedLocation.LocationName Then
+                        If userDefinedValue.UserDefinedValueAllowedLocationList(intCounter).LocationName = deletedLocation.LocationName Then
                             userDefinedValue.UserDefinedValueAllowedLocationList.RemoveAt(intCounter)
                             Exit For
                         End If
                     Next
                 Next
+                Next
 
+                For Each deletedLocation As Location In deletedLocations
                 For Each userDefinedValue As UserDefinedListValue In ManagerApplication.Singleton.GlobalSettings.UserDefinedFields.ListField3.List.Values
                     For intCounter = 0 To userDefinedValue.UserDefinedValueAllowedLocationList.Count - 1
-                        If userDefinedValue.UserDefinedValueAllowedLocationList(intCounter).LocationName = selectedLocation.LocationName Then
+                        If userDefinedValue.UserDefinedValueAllowedLocationList(intCounter).LocationName = deletedLocation.LocationName Then
                             userDefinedValue.UserDefinedValueAllowedLocationList.RemoveAt(intCounter)
                             Exit For
                         End If
                     Next
+                Next
                 Next
 
                 If ManagerApplication.Singleton.IsWebSignInActivated Then
+                    For Each deletedLocation As Location In deletedLocations
                     Dim locationSettings As LocationVisitorScreenSettings = _
                         (From location In ManagerApplication.Singleton.GlobalSettings.LocationVisitorScreen _
-                         Where location.LocationID = selectedLocation.ID.Number).FirstOrDefault()
+                         Where location.LocationID = deletedLocation.ID.Number).FirstOrDefault()
                     If locationSettings IsNot Nothing Then
                         ManagerApplication.Singleton.GlobalSettings.LocationVisitorScreen.Remove(locationSettings)
                         ' The sync row version is reset to 0 before the save below, so the saved
@@ -266,6 +280,7 @@ Public Class LocationPage : Implements ILocalizable
                         ManagerApplication.Singleton.GlobalSettings.SyncRowVersion = 0
                         BsAsyncUpdateGlobalSettingSyncRowVersion.UpdateSyncRowVersion(0)
                     End If
+                    Next
                 End If
 
                 ' Save global settings.
