@@ -159,7 +159,7 @@ Public Class ManagerCommon
                 Return strt.VisitOccasionListUI_lvwOccasionsHostPhoneSourceCol
 
             Case "#Location#"
-                Return strt.VisitOccasionListUI_lvwOccasionsLoggedInLocationCol
+                Return strt.VisitOccasionListUI_lvwOccasionsLocationCol
 
             Case "#Logo#"
                 Return strt.BadgePrintSettingsUI_lblLogo
