@@ -324,19 +324,24 @@ Public Class MultiEditUserUI
         If ValidateApply() Then
             UpdateObject()
 
-            ' The password is set once before the loop, so all users saved in this batch share it.
-            If _user.Password = String.Empty Then
-                _user.Password = CreateRandomPassword()
-            End If
+            ' Each user keeps the password stored for it. A random password is only created for a
+            ' user that has no stored record.
+            Dim storedUsers As User.List = ManagerApplication.Singleton.GetUsers()
 
             ' Each list is indexed by position, so every argument must hold at least as many
             ' comma-separated entries as Ids, or this loop throws IndexOutOfRangeException. An Ids
             ' entry that is not an integer makes Convert.ToInt32 throw.
             For LnCnt As Integer = 0 To Arr_Ids.Length - 1
                 ' One shared User object is reused. Only the identity and contact fields change
-                ' per pass, so every user is saved with the same rights, locations, groups, flags
-                ' and password.
+                ' per pass, so every user is saved with the same rights, locations, groups and
+                ' flags.
                 _user.ID.Number = Convert.ToInt32(Arr_Ids(LnCnt))
+                Dim storedUser As User = storedUsers.FirstOrDefault(Function(u) u.ID.Number = _user.ID.Number)
+                If storedUser IsNot Nothing Then
+                    _user.Password = storedUser.Password
+                Else
+                    _user.Password = CreateRandomPassword()
+                End If
                 _user.UserName = Arr_UserNms(LnCnt).ToString
                 _user.DisplayName = Arr_DisplayNms(LnCnt).ToString
                 _user.PhoneNumber = Arr_PhNos(LnCnt).ToString
