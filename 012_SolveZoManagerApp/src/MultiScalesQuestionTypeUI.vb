@@ -21,6 +21,7 @@ Public Class MultiScalesQuestionTypeUI
     ''' remain. In Edit mode it then loads the stored question and restores its marked answers.
     ''' </summary>
     Public Overrides Sub Activated()
+        question = New Question
         ClearControls()
         ' Index 3 is the fourth item, the multi-point scale entry. LocalizePage re-adds the items
         ' in the same order, and the combo box is disabled, so the type stays fixed.
@@ -141,7 +142,12 @@ Public Class MultiScalesQuestionTypeUI
     ''' edit of either box.
     ''' </summary>
     Private Sub txtQuestionRowChoices_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtQuestionColumnChoices.TextChanged
+        Dim oldControls(tlpAnswer.Controls.Count - 1) As Control
+        tlpAnswer.Controls.CopyTo(oldControls, 0)
         tlpAnswer.Controls.Clear()
+        For Each oldControl As Control In oldControls
+            oldControl.Dispose()
+        Next
         question.Choices.Clear()
         question.ColumnChoices.Clear()
         Dim index As Integer
@@ -286,8 +292,8 @@ Public Class MultiScalesQuestionTypeUI
         question.Name = txtQuestionName.Text.Trim
         question.Text = txtQuestionText.Text.Trim
         question.Index = 3
-        ' The question field is replaced only in Edit mode, so it can still carry the ID of an
-        ' earlier edit. Create mode sets the ID to 0.
+        ' The question field is a new object unless the page is in Edit mode. Create mode sets
+        ' the ID to 0.
         If SurveyListUI.SelectedMode = "Create" Then
             question.ID.Number = 0
         End If

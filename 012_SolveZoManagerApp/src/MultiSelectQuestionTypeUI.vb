@@ -26,6 +26,7 @@ Public Class MultiSelectQuestionTypeUI
     End Sub
 
     Public Overrides Sub Activated()
+        question = New Question
         ClearControls()
 
         '' By this we trying to get the focus to question name box
@@ -198,7 +199,7 @@ Public Class MultiSelectQuestionTypeUI
 
         'CODE TO CREATE NEW QUESTION
         If (SurveyListUI.SelectedMode = "Create") Then
-            ' The field may still hold a question from an earlier edit, so its ID is reset here.
+            ' Create mode saves the question as a new one, with ID 0.
             question.ID.Number = 0
         End If
 

@@ -19,6 +19,7 @@ Public Class SingleSelectQuestionTypeUI
 
 
     Public Overrides Sub Activated()
+        Me.question = New Question
         ' Cleared first because the shared page still holds the previous question's values.
         ClearControls()
         Me.txtQuestionName.Focus()
@@ -175,7 +176,7 @@ Public Class SingleSelectQuestionTypeUI
         Me.question.VerticalSize = Convert.ToInt32(Me.numVertical.Value)
         Me.question.IsActivateSignArea = Me.chkActivateSignArea.Checked
 
-        ' The held instance may carry an earlier question's ID, so Create mode resets it.
+        ' Create mode saves the question as a new one, with ID 0.
         If SurveyListUI.SelectedMode = "Create" Then
             Me.question.ID.Number = 0
         End If
