@@ -123,7 +123,9 @@ Public Class MultiSelectQuestionTypeUI
     End Sub
 
     Private Sub txtQuestionChoices_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtQuestionChoices.TextChanged
-        flpAnswer.Controls.Clear()
+        While flpAnswer.Controls.Count > 0
+            flpAnswer.Controls(0).Dispose()
+        End While
 
         For i As Integer = 0 To (txtQuestionChoices.Lines.Length - 1)
             ' Blank and whitespace-only lines are skipped, and text is trimmed, the same rule
