@@ -116,10 +116,13 @@ Public Class OccasionListPageBase
     End Sub
 
     ''' <summary>
-    ''' Unsubscribes from the application-wide status event so it no longer references this page.
+    ''' Unsubscribes from the application-wide status and global settings events so they no longer reference this page.
     ''' </summary>
     Private Sub OccasionListPageBase_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         StopStatusNotification()
+        If ManagerApplication.SingletonAvailable Then
+            RemoveHandler ManagerApplication.Singleton.GlobalSettingsUpdated, AddressOf OnGlobalSettingsChanged
+        End If
     End Sub
 
 #Region "Search"
