@@ -9,6 +9,8 @@ Public Class PageNavigationTests
         Inherits UserControl
         Implements PageManager.IPage, PageManager.IPageProvider
 
+        Public Veto As Boolean
+
         Public Property PageProvider As PageManager.IPageProvider Implements PageManager.IPage.PageProvider
 
         Public ReadOnly Property PageControl As Control Implements PageManager.IPage.PageControl
@@ -29,6 +31,7 @@ Public Class PageNavigationTests
         Public Sub Activated() Implements PageManager.IPage.Activated
         End Sub
         Public Sub QueryClose(ByRef cancel As Boolean) Implements PageManager.IPage.QueryClose
+            cancel = Veto
         End Sub
         Public Function GetPage() As PageManager.IPage Implements PageManager.IPageProvider.GetPage
             Return Me
@@ -65,6 +68,26 @@ Public Class PageNavigationTests
         ' A disabled command does nothing.
         nav.NavigateForward.Execute(Me)
         Assert.Same(second, app.Pages.ActivePage)
+    End Sub
+
+    <Fact>
+    Public Sub BackRefusedByThePage_KeepsTheHistory()
+        Dim app As New TestApplication()
+        app.Pages.Container = New Panel()
+        Dim nav As StandardCommands = app.Commands.StandardCommands
+        Dim first As New TestPage With {.Name = "first"}
+        Dim second As New TestPage With {.Name = "second"}
+        app.Pages.TryShowPage(first)
+        app.Pages.TryShowPage(second)
+
+        ' The page keeps unsaved changes the first time, then lets go.
+        second.Veto = True
+        nav.NavigateBack.Execute(Me)
+        Assert.Same(second, app.Pages.ActivePage)
+        second.Veto = False
+        nav.NavigateBack.Execute(Me)
+        Assert.Same(first, app.Pages.ActivePage)
+        Assert.True(nav.NavigateForward.Enabled)
     End Sub
 
 End Class
