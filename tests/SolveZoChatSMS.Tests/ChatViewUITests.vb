@@ -114,4 +114,15 @@ Public Class ChatViewUITests
         Assert.Contains("""SendType"":""Host""", stored)
     End Sub
 
+    <Fact>
+    Public Sub SendAtALocationWithoutMessaging_SendsNothing()
+        _visit.Location.ID.Number = 2
+        Using form As New SolveZo.ChatSMS.ChatViewUI(_visit, "Messages", "Host", "Visitor", "Send")
+            form.Show()
+            CType(form.Controls.Find("txtSMS", True)(0), TextBox).Text = "See you at 10"
+            form.GetType().GetMethod("btnSendSMS_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {Nothing, EventArgs.Empty})
+        End Using
+        Assert.False(File.Exists(Path.Combine(_dir, "messages.txt")))
+    End Sub
+
 End Class
