@@ -52,6 +52,14 @@ Public Class BusinessObjectRulesTests
         Dim prebooked As VisitOccasion = Visit("Sales")
         prebooked.PrebookedTime.Value = Date.Today.AddHours(10)
         Assert.False(alert.IsNeedToSendMail(prebooked, gs))
+
+        ' Does-not-contain ignores case like contains, so "sales" keeps the "Sales EMEA" host out.
+        Dim notSales As New AlertRecipientSettings
+        notSales.UseAlertRecipientMessaging = True
+        notSales.TriggerAction = TriggerActions.SignIn
+        notSales.ConditionList.Add(New FilterCondition With {.MacroFieldType = "#HostDepartment#", .ConditionType = ConditionType.DoesNotContain, .Value = "sales"})
+        Assert.False(notSales.IsNeedToSendMail(signedIn, gs))
+        Assert.True(notSales.IsNeedToSendMail(otherHost, gs))
     End Sub
 
     <Fact>
@@ -85,6 +93,18 @@ Public Class BusinessObjectRulesTests
         Assert.Equal("single", read.Type)
         Assert.Equal(New Object() {"Yes", "No"}, read.Choices.ToArray())
         Assert.Equal(New Object() {"Yes"}, read.Answers.ToArray())
+
+        ' A choice and answer with an ampersand read back as written.
+        Dim amp As New Question("Q2")
+        amp.Type = "single"
+        amp.Choices.Add("Tea & coffee")
+        amp.Answers.Add("Tea & coffee")
+        amp.ChoiceXml = amp.ToChoiceXml()
+        amp.AnswerXml = amp.ToAnswerXml()
+        amp.ParseChoiceXml()
+        amp.ParseAnswerXml()
+        Assert.Equal(New Object() {"Tea & coffee"}, amp.Choices.ToArray())
+        Assert.Equal(New Object() {"Tea & coffee"}, amp.Answers.ToArray())
     End Sub
 
 End Class
