@@ -74,6 +74,10 @@ Public Class BusinessObjectRulesTests
         Assert.Equal("{""to"":""Ann \""A\"" Berg"",""data"":{#cloudservicedata#}}",
                      VisitOccasionMacro.ApplyMacros("{""to"":""#VisitorName#"",""data"":{#cloudservicedata#}}", vo, gs, False, False, ""))
         Assert.Equal("Ann &quot;A&quot; Berg LINK", VisitOccasionMacro.ApplyMacros("#VisitorName# #LinkToQR#", vo, gs, True, True, "LINK"))
+        ' An SMS text with quotes and a line feed stays one JSON string in a JSON request body.
+        Dim sms As New SMSMailSettings With {.HTTPContentType = "application/json"}
+        Assert.Equal("{""text"":""Ann \""A\"" Berg\nis here""}",
+                     sms.ApplyMactroCommand("{""text"":""{#message#}""}", "070", "Ann ""A"" Berg" & vbLf & "is here", vo, "", gs))
     End Sub
 
     <Fact>
