@@ -75,4 +75,17 @@ Public Class ImportHostListTests
         Assert.Equal("3", byName.ExternalID)
     End Sub
 
+    <Fact>
+    Public Sub MergeHostListName_LeavesUnchangedHostAlone_WhenAnotherEntryHasTheSameName()
+        Dim current = New Host With {.FullName = "Ada", .Department = "Sales"}
+        Dim fromFile As New Host.List From {
+            New Host With {.FullName = "Ada", .Department = "Sales"},
+            New Host With {.FullName = "Ada", .Department = "Support"}}
+
+        Dim result = ImportHostListManager.MergeHostListName(fromFile, New Host.List From {current})
+
+        Assert.Empty(result)
+        Assert.Equal("Sales", current.Department)
+    End Sub
+
 End Class
