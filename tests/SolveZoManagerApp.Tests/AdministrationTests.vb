@@ -143,6 +143,29 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
+    Public Sub User_CommandsSavedAfterAMobileOnlyGroupIsUnchecked()
+        WithMainWindow(
+            Sub(app)
+                Call New BsGroupSaveAll(New Group With {.GroupName = "Mobile", .MobileUserOnly = 1}, New AllowedUserList).Execute()
+                Call New BsLocationSave(New Location With {.LocationName = "Annex"}).Execute()
+                app.Pages.TryShowPage(UserFunctionUI.Provider)
+                Dim page As UserPage = Find(Of UserPage)(app.Pages.ActivePage, "lstUserPage")
+                OnDialog(Of AddEditUserUI)(Sub() Press(page, "btnAdd"),
+                    Sub(dlg)
+                        Find(Of TextBox)(dlg, "txtUserName").Text = "bo"
+                        Find(Of TextBox)(dlg, "txtDisplayName").Text = "Bo"
+                        Dim groups As TreeView = Find(Of TreeView)(dlg, "trvGroups")
+                        Check(groups, "Mobile")
+                        groups.Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "Mobile").Checked = False
+                        Check(Find(Of TreeView)(dlg, "trvLocations"), "Annex")
+                        Press(Find(Of Control)(dlg, "lstUserCommandList"), "btnSelectAll")
+                        Press(dlg, "btnOK")
+                    End Sub)
+                Assert.NotEmpty(app.GetAllowedCommandList(app.GetUsers().Single(Function(u) u.UserName = "bo"), "__user"))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Location_AddedAndEdited()
         WithMainWindow(
             Sub(app)
