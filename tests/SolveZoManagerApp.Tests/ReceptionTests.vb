@@ -487,6 +487,11 @@ Public Class ReceptionTests
                 Assert.Equal({"Anna Visitor", "Bo Visitor"}, visits.Select(Function(v) v.Visitor.FullName))
                 Assert.Equal("Hugo Host", visits(0).Host.FullName)
                 Assert.All(visits, Sub(v) Assert.Equal(v.PrebookedTime.Value.Date.AddMinutes(23 * 60 + 59), v.ValidToTime.Value))
+                Dim blankDate As String = Path.Combine(Environment.CurrentDirectory, "prebooked.txt")
+                IO.File.WriteAllLines(blankDate, {"name,company,host,prebookeddate,prebookedtime", "Cid Visitor,ACME,Hugo Host,,", "Dag Visitor,ACME,Hugo Host,2030-01-17,10:00"})
+                Using dlg As New ImportPrebookedListUI
+                    Assert.Equal(1, dlg.Import(blankDate))
+                End Using
             End Sub)
     End Sub
 
