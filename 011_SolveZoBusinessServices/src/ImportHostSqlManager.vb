@@ -96,6 +96,7 @@ Public Class ImportHostSqlManager
             Finally
                 SetEndImport()
             End Try
+            Return True
         Else
             Return False
         End If
@@ -162,13 +163,12 @@ Public Class ImportHostSqlManager
                         AndAlso newHost.ADGUID = internalHost.ADGUID _
                         AndAlso newHost.ExternalID = internalHost.ExternalID Then
                         'nothing to change
+                        Exit For
                     Else
                         mergedHost.ExternalID = newHost.ExternalID
                         MergeHost(mergedHost, newHost)
                         mergedList.Add(mergedHost)
-                        ' The scan stops at the first match that needs changes. A match with
-                        ' nothing to change lets the scan continue, so a later matching source
-                        ' row can still merge.
+                        ' The scan stops at the first match.
                         Exit For
                     End If
                 End If
@@ -252,6 +252,7 @@ Public Class ImportHostSqlManager
                               AndAlso newHost.ADGUID = internalHost.ADGUID _
                               AndAlso newHost.ExternalID = internalHost.ExternalID Then
                             'nothing to change
+                            Exit For
                         Else
                             ' A host matched by name takes the source's external ID, so later
                             ' runs can match it by ID.
@@ -401,7 +402,7 @@ Public Class ImportHostSqlManager
     Private Function NeedToImport() As Boolean
         If Not _runAlways Then Return True
         'if Not yet defined nextTime
-        If Not _importSetting Is Nothing AndAlso Not _importSetting.EndTime.HasValue Then
+        If _importSetting Is Nothing OrElse Not _importSetting.EndTime.HasValue Then
             If Date.Now < New Date(Date.Now.Year, Date.Now.Month, Date.Now.Day, _globalSettings.ImportHostSQLSetting.ImportAtTime.Hour, _globalSettings.ImportHostSQLSetting.ImportAtTime.Minute, 0) Then
                 Return False
             Else

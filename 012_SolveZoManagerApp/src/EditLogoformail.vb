@@ -33,6 +33,7 @@ Public Class EditLogoformail
                 ' its previous image.
                 If imageFileSizeInMB > 1 Then
                     ManagerApplication.Singleton.Resources.ShowMessage(ManagerApplication.Singleton.Resources.Strings.MaxOneMBImageSize_MaxFileSizeMessage, ManagerApplication.Singleton.Resources.Strings.MaxOneMBImageSize_MaxFileSizeHeader)
+                    image.Dispose()
                     Exit Sub
                 End If
                 pic.Image = image
@@ -59,6 +60,7 @@ Public Class EditLogoformail
         UpdateObject(Me.picLogo)
     End Sub
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        UpdateObject(Me.picLogo)
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

@@ -26,6 +26,7 @@ Public Class MultiSelectQuestionTypeUI
     End Sub
 
     Public Overrides Sub Activated()
+        question = New Question
         ClearControls()
 
         '' By this we trying to get the focus to question name box
@@ -122,7 +123,9 @@ Public Class MultiSelectQuestionTypeUI
     End Sub
 
     Private Sub txtQuestionChoices_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtQuestionChoices.TextChanged
-        flpAnswer.Controls.Clear()
+        While flpAnswer.Controls.Count > 0
+            flpAnswer.Controls(0).Dispose()
+        End While
 
         For i As Integer = 0 To (txtQuestionChoices.Lines.Length - 1)
             ' Blank and whitespace-only lines are skipped, and text is trimmed, the same rule
@@ -198,7 +201,7 @@ Public Class MultiSelectQuestionTypeUI
 
         'CODE TO CREATE NEW QUESTION
         If (SurveyListUI.SelectedMode = "Create") Then
-            ' The field may still hold a question from an earlier edit, so its ID is reset here.
+            ' Create mode saves the question as a new one, with ID 0.
             question.ID.Number = 0
         End If
 

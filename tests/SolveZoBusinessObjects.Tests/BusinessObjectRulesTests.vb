@@ -52,6 +52,14 @@ Public Class BusinessObjectRulesTests
         Dim prebooked As VisitOccasion = Visit("Sales")
         prebooked.PrebookedTime.Value = Date.Today.AddHours(10)
         Assert.False(alert.IsNeedToSendMail(prebooked, gs))
+
+        ' Does-not-contain ignores case like contains, so "sales" keeps the "Sales EMEA" host out.
+        Dim notSales As New AlertRecipientSettings
+        notSales.UseAlertRecipientMessaging = True
+        notSales.TriggerAction = TriggerActions.SignIn
+        notSales.ConditionList.Add(New FilterCondition With {.MacroFieldType = "#HostDepartment#", .ConditionType = ConditionType.DoesNotContain, .Value = "sales"})
+        Assert.False(notSales.IsNeedToSendMail(signedIn, gs))
+        Assert.True(notSales.IsNeedToSendMail(otherHost, gs))
     End Sub
 
     <Fact>
@@ -66,6 +74,10 @@ Public Class BusinessObjectRulesTests
         Assert.Equal("{""to"":""Ann \""A\"" Berg"",""data"":{#cloudservicedata#}}",
                      VisitOccasionMacro.ApplyMacros("{""to"":""#VisitorName#"",""data"":{#cloudservicedata#}}", vo, gs, False, False, ""))
         Assert.Equal("Ann &quot;A&quot; Berg LINK", VisitOccasionMacro.ApplyMacros("#VisitorName# #LinkToQR#", vo, gs, True, True, "LINK"))
+        ' An SMS text with quotes and a line feed stays one JSON string in a JSON request body.
+        Dim sms As New SMSMailSettings With {.HTTPContentType = "application/json"}
+        Assert.Equal("{""text"":""Ann \""A\"" Berg\nis here""}",
+                     sms.ApplyMactroCommand("{""text"":""{#message#}""}", "070", "Ann ""A"" Berg" & vbLf & "is here", vo, "", gs))
     End Sub
 
     <Fact>
@@ -85,6 +97,18 @@ Public Class BusinessObjectRulesTests
         Assert.Equal("single", read.Type)
         Assert.Equal(New Object() {"Yes", "No"}, read.Choices.ToArray())
         Assert.Equal(New Object() {"Yes"}, read.Answers.ToArray())
+
+        ' A choice and answer with an ampersand read back as written.
+        Dim amp As New Question("Q2")
+        amp.Type = "single"
+        amp.Choices.Add("Tea & coffee")
+        amp.Answers.Add("Tea & coffee")
+        amp.ChoiceXml = amp.ToChoiceXml()
+        amp.AnswerXml = amp.ToAnswerXml()
+        amp.ParseChoiceXml()
+        amp.ParseAnswerXml()
+        Assert.Equal(New Object() {"Tea & coffee"}, amp.Choices.ToArray())
+        Assert.Equal(New Object() {"Tea & coffee"}, amp.Answers.ToArray())
     End Sub
 
 End Class
