@@ -2,7 +2,6 @@ Option Explicit On
 Option Strict On
 Imports SolveZo.BusinessObjects
 Imports System.Data.SqlClient
-Imports System.Collections.Generic
 Imports Alnovik.BusinessServices
 
 ''' <summary>
@@ -41,10 +40,7 @@ Public Class EditRCOSettingUI
         Dim oldPassword As String = localSettings.RCOSettings.Password
         Dim oldIsEnable As Boolean = localSettings.RCOSettings.IsEnable
         Dim oldIsEnableLog As Boolean = localSettings.RCOSettings.IsEnableLog
-        Dim oldUnits As New List(Of RCOUnit)
-        For Each unit As RCOUnit In localSettings.RCOSettings.InOrOutUnitList
-            oldUnits.Add(unit)
-        Next
+        Dim oldUnits As New List(Of RCOUnit)(localSettings.RCOSettings.InOrOutUnitList)
         ' set control
         Me.chkEnable.Checked = localSettings.RCOSettings.IsEnable
         Me.txtServerName.Text = localSettings.RCOSettings.ServerName
@@ -69,9 +65,7 @@ Public Class EditRCOSettingUI
                 .IsEnable = oldIsEnable
                 .IsEnableLog = oldIsEnableLog
                 .InOrOutUnitList.Clear()
-                For Each unit As RCOUnit In oldUnits
-                    .InOrOutUnitList.Add(unit)
-                Next
+                .InOrOutUnitList.AddRange(oldUnits)
             End With
             Return False
         End If
