@@ -1,4 +1,3 @@
-Imports System.Globalization
 Imports System.IO
 Imports System.Net
 Imports System.Web
