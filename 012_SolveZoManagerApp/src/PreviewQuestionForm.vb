@@ -115,6 +115,9 @@ Public Class PreviewQuestionForm
             Me.lblQuestionNumberText.Visible = True
             ' Answer controls from the previously shown question are removed before new ones are
             ' built.
+            For i As Integer = Me.tlpQuestionAnswers.Controls.Count - 1 To 0 Step -1
+                Me.tlpQuestionAnswers.Controls(i).Dispose()
+            Next
             Me.tlpQuestionAnswers.Controls.Clear()
             Me.lblQuestionText.Parent = Me.FlowLayoutPanel1
             SetText(Me.lblQuestionText, _questionList(_count).Text)
