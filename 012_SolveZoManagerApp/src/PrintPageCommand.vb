@@ -88,13 +88,15 @@ Public Class PrintPageCommand
     End Sub
 
     Private Sub PreviewDocument(ByVal printDoc As PrintDocument)
-        Dim f As New PrintPreviewDialog
-        ' The preview opens at 600 by 400 pixels, owned by the main form.
-        f.Width = 600
-        f.Height = 400
-        f.Document = printDoc
+        Using f As New PrintPreviewDialog
+            ' The preview opens at 600 by 400 pixels, owned by the main form.
+            f.Width = 600
+            f.Height = 400
+            f.Document = printDoc
 
-        f.ShowDialog(ManagerApplication.Singleton.MainForm)
+            f.ShowDialog(ManagerApplication.Singleton.MainForm)
+        End Using
+        printDoc.Dispose()
     End Sub
 
     Private Function GetPrinterSets(ByVal localSets As SolveZo.BusinessObjects.SolveZoLocalSettings) As PrinterSettings
