@@ -50,6 +50,7 @@ Public Class PrintPrebookedUI
         ' formats are set up.
         _init = True
         Me._voList = voList
+        Me._sender = sender
         Me.Localize()
         ' === sync control values
         Me.SyncControl()
@@ -152,9 +153,9 @@ Public Class PrintPrebookedUI
         If _init Then
             Exit Sub
         End If
-        Me.ApplyValidDate()
         ' The validity date cannot be earlier than the chosen visit date.
         Me.dtpValidDate.MinDate = dpVisitDate.Value
+        Me.ApplyValidDate()
     End Sub
 
     Public Sub ApplyValidDate()
