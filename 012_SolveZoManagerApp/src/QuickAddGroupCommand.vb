@@ -11,8 +11,9 @@ Public Class QuickAddGroupCommand
 
     Protected Overrides Sub ExecuteCommand(ByVal sender As Object, ByVal args As Alnovik.ApplicationFramework.AppCommandArguments)
 
-        Dim dlg As New QuickAddGroupUI(ManagerApplication.Singleton.GlobalSettings, ManagerApplication.Singleton.LocalSettings)
-        dlg.ShowDialog(ManagerApplication.Singleton.MainForm)
+        Using dlg As New QuickAddGroupUI(ManagerApplication.Singleton.GlobalSettings, ManagerApplication.Singleton.LocalSettings)
+            dlg.ShowDialog(ManagerApplication.Singleton.MainForm)
+        End Using
 
     End Sub
 
