@@ -138,6 +138,7 @@ Public Class QuickAddGroupUI
                 Dim strCompany As String = Nothing
                 strCompany = Me.txtCompanyName.Text
                 Dim occasionList As New VisitOccasion.List
+                Dim newHost As New Host
                 Dim visitorLines() As String = (From s As String In txtGroupVisitor.Lines Where s.Trim <> String.Empty).ToArray
                 For i As Integer = 0 To visitorLines.Count - 1
                     Dim occasion As New VisitOccasion
@@ -163,9 +164,13 @@ Public Class QuickAddGroupUI
 
                     visitor.Company = strCompany
 
-                    ' The host is the autocomplete selection, but its FullName is replaced by
-                    ' whatever text is in the box.
-                    occasion.Host = Me.txtHostName.SelectedItem
+                    ' The host is the autocomplete selection, or, when none was picked, one new host
+                    ' for the whole group; its FullName is replaced by whatever text is in the box.
+                    If Me.txtHostName.SelectedItem Is Nothing Then
+                        occasion.Host = newHost
+                    Else
+                        occasion.Host = Me.txtHostName.SelectedItem
+                    End If
                     occasion.Host.FullName = Me.txtHostName.Text
                     If arrStr.Count > 0 Then
                         If arrStr(0).Trim IsNot String.Empty Then
@@ -241,7 +246,7 @@ Public Class QuickAddGroupUI
 
                     End If
 
-                    visitor.Location = objLocation.LocationName
+                    visitor.Location = CType(cbLocation.SelectedItem, SolveZo.BusinessObjects.Location).LocationName
                     occasion.Location = objLocation
                     occasion.Visitor = visitor
                     occasion.CheckInSource.Create(VisitOccasion.SourceType.QuickAddGroup.ToString.ToLower, Me.cbLocation.Text)
@@ -260,7 +265,7 @@ Public Class QuickAddGroupUI
 
                 ' The group-wide choices are passed to the save service as well as being set on
                 ' each occasion. DialogResult becomes OK only after ExecuteService returns. Any
-                ' exception is caught below and leaves the dialog open with nothing shown.
+                ' exception is caught below, its message is shown and the dialog stays open.
                 Dim csItem As New BsOccasionListSave(occasionList, True, "Group Visit", rad1stSend.Checked, chkHostMsg.Checked, chkVisitorMsg.Checked, _globalSetting.BookingIDFormat, _globalSetting.BookingIDPINFormat)
                 Dim ss As New Alnovik.BusinessServices.ServiceSession
                 ss.ExecuteService(csItem)
@@ -269,7 +274,7 @@ Public Class QuickAddGroupUI
             End If
 
         Catch ex As Exception
-
+            ManagerApplication.Singleton.Resources.ShowMessage(ex.Message, ManagerApplication.Singleton.Resources.Strings.SignInOnHoldUI_lnkQuickAddGroup)
         End Try
 
     End Sub
@@ -453,9 +458,11 @@ Public Class QuickAddGroupUI
     Private Sub LoadAccessgroup()
         Dim rco As New SolveZo.BusinessObjects.RCOSetting
         rco = ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting
-        For Each act As SolveZo.BusinessObjects.AccessGroupRightsList In rco.AccessGroupRightsList
-            Me.cmbAccessGroupVisitor.Items.Add(act)
-        Next
+        If rco.AccessGroupRightsList IsNot Nothing Then
+            For Each act As SolveZo.BusinessObjects.AccessGroupRightsList In rco.AccessGroupRightsList
+                Me.cmbAccessGroupVisitor.Items.Add(act)
+            Next
+        End If
         If rco.AccessGroupRightsList IsNot Nothing Then
             For Each act As SolveZo.BusinessObjects.AccessGroupRightsList In rco.AccessGroupRightsList
                 ' The globally configured visitor access group is preselected by Id.
