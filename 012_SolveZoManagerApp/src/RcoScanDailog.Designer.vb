@@ -78,7 +78,7 @@ Partial Class RcoScanDailog
         Me.btnAccept.DialogResult = System.Windows.Forms.DialogResult.Yes
         Me.btnAccept.ExtraBorderColor = System.Drawing.Color.Green
         Me.btnAccept.ExtraBorderSize = 2
-        Me.btnAccept.Location = New System.Drawing.Point(289, 121)
+        Me.btnAccept.Location = New System.Drawing.Point(289, 309)
         Me.btnAccept.Name = "btnAccept"
         Me.btnAccept.ShowExtraColorBorder = False
         Me.btnAccept.Size = New System.Drawing.Size(85, 23)
