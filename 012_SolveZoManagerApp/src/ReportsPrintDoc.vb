@@ -83,6 +83,7 @@ Public Class ReportsPrintDoc
 
         e.Graphics.DrawImage(_graph, printableGraphicArea)
 
+        headerFont.Dispose()
         strings = Nothing
 
     End Sub
