@@ -9,14 +9,15 @@ Public Class RichTextBoxEx
         If Not richTextFormat.Contains("{\rtf") Then
             Return richTextFormat
         Else
-            Dim rt As New RichTextBoxEx
-            rt.RTFText = richTextFormat
+            Using rt As New RichTextBoxEx
+                rt.RTFText = richTextFormat
 
-            If String.IsNullOrEmpty(rt.RTBText.Trim) Then
-                Return String.Empty
-            Else
-                Return rt.RTBText
-            End If
+                If String.IsNullOrEmpty(rt.RTBText.Trim) Then
+                    Return String.Empty
+                Else
+                    Return rt.RTBText
+                End If
+            End Using
         End If
     End Function
 
