@@ -91,12 +91,12 @@ Public Class SelectValidToTimeUI
     End Sub
 
     ''' <summary>
-    ''' Sets Enabled from the radio state only. chkMaxEndDate's handler writes the same
+    ''' Sets Enabled from the radio state and chkMaxEndDate. chkMaxEndDate's handler writes the same
     ''' properties.
     ''' </summary>
     Private Sub SynchControls()
-        dtpOtherDate.Enabled = radOtherDate.Checked
-        dtpOtherTime.Enabled = radOtherDate.Checked
+        dtpOtherDate.Enabled = radOtherDate.Checked AndAlso Not chkMaxEndDate.Checked
+        dtpOtherTime.Enabled = radOtherDate.Checked AndAlso Not chkMaxEndDate.Checked
     End Sub
 
     Private Sub chkMaxEndDate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMaxEndDate.CheckedChanged
