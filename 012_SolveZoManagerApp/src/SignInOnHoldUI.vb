@@ -236,6 +236,7 @@ Public Class SignInOnHoldUI
         Dim ui As QuickAddGroupUI
         ui = New QuickAddGroupUI(ManagerApplication.Singleton.GlobalSettings, ManagerApplication.Singleton.LocalSettings)
         ui.ShowDialog()
+        ui.Dispose()
     End Sub
 
     Private Sub chkMultiLogin_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMultiLogin.CheckedChanged
