@@ -548,19 +548,20 @@ Public Class SignInPreebookFromList
                     End If
                 End If
             End If
-        Else
+        End If
+        If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn Then
             If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.ArxSystem Then
                 If ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.httpRcoEnable Then
                     If ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.CreateVirtualCard Then
+                        Dim validUntilDateTime As New NullableDate(ValidDateManager.ConcatDateTime(dtpValidDate.Value, dtpValidTime.Value.TimeOfDay))
+                        For Each ArxAccesGroupRigths As AccessGroupRightsList In ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.AccessGroupRightsList
+                            If Not ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.AccessGroupOfVisitor Is Nothing AndAlso ArxAccesGroupRigths.Id = ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.AccessGroupOfVisitor.Id Then
+                                _listID = ArxAccesGroupRigths.Id
+                                _listIDtitle = ArxAccesGroupRigths.Name
+                                Exit For
+                            End If
+                        Next
                         If _listID <> 0 Then
-                            Dim validUntilDateTime As New NullableDate(ValidDateManager.ConcatDateTime(dtpValidDate.Value, dtpValidTime.Value.TimeOfDay))
-                            For Each ArxAccesGroupRigths As AccessGroupRightsList In ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.AccessGroupRightsList
-                                If Not ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.AccessGroupOfVisitor Is Nothing AndAlso ArxAccesGroupRigths.Id = ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.AccessGroupOfVisitor.Id Then
-                                    _listID = ArxAccesGroupRigths.Id
-                                    _listIDtitle = ArxAccesGroupRigths.Name
-                                    Exit For
-                                End If
-                            Next
                             _rcoWebApiResponse = ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.CreateArxCardDetail("", _listID, _visitorName, validUntilDateTime, _listIDtitle)
                             If _rcoWebApiResponse.IsSuccess Then
                                 _rcoPinNumber = _rcoWebApiResponse.CardPinNum
@@ -803,6 +804,7 @@ Public Class SignInPreebookFromList
                 request.ParkingTicketResponse = ParkingTicketResponses.NutRegistered
             End If
         Catch ex As Exception
+            request.ParkingTicketResponse = ParkingTicketResponses.NutRegistered
         End Try
     End Sub
 
