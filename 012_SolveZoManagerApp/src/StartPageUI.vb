@@ -100,6 +100,8 @@ Public Class StartPageUI
         ' activation flag.
         lnkTimeReport.Links(0).Enabled = ManagerApplication.Singleton.IsTimeReportActivated AndAlso (IsSuperUser OrElse user_cmds.IsCommandAllowed(RoleCommand.UserRoleCommand.ViewTimeReport))
         If lnkTimeReport.Links(0).Enabled Then
+            lnkTimeReport.LinkBehavior = LinkBehavior.HoverUnderline
+        Else
             lnkTimeReport.LinkBehavior = LinkBehavior.NeverUnderline
         End If
     End Sub
@@ -161,13 +163,14 @@ Public Class StartPageUI
             If IsProcessRunning(TIMEREPORTFILENAME) Then
                 CloseProcess(TIMEREPORTFILENAME)
             End If
-            Dim TimeReport As New System.Diagnostics.Process()
+            Using TimeReport As New System.Diagnostics.Process()
             TimeReport.StartInfo.FileName = GetTimerReportPath()
             TimeReport.Start()
             ' The window handle is read only after this pause, giving the new process time to
             ' create its main window.
             System.Threading.Thread.Sleep(5000)
             SwitchToThisWindow(TimeReport.MainWindowHandle, True)
+            End Using
         Catch ex As Exception
             Alnovik.BusinessServices.LogEvent.AddEventLog(Me, "StartPageUI:RestartTimeReport:" & GetTimerReportPath() & ": " & ex.Message, "SolveZo", EventLogEntryType.Error, 0)
         End Try
