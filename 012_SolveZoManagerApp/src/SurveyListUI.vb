@@ -456,6 +456,8 @@ Public Class SurveyListUI
                 ShowSurveyList()
 
             Catch ex As Exception
+                ManagerApplication.Singleton.Resources.ShowMessage(ex.Message, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
+                ShowSurveyList()
             Finally
                 ManagerApplication.Singleton.EndTimelyOperation()
                 ' The cursor is restored in Finally whatever the outcome.
@@ -579,10 +581,11 @@ Public Class SurveyListUI
         ' SelectedMode is set before the type dialog opens. The chosen index is read from the
         ' Shared QuestionTypeUI.QuestionIndex afterwards.
         SelectedMode = "Create"
-        Dim dlg As New QuestionTypeUI()
+        Using dlg As New QuestionTypeUI()
         If dlg.ShowDialog(ManagerApplication.Singleton.MainForm) Then
             ShowQuestionUI(QuestionTypeUI.QuestionIndex)
         End If
+        End Using
     End Sub
 
     Public Sub ShowQuestionUI(ByVal questionIndex As Integer)
@@ -669,12 +672,12 @@ Public Class SurveyListUI
                             i.Question.Name)
                     End With
 
-                    ' Answering No returns from the whole method. Questions earlier in the
-                    ' selection were already deleted by then, and ShowQuestionList is not reached.
+                    ' Answering No stops the loop. Questions earlier in the selection were
+                    ' already deleted by then, and the list is reloaded to show that.
                     If ManagerApplication.Singleton.Resources.ShowQuestionYesNo(message, caption) Then
 
                     Else
-                        Return
+                        Exit For
                     End If
                 End If
 
@@ -741,7 +744,7 @@ Public Class SurveyListUI
 
 
             ' The dialog opens with the survey's current allowed locations.
-            Dim Dlg As New SelectLocationUI(locations, survey.SurveyAllowedLocationList, "forSurvey")
+            Using Dlg As New SelectLocationUI(locations, survey.SurveyAllowedLocationList, "forSurvey")
             If Dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 survey.SurveyAllowedLocationList = Dlg.AllowedLocation
                 Dim isAlreadyActive As Boolean = False
@@ -767,6 +770,7 @@ Public Class SurveyListUI
                     End If
                 End If
             End If
+            End Using
 
             ' The list is reloaded after the dialog whether it was accepted or not.
             ShowSurveyList()
