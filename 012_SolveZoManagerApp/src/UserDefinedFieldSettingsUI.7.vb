@@ -10,7 +10,7 @@ Partial Public Class UserDefinedFieldSettingsUI
     ''' dialog returns OK.
     ''' </summary>
     Private Sub btnVisitorExtraFields_Click(sender As Object, e As EventArgs) Handles btnVisitorExtraFields.Click
-        Dim extraFiedl As New AddVisitorExtraFieldsUI
+        Using extraFiedl As New AddVisitorExtraFieldsUI
         extraFiedl.lblKioskSettingDescription.Text = ManagerApplication.Singleton.Resources.Strings.AddVisitorExtraFieldsUI_lblKioskSettingDescription
         extraFiedl.lblKioskSetting.Text = ManagerApplication.Singleton.Resources.Strings.AddVisitorExtraFieldsUI_lblKioskSetting
         extraFiedl.Text = ManagerApplication.Singleton.Resources.Strings.AddVisitorExtraFieldsUI_Text
@@ -105,6 +105,7 @@ Partial Public Class UserDefinedFieldSettingsUI
             .VisitorIDNumberField7.IdInputMaskFormat = txtInputMask.Text
             .VisitorIDNumberField7.IdOutputFormat = txtOutput.Text
         End With
+        End Using
     End Sub
 
     ''' <summary>
@@ -120,11 +121,12 @@ Partial Public Class UserDefinedFieldSettingsUI
                     .TextField1.UserDefinedTextFieldAllowedLocationList.Add(loc)
                 Next
             End If
-            Dim selectLocationUserControl As New SelectLocationUI(allOfLocations, .TextField1.UserDefinedTextFieldAllowedLocationList, "forudftextfield")
+            Using selectLocationUserControl As New SelectLocationUI(allOfLocations, .TextField1.UserDefinedTextFieldAllowedLocationList, "forudftextfield")
             ' On cancel, the existing allowed list is kept unchanged.
             If selectLocationUserControl.ShowDialog() <> DialogResult.OK Then Return
             ' Replaces the stored list with the dialog's selection, rather than merging into it.
             .TextField1.UserDefinedTextFieldAllowedLocationList = selectLocationUserControl.AllowedLocation
+            End Using
         End With
 
     End Sub
