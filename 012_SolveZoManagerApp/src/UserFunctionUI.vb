@@ -61,7 +61,10 @@ Public Class UserFunctionUI
                 Me.lstGroupPage.ShowGroupList()
                 Me.Cursor = Cursors.Default
             End If
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 End Class
