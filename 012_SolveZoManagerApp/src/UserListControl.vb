@@ -80,7 +80,7 @@ Public Class UserListControl
             AddUserToTreeView(currentUser, allowedlist.IsUserAllowed(currentUser))
         Next
 
-        If trvUsers.Nodes.Count = 0 Then
+        If _generalNode.Nodes.Count = 0 Then
             lblGrant.Visible = True
             btnSelectAll.Enabled = False
             btnSelectNone.Enabled = False
