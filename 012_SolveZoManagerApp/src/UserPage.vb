@@ -157,8 +157,7 @@ Public Class UserPage
         Dim MultiEditUserForm As New MultiEditUserUI(Ids, UserNms, DisplayNms, Emails, PhNos, CellNos, Comments)
         If MultiEditUserForm.ShowDialog() = DialogResult.OK Then
             Me.lvwUsers.SelectedItems.Clear()
-            Me.lvwUsers.Refresh()
-            DoAfterUpdateList()
+            ShowUserList()
             ManagerApplication.Singleton.MainForm.UpdateLocation(True, True)
         End If
     End Sub
@@ -236,6 +235,7 @@ Public Class UserPage
                 DoAfterUpdateList()
                 ManagerApplication.Singleton.MainForm.UpdateLocation(True, True)
             Catch ex As Exception
+                MessageBox.Show(ex.Message, Me.btnRemove.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 ManagerApplication.Singleton.EndTimelyOperation()
                 Me.Cursor = Cursors.Default
@@ -266,6 +266,7 @@ Public Class UserPage
 
                 ManagerApplication.Singleton.MainForm.UpdateLocation(True, True)
             Catch ex As Exception
+                MessageBox.Show(ex.Message, Me.btnRemoveAll.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 ManagerApplication.Singleton.EndTimelyOperation()
                 Me.Cursor = Cursors.Default
