@@ -58,6 +58,12 @@ Public Class VisitHistoryControl
             lvwHosts.ListViewItemSorter = Nothing
             lvwHosts.Items.Clear()
 
+            Dim oldImageList As ImageList = lvwHosts.SmallImageList
+            If oldImageList IsNot Nothing Then
+                lvwHosts.SmallImageList = Nothing
+                oldImageList.Dispose()
+            End If
+
             imageList = New ImageList
             imageList.ImageSize = New Size(12, 10)
             imageList.ColorDepth = ColorDepth.Depth32Bit
