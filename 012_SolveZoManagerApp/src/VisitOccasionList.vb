@@ -134,6 +134,15 @@ Public Class VisitOccasionList
     End Sub
     Public Sub AddLocationTab()
         _initialize = False
+        ' A tab strip from an earlier call is released here. The list view and label are first
+        ' moved out of its pages so they are not disposed with it.
+        If _tbcntrl IsNot Nothing Then
+            RemoveHandler _tbcntrl.SelectedIndexChanged, AddressOf tbcntrl_SelectedIndexChanged
+            pnlControl.Controls.Add(lblListInfoText)
+            pnlControl.Controls.Add(lvwOccasions)
+            _tbcntrl.Dispose()
+            _tbcntrl = Nothing
+        End If
         ' Clearing detaches the list view and label from the panel; both are re-added to the panel
         ' or to a tab page below.
         pnlControl.Controls.Clear()
@@ -1320,7 +1329,7 @@ Public Class VisitOccasionList
             ' Current list exports the last search result; the other choice exports the selected
             ' rows.
             If saveResult.ListType = ListType.CurrentList Then
-                dt = GetDatatable(_currentList)
+                dt = GetDatatable(If(_currentList, New List(Of VisitOccasion)))
             Else
                 dt = GetDatatable(GetSelectedOccasions(False))
             End If
