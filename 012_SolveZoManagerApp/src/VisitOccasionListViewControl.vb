@@ -216,7 +216,7 @@ Public Class VisitOccasionListViewControl : Inherits ListView
                 Dim occasionColumn As New SolveZoLocalUserSettings.OccasionColumn
                 occasionColumn.ID = visitColumn.ColumnType
                 occasionColumn.OrderIndex = index
-                occasionColumn.Width = 140
+                occasionColumn.Width = col.Width
                 occasionColumns.Add(occasionColumn)
                 index = (index + 1)
             End If
@@ -245,7 +245,7 @@ Public Class VisitOccasionListViewControl : Inherits ListView
                 occasionColumns = ManagerApplication.Singleton.LocalUserSettings.LoggedInStaffOccasionColumnList
         End Select
 
-        If localUserSettings.EmergencyOccasionColumnList.Count = 0 Then
+        If _occasionListViewType <> OccasionListViewType.EmergencyOccasion AndAlso localUserSettings.EmergencyOccasionColumnList.Count = 0 Then
             Dim columnTypeEnumList As VisitOccasionListColumnManager.ColumnTypeEnumList = localUserSettings.CreateDefaultColumnList(_occasionListViewType)
             For Each colType As VisitOccasionListColumnManager.ColumnTypeEnum In columnTypeEnumList
                 Dim emergencyColumn As New SolveZoLocalUserSettings.OccasionColumn
@@ -636,7 +636,11 @@ Public Class VisitOccasionListViewControl : Inherits ListView
             ' leaving B,C,D, then inserts it before position 3, giving B,C,A,D.
             ch2 = lvwColumnsList(e.OldDisplayIndex + 1)
             lvwColumnsList.Remove(e.OldDisplayIndex + 1)
-            lvwColumnsList.Add(ch2, , e.NewDisplayIndex + 1)
+            If e.NewDisplayIndex + 1 > lvwColumnsList.Count Then
+                lvwColumnsList.Add(ch2)
+            Else
+                lvwColumnsList.Add(ch2, , e.NewDisplayIndex + 1)
+            End If
             ' Saved even when _isSaveing is False; that flag gates only saves caused by width
             ' changes.
             SaveColumnInformation()
