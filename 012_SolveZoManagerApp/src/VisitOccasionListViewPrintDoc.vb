@@ -26,7 +26,7 @@ Public Class VisitOccasionListViewPrintDoc
 
         ' If any visit has a snapshot, every row gets the taller height so the images fit.
         ' Otherwise rows shrink to 1/2.5 of the renderer height, so 50 becomes 20.
-        If listControl.CurrentList.Any(Function(a) a.ImageSnapshot IsNot Nothing) Then
+        If listControl.CurrentList IsNot Nothing AndAlso listControl.CurrentList.Any(Function(a) a.ImageSnapshot IsNot Nothing) Then
 
             renderer.SetRowHeight(renderer.RowHeight * rowHeightMultipleBy)
 
@@ -172,6 +172,8 @@ Public Class VisitOccasionListViewPrintDoc
                 listString = Nothing
             End If
 
+            headerFont.Dispose()
+            myFont.Dispose()
         End Sub
 
     End Class
@@ -215,6 +217,8 @@ Public Class VisitOccasionListViewPrintDoc
                 gfx.DrawString(col.Text, headerFont, Brushes.Black, userBounds)
                 xPos += w
             Next
+            headerFont.Dispose()
+            myFont.Dispose()
         End Sub
     End Class
 
