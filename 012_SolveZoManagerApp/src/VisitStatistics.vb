@@ -137,12 +137,11 @@ Public Class VisitStatistics
     ''' </summary>
     Public Function ShowVisitsAverage(ByVal calenderUnit As VisitStatistics.ReportCalenderUnit, ByVal fromDate As Date, ByVal toDate As Date) As Boolean
         If calenderUnit = ReportCalenderUnit.PerMonth Then
-            ' The start moves to the 1st of its month. The end moves back to the last day of the
-            ' previous month, then forward one month; AddMonths clamps the day, so a 31st followed
-            ' by a 30-day month lands on its 30th.
+            ' The start moves to the 1st of its month. The end moves to the 1st of its month, then
+            ' forward one month and back one day, so it lands on the last day of its own month.
             fromDate = fromDate.Date.AddDays(-fromDate.Date.Day + 1)
-            toDate = toDate.Date.AddDays(-toDate.Date.Day)
-            toDate = toDate.AddMonths(1)
+            toDate = toDate.Date.AddDays(-toDate.Date.Day + 1)
+            toDate = toDate.AddMonths(1).AddDays(-1)
         End If
         Return ShowVisits(GetVisitOccasion(fromDate, toDate, calenderUnit), calenderUnit, fromDate, toDate, ManagerApplication.Singleton.Resources.Strings.ReportsUI_TextReportVisitsTotal, True)
     End Function
@@ -510,7 +509,9 @@ Public Class VisitStatistics
     End Function
     Private Sub ShowEmptyResult()
         zdgStats.GraphPane.CurveList.Clear()
+        zdgStats.GraphPane.GraphObjList.Clear()
         zdgStats.GraphPane.Title.Text = ManagerApplication.Singleton.Resources.Strings.VisitStatisticsUI_NoDataAvalible
+        zdgStats.Invalidate()
     End Sub
 
     Private Function DateToDouble(ByVal year As Integer, ByVal month As Integer, ByVal day As Integer) As Double
@@ -551,8 +552,12 @@ Public Class VisitStatistics
 
     Private Function GetWeekString(ByVal inDate As Date) As String
         ' Year comes first and the week is padded to two digits, so keys sort by year, then week.
-        ' The year is the calendar year of inDate.
-        Dim result As String = "(" & inDate.Year.ToString & ") " & GetWeekNumber(inDate).ToString("00")
+        ' The year is the year the week belongs to, which can differ from inDate's calendar year.
+        Dim weekNo As Integer = GetWeekNumber(inDate)
+        Dim weekYear As Integer = inDate.Year
+        If inDate.Month = 12 AndAlso weekNo = 1 Then weekYear += 1
+        If inDate.Month = 1 AndAlso weekNo >= 52 Then weekYear -= 1
+        Dim result As String = "(" & weekYear.ToString & ") " & weekNo.ToString("00")
         Return result
     End Function
 
