@@ -64,6 +64,10 @@ Partial Public Class VisitorListUI : Inherits PageBase : Implements ISettingPage
             Return
         End If
 
+        If options Is Nothing Then
+            options = New IVisitListArgs.GetArgs
+        End If
+
         If options.IsAdmin = False Then
             _userstate = IVisitorServices.UserStateOption.InActive
         Else
@@ -205,7 +209,11 @@ Partial Public Class VisitorListUI : Inherits PageBase : Implements ISettingPage
         IL.ImageSize = New Size(30, 30)
         IL.ColorDepth = ColorDepth.Depth32Bit
         IL.Images.Add(My.Resources.user_32_dis)
+        Dim oldIL As ImageList = lvwVisitors.SmallImageList
         lvwVisitors.SmallImageList = IL
+        If oldIL IsNot Nothing Then
+            oldIL.Dispose()
+        End If
 
         For Each listVisitor As Visitor In visitorList
             Dim item As VisitorListViewItem = AddVisitorListItem(listVisitor)
