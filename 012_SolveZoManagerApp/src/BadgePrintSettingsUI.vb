@@ -52,9 +52,7 @@ Public Class BadgePrintSettingsUI
             hdrTop.InfoHeaderText = .BadgePrintSettingsUI_hdrTopInfoHeaderText
             hdrTop.InfoText = .BadgePrintSettingsUI_hdrTopInfoText
             btnSave.Text = .VisitorScreenSettingsUI_btnSave
-            ' Doubled ampersands show as one literal "&". Collapsing them to a single "&"
-            ' makes the next character the button's access key.
-            btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase).Replace("&&", "&")
+            btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase)
             btnCancel.Text = .ButtonCancel
             btnPreview.Text = .ButtonPreview
             lblText.Text = .BadgePrintSettingUI_lblText

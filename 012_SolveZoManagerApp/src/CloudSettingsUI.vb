@@ -61,9 +61,7 @@ Public Class CloudSettingsUI
 
             ' Localize common controls.
             Me.btnSave.Text = .VisitorScreenSettingsUI_btnSave
-            ' Turning "&&" into "&" makes the button read it as a mnemonic prefix, not a literal
-            ' ampersand.
-            Me.btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase).Replace("&&", "&")
+            Me.btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase)
             Me.btnCancel.Text = .ButtonCancel
 
             ' The sender name label auto-sizes to its translated text, so the value is placed 5 px

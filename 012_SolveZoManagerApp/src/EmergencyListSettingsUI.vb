@@ -55,9 +55,7 @@ Public Class EmergencyListSettingsUI
             Me._mailSentTestMailText = .HostMessagingSettingsUI_SentTestMailText
 
             Me.btnSave.Text = .VisitorScreenSettingsUI_btnSave
-            ' In button text a single "&" marks the next character as the access key, while "&&"
-            ' shows a literal ampersand. This turns each "&&" into an access-key marker.
-            Me.btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase).Replace("&&", "&")
+            Me.btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase)
             Me.btnCancel.Text = .ButtonCancel
         End With
     End Sub

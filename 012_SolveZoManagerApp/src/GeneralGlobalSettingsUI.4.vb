@@ -23,10 +23,7 @@ Partial Class GeneralGlobalSettingsUI
             ' Save takes its text from another page's entry. Changing that entry changes both
             ' pages.
             btnSave.Text = .VisitorScreenSettingsUI_btnSave
-            ' Collapses "&&" to "&" after macros are applied. On a button that uses mnemonics, a
-            ' single "&" marks the next character as an access key rather than showing an
-            ' ampersand.
-            btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase).Replace("&&", "&")
+            btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase)
             btnCancel.Text = .ButtonCancel
 
 

@@ -31,9 +31,7 @@ Partial Public Class HostMessagingSettingsUI
             hdrTop.InfoText = .SettingsPanelUI_lblHostMessaging
 
             btnSave.Text = .VisitorScreenSettingsUI_btnSave
-            ' A doubled ampersand becomes a single one, so the button shows it as an access-key
-            ' marker rather than a literal &.
-            btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase).Replace("&&", "&")
+            btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase)
             btnCancel.Text = .ButtonCancel
 
         End With

@@ -26,10 +26,7 @@ Partial Public Class LocalSettingsUI
       Me.btnTestConnection.Text = .EditWiFiConnection_cmdTestConnection
 
       Me.btnSave.Text = .VisitorScreenSettingsUI_btnSave
-      ' In Windows Forms a doubled ampersand shows as a literal "&", while a single one marks the
-      ' next character as the access key. Collapsing "&&" after the macros are applied turns
-      ' ampersand pairs from the string table into access-key markers.
-      Me.btnSaveNClose.Text = strings.ApplyMacros(.EditADSettingUI_btnSaveNCloase).Replace("&&", "&")
+      Me.btnSaveNClose.Text = strings.ApplyMacros(.EditADSettingUI_btnSaveNCloase)
       Me.btnCancel.Text = strings.ButtonCancel
 
 

@@ -24,11 +24,7 @@ Partial Public Class UserDefinedFieldSettingsUI
             hdrTop.InfoText = .UserDefinedFieldSettingsUI_hdrTopInfoText
             'Buttons
             btnSave.Text = .VisitorScreenSettingsUI_btnSave
-            ' ApplyMacros runs before Replace, so a "&&" that comes out of macro expansion is
-            ' collapsed too. In WinForms a single "&" marks the next character as the access key,
-            ' while "&&" shows a literal ampersand. Collapsing leaves no visible ampersand on this
-            ' button.
-            btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase).Replace("&&", "&")
+            btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase)
             btnCancel.Text = .ButtonCancel
 
             'Left Side

@@ -24,7 +24,7 @@ Partial Public Class VisitorMessagingSettingsUI
 
             btnSave.Text = .VisitorScreenSettingsUI_btnSave
             ' A Button shows "&&" as a literal ampersand, while a single "&" marks a mnemonic.
-            btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase).Replace("&&", "&")
+            btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase)
             btnCancel.Text() = .ButtonCancel
             lblExplainingText.Text = .VisitorMessagingSettingsUI_lblExplainingText
             rbMailCalendarBooking.Text = .VisitorMessagingSettingsUI_rbMailCalendarBooking
@@ -72,6 +72,7 @@ Partial Public Class VisitorMessagingSettingsUI
         pnlLocationTab.Enabled = rbIsSendPrebookMessage.Checked
 
         'remove old location tabs
+        If _locationBasedMessagingControl IsNot Nothing Then _locationBasedMessagingControl.Dispose()
         pnlLocationTab.Controls.Clear()
         ' create and add new location tabs
         _locationBasedMessagingControl = New LocationBasedMessagingControl

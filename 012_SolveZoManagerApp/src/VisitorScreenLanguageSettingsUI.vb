@@ -26,7 +26,7 @@ Public Class VisitorScreenLanguageSettingsUI
         'Localize Page
         With strings
             btnSave.Text = .VisitorScreenSettingsUI_btnSave
-            btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase).Replace("&&", "&")
+            btnSaveNClose.Text = .ApplyMacros(.EditADSettingUI_btnSaveNCloase)
             btnCancel.Text = .ButtonCancel
             hdrTop.InfoHeaderText = .VisitorScreenLanguageSettingsUI_hdrTopInfoHeaderText
             hdrTop.InfoText = .VisitorScreenLanguageSettingsUI_hdrTopInfoText
