@@ -284,11 +284,9 @@ Public Class VisitorScreenLanguageSettingsUI
             If TypeOf column Is LanguageGridViewColumn Then
                 Dim langColumn = CType(column, LanguageGridViewColumn)
 
-                ' After clearing, only keys that have a grid row are set again. Keys without a
-                ' row, such as inactive fields or other brands' keys, are not written back from
-                ' here.
-                langColumn.Language.ClearElements()
-
+                ' Only keys that have a grid row are set. Keys without a row, such as inactive
+                ' fields or other brands' keys, are not written back from here and keep their
+                ' stored texts.
                 For Each row As DataGridViewRow In grdData.Rows
                     langColumn.Language.SetElementValue(CStr(row.HeaderCell.Value), CStr(row.Cells(langColumn.Index).Value))
                 Next
@@ -501,6 +499,8 @@ Public Class VisitorScreenLanguageSettingsUI
                 SynchPage()
             End If
         End If
+
+        UI.Dispose()
 
     End Sub
 
