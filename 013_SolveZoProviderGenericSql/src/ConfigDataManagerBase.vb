@@ -301,7 +301,7 @@ Public MustInherit Class ConfigDataManagerBase
                     cmd.ExecuteNonQuery()
                 End If
             Catch ex As Exception
-
+                Throw
             End Try
         Finally
 
@@ -343,7 +343,7 @@ Public MustInherit Class ConfigDataManagerBase
                     cmd.ExecuteNonQuery()
                 End If
             Catch ex As Exception
-
+                Throw
             End Try
         Finally
 
@@ -371,7 +371,7 @@ Public MustInherit Class ConfigDataManagerBase
                 cmd.AddNamedParameter(FIELD_VERSION, 0, Data.DbType.Int32)
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
-
+                Throw
             End Try
         End If
 
