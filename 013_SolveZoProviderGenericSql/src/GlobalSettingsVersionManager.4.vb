@@ -17,19 +17,19 @@ Partial Public Class GlobalSettingsVersionManager
       ' host or alert setting are skipped.
       Dim visitorMessage As MessagingSetting = (From s In _globalSettings.VisitorMessagingSettings Where s.LocationID = location.ID.Number).FirstOrDefault
       If Not visitorMessage Is Nothing Then
-        visitorMessage.MailSettings.ActivateConfirmVisitorMail = Not (visitorMessage.MailSettings.MessageBody Is String.Empty)
-        visitorMessage.SMSMailSettings.ActivateConfirmVisitorSMS = Not (visitorMessage.SMSMailSettings.MessageBody Is String.Empty)
+        visitorMessage.MailSettings.ActivateConfirmVisitorMail = Not String.IsNullOrEmpty(visitorMessage.MailSettings.MessageBody)
+        visitorMessage.SMSMailSettings.ActivateConfirmVisitorSMS = Not String.IsNullOrEmpty(visitorMessage.SMSMailSettings.MessageBody)
       End If
 
       Dim hostmessage As MessagingSetting = (From s In _globalSettings.HostMessagingSettings Where s.LocationID = location.ID.Number).FirstOrDefault
       If Not hostmessage Is Nothing Then
-        hostmessage.MailSettings.ActivateConfirmHostMail = Not (hostmessage.MailSettings.MessageBody Is String.Empty)
-        hostmessage.SMSMailSettings.ActivateConfirmHostSMS = Not (hostmessage.SMSMailSettings.MessageBody Is String.Empty)
+        hostmessage.MailSettings.ActivateConfirmHostMail = Not String.IsNullOrEmpty(hostmessage.MailSettings.MessageBody)
+        hostmessage.SMSMailSettings.ActivateConfirmHostSMS = Not String.IsNullOrEmpty(hostmessage.SMSMailSettings.MessageBody)
       End If
 
       Dim alertMessage As MessagingSetting = (From s In _globalSettings.AlertRecipientMessagingSettings Where s.LocationID = location.ID.Number).FirstOrDefault
       If Not alertMessage Is Nothing Then
-        alertMessage.MailSettings.ActivateConfirmVisitorMail = Not (alertMessage.MailSettings.MessageBody Is String.Empty)
+        alertMessage.MailSettings.ActivateConfirmVisitorMail = Not String.IsNullOrEmpty(alertMessage.MailSettings.MessageBody)
       End If
     Next
 
@@ -213,7 +213,7 @@ Partial Public Class GlobalSettingsVersionManager
         langdata.SetElementValue("LogoutButton", "Log ud")
         langdata.SetElementValue("ClearformButton", "Ryd formular")
         langdata.SetElementValue("LoginMultipleCheck", "Log flere på fra samme virksomhed")
-        langdata.SetElementValue("VisitorCompany", "Company" & vbTab & "Virksomhed")
+        langdata.SetElementValue("VisitorCompany", "Virksomhed")
         langdata.SetElementValue("VisitorName", "Navn")
         langdata.SetElementValue("WebCamInfo", "Billedet bliver taget når log på knappen aktivires")
         langdata.SetElementValue("PreviousButton", "Forrige")
