@@ -199,16 +199,16 @@ Partial Public Class GlobalSettingsVersionManager
     session.ExecuteDataContextService(locationGetList)
     Dim locationList As Location.List = locationGetList.Result
 
-    ' The list is rebuilt from scratch. Only entries whose Guid matches a returned location
+    ' The list is rebuilt from scratch. Only entries that match a returned location
     ' survive, and they come out in location-list order. An empty location list leaves
     ' LocationVisitorScreen empty, and entries for locations not returned are dropped.
     Dim locationVisitorScreenSettingList As LocationVisitorScreenSettings.List = New LocationVisitorScreenSettings.List()
 
     'This is lost SE locations that autoincrement has changed the Guid in GlobalSetting database
     For Each locationItem In locationList
-      ' The match is made on the Guid, not the number, because the number may differ between
-      ' databases for the same location.
-      Dim locationVisitorScreenSetting = _globalSettings.LocationVisitorScreen.Where(Function(x) x.LocationGuid = locationItem.ID.UniqueGUID).FirstOrDefault()
+      ' The match is made on the Guid when one is stored, not the number, because the number may
+      ' differ between databases for the same location.
+      Dim locationVisitorScreenSetting = _globalSettings.LocationVisitorScreen.Where(Function(x) x.LocationGuid = locationItem.ID.UniqueGUID OrElse (x.LocationGuid = System.Guid.Empty AndAlso x.LocationID = locationItem.ID.Number)).FirstOrDefault()
 
       If (locationVisitorScreenSetting Is Nothing) Then
         ' A location with no matching entry gets a new one with default kiosk settings. Only its
