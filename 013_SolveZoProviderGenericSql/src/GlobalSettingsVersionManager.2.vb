@@ -32,7 +32,7 @@ Partial Public Class GlobalSettingsVersionManager
     wifiBadge.BadgeType = BatchPrintSettings.BadgeTypes.WIFI
 
     wifiBadge.InternalName = "__wifi_badge_name"
-    wifiBadge.BadgePrintLayout = _globalSettings.BadgePrintLayout
+    wifiBadge.BadgePrintLayout = CloneByXml(_globalSettings.BadgePrintLayout)
     wifiBadge.BadgePrintLayout.printOrientation = _globalSettings.BatchParkingPrintSettings.printOrientation
 
     Dim xmlParkingLabelFont As XmlSerializableFont = _globalSettings.BadgePrintLayout.XmlParkingLabelFont

@@ -794,7 +794,7 @@ Partial Public Class GlobalSettingsVersionManager
 		parkingBadge.InternalName = "__parking_badge_name"
 
 		badge.BadgePrintLayout = _globalSettings.BadgePrintLayout
-		parkingBadge.BadgePrintLayout = _globalSettings.BadgePrintLayout
+		parkingBadge.BadgePrintLayout = CloneByXml(_globalSettings.BadgePrintLayout)
 		badge.BadgePrintLayout.printOrientation = _globalSettings.BatchPrintSettings.printOrientation
 		parkingBadge.BadgePrintLayout.printOrientation = _globalSettings.BatchParkingPrintSettings.printOrientation
 
@@ -911,5 +911,14 @@ Partial Public Class GlobalSettingsVersionManager
 
 		_globalSettings.GlobalVersion = 11
 	End Sub
+
+	Private Shared Function CloneByXml(Of T)(source As T) As T
+		Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(T))
+		Using ms As New System.IO.MemoryStream()
+			serializer.Serialize(ms, source)
+			ms.Position = 0
+			Return DirectCast(serializer.Deserialize(ms), T)
+		End Using
+	End Function
 
 End Class
