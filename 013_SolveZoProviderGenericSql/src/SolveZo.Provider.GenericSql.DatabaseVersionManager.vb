@@ -1206,7 +1206,7 @@ Public Class DatabaseVersionManager
         Dim alterTabe As String = "UPDATE visitoccasion SET vaildtotime=CONVERT(Datetime,CONVERT(VARCHAR,preebookvisitdate,111)  + ' ' + '23:59') WHERE (vaildtotime Is Null) AND (NOT [preebookvisitdate] IS NULL)"
         ExecuteQuery(alterTabe, tran, SprovMan)
 
-        Dim alterTabe2 As String = "UPDATE visitoccasionhistory SET vaildtotime=CONVERT(Datetime,CONVERT(VARCHAR,starttime2,111)  + ' ' + '23:59') WHERE (vaildtotime Is Null) AND (NOT [preebookvisitdate] IS NULL)"
+        Dim alterTabe2 As String = "UPDATE visitoccasionhistory SET vaildtotime=CONVERT(Datetime,CONVERT(VARCHAR,preebookvisitdate,111)  + ' ' + '23:59') WHERE (vaildtotime Is Null) AND (NOT [preebookvisitdate] IS NULL)"
         ExecuteQuery(alterTabe2, tran, SprovMan)
 
     End Sub
