@@ -711,10 +711,10 @@ Public Class SqlAsyncServices
         Dim cmdText As String = String.Empty
         ' configparentkey holds the batch size written by UpdateAPIurlLastSyncRowVersion, so
         ' the result is the address and the size joined by '#'. Example: configdata "A" and
-        ' configparentkey "500" give "A#500". CONVERT to varchar without a length keeps at
-        ' most 30 characters of each part. A NULL in either column makes the whole expression
+        ' configparentkey "500" give "A#500". CONVERT to varchar(max) keeps each part whole.
+        ' A NULL in either column makes the whole expression
         ' NULL.
-        cmdText = "Select Convert(varchar,[configdata]) +'#'+ Convert(varchar,[configparentkey]) As [apiURL] FROM [xmlconfigdata] WHERE [configkey] ='apiURL'"
+        cmdText = "Select Convert(varchar(max),[configdata]) +'#'+ Convert(varchar(max),[configparentkey]) As [apiURL] FROM [xmlconfigdata] WHERE [configkey] ='apiURL'"
         Dim cmd As New SqlTransactionCommand(tran, _provider, cmdText)
         Return cmd.ExecuteScalarString("")
     End Function
