@@ -67,16 +67,17 @@ Public Class SqlCloudMessageServices
 					includedIds.Add(Long.Parse(idText.Trim()))
 				End If
 			Next
-			' This query is not DISTINCT, so a visit with three matching messages yields three
-			' rows and is added three times.
-			query = String.Format("SELECT VisitOccasionID, SentFrom FROM CloudMessage WHERE VisitOccasionID IN({0})", String.Join(", ", idParameterNames))
+			' DISTINCT keeps a visit with several matching messages to a single row.
+			If idParameterNames.Count > 0 Then
+				query = String.Format("SELECT DISTINCT VisitOccasionID FROM CloudMessage WHERE VisitOccasionID IN({0})", String.Join(", ", idParameterNames))
+			End If
 		End If
 
 		Dim filterSentFrom As Boolean = sentFrom <> "all" AndAlso sentFrom.Trim() <> String.Empty
 		If filterSentFrom Then
 			' The sender condition joins with AND when the id list already added a WHERE
 			' clause, and otherwise starts the WHERE clause itself.
-			If options.IncludedVisitOccasionIDs <> String.Empty Then
+			If includedIds.Count > 0 Then
 				query = String.Format("{0} AND SentFrom = @SentFrom", query)
 			Else
 				query = String.Format("{0} WHERE SentFrom = @SentFrom", query)
@@ -99,8 +100,7 @@ Public Class SqlCloudMessageServices
 		Using reader As GenericSqlDataReader = cmd.ExecuteReader()
 
 			While reader.Read()
-				' Only the id column is read, even though the filtered query also selects
-				' SentFrom.
+				' Only the id column is selected and read.
 				Dim visitOccasionId As Long = reader.GetInt64(SqlCloudMessageServices.FIELD_VISITOCCASIONID)
 
 				hasCloudMessageList.Add(visitOccasionId)
@@ -113,7 +113,8 @@ Public Class SqlCloudMessageServices
 	End Function
 
 	''' <summary>
-	''' Returns every message of one visit occasion. The Long id is formatted straight into the
+	''' Returns the messages of one visit occasion. A sentFrom of "all" or blank means no sender
+	''' filter. The Long id is formatted straight into the
 	''' SQL text, so only digits and a sign can reach the query.
 	''' </summary>
 	Public Function GetColudMessageList(ByVal tran As Alnovik.BusinessServices.IServiceTransaction, ByVal visitOccasionID As Long, Optional ByVal sentFrom As String = "all") As CloudMessage.List Implements BusinessServices.ICloudMessageServices.GetColudMessageList
@@ -135,9 +136,18 @@ Public Class SqlCloudMessageServices
                                     SendType,
                                     IsChatSMS
                                FROM CloudMessage
-                              WHERE VisitOccasionID = {0};", visitOccasionID)
+                              WHERE VisitOccasionID = {0}", visitOccasionID)
+
+		Dim filterSentFrom As Boolean = sentFrom <> "all" AndAlso Not String.IsNullOrWhiteSpace(sentFrom)
+		If filterSentFrom Then
+			selectSql = String.Format("{0} AND SentFrom = @SentFrom", selectSql)
+		End If
+		selectSql = String.Format("{0};", selectSql)
 
 		Dim cmd As New SqlTransactionCommand(tran, _provider, selectSql)
+		If filterSentFrom Then
+			cmd.AddNamedParameter(FIELD_SENTFROM, sentFrom)
+		End If
 
 		Return Me.GetList(tran, cmd)
 
