@@ -543,7 +543,7 @@ Friend Class SqlHostServices
             End If
          End If
       Catch ex As Exception
-
+         Throw
       End Try
 
    End Sub
