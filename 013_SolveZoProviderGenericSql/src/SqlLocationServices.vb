@@ -62,9 +62,9 @@ Public Class SqlLocationServices
             query = String.Format("{0} UPDATE [userlocation] SET [isrowdeleted]=1, [needtosync]=1 WHERE locationid IN(", query + Environment.NewLine)
             query = query + boString + ");"
         End If
-        ' This matches only visit occasions whose location row is missing altogether. A
-        ' soft-deleted location still has its row, so its occasions are not matched here.
-        query = String.Format("{0} UPDATE [visitoccasion] SET [isrowdeleted]=1, [needtosync]=1 WHERE NOT EXISTS (SELECT id FROM [location] WHERE [location].id = [visitoccasion].[locationid]);", query + Environment.NewLine)
+        ' This matches visit occasions whose location row is missing or soft-deleted. It runs after
+        ' the location UPDATE above, so it also reaches the locations deleted in this same call.
+        query = String.Format("{0} UPDATE [visitoccasion] SET [isrowdeleted]=1, [needtosync]=1 WHERE NOT EXISTS (SELECT id FROM [location] WHERE [location].id = [visitoccasion].[locationid] AND [location].[isrowdeleted]=0);", query + Environment.NewLine)
         ' Visit history is removed outright, not soft-deleted.
         query = String.Format("{0} DELETE FROM [visitoccasionhistory] WHERE NOT EXISTS (SELECT id FROM [location] WHERE [location].[id] = [visitoccasionhistory].[locationid]);", query + Environment.NewLine)
         ' This must run after the location UPDATE above. Only then does it also remove the history
