@@ -125,7 +125,7 @@ Friend Class SqlSettingsServices
             i.ProfileImage = _binManager.LoadImage(SKYPE_CONTACT_PROFILE_IMAGE, i.ID, tran, _provider)
         Next
 
-        setting.LastUpdated = _xmlManager.GetLastUpdatedDateTime(LOCALSETTINGS_ID, tran, _provider, LOCALSETTINGS_VERSION)
+        setting.LastUpdated = _xmlManager.GetLastUpdatedDateTime(LOCALSETTINGS_ID, computerName, tran, _provider, LOCALSETTINGS_VERSION)
         setting.QrCodeGuideScannerImage = _binManager.LoadImage(QRCODE_GUIDE_IMAGE, computerName, tran, _provider)
         If (saveAtEnd) Then
             'lets save here
@@ -245,8 +245,8 @@ Friend Class SqlSettingsServices
         _binManager.DelObject(EMERGENCY_MAP_IMAGE, computerName, tran, _provider)
         _binManager.SaveImage(EMERGENCY_MAP_IMAGE, computerName, sets.EmergencyMapAtKioskSetting.EmergencyMapImageAtKiosk, tran, _provider)
         ' Profile images are saved again only for contacts that have one.
-        _binManager.DelObject(SKYPE_CONTACT_PROFILE_IMAGE, "", tran, _provider)
         For Each i As SkypeContact In sets.SkypeContactList
+            _binManager.DelObject(SKYPE_CONTACT_PROFILE_IMAGE, i.ID, tran, _provider)
             If i.ProfileImage IsNot Nothing Then
                 _binManager.SaveImage(SKYPE_CONTACT_PROFILE_IMAGE, i.ID, i.ProfileImage, tran, _provider)
             End If
