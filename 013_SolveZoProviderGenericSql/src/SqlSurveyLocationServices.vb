@@ -81,8 +81,8 @@ Friend Class SqlSurveyLocationServices
 	End Sub
 
 	''' <summary>
-	''' When both ids are non-zero, the location query replaces the survey query, so only
-	''' locationId filters. The command runs twice, first as a scalar check and then as a
+	''' When both ids are non-zero, both surveyId and locationId filter. The command runs
+	''' twice, first as a scalar check and then as a
 	''' reader.
 	''' </summary>
 	Public Function Find(ByVal tran As IServiceTransaction, ByVal surveyId As Long, ByVal locationId As Long) As SurveyLocation.List Implements ISurveyLocationServices.Find
@@ -92,7 +92,12 @@ Friend Class SqlSurveyLocationServices
                cmd.AddNamedParameter(FIELD_SURVEYID, surveyId)
 		End If
 		If locationId <> 0 Then
-			cmd = New SqlTransactionCommand(tran, _provider, QUERY_SELECT_FROM_LOCATIONID)
+			If surveyId <> 0 Then
+				cmd = New SqlTransactionCommand(tran, _provider, QUERY_SELECT_FROM_LOCATIONID & " AND surveyid=@surveyid")
+				cmd.AddNamedParameter(FIELD_SURVEYID, surveyId)
+			Else
+				cmd = New SqlTransactionCommand(tran, _provider, QUERY_SELECT_FROM_LOCATIONID)
+			End If
                cmd.AddNamedParameter(FIELD_LOCATIONID, locationId)
 		End If
 		Dim count As Int64 = cmd.ExecuteScalarInt64(0)
