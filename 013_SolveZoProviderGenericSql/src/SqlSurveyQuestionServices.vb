@@ -20,6 +20,7 @@ Friend Class SqlSurveyQuestionServices
     Private Const QUERY_SELECT_ALL As String = "SELECT * FROM surveytoquestions WHERE [isrowdeleted]=0"
     Private Const QUERY_SELECT_FROM_SURVEYID As String = "SELECT * FROM surveytoquestions WHERE [isrowdeleted]=0 AND [isrowdeleted]=0 AND surveyid=@surveyid ORDER BY questionorder"
     Private Const QUERY_SELECT_FROM_QUESTIONID As String = "SELECT * FROM surveytoquestions WHERE [isrowdeleted]=0 AND [isrowdeleted]=0 AND questionid=@questionid"
+    Private Const QUERY_SELECT_FROM_SURVEYID_AND_QUESTIONID As String = "SELECT * FROM surveytoquestions WHERE [isrowdeleted]=0 AND surveyid=@surveyid AND questionid=@questionid ORDER BY questionorder"
     ''' <summary>
     ''' Only live rows are matched, so reordering a soft-deleted link changes nothing and Update
     ''' throws.
@@ -38,8 +39,8 @@ Friend Class SqlSurveyQuestionServices
 
 
     ''' <summary>
-    ''' If both ids are nonzero, the question filter wins, since its command is built last and
-    ''' replaces the survey one.
+    ''' If both ids are nonzero, only links that match both the survey and the question are
+    ''' returned.
     ''' </summary>
     Public Function Find(ByVal tran As Alnovik.BusinessServices.IServiceTransaction, ByVal surveyId As Long, ByVal questionId As Long) As BusinessObjects.SurveyQuestion.List Implements SolveZo.BusinessServices.ISurveyQuestionServices.Find
         Dim cmd As New SqlTransactionCommand(tran, Me._provider, QUERY_SELECT_FROM_SURVEYID)
@@ -54,7 +55,12 @@ Friend Class SqlSurveyQuestionServices
 
         If questionId <> 0 Then
 
-            cmd = New SqlTransactionCommand(tran, Me._provider, QUERY_SELECT_FROM_QUESTIONID)
+            If surveyId <> 0 Then
+                cmd = New SqlTransactionCommand(tran, Me._provider, QUERY_SELECT_FROM_SURVEYID_AND_QUESTIONID)
+                cmd.AddNamedParameter(FIELD_SURVEYID, surveyId)
+            Else
+                cmd = New SqlTransactionCommand(tran, Me._provider, QUERY_SELECT_FROM_QUESTIONID)
+            End If
             cmd.AddNamedParameter(FIELD_QUESTIONID, questionId)
 
         End If
