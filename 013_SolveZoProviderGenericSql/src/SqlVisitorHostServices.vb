@@ -65,7 +65,7 @@ Public Class SqlVisitorHostServices
                                         "SELECT 0 As id, visitorid, hostid, visitor.fullname, host.fullname AS hostname, " & _
                                         "visitor.company, visitor.email, visitor.phone, " & _
                                         "visitor.department, visitor.location, visitor.cellphone, citizenship, visitor.carregistrationno," & _
-                                        "CAST(visitor.description As nvarchar) As description, " & _
+                                        "CAST(visitor.description As nvarchar(max)) As description, " & _
                                         "visitor.userstate, visitorimage, visitoridnumber, visitoccasion.preebookvisitdate, visitoccasion.vaildtotime," & _
                                         "visitoccasion.id As visitoccasionId, visitoccasion.dontshowatweb As dontshowatweb, locationid, " & _
                                         "Host.notsendnotification As notsendnotification, prebookconfirmid, isvalidated ,visitoccasion.accessgroupvisitorid As accessgroupvisitorid ,visitoccasion.accessgroupvisitorname As accessgroupvisitorname,isnull(pincode,0) pincode FROM " & _
@@ -76,7 +76,7 @@ Public Class SqlVisitorHostServices
                                         "SELECT 1 As id, visitorid, hostid, visitor.fullname, host.fullname AS hostname, " & _
                                         "visitor.company, visitor.email, visitor.phone, " & _
                                         "visitor.department, visitor.location, visitor.cellphone, visitor.citizenship, visitor.carregistrationno," & _
-                                        "CAST(visitor.description As nvarchar) As description, " & _
+                                        "CAST(visitor.description As nvarchar(max)) As description, " & _
                                         "visitor.userstate, visitorimage, visitoridnumber, preebookvisitdate, vaildtotime," & _
                                         "visitoccasion.id As visitoccasionId, visitoccasion.dontshowatweb As dontshowatweb, locationid, " & _
                                         "Host.notsendnotification As notsendnotification, prebookconfirmid, isvalidated ,visitoccasion.accessgroupvisitorid As accessgroupvisitorid ,visitoccasion.accessgroupvisitorname As accessgroupvisitorname,isnull(pincode,0) pincode FROM " & _
@@ -87,7 +87,7 @@ Public Class SqlVisitorHostServices
                                         "SELECT 2 As id, visitor.id As visitorid, 0 As hostid, visitor.fullname, '' AS hostname, " & _
                                         "visitor.company, visitor.email, visitor.phone, " & _
                                         "visitor.department, visitor.location, visitor.cellphone, visitor.citizenship, visitor.carregistrationno," & _
-                                        "CAST(visitor.description As nvarchar) As description, " & _
+                                        "CAST(visitor.description As nvarchar(max)) As description, " & _
                                         "visitor.userstate, visitorimage, visitoridnumber, null as preebookvisitdate, null as vaildtotime," & _
                                         "0 As visitoccasionId, CAST(0 As SmallInt) As dontshowatweb, CAST(0 As BigInt) As locationid, CAST(0 As SmallInt)  As notsendnotification, '' As prebookconfirmid, CAST(1 As SmallInt) As isvalidated ,0 As accessgroupvisitorid ,'No Access' As accessgroupvisitorname, 0 pincode " & _
                                         "FROM visitor WHERE visitor.fullname<>'xxxxxxx' )X WHERE 1=1 "
@@ -100,7 +100,7 @@ Public Class SqlVisitorHostServices
     Private Const QUERY_SELECT_PREBOOKED_VISITORS_HOST_FROM_VISITOCCASION As String = _
                             "SELECT DISTINCT visitor.id As visitorid, host.id As hostid, visitor.fullname, " & _
                                             "host.fullname AS hostname, visitor.company, visitor.citizenship, visitor.carregistrationno,visitor.email, visitor.phone, " & _
-                                            "visitor.department, visitor.location, visitor.cellphone, CAST(visitor.description As nvarchar) As description, " & _
+                                            "visitor.department, visitor.location, visitor.cellphone, CAST(visitor.description As nvarchar(max)) As description, " & _
                                             "visitor.userstate, visitor.visitorimage, visitor.visitoridnumber, preebookvisitdate, vaildtotime, " & _
                                             "visitoccasion.id As visitoccasionId, dontshowatweb, locationid, notsendnotification, " & _
                                             "prebookconfirmid, isvalidated,visitoccasion.accessgroupvisitorid As accessgroupvisitorid ,visitoccasion.accessgroupvisitorname As accessgroupvisitorname,isnull(visitoccasion.pincode,0) pincode FROM " & _
@@ -117,7 +117,7 @@ Public Class SqlVisitorHostServices
     ''' </summary>
     Private Const QUERY_SELECT_VISITORS As String = "SELECT DISTINCT visitor.id As visitorid, visitor.fullname, " & _
                                             "visitor.company, visitor.email, visitor.phone, visitor.department, visitor.citizenship, " & _
-                                            "visitor.carregistrationno,visitor.location, visitor.cellphone, CAST(visitor.description As nvarchar) As description ," & _
+                                            "visitor.carregistrationno,visitor.location, visitor.cellphone, CAST(visitor.description As nvarchar(max)) As description ," & _
                                             "visitor.userstate, visitor.visitorimage, visitor.visitoridnumber, " & _
                                             "null as preebookvisitdate, null as vaildtotime, " & _
                                             "0 As visitoccasionId, CAST(0 As SmallInt) As dontshowatweb, CAST(0 As BigInt) As locationid, " & _
@@ -130,7 +130,7 @@ Public Class SqlVisitorHostServices
     ''' </summary>
     Private Const QUERY_SELECT_LOGGEDIN_VISITORS As String = "SELECT visitor.id As visitorid, visitor.fullname, " & _
                                             "visitor.company, visitor.email, visitor.phone, visitor.department, visitor.citizenship, " & _
-                                            "visitor.carregistrationno,visitor.location, visitor.cellphone, CAST(visitor.description As nvarchar) As description ," & _
+                                            "visitor.carregistrationno,visitor.location, visitor.cellphone, CAST(visitor.description As nvarchar(max)) As description ," & _
                                             "visitor.userstate, visitor.visitoridnumber, visitor.visitorimage, " & _
                                             "null as preebookvisitdate, null as vaildtotime," & _
                                             "0 As visitoccasionId, CAST(0 As SmallInt) As dontshowatweb, CAST(0 As BigInt) As locationid, " & _
@@ -527,7 +527,7 @@ Public Class SqlVisitorHostServices
         End If
 
         If Options.DontShowVisitor Then
-            locationfilter = " AND [visitoccasion].[dontshowatweb]=0"
+            locationfilter &= " AND [visitoccasion].[dontshowatweb]=0"
         End If
 
         If Options.UserState = BusinessServices.IVisitorHostServices.UserStateOption.Visitor Then 'visitor
@@ -599,7 +599,7 @@ Public Class SqlVisitorHostServices
         End If
 
         If Options.DontShowVisitor Then
-            locationfilter = " AND [visitoccasion].[dontshowatweb]=0"
+            locationfilter &= " AND [visitoccasion].[dontshowatweb]=0"
         End If
 
         If Options.UserState = BusinessServices.IVisitorHostServices.UserStateOption.Visitor Then 'visitor
