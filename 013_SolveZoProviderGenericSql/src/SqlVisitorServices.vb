@@ -353,6 +353,7 @@ Friend Class SqlVisitorServices
                     ' proportions. A missing image stays Nothing.
                     If Not img Is Nothing AndAlso Options.IsThumbnailImage Then
                         v.VisitorImage = img.GetThumbnailImage(50, 50, Nothing, Nothing)
+                        img.Dispose()
                     Else
                         v.VisitorImage = img
                     End If
@@ -568,7 +569,9 @@ Friend Class SqlVisitorServices
         cmd.QueryText = BuildSelectListQuery(cmd, Options)
         cmd.AddNamedParameter("@filterfieldvalue", Options.FieldFilterValueAsString)
         Dim lstVisitor As Visitor.List = GetList(tran, cmd, Options)
-
+        If lstVisitor.Count = 0 Then
+            Return Nothing
+        End If
         Return lstVisitor.Item(0)
     End Function
 
