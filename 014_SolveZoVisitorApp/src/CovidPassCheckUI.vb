@@ -309,6 +309,9 @@ Public Class CovidPassCheckUI
         End If
     End Sub
     Private Sub NavigateBack()
+        frmCloseTimer.Enabled = False
+        secondsToShow = 5
+        scancovidpage = False
         Me.Visible = False
         RaiseEvent CloseCovidPassCheck()
     End Sub
