@@ -132,6 +132,8 @@ Public Class EmergencyListDialog
     End Sub
 
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
+        _tick = 0
+        Timer1.Stop()
         Me.Hide()
     End Sub
 
@@ -150,7 +152,7 @@ Public Class EmergencyListDialog
     ''' The form has no border style, so a black frame is drawn here.
     ''' </summary>
     Private Sub EmergencyListDialog_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        ControlPaint.DrawBorder(e.Graphics, e.ClipRectangle, Color.Black, ButtonBorderStyle.Solid)
+        ControlPaint.DrawBorder(e.Graphics, Me.ClientRectangle, Color.Black, ButtonBorderStyle.Solid)
     End Sub
 
 End Class
