@@ -114,7 +114,7 @@ Public Class GDPRInfoUI
     End Sub
 
     Private Sub SendMail()
-        If _mGDPRSettings.SendMailActivated = True AndAlso txtGDPRMailID.Text.Trim() <> String.Empty Then
+        If _mGDPRSettings.SendMailActivated = True AndAlso txtGDPRMailID.Text.Trim() <> String.Empty AndAlso txtGDPRMailID.Text <> txtGDPRMailID.WatermarkText Then
             ' Mails the notice HTML exactly as written into the browser.
             VisitorApplication.Singleton.Commands.SendGDPRMail.Execute(txtGDPRMailID.Text.Trim(), WebBrowser1.DocumentText)
         End If
