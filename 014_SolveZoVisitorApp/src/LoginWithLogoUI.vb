@@ -70,6 +70,9 @@ Public Class LoginWithLogoUI
         Me.Size = New Size(winWidth, winHeight)
         ' Tiles are only removed here; CreateLogoButton only adds, so calling it twice without
         ' InitUI shows every tile twice.
+        For i As Integer = pnlButton.Controls.Count - 1 To 0 Step -1
+            pnlButton.Controls(i).Dispose()
+        Next
         pnlButton.Controls.Clear()
 
         SolveZo.Common.Helper.CenterInForm(Me, Me.ClientSize)
@@ -84,8 +87,8 @@ Public Class LoginWithLogoUI
         Me.Top = lblLoginWithLogoHeader.Bottom + CInt(10 * _windowsSizeFactor)
 
         pbNavigateBack.Top = lblLoginWithLogoHeader.Top - 7
-        ' With Width 1500 and the 41 pixel button, Left becomes 1469.
-        pbNavigateBack.Left = Me.Width - pbNavigateBack.Width + 10
+        ' With Width 1500 and the 41 pixel button, Left becomes 1449.
+        pbNavigateBack.Left = Me.Width - pbNavigateBack.Width - 10
         ' The button was added after the filled container, so it would sit under it and get no
         ' clicks without this.
         pbNavigateBack.BringToFront()
