@@ -9,6 +9,7 @@ Public Class MessageDialogUI
     Private _globalSettings As BusinessObjects.SolveZoGlobalSettings = Nothing
     Private threadSendVisitorHelpMsg As Threading.Thread = Nothing
     Private _visitormobnumber As String = String.Empty
+    Private _buttonFont As Font = Nothing
 
     Public Event HelpMessageUIClosed(ByVal isFromStartPage As Boolean)
     Private _SecondToShowHelpMessageAtKiosk As Integer
@@ -81,8 +82,11 @@ Public Class MessageDialogUI
         Me.pnlMessage.BackColor = _locationvisitorscreensetting.HelpMessageAtKioskBodyColor.ActualColor
         Me.rtfMessage.BackColor = _locationvisitorscreensetting.HelpMessageAtKioskBodyColor.ActualColor
 
-        Me.btnOK.Font = New Font(_locationvisitorscreensetting.Font_Name, _locationvisitorscreensetting.FontSize)
-        Me.btnCancel.Font = New Font(_locationvisitorscreensetting.Font_Name, _locationvisitorscreensetting.FontSize)
+        Dim oldButtonFont As Font = _buttonFont
+        _buttonFont = New Font(_locationvisitorscreensetting.Font_Name, _locationvisitorscreensetting.FontSize)
+        Me.btnOK.Font = _buttonFont
+        Me.btnCancel.Font = _buttonFont
+        If oldButtonFont IsNot Nothing Then oldButtonFont.Dispose()
 
 
         '----ForeColor, background color and button border color----------
@@ -169,7 +173,11 @@ Public Class MessageDialogUI
         If Not (_locationvisitorscreensetting.ActivateHelpSmsReceiverMessage = String.Empty) _
             AndAlso Not (_locationvisitorscreensetting.ActivateHelpSmsReceiverMobileNo = String.Empty) Then
             '' ''Ticket No-374
-            SendHelpSMS(_locationvisitorscreensetting.ActivateHelpSmsReceiverMessage.Replace("\n", Environment.NewLine) + Environment.NewLine + _visitormobnumber, _locationvisitorscreensetting.ActivateHelpSmsReceiverMobileNo)
+            Try
+                SendHelpSMS(_locationvisitorscreensetting.ActivateHelpSmsReceiverMessage.Replace("\n", Environment.NewLine) + Environment.NewLine + _visitormobnumber, _locationvisitorscreensetting.ActivateHelpSmsReceiverMobileNo)
+            Catch ex As Exception
+                ' A failed send must not end the kiosk; the panel has already closed.
+            End Try
 
         End If
     End Sub
