@@ -27,6 +27,7 @@ Public Class PinCodeUI
         ' Add any initialization after the InitializeComponent() call.
         _localSettings = localSettings
         _globalSettings = globalSettings
+        _windowsSizeFactor = windowsSizeFactor
         ' This must run after both settings fields are assigned, because the keyboard and the size
         ' switch read them.
         CreateVirtualKeyboard()
