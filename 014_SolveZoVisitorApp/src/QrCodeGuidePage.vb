@@ -149,10 +149,10 @@ Public Class QrCodeGuidePage
             Me.Visible = False
             Me.tmrCloseForm.Enabled = False
             Me.tmrCloseForm.Stop()
-            RaiseEvent QrCodeGuidePageClosed()
             timertick = _localSettings.QrCodeGuidPageCloseTime
             lblFormCloseTime.Text = String.Format("{0} " + _language.GetElementValue("FingerScanPromptDialogCloseText"), _localSettings.QrCodeGuidPageCloseTime.ToString)
             Me.tmrCloseForm.Stop()
+            RaiseEvent QrCodeGuidePageClosed()
         Else
             timertick = timertick - 1
         End If
