@@ -36,9 +36,8 @@ Public Class QueueMessageUI
         Helper.SetControlSize(Me, _windowsSizeFactor)
         Helper.CenterInForm(pnlContainer, pnlContainer.Size)
         Helper.SetControlSize(lblMessage, Me._windowsSizeFactor)
-        Helper.ChangeFontSize(lblMessage, Me._windowsSizeFactor)
         Dim fnt As Font = lblMessage.Font
-        Dim newSize As Single = lblMessage.Font.Size * Me._windowsSizeFactor
+        Dim newSize As Single = lblMessage.Font.Size
         lblMessage.Font = New Font(fnt.FontFamily, newSize, fnt.Style, GraphicsUnit.Point, 0)
         Helper.SetControlSize(lblFormCloseTime, Me._windowsSizeFactor)
         Helper.CenterInFormHorizontal(pnlContainer, pnlContainer.ClientSize)
@@ -149,10 +148,11 @@ Public Class QueueMessageUI
             End Using
         End Using
         Dim myRectangle As Rectangle = New Rectangle(1, 1, Me.Width - 2, Me.Height - 2)
-        Dim path_ As GraphicsPath = RoundedRectangle(myRectangle, 48)
+        Using path_ As GraphicsPath = RoundedRectangle(myRectangle, 48)
 
-        Using pen As Pen = New Pen(Color.Black, 3)
-            e.Graphics.DrawPath(pen, path_)
+            Using pen As Pen = New Pen(Color.Black, 3)
+                e.Graphics.DrawPath(pen, path_)
+            End Using
         End Using
 
 
