@@ -79,6 +79,7 @@ Public Class SignAreaControl
 
     Private Sub SignAreaControl_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Init()
+        starttime = Date.Now
 
     End Sub
 
@@ -93,6 +94,8 @@ Public Class SignAreaControl
         draw = New Drawing()
 
         ' clear the panel after previous sign
+        Dim oldBmp As Bitmap = bmp
+        If gr IsNot Nothing Then gr.Dispose()
         bmp = New Bitmap(picSign.Width, picSign.Height)
         ' The bitmap takes picSign's size at this call; Load and Clear both rebuild it.
         gr = Graphics.FromImage(bmp)
@@ -103,6 +106,7 @@ Public Class SignAreaControl
         ' With the label at y 90, the guide lies at y 60 of the 88-pixel-high picture.
         gr.DrawLine(p, New Point(picSign.Location.X, lblInfoText.Location.Y - 30), New Point(picSign.Location.X + picSign.Width, lblInfoText.Location.Y - 30))
         picSign.Image = bmp
+        If oldBmp IsNot Nothing Then oldBmp.Dispose()
 
 
 
