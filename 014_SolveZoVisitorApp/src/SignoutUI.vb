@@ -31,6 +31,7 @@ Public Class SignoutUI
     Private _visitorHostList As New List(Of VisitorHost)
     Private _selectedVisitorHost As VisitorHost = Nothing
     Private _locationVisitorScreenSettings As LocationVisitorScreenSettings
+    Private _screenFont As Font = Nothing
 #End Region
 
 #Region "Construction"
@@ -97,10 +98,15 @@ Public Class SignoutUI
             btnNavigateBack.BackColor = _locationVisitorScreenSettings.ButtonColor.ActualColor
         End If
         'Buttons Fonts
-        Me.lblVisitorName.Font = New Font(_locationVisitorScreenSettings.Font_Name, _locationVisitorScreenSettings.FontSize)
+        Dim previousFont As Font = _screenFont
+        _screenFont = New Font(_locationVisitorScreenSettings.Font_Name, _locationVisitorScreenSettings.FontSize)
+        Me.lblVisitorName.Font = _screenFont
         ' Location fonts replace the designer fonts each time the screen is shown.
-        Me.btnNavigateBack.Font = New Font(_locationVisitorScreenSettings.Font_Name, _locationVisitorScreenSettings.FontSize)
-        Me.btnSignout.Font = New Font(_locationVisitorScreenSettings.Font_Name, _locationVisitorScreenSettings.FontSize)
+        Me.btnNavigateBack.Font = _screenFont
+        Me.btnSignout.Font = _screenFont
+        If previousFont IsNot Nothing Then
+            previousFont.Dispose()
+        End If
 
         'Buttons ForegroundColor
 
