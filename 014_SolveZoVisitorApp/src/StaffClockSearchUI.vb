@@ -285,7 +285,9 @@ Public Class StaffClockSearchUI
                 index += 1
             End If
         Next
+        Dim oldImageList As ImageList = lvwHosts.SmallImageList
         lvwHosts.SmallImageList = imageList
+        If oldImageList IsNot Nothing AndAlso oldImageList IsNot imageList Then oldImageList.Dispose()
         lvwHosts.EndUpdate()
     End Sub
 
@@ -475,7 +477,7 @@ Public Class StaffClockSearchUI
     End Sub
 
     Private Sub SetCurrentTime()
-        Me.lblDateTime.Text = DateTime.Now.ToString("dd MMM yyyy HH:mm:ss tt")
+        Me.lblDateTime.Text = DateTime.Now.ToString("dd MMM yyyy " & Globalization.CultureInfo.CurrentCulture.DateTimeFormat.LongTimePattern)
     End Sub
 
     Private Sub tmrTime_Tick(sender As Object, e As EventArgs) Handles tmrTime.Tick
