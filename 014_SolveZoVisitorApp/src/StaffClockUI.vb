@@ -312,7 +312,7 @@ Public Class StaffClockUI
             ClearUI()
         End If
 
-        If _localSettings.StaffSignInFromSelectEmployee Then
+        If _staffClockSearch IsNot Nothing Then
             ' The search list takes this control's full height and is centred across its width.
             _staffClockSearch.Height = Me.Height
             Helper.CenterInFormHorizontal(_staffClockSearch, Me.ClientSize)
