@@ -197,6 +197,7 @@ Public Class StaffDetailsUI
         If VisitorApplication.Singleton.LocalSettings.ActivateStaffModule Then
             ' Host id 0 is sent instead of the current host when the panel closes or a
             ' check-in/out completes.
+            If _startSendToPipeServerThread IsNot Nothing Then _startSendToPipeServerThread.Join()
             SendToPipeServer(0)
             If _pipeManager IsNot Nothing Then
                 ' Once the handler is removed, badge scans that arrive later no longer reach
@@ -337,6 +338,9 @@ Public Class StaffDetailsUI
     End Sub
     Private Sub CreateStaffListUI(ByVal visitOccasionList As List(Of VisitOccasion))
         ' The list is rebuilt from scratch on every tab switch. An empty result leaves it blank.
+        While pnlStaffLogList.Controls.Count > 0
+            pnlStaffLogList.Controls(0).Dispose()
+        End While
         pnlStaffLogList.Controls.Clear()
         For Each occasion As VisitOccasion In visitOccasionList
             Dim logTemplate As New StaffLogTemplate
@@ -365,9 +369,9 @@ Public Class StaffDetailsUI
                 ' times shown in the other columns. It stays empty unless both are set.
                 If occasion.LoginTime.HasValue AndAlso occasion.LogoutTime.HasValue Then
                     Dim activeTime As TimeSpan = occasion.LogoutTime.Value - occasion.LoginTime.Value
-                    ' Hours drops whole days, and minutes are not zero-padded. For example, 8 h 5
-                    ' min gives "8:5" and 26 h 30 min gives "2:30".
-                    duration = activeTime.Hours & ":" & activeTime.Minutes
+                    ' Whole days are counted into the hours, and minutes are zero-padded. For example,
+                    ' 8 h 5 min gives "8:05" and 26 h 30 min gives "26:30".
+                    duration = CInt(Math.Floor(activeTime.TotalHours)) & ":" & activeTime.Minutes.ToString("00")
                 End If
 
                 .Duration = duration
