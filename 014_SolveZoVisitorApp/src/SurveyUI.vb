@@ -6,7 +6,7 @@ Imports Alnovik.BusinessServices
 Public Class SurveyUI
 #Region "Variable"
     Public Event IdleMode()
-    Private Declare Function RemoveMenu Lib "user32" (ByVal hMenu As IntPtr, ByVal nPosition As Integer, ByVal wFlags As Long) As IntPtr
+    Private Declare Function RemoveMenu Lib "user32" (ByVal hMenu As IntPtr, ByVal nPosition As Integer, ByVal wFlags As Integer) As IntPtr
     Private Declare Function GetSystemMenu Lib "user32" (ByVal hWnd As IntPtr, ByVal bRevert As Boolean) As IntPtr
     Private Declare Function GetMenuItemCount Lib "user32" (ByVal hMenu As IntPtr) As Integer
     Private Declare Function DrawMenuBar Lib "user32" (ByVal hwnd As IntPtr) As Boolean
@@ -96,6 +96,7 @@ Public Class SurveyUI
                     GetQuestion()
                 Catch ex As Exception
                     LogEvent.AddEventLog("ShowGUI", "ShowGUI:   " & ex.Message, "SolveZo", EventLogEntryType.Error, 0)
+                    Throw
                 End Try
                 lblButtonTag.Text = "Next"
                 pbNext.Tag = "NEXT"
@@ -176,6 +177,9 @@ Public Class SurveyUI
     ''' keeping the same order.
     ''' </summary>
     Private Sub SetAnswerList()
+        ' A reload of the same questions keeps the answers given so far.
+        If _userAnswerList.Count = Me._questionList.Count Then Return
+        _userAnswerList.Clear()
         For Each item As Question In Me._questionList
             Dim answer As New SurveyAnswer()
             answer.ID = item.ID
@@ -441,19 +445,20 @@ Public Class SurveyUI
         Call pbNext_Click(sender, e)
     End Sub
     Private Function ShowSignAreaDialog() As Boolean
-        Dim objSignArea As New SignAreaDialogUI(VisitorName, _visitorLanguage)
-        ' Centered horizontally and placed 150 pixels above the answer area.
-        objSignArea.Location = New System.Drawing.Point(CInt((ClientSize.Width - objSignArea.Width) / 2), tlpQuestionAnswers.Location.Y - 150)
-        If objSignArea.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' Confirming with nothing drawn still returns True but leaves SignatureImage
-            ' unchanged.
-            If objSignArea.NoofCurve > 0 Then
-                SignatureImage = objSignArea.cntrlSignArea.picSign.Image
+        Using objSignArea As New SignAreaDialogUI(VisitorName, _visitorLanguage)
+            ' Centered horizontally and placed 150 pixels above the answer area.
+            objSignArea.Location = New System.Drawing.Point(CInt((ClientSize.Width - objSignArea.Width) / 2), tlpQuestionAnswers.Location.Y - 150)
+            If objSignArea.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ' Confirming with nothing drawn still returns True but leaves SignatureImage
+                ' unchanged.
+                If objSignArea.NoofCurve > 0 Then
+                    SignatureImage = objSignArea.cntrlSignArea.picSign.Image
+                End If
+                Return True
+            Else
+                Return False
             End If
-            Return True
-        Else
-            Return False
-        End If
+        End Using
     End Function
 
     Private Sub rb_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
