@@ -398,8 +398,8 @@ Public Partial Class TouchKeyboard
                             .ActionText = key
                             .Text = "&&"
 
-                        ' Records the x position of the å column. For Swedish and Norway it
-                        ' positions the separate emergency list key panel.
+                        ' Records the x position of the å column. For Norway it positions
+                        ' the separate emergency list key panel.
                         Case "å", "Å"
                             pos4 = x + 4
                             .Size = New Size(keyWidth, keyHeight)
@@ -464,7 +464,7 @@ Public Partial Class TouchKeyboard
         ' The extra key is added after the sizing and centering loops, so it does not affect
         ' the keyboard's width, height or row centering. pos4 is measured inside the å row's
         ' panel, and spacerPos is the Top of the space row's panel.
-        If LayoutType = LayoutTypes.Swedish OrElse LayoutType = LayoutTypes.Norway Then
+        If LayoutType = LayoutTypes.Norway Then
             Dim KeyPanel As New Panel()
 
             KeyPanel.Location = New Point(pos4, spacerPos + 5)
