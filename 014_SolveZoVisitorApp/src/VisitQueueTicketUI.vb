@@ -166,7 +166,7 @@ Public Class VisitQueueTicketUI
         
 
         If pnlCategory.Controls.Count > 0 Then
-            pnlCategory.Controls.Clear()
+            ClearDynamicButtons(pnlCategory)
         End If
 
         For Each VisitQueueTicketSetting As VisitQueueTicketSetting In _CategorySubCategoryList
@@ -237,12 +237,24 @@ Public Class VisitQueueTicketUI
         Next
     End Sub
 
+    Private Sub ClearDynamicButtons(ByVal panel As Control)
+        Dim oldControls As List(Of Control) = panel.Controls.Cast(Of Control)().ToList()
+        panel.Controls.Clear()
+        For Each oldControl As Control In oldControls
+            If TypeOf oldControl Is Alnovik.ApplicationFramework.VisualButton Then
+                Dim oldFont As Font = oldControl.Font
+                oldControl.Dispose()
+                oldFont.Dispose()
+            End If
+        Next
+    End Sub
+
     Protected Sub btnDynamicButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim btnCategoryClick As Alnovik.ApplicationFramework.VisualButton = DirectCast(sender, Alnovik.ApplicationFramework.VisualButton)
         Dim btnCount As Integer = 1
         DynamicButtonTop = 0
         If pnlSubCategory.Controls.Count > 0 Then
-            pnlSubCategory.Controls.Clear()
+            ClearDynamicButtons(pnlSubCategory)
         End If
 
         Dim lsubcategory As New List(Of VisitQueueTicketSetting)
