@@ -571,9 +571,9 @@ Partial Public Class VisitorBaseUI
         End If
 
         request.UserAnswerList = userAnswerList
-        ' This uses a 12-hour clock with no AM/PM marker and month first. For example, 14:05 on 3
-        ' July gives "07-03-yyyy 02:05".
-        request.LastLoginTime = System.DateTime.Now.ToString("MM-dd-yyyy hh:mm")
+        ' This uses a 24-hour clock and month first. For example, 14:05 on 3
+        ' July gives "07-03-yyyy 14:05".
+        request.LastLoginTime = System.DateTime.Now.ToString("MM-dd-yyyy HH:mm")
         request.LoggedInNotifyHeader = VisitorApplication.Singleton.Resources.Strings.ScannerApp_Visitor_Logged_In
         request.LoggedInNotifyValidDate = VisitorApplication.Singleton.Resources.Strings.VisitOccasionListUI_lvwOccasionsValidToCol
 
