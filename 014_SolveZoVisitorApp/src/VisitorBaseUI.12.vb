@@ -419,14 +419,14 @@ Partial Public Class VisitorBaseUI
                     ' Digits fill the pattern from the right, so "1234567890" becomes
                     ' "123456-7890" and "12345678" becomes "1234-5678". Input longer than ten
                     ' digits is left as typed.
-                    tmpudf.Text = number.ToString("######-####")
+                    tmpudf.Text = tmpudf.Text.Insert(tmpudf.Text.Length - 4, "-")
                   End If
                 End If
                 If _globalSettings.UserDefinedFields.VisitorIDNumberField7.IdInputMaskFormat.IndexOf("-") = 8 Then
                   If tmpudf.Text.Length > 8 AndAlso tmpudf.Text.Length <= 12 AndAlso Double.TryParse(tmpudf.Text, number) Then
                     ' Same as above for masks with eight characters before the dash:
                     ' "123456789012" becomes "12345678-9012".
-                    tmpudf.Text = number.ToString("########-####")
+                    tmpudf.Text = tmpudf.Text.Insert(tmpudf.Text.Length - 4, "-")
                   End If
                 End If
                 ' Moves the caret past the last character so typing continues at the end after the
