@@ -119,6 +119,7 @@ Partial Public Class VisitorBaseUI
                         Dim dispdialog As New VisitorNotLoggedInUI
                         dispdialog.Show(VisitorApplication.Singleton.Resources.Strings.ScannerApp_ScanCodeAllowPrebookTimeAfterMettingMessage, 5)
                         txtVisitorName.text = String.Empty
+                        cbPrebookedVisitors.SelectedIndex = 0
                         Return
 
                     End If
