@@ -315,8 +315,9 @@ Partial Public Class VisitorBaseUI
     End Sub
     Private Sub pbEmergencyExitMap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblEmergencyExitMap.Click, pbEmergencyExitMap.Click
         ' Modal and maximised; the kiosk waits until the map is closed.
-        Dim mform = New EmergencyExitMapDialog(_localSettings.EmergencyMapAtKioskSetting.EmergencyMapImageAtKiosk) With {.WindowState = FormWindowState.Maximized}
-        mform.ShowDialog()
+        Using mform = New EmergencyExitMapDialog(_localSettings.EmergencyMapAtKioskSetting.EmergencyMapImageAtKiosk) With {.WindowState = FormWindowState.Maximized}
+            mform.ShowDialog()
+        End Using
     End Sub
 
 #End Region
