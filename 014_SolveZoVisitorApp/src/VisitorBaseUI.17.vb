@@ -437,8 +437,8 @@ Partial Public Class VisitorBaseUI
 
             Me._signoutPage.Location = Me.pnlUDF.Location
 
-            ' At size S1 the page is shortened by 80 after its buttons are placed, so the
-            ' buttons are not moved up with it.
+            ' At size S1 the page is shortened by 80 after its buttons are placed; their Bottom
+            ' anchor moves the buttons up with it.
             If _localSettings.ControlSizeAtKiosk = SolveZoLocalSettings.ControlSize.S1 Then
                 Me._signoutPage.Height -= 80
             End If
