@@ -77,13 +77,12 @@ Partial Public Class VisitorBaseUI
         Try
             ' Reads the "Silent Print" value from the current user's Run key. A missing key, a
             ' missing value or any exception gives an empty string.
-            If Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True) IsNot Nothing Then
-                Dim swKey As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+            Using swKey As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
 
                 If swKey IsNot Nothing Then
                     strpath = CStr(swKey.GetValue("Silent Print", String.Empty))
                 End If
-            End If
+            End Using
             Return strpath
         Catch ex As Exception
             Return ""
