@@ -196,7 +196,11 @@ Partial Public Class VisitorBaseUI
                     Dim visitorHostDBS As New BsVisitorHostGetDataTable(getVisitorHostList)
                     visitorHostDBS.Execute()
                     Me._visitorHostDataTable = visitorHostDBS.Result
-                    UpdateVisitorList(Me._visitorHostDataTable)
+                    If Me._visitormodeonly OrElse Not Me._localSettings.ActivateStartScreenAtKiosk Then
+                        UpdateVisitorList(Me._visitorHostDataTable)
+                    Else
+                        UpdateVisitorList(Nothing)
+                    End If
 
                     '------------------------Get VisitorHost List----------------------------------------
                     Dim options As New SolveZo.BusinessServices.IVisitorHostServices.GetListOptions
@@ -211,12 +215,14 @@ Partial Public Class VisitorBaseUI
                 If Me._localSettings.UseAutoFill OrElse Me._localSettings.UseAutoFillNameCompany Then
                     UpdateCompanyList(VisitorApplication.Singleton.Lists.GetVisitorCompanyList(True))
                 End If
-                ' The host dropdown is reloaded on every pass regardless of
-                ' UseAutoSuggestHostListAtKiosk. UpdateHostCacheList checks that flag first.
-                Dim options2 As New IHostServices.GetListOptions
-                Dim autocompleteDBS As New BsHostGetAutoCompleteDataTable(options2)
-                autocompleteDBS.Execute()
-                UpdateHostList(autocompleteDBS.Result)
+                ' The host dropdown is reloaded on every pass only when
+                ' UseAutoSuggestHostListAtKiosk is on, as in UpdateHostCacheList.
+                If Me._localSettings.UseAutoSuggestHostListAtKiosk Then
+                    Dim options2 As New IHostServices.GetListOptions
+                    Dim autocompleteDBS As New BsHostGetAutoCompleteDataTable(options2)
+                    autocompleteDBS.Execute()
+                    UpdateHostList(autocompleteDBS.Result)
+                End If
 
                 ' Picture search is skipped when the host field is hidden or the courier module is
                 ' active.
@@ -234,14 +240,15 @@ Partial Public Class VisitorBaseUI
 
                 'Get Survey
                 Me._surveyList.Clear()
-                ' Each language that has active surveys replaces _surveyList instead of adding to
-                ' it. Only the last language in LanguageList with a non-empty result survives, and
-                ' if no language has one the list stays empty.
+                ' A result is kept only when its first survey's language is the screen's current
+                ' language, as in UpdateSurveyCacheList. If none match, the list stays empty.
                 For Each lang As VisitorLanguage In Me._globalSettings.VisitorScreenLanguage.LanguageList
                     Dim findSurvey As New BsSurveyFind("Active", lang.ID)
                     findSurvey.Execute()
                     If Not findSurvey.Result Is Nothing AndAlso findSurvey.Result.Count > 0 Then
-                        Me._surveyList = findSurvey.Result
+                        If Me._language.ID = findSurvey.Result(0).LanguageID Then
+                            Me._surveyList = findSurvey.Result
+                        End If
                     End If
                 Next
                 Me._questionList.Clear()
@@ -355,7 +362,7 @@ Partial Public Class VisitorBaseUI
                 Dim findSurvey As New BsSurveyFind("Active", lang.ID)
                 findSurvey.Execute()
                 If Not findSurvey.Result Is Nothing AndAlso findSurvey.Result.Count > 0 Then
-                    ' Unlike the refresh loop, this keeps a result only when its first survey's
+                    ' Like the refresh loop, this keeps a result only when its first survey's
                     ' language is the screen's current language. If none match, _surveyList and
                     ' _questionList stay empty.
                     If Me._language.ID = findSurvey.Result(0).LanguageID Then
