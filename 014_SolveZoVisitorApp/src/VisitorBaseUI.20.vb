@@ -200,7 +200,6 @@ Partial Public Class VisitorBaseUI
             End If
 
             txtVisitorCompany.Text = String.Empty
-            txtHostName.Text = String.Empty
         End If
 
         chkMultiLogin.Checked = False
