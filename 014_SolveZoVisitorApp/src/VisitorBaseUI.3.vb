@@ -305,6 +305,10 @@ Partial Public Class VisitorBaseUI
                 ' no questions, with a count of 0.
                 questionList = _questionList.Where(Function(que) que.SurveyId = tmpSurvey.ID.Value).ToList()
                 If questionList IsNot Nothing Then
+                    If _appSurveyUI IsNot Nothing Then
+                        RemoveHandler _appSurveyUI.IdleMode, AddressOf SurveyIdleMode
+                        _appSurveyUI.Dispose()
+                    End If
                     _appSurveyUI = New SurveyUI
                     _lastKeyStrokeSurvey = DateTime.Now
                     AddHandler _appSurveyUI.IdleMode, AddressOf SurveyIdleMode
@@ -325,7 +329,8 @@ Partial Public Class VisitorBaseUI
             ' never blocks check-in.
             Return True
         Catch ex As Exception
-
+            Alnovik.BusinessServices.LogEvent.AddEventLog("VisitorBaseUI:ViewSurveyUI", ex.Message, "SolveZo", EventLogEntryType.Error, 0)
+            Return False
         End Try
     End Function
 
