@@ -23,7 +23,7 @@ Partial Public Class VisitorBaseUI
         ' The whole check-in is skipped when the last request has the same visitor and host name
         ' and its LastLoginTime string equals the current time in this format. That case reaches
         ' the final Else and exits without any message.
-        If _lastRequest Is Nothing OrElse Me.txtVisitorName.Text.Trim.ToString Is String.Empty OrElse Me.txtHostName.Text.Trim Is String.Empty OrElse Not _lastRequest.NewVisitorName.Trim.ToString = Me.txtVisitorName.Text.Trim.ToString OrElse Not _lastRequest.NewHostName.Trim.ToString = Me.txtHostName.Text.Trim.ToString OrElse Not _lastRequest.LastLoginTime = DateTime.Now.ToString("mm-DD-yyyy hh:mm") Then
+        If _lastRequest Is Nothing OrElse Me.txtVisitorName.Text.Trim.ToString Is String.Empty OrElse Me.txtHostName.Text.Trim Is String.Empty OrElse Not _lastRequest.NewVisitorName.Trim.ToString = Me.txtVisitorName.Text.Trim.ToString OrElse Not _lastRequest.NewHostName.Trim.ToString = Me.txtHostName.Text.Trim.ToString OrElse Not _lastRequest.LastLoginTime = DateTime.Now.ToString("MM-dd-yyyy HH:mm") Then
 
             'Via finger print device
             If _localSettings.ActivateFingerPrintScannerAtKiosk AndAlso _fingerpintManager IsNot Nothing AndAlso _fingerpintManager.FingerPrintScanFlag <> FingerPrintScanFlags.MatchedFingerImage AndAlso Not cbPrebookedVisitors.Visible Then
