@@ -153,12 +153,12 @@ Partial Public Class VisitorBaseUI
                         Not _GlobalSettings.SelectFromPrebookedUsersOnlySuggest AndAlso
                         Not _GlobalSettings.VisitorWillOnlyBeMatchedWithPrebookedVisitorsNoNewRegistration AndAlso
                         Not cbPrebookedVisitors.Visible)
-        ' Without a start screen, a visible prebook dropdown forces multi-login on. Otherwise only
-        ' HideMultiLogin decides, whatever was computed just above.
+        ' Without a start screen, a visible prebook dropdown forces multi-login on. Otherwise the
+        ' value computed just above stands, and HideMultiLogin can still turn it off.
         If Not _LocalSettings.ActivateStartScreenAtKiosk AndAlso cbPrebookedVisitors.Visible Then
             _isMultiLogin = True
         Else
-            _isMultiLogin = Not _LocalSettings.HideMultiLogin
+            _isMultiLogin = _isMultiLogin AndAlso Not _LocalSettings.HideMultiLogin
         End If
         'retrieve the factor value
         Call GetWindowsSizeFactor()
@@ -179,13 +179,14 @@ Partial Public Class VisitorBaseUI
 
             If .CompanyLogo Is Nothing Then
                 picLogo.Visible = False
+                pnlCam.Top = picLogo.Top
             Else
                 picLogo.Image = Helpers.ResizeImage(.CompanyLogo, picLogo.Width, picLogo.Height, True)
                 pnlCam.Top = picLogo.Bottom + 8
             End If
-            ' This replaces the Top set above, so the camera panel starts at the logo's position.
+            ' The camera panel takes the logo's left edge, keeping the Top set above.
             ' Manual alignment then overrides it with the configured coordinates.
-            pnlCam.Location = picLogo.Location
+            pnlCam.Left = picLogo.Left
             If _locationVisitorScreenSettings.WebCamAlignManual Then
                 pnlCam.Location = New Point(_locationVisitorScreenSettings.LocationXWeb, _locationVisitorScreenSettings.LocationYWeb)
             End If
