@@ -305,6 +305,11 @@ Partial Public Class VisitorBaseUI
         If _localSettings.ActivateIDScanFunctionAtKiosk AndAlso Not cbPrebookedVisitors.Visible Then
             udfVisitorIDNumber.Init(fields.VisitorIDNumberField7, 0)
             _listOfControl.Add(udfVisitorIDNumber)
+            Dim newsize As Size
+            ' The ID field height follows one line of text in the visitor name font plus 8 px, so
+            ' it matches the name box at any kiosk size.
+            newsize = TextRenderer.MeasureText("dummy", txtVisitorName.Font, New Size(Integer.MaxValue, Integer.MaxValue), TextFormatFlags.SingleLine)
+            udfVisitorIDNumber.Height = newsize.Height + 8
             If (lblPrebookedVisitors.Visible = True) Then
                 '1: Visitor's pre-booked =True and Visitor's ID Scan =True
                 lblVisitorIDNumber.Location = ChangeLocationY(lblVisitorIDNumber, activeFieldCount)
@@ -312,20 +317,14 @@ Partial Public Class VisitorBaseUI
             Else
                 '2: Visitor's pre-booked =False and Visitor's ID Scan =True
                 lblVisitorIDNumber.Location = lblPrebookedVisitors.Location
+                udfVisitorIDNumber.Location = cbPrebookedVisitors.Location
                 ' The "no match" label and the register button are stacked 12 px apart below the
                 ' ID field, left-aligned with its label.
                 lblNoMatchFound.Top = udfVisitorIDNumber.Top + udfVisitorIDNumber.Height + 12
                 lblNoMatchFound.Left = lblVisitorIDNumber.Left
                 btnRegisterVisitor.Top = lblNoMatchFound.Top + lblNoMatchFound.Height + 12
                 btnRegisterVisitor.Left = lblNoMatchFound.Left
-                udfVisitorIDNumber.Location = cbPrebookedVisitors.Location
             End If
-
-            Dim newsize As Size
-            ' The ID field height follows one line of text in the visitor name font plus 8 px, so
-            ' it matches the name box at any kiosk size.
-            newsize = TextRenderer.MeasureText("dummy", txtVisitorName.Font, New Size(Integer.MaxValue, Integer.MaxValue), TextFormatFlags.SingleLine)
-            udfVisitorIDNumber.Height = newsize.Height + 8
             ' This replaces any pnlUDF.Top set above, placing the panel 15 px below the ID field.
             pnlUDF.Top = udfVisitorIDNumber.Bottom + 15
         End If
