@@ -231,10 +231,10 @@ Partial Public Class VisitorBaseUI
         Dim listUdf = .GetAllFields(False)
         Dim cnt As Integer = 0
         ' Controls are assigned in FieldOrderIDList order. cnt advances only for active fields
-        ' that match, so inactive fields take no control slot.
+        ' visible on this computer that match, so other fields take no control slot.
         For Each UdfID In .FieldOrderIDList
           For Each udf As UserDefinedField In listUdf
-            If udf.Active = False Then Continue For
+            If udf.Active = False OrElse Not udf.IsVisibleForClient(My.Computer.Name) Then Continue For
             If udf.Id.ToLower = UdfID.ToLower Then
               Dim udfc As UserDefinedFieldControl = GetUserFieldControl(cnt)
               If udfc.Field IsNot Nothing Then

@@ -147,11 +147,11 @@ Partial Public Class VisitorBaseUI
                 Dim orderedUserFields As List(Of UserDefinedField) = udfSettings.GetAllFields(False)
                 Dim udfi As Integer = 0
                 ' The configured order decides which control gets which field. udfi advances only
-                ' on an active field whose ID matches, ignoring case, so control N holds the Nth
-                ' active field in FieldOrderIDList order.
+                ' on an active field visible on this computer whose ID matches, ignoring case, so
+                ' control N holds the Nth such field in FieldOrderIDList order.
                 For Each udfOrdID As String In udfSettings.FieldOrderIDList
                     For Each udf As UserDefinedField In orderedUserFields
-                        If udf.Active AndAlso udf.ID.ToLower = udfOrdID.ToLower Then
+                        If udf.Active AndAlso udf.ID.ToLower = udfOrdID.ToLower AndAlso udf.IsVisibleForClient(My.Computer.Name) Then
                             Dim Control As UserDefinedFieldControl = GetUserFieldControl(udfi)
                             ' A control without a Field still uses up its slot, because udfi is
                             ' incremented below regardless.

@@ -154,13 +154,14 @@ Partial Public Class VisitorBaseUI
                     End If
 
                     ' Controls are filled in FieldOrderIDList order, and only for IDs starting
-                    ' with "T" or "L". The ID match ignores case and only active fields count.
+                    ' with "T" or "L". The ID match ignores case and only active fields visible
+                    ' on this computer count, as in InitUserDefinedFields.
                     ' _FieldID advances only on a match, so controls get no gaps. Exit For
                     ' takes the first matching field, and an ID listed twice in the order
                     ' fills two controls.
                     For Each fieldID In _UserDefinedFieldSettings.FieldOrderIDList.Where(Function(a) a.StartsWith("T") OrElse a.StartsWith("L"))
                         For Each udfField In _allFields
-                            If udfField.Active AndAlso udfField.ID.ToLower = fieldID.ToLower Then
+                            If udfField.Active AndAlso udfField.ID.ToLower = fieldID.ToLower AndAlso udfField.IsVisibleForClient(My.Computer.Name) Then
                                 Dim udfControl = GetUserFieldControl(_FieldID)
                                 udfControl.Init(udfField, _localSettings.LocationId)
                                 Dim udfControlLabel = GetUserFieldLabel(_FieldID)

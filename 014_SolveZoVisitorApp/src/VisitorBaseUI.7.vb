@@ -264,7 +264,7 @@ Partial Public Class VisitorBaseUI
                 Dim computerName As String = My.Computer.Name
 
                 For Each udfDisplayType As String In fieldSettings.FieldOrderIDList.Where(Function(a) a.StartsWith("T") OrElse a.StartsWith("L"))
-                    If udfList.Any(Function(udf) udf.Active AndAlso udf.ID.ToLower = udfDisplayType.ToLower) Then
+                    If udfList.Any(Function(udf) udf.Active AndAlso udf.ID.ToLower = udfDisplayType.ToLower AndAlso udf.IsVisibleForClient(computerName)) Then
                         For Each udfAfterSelection As UserDefinedListValueVisibility In listVisualValue.ListValue.UserDefinedListValueVisibilityList
                             If udfList.Any(Function(udf) udf.Active AndAlso udf.ID.ToLower = udfAfterSelection.UDFID.ToLower) AndAlso udfDisplayType.ToLower = udfAfterSelection.UDFID.ToLower Then
 
@@ -286,11 +286,11 @@ Partial Public Class VisitorBaseUI
                                 End If
                             End If
                         Next
+                        ' The slot counter advances only for active fields visible on this computer,
+                        ' whether or not they matched a rule, so the slot index matches the one used
+                        ' to fill the controls.
+                        visibleUDFListCount = visibleUDFListCount + 1
                     End If
-                    ' The slot counter advances for every T or L ID in the order list, whether or
-                    ' not that field is active or matched a rule, so the slot index stays tied to
-                    ' the ID's position in that list.
-                    visibleUDFListCount = visibleUDFListCount + 1
                 Next
             End If
 
@@ -319,7 +319,7 @@ Partial Public Class VisitorBaseUI
             If allUserDefinedListValueVisibility.Any(Function(a) a.IsShowAfterSelection) Then
 
                 For Each udfAfterSelectionID As String In fieldSettings.FieldOrderIDList.Where(Function(a) a.StartsWith("T") OrElse a.StartsWith("L"))
-                    If udfList.Any(Function(udf) udf.Active AndAlso udf.ID.ToLower = udfAfterSelectionID.ToLower) Then
+                    If udfList.Any(Function(udf) udf.Active AndAlso udf.ID.ToLower = udfAfterSelectionID.ToLower AndAlso udf.IsVisibleForClient(My.Computer.Name)) Then
 
                         Dim getFilterVisibilyList As List(Of UserDefinedListValueVisibility) = allUserDefinedListValueVisibility.Where(Function(a) a.IsShowAfterSelection).ToList
                         For Each udfAfterSelection As UserDefinedListValueVisibility In getFilterVisibilyList
@@ -335,8 +335,8 @@ Partial Public Class VisitorBaseUI
                                 End If
                             End If
                         Next
+                        numberHiddenUDF = numberHiddenUDF + 1
                     End If
-                    numberHiddenUDF = numberHiddenUDF + 1
                 Next
             End If
         End If
