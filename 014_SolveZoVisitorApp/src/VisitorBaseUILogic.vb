@@ -33,8 +33,8 @@ Partial Public Class VisitorBaseUI
                     If txtHostName.Controls.Count < 1 Then
                         Exit For
                     End If
-                    For Each chcon As Control In txtHostName.Controls
-                        txtHostName.Controls.Remove(chcon)
+                    For chIndex As Integer = txtHostName.Controls.Count - 1 To 0 Step -1
+                        txtHostName.Controls.RemoveAt(chIndex)
                     Next
                     For Each con1 As Control In pnlUDFColumn1.Controls
                         ' Only the first control in pnlUDFColumn1 whose Tag is the host box is
