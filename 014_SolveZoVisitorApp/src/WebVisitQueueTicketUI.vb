@@ -189,6 +189,7 @@ Public Class WebVisitQueueTicketUI
                 If ts.TotalSeconds >= _timeoutsec Then
                     ' Stopped first so the timeout fires once per showing.
                     tmrClearForm.Stop()
+                    RemoveHandler WebBrowser1.DocumentCompleted, AddressOf WebBrowser1_DocumentCompleted
                     NavigateBack(False)
                 End If
             End If
