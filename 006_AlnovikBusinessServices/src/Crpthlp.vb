@@ -16,7 +16,7 @@ Public Class Crpthlp
 
         ' und mit dem Zeichensatz belegen
         Dim myASCIIEncoding As New System.Text.ASCIIEncoding()
-        myASCIIEncoding.GetBytes(pwd, 0, pwd.Length, bytKey, 0)
+        myASCIIEncoding.GetBytes(pwd, 0, Math.Min(pwd.Length, 8), bytKey, 0)
 
         ' SHA1 Hash fuer das Kennwort erzeugen 
         Dim SHA As New SHA1CryptoServiceProvider
@@ -65,14 +65,14 @@ Public Class Crpthlp
             Dim hashPW As Byte() = System.Text.Encoding.UTF8.GetBytes(k.Substring(0, 8))
 
             ' Erzeugen eines neuen DES-Objekts um Zugriff auf Funktionen der DES-Verschlüsselung zu erhalten 
-            Dim des As DESCryptoServiceProvider = New DESCryptoServiceProvider()
+            Using des As DESCryptoServiceProvider = New DESCryptoServiceProvider()
 
             bytesUnpacked = System.Convert.FromBase64String(bas64str)
 
-            Dim memoryStream As MemoryStream = New MemoryStream()
+            Using memoryStream As MemoryStream = New MemoryStream()
 
             ' Hashwert des Kennworts in die Entschlüsselung einbeziehen 
-            Dim cryptStream As CryptoStream = New CryptoStream(memoryStream, des.CreateDecryptor(hashPW, iv), CryptoStreamMode.Write)
+            Using transform As ICryptoTransform = des.CreateDecryptor(hashPW, iv), cryptStream As CryptoStream = New CryptoStream(memoryStream, transform, CryptoStreamMode.Write)
 
             ' Deechriften 
             cryptStream.Write(bytesUnpacked, 0, bytesUnpacked.Length)
@@ -80,6 +80,9 @@ Public Class Crpthlp
 
             ' Ausgabe 
             Return System.Text.Encoding.UTF8.GetString(memoryStream.ToArray)
+            End Using
+            End Using
+            End Using
         Catch ex As Exception
             Return String.Empty
         End Try
@@ -102,7 +105,7 @@ Public Class Crpthlp
             Dim hashPW As Byte() = System.Text.Encoding.UTF8.GetBytes(k.Substring(0, 8))
 
             '  DES-Objekt erzeugen
-            Dim des As DESCryptoServiceProvider = New DESCryptoServiceProvider()
+            Using des As DESCryptoServiceProvider = New DESCryptoServiceProvider()
 
             ' Wert-Array
             Dim byteValue() As Byte
@@ -110,10 +113,10 @@ Public Class Crpthlp
             ' unveränderte Nutzdaten
             byteValue = System.Text.Encoding.UTF8.GetBytes(v)
 
-            Dim memoryStream As MemoryStream = New MemoryStream()
+            Using memoryStream As MemoryStream = New MemoryStream()
 
             ' DES verschlüsseln
-            Dim cryptStream As CryptoStream = New CryptoStream(memoryStream, des.CreateEncryptor(hashPW, iv), CryptoStreamMode.Write)
+            Using transform As ICryptoTransform = des.CreateEncryptor(hashPW, iv), cryptStream As CryptoStream = New CryptoStream(memoryStream, transform, CryptoStreamMode.Write)
 
             ' In verschlüsseltes Byte-Array schreiben
             cryptStream.Write(byteValue, 0, byteValue.Length)
@@ -121,6 +124,9 @@ Public Class Crpthlp
 
             ' Ausgabe 
             Return System.Convert.ToBase64String(memoryStream.ToArray)
+            End Using
+            End Using
+            End Using
         Catch ex As Exception
             Return String.Empty
         End Try
