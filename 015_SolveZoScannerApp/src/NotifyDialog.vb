@@ -78,6 +78,8 @@ Public Class NotifyDialog
             lblValidDateHeader.Visible = True
             If visitorOccassion.ValidToTime.HasValue Then
                 lblValidDate.Text = visitorOccassion.ValidToTime.ToFormatString(True)
+            Else
+                lblValidDate.Text = String.Empty
             End If
         Else
             lblValidDate.Visible = False
