@@ -582,6 +582,30 @@ Public Class KioskTests
     End Sub
 
     <Fact>
+    Public Sub J22_HelpKeepsTheKioskRunningWhenTheCloudApiCannotBeReached()
+        ' Nobody listens at the cloud address, so the send fails.
+        Dim tran = _provider.BeginNoTransaction()
+        Call New Alnovik.Provider.GenericSql.SqlTransactionCommand(tran, _provider, "UPDATE xmlconfigdata SET configdata = 'http://127.0.0.1:8131' WHERE configkey = 'apiURL'").ExecuteNonQuery()
+        tran.Finish()
+        Dim screen = _app.GlobalSettings.LocationVisitorScreen.First(Function(l) l.LocationID = _app.LocalSettings.LocationId)
+        screen.IsShowHelpMessageAtKiosk = True
+        screen.ActivateHelpSms = True
+        screen.ActivateHelpSmsReceiverMobileNo = "0709999999"
+        screen.ActivateHelpSmsReceiverMessage = "Visitor at the kiosk needs help"
+        Try
+            OpenKiosk()
+            Run("btnHelpMessage_Click", Nothing, EventArgs.Empty)
+            ' The send runs on a worker thread, where an exception ends the kiosk; the test host
+            ' lets such exceptions pass, so the worker's body is run here.
+            Dim failure = Record.Exception(Sub() Invoke(Field(Of MessageDialogUI)("_HelpMessagePage"), GetType(MessageDialogUI), "SendSms"))
+            Assert.Null(failure)
+        Finally
+            screen.IsShowHelpMessageAtKiosk = False
+            screen.ActivateHelpSms = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J23_EmergencyKeyListsWhoIsSignedIn()
         AddHost("Egon Exit")
         _app.LocalSettings.EmergencyListDialog = SolveZoLocalSettings.EmergencyListDialogOptions.ShowDialogAtPressEmergencyKey
