@@ -386,6 +386,47 @@ Public Class KioskTests
         Assert.Equal("PASSED", LastVisit("Sam Surveyed", "o.surveyresultbadgetext"))
     End Sub
 
+    <Fact>
+    Public Sub J11_ASurveyWithAnIntroductionStoresOneAnswerPerQuestion()
+        AddHost("Ivan Intro")
+        OpenKiosk()
+        Dim question As New Question With {.Name = "Q1", .Text = "Helmet on?", .Index = 0, .IsActivateSignArea = False}
+        question.Choices.AddRange({"Yes", "No"})
+        question.ChoiceXml = question.ToChoiceXml()
+        question.Answers.Add("Yes")
+        question.AnswerXml = question.ToAnswerXml()
+        Call New BsQuestionSave(question).Execute()
+        Dim survey As New Survey With {.Name = "Site", .IntroductionText = "Welcome to the site", .Status = SurveyStatus.Active.ToString(), .LanguageID = Field(Of VisitorLanguage)("_language").ID, .CorrectTextBadge = "PASSED", .FailureTextBadge = "FAILED"}
+        Call New BsSurveySave(survey).Execute()
+        Call New BsSurveyLocationSave(New SurveyLocation With {.SurveyId = survey.ID.Number, .LocationId = _app.LocalSettings.LocationId}).Execute()
+        Call New BsSurveyQuestionSave(New SurveyQuestion With {.SurveyId = survey.ID.Number, .QuestionId = question.ID.Number, .QuestionOrder = 1}).Execute()
+        Run("UpdateSurveyCacheList")
+
+        ' The visitor taps Start on the introduction, then Yes.
+        Dim visitor As New Timer With {.Interval = 300}
+        AddHandler visitor.Tick, Sub()
+                                     For Each dlg In Application.OpenForms.OfType(Of SurveyUI)().ToList()
+                                         Dim start = Member(Of PictureBox)(dlg, "pbNext")
+                                         Dim yes = FindAll(dlg).OfType(Of Button)().FirstOrDefault(Function(b) b.Visible AndAlso b.Text = "Yes")
+                                         If start.Visible AndAlso "START".Equals(start.Tag) Then
+                                             Invoke(dlg, GetType(SurveyUI), "pbNext_Click", start, EventArgs.Empty)
+                                         ElseIf yes IsNot Nothing Then
+                                             yes.PerformClick()
+                                         End If
+                                     Next
+                                 End Sub
+        visitor.Start()
+        Try
+            SignIn("Ines Intro", "Ivan Intro")
+        Finally
+            visitor.Stop()
+            Call New BsSurveyDelete(survey).Execute()
+        End Try
+
+        Assert.Equal("PASSED", LastVisit("Ines Intro", "o.surveyresultbadgetext"))
+        Assert.Equal(1L, CLng(LastVisit("Ines Intro", "(SELECT count(*) FROM visitorsurveyhistory h WHERE h.visitoccasionid = o.id)")))
+    End Sub
+
     Private Shared Iterator Function FindAll(ByVal parent As Control) As IEnumerable(Of Control)
         For Each c As Control In parent.Controls
             Yield c
@@ -495,6 +536,34 @@ Public Class KioskTests
             Assert.NotNull(LastVisit("Stina Staff", "o.endtime", True))
         Finally
             _app.LocalSettings.ActivateStaffModule = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J17_J18_WithSelectEmployeeOnTooTheStaffClocksByNumberAndMyLogsShowTheTime()
+        AddHost("Nils Number", "S-27")
+        Dim selectEmployee = _app.LocalSettings.StaffSignInFromSelectEmployee
+        _app.LocalSettings.ActivateStaffModule = True
+        _app.LocalSettings.StaffSignInFromEmployeeNumber = True
+        _app.LocalSettings.StaffSignInFromSelectEmployee = True
+        Try
+            OpenKiosk()
+            Dim page = Field(Of StaffClockUI)("_staffClockPage")
+            For Each action In {"btnCheckIn_Click", "btnCheckOut_Click", "btnDetails_Click"}
+                Run("ShowStaffPage", False)
+                Assert.True(page.Visible)
+                Member(Of TextBox)(page, "txtEmployeeNo").Text = "S-27"
+                Invoke(page, GetType(StaffClockUI), action, Nothing, EventArgs.Empty)
+            Next
+            Dim details = Member(Of StaffDetailsUI)(page, "_staffDetailsPage")
+            Invoke(details, GetType(StaffDetailsUI), "btnMyLogsHistory_Click", Nothing, EventArgs.Empty)
+            Dim rows = Member(Of Control)(details, "pnlStaffLogList").Controls.OfType(Of StaffLogTemplate)()
+            ' Clocked out within the minute: no hours, no minutes.
+            Assert.Equal({"0:00"}, rows.Select(Function(r) Member(Of Label)(r, "lblDuration").Text))
+        Finally
+            _app.LocalSettings.ActivateStaffModule = False
+            _app.LocalSettings.StaffSignInFromEmployeeNumber = False
+            _app.LocalSettings.StaffSignInFromSelectEmployee = selectEmployee
         End Try
     End Sub
 
