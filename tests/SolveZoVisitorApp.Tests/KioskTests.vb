@@ -198,6 +198,24 @@ Public Class KioskTests
     End Sub
 
     <Fact>
+    Public Sub J3_AnIDNumberTypedWithALeadingZeroKeepsItInTheDashedMask()
+        Dim idField = _app.GlobalSettings.UserDefinedFields.VisitorIDNumberField7
+        Dim mask = idField.IdInputMaskFormat
+        idField.IdInputMaskFormat = "######-####"
+        Try
+            ' ID scan is turned on after the form opens, so that this form does not listen on
+            ' the ID scan pipe once it is closed.
+            OpenKiosk()
+            _app.LocalSettings.ActivateIDScanFunctionAtKiosk = True
+            Field(Of Control)("udfVisitorIDNumber").Text = "0501011234"
+            Assert.Equal("050101-1234", Field(Of Control)("udfVisitorIDNumber").Text)
+        Finally
+            idField.IdInputMaskFormat = mask
+            _app.LocalSettings.ActivateIDScanFunctionAtKiosk = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J8_ThePurposeTappedOnTheLogoPageIsStoredInListField1_ThePassCheckComesFirst()
         AddHost("Lotta Logo")
         Dim list1 = _app.GlobalSettings.UserDefinedFields.ListField1
@@ -318,6 +336,63 @@ Public Class KioskTests
         Assert.Equal("Hanna Host", LastVisit("Vera Visitor", "h.fullname"))
         Assert.Equal("ACME", LastVisit("Vera Visitor", "v.company"))
         Assert.NotNull(LastVisit("Vera Visitor", "o.starttime2"))
+    End Sub
+
+    <Fact>
+    Public Sub J1_ASecondSubmitOfTheSameVisitorAndHostWithinTheMinuteMakesNoSecondVisit()
+        AddHost("Dora Double")
+        OpenKiosk()
+        ' Both submits fall in the same minute.
+        If Date.Now.Second >= 50 Then Threading.Thread.Sleep((61 - Date.Now.Second) * 1000)
+        SignIn("Dan Double", "Dora Double")
+        SignIn("Dan Double", "Dora Double")
+        Assert.Equal(1L, CLng(LastVisit("Dan Double", "COUNT(*)")))
+    End Sub
+
+    <Fact>
+    Public Sub J1_AHiddenHostFieldKeepsItsDefaultHostForTheNextVisitor()
+        Dim host = AddHost("Hilda Hidden")
+        _app.LocalSettings.HideHostField = True
+        _app.LocalSettings.HideHostID = CInt(host.ID.Number)
+        Try
+            OpenKiosk()
+            For Each v In {"Hugo Hidden", "Hans Hidden"}
+                Field(Of TextBox)("txtVisitorName").Text = v
+                Field(Of Control)("txtVisitorCompany").Text = "ACME"
+                Run("TryApply")
+                Assert.Equal("Hilda Hidden", LastVisit(v, "h.fullname"))
+            Next
+        Finally
+            _app.LocalSettings.HideHostField = False
+            _app.LocalSettings.HideHostID = 0
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J1_AFieldHiddenForThisKioskTakesNoSlotSoTheNextFieldGetsItsValue()
+        AddHost("Tora Text")
+        Dim fields = _app.GlobalSettings.UserDefinedFields
+        fields.TextField1.Active = True
+        fields.TextField1.Visibility = UserDefinedField.FieldVisibility.SelectedClients
+        fields.TextField1.SelectedClients.Add("another-kiosk")
+        fields.TextField2.Active = True
+        fields.FieldOrderIDList.AddRange({"T1", "T2"})
+        _app.LocalSettings.ActivateStartScreenAtKiosk = True
+        Try
+            OpenKiosk()
+            Invoke(Field(Of StartPageUI)("_startPage"), GetType(StartPageUI), "pbVisitor_Click", Nothing, EventArgs.Empty)
+            Field(Of Control)("udfValueA").Text = "Blue"
+            SignIn("Tim Text", "Tora Text")
+            Assert.Equal("Blue", LastVisit("Tim Text", "o.udftext2"))
+        Finally
+            fields.TextField1.Active = False
+            fields.TextField1.Visibility = UserDefinedField.FieldVisibility.AllClients
+            fields.TextField1.SelectedClients.Clear()
+            fields.TextField2.Active = False
+            fields.FieldOrderIDList.Remove("T1")
+            fields.FieldOrderIDList.Remove("T2")
+            _app.LocalSettings.ActivateStartScreenAtKiosk = False
+        End Try
     End Sub
 
     <Fact>
