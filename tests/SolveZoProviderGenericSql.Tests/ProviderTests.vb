@@ -173,4 +173,34 @@ Public Class ProviderTests
         Assert.DoesNotContain(list, Function(h) h.ID.Number = host.ID.Number)
     End Sub
 
+    ''' <summary>
+    ''' A store from before the badge list is upgraded: the standard and the parking badge each keep
+    ''' the orientation of their own old print settings.
+    ''' </summary>
+    <Fact>
+    Public Sub GlobalUpgrade_GivesEachBadgeItsOwnOrientation()
+        Run(Sub(s)
+                Dim settings = Provider.Settings.GetGlobal(s.Transaction)
+                settings.GlobalVersion = 0
+                settings.BatchPrintSettings.printOrientation = PrintOrientation.Horizontal
+                settings.BatchParkingPrintSettings.printOrientation = PrintOrientation.Vertical
+                Provider.Settings.SaveGlobal(s.Transaction, settings)
+            End Sub)
+        Provider.Settings.UpdateGlobalVersion()
+
+        Dim badges As List(Of Badge) = Nothing
+        Run(Sub(s) badges = Provider.Settings.GetGlobal(s.Transaction).BadgeList)
+        Assert.Equal(CShort(PrintOrientation.Horizontal), badges.Single(Function(b) b.InternalName = "__standard_badge_name").BadgePrintLayout.printOrientation)
+        Assert.Equal(CShort(PrintOrientation.Vertical), badges.Single(Function(b) b.InternalName = "__parking_badge_name").BadgePrintLayout.printOrientation)
+    End Sub
+
+    <Fact>
+    Public Sub ApiUrl_ReadsBackWhole()
+        Const url As String = "https://sync.cloud.example.org/api/v2/solvezo"
+        Run(Sub(s) Provider.ASync.UpdateAPIurlLastSyncRowVersion(s.Transaction, 7, url, "500"))
+        Dim text As String = Nothing
+        Run(Sub(s) text = Provider.ASync.GetAPIurl(s.Transaction))
+        Assert.Equal(url & "#500", text)
+    End Sub
+
 End Class
