@@ -194,6 +194,29 @@ Public Class ProviderTests
         Assert.Equal(CShort(PrintOrientation.Vertical), badges.Single(Function(b) b.InternalName = "__parking_badge_name").BadgePrintLayout.printOrientation)
     End Sub
 
+    ''' <summary>
+    ''' A kiosk entry from before the location Guids (its Guid empty) keeps its settings through the
+    ''' global upgrade and takes its location's Guid.
+    ''' </summary>
+    <Fact>
+    Public Sub GlobalUpgrade_KeepsAKioskEntryWithoutGuid()
+        Dim location As Location = Nothing
+        Run(Sub(s)
+                location = Provider.Location.GetList(s.Transaction).First()
+                Dim settings = Provider.Settings.GetGlobal(s.Transaction)
+                settings.GlobalVersion = 91
+                settings.LocationVisitorScreen.Clear()
+                settings.LocationVisitorScreen.Add(New LocationVisitorScreenSettings With {.LocationID = location.ID.Number, .WebSingInDomainName = "kiosk.example.org"})
+                Provider.Settings.SaveGlobal(s.Transaction, settings)
+            End Sub)
+        Provider.Settings.UpdateGlobalVersion()
+
+        Dim screen As LocationVisitorScreenSettings = Nothing
+        Run(Sub(s) screen = Provider.Settings.GetGlobal(s.Transaction).LocationVisitorScreen.Single(Function(x) x.LocationID = location.ID.Number))
+        Assert.Equal("kiosk.example.org", screen.WebSingInDomainName)
+        Assert.Equal(location.ID.UniqueGUID, screen.LocationGuid)
+    End Sub
+
     <Fact>
     Public Sub ApiUrl_ReadsBackWhole()
         Const url As String = "https://sync.cloud.example.org/api/v2/solvezo"
