@@ -166,6 +166,29 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
+    Public Sub Users_EditedTogether_TheirRowsShowTheNewGroup()
+        WithMainWindow(
+            Sub(app)
+                Call New BsGroupSaveAll(New Group With {.GroupName = "Front desk"}, New AllowedUserList).Execute()
+                ImportUserUI.SaveUsers("anna;Anna" & vbCrLf & "bo;Bo")
+                app.Pages.TryShowPage(UserFunctionUI.Provider)
+                Dim page As UserPage = Find(Of UserPage)(app.Pages.ActivePage, "lstUserPage")
+                page.ShowUserList()
+                Dim users As ListView = Find(Of ListView)(page, "lvwUsers")
+                For Each row As ListViewItem In users.Items
+                    row.Selected = True
+                Next
+                OnDialog(Of MultiEditUserUI)(Sub() Press(page, "btnEdit"),
+                    Sub(dlg)
+                        Check(Find(Of TreeView)(dlg, "trvGroups"), "Front desk")
+                        Find(Of TreeView)(dlg, "trvLocations").Nodes(0).Checked = True
+                        Press(dlg, "btnOK")
+                    End Sub)
+                Assert.Equal({"Front desk", "Front desk"}, users.Items.Cast(Of ListViewItem)().Select(Function(row) row.SubItems(3).Text))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Location_AddedAndEdited()
         WithMainWindow(
             Sub(app)
@@ -210,6 +233,22 @@ Public Class AdministrationTests
                 Assert.True(field.Active)
                 Assert.Equal("Department", field.Name)
                 Assert.Equal({"Sales", "IT"}, field.List.Values.Select(Function(v) v.Value))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub KioskLanguages_SaveKeepsTheTextOfAnInactiveField()
+        WithMainWindow(
+            Sub(app)
+                Dim field As UserDefinedField = app.GlobalSettings.UserDefinedFields.TextField1
+                Assert.False(field.Active)
+                app.GlobalSettings.VisitorScreenLanguage.LanguageList.Single(Function(l) l.ID = VisitorScreenLanguageSettings.LANGID_ENG).SetElementValue(field.ID, "Badge number")
+                Call New BsGlobalSettingsSave(app.GlobalSettings).Execute()
+                app.Pages.TryShowPage(VisitorScreenLanguageSettingsUI.Provider)
+                Assert.True(Assert.IsType(Of VisitorScreenLanguageSettingsUI)(app.Pages.ActivePage).SavePage())
+                Dim reload As New BsGlobalSettingsGet()
+                reload.Execute()
+                Assert.Equal("Badge number", reload.Result.VisitorScreenLanguage.LanguageList.Single(Function(l) l.ID = VisitorScreenLanguageSettings.LANGID_ENG).GetElementValue(field.ID))
             End Sub)
     End Sub
 

@@ -170,6 +170,35 @@ Public Class ReceptionTests
     End Sub
 
     <Fact>
+    Public Sub Statistics_WeeksAcrossTheNewYearAndTheEndOfTheMonth()
+        WithMainWindow(
+            Sub(app)
+                For Each day As Date In {#12/29/2025 10:00:00 AM#, #1/2/2026 10:00:00 AM#, #3/31/2026 10:00:00 AM#}
+                    Dim vo As New VisitOccasion
+                    vo.Visitor = New Visitor("Anna Visitor", "ACME")
+                    vo.Location.ID.Number = app.SelectedLocationID
+                    vo.LoginTime.Value = day
+                    vo.LogoutTime.Value = day.AddHours(1)
+                    vo.ValidToTime.Value = day.AddHours(4)
+                    Call New BsOccasionSave(vo, False).Execute()
+                    Call New BsOccsasionStampHistory(vo).Execute()
+                Next
+                app.Commands.ViewReportPage.Enabled = True
+                app.Pages.TryShowPage(ReportsUI.Provider)
+                Dim page As ReportsUI = Assert.IsType(Of ReportsUI)(app.Pages.ActivePage)
+                Dim pane As Func(Of ZedGraph.GraphPane) = Function() Find(Of ZedGraph.ZedGraphControl)(page, "zdgStats").GraphPane
+                Dim bars As Func(Of Double()) = Function() Enumerable.Range(0, pane().CurveList(0).Points.Count).Select(Function(i) pane().CurveList(0).Points(i).Y).ToArray()
+                ' Monday 29 December 2025 and Friday 2 January 2026 both lie in week 1 of 2026.
+                Assert.True(page.ShowReport(ReportsUI.ReportType.VisitsTotalPerDate, "", VisitStatistics.ReportCalenderUnit.PerWeek, #12/22/2025#, #1/4/2026#))
+                Assert.Equal(2.0, bars().Max())
+                Assert.True(page.ShowReport(ReportsUI.ReportType.VisitsAveragelPerDate, "", VisitStatistics.ReportCalenderUnit.PerMonth, #3/1/2026#, #3/15/2026#))
+                Assert.Equal(1.0, bars().Sum())
+                Assert.False(page.ShowReport(ReportsUI.ReportType.VisitsTotalPerDate, "", VisitStatistics.ReportCalenderUnit.PerDay, #1/1/2024#, #1/2/2024#))
+                Assert.Empty(pane().GraphObjList)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SignOut_TakesTheVisitOffTheActiveList()
         WithMainWindow(
             Sub(app)
@@ -443,6 +472,20 @@ Public Class ReceptionTests
                 Assert.Equal({ColumnTypeEnum.Visitor, ColumnTypeEnum.VisitorsCompany, ColumnTypeEnum.Host, ColumnTypeEnum.VisitorPrebooked, ColumnTypeEnum.GroupName}, shown())
                 pick.DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) i.Text = VisitOccasionListColumnManager.GetColumnText(ColumnTypeEnum.Host, Nothing)).PerformClick()
                 Assert.Equal({ColumnTypeEnum.Visitor, ColumnTypeEnum.VisitorsCompany, ColumnTypeEnum.VisitorPrebooked, ColumnTypeEnum.GroupName}, shown())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ActiveList_AColumnKeepsTheWidthItWasGiven()
+        Dim settings As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "SolveZo", "SolveZoLocalUserSettings.dat")
+        If File.Exists(settings) Then File.Delete(settings)
+        WithMainWindow(
+            Sub(app)
+                app.Pages.TryShowPage(ActiveVisitsUI.Provider)
+                Dim column As VisitOccasionListColumnManager.VisitOccasionColumnHeader = Find(Of ListView)(ListOf(app.Pages.ActivePage), "lvwOccasions").Columns.Cast(Of VisitOccasionListColumnManager.VisitOccasionColumnHeader)().First()
+                column.Width = 211
+                Dim saved As SolveZo.Manager.App.SolveZoLocalUserSettings = SolveZo.Manager.App.SolveZoLocalUserSettings.Load()
+                Assert.Equal(211, VisitOccasionListColumnManager.GetColumnWidth(column.ColumnType, saved.GetOccasionColumnsDictionary(OccasionListViewType.ActiveOccasion)))
             End Sub)
     End Sub
 
