@@ -157,6 +157,99 @@ Public Class ProviderTests
             .FieldFilterOp = IVisitOccasionServices.FieldFilterOperation.StartsWith, .FieldFilterValue = "Ann"}))
     End Sub
 
+    ''' <summary>
+    ''' Deleting locations from the location page soft-deletes the visits held there; the kiosk's
+    ''' dropdown takes only its own location's visits, and the lists keep the whole description.
+    ''' </summary>
+    <Fact>
+    Public Sub Locations_DeletedTakeTheirVisits_AndTheKioskListKeepsToItsLocation()
+        Dim kept As New Location With {.LocationName = "Kept Office"}
+        Dim gone As New Location With {.LocationName = "Closed Office"}
+        Dim description = "Delivers the catering for the board meeting on Friday"
+        Dim visits As New Dictionary(Of Location, VisitOccasion)
+        Run(Sub(s)
+                Dim host As New Host With {.FullName = "Lena Host"}
+                Provider.Host.Save(s.Transaction, host)
+                For Each place In {kept, gone}
+                    Provider.Location.Save(s.Transaction, place)
+                    Dim vo As New VisitOccasion With {.Visitor = New Visitor With {.FullName = "Kiosk " & place.LocationName, .Description = description},
+                                                      .Host = host, .Location = place, .LoginTime = New NullableDate(Date.Now)}
+                    Provider.Visitor.Save(s.Transaction, vo.Visitor, New IVisitorServices.GetSaveOptions())
+                    Provider.VisitOccasion.Save(s, vo)
+                    visits(place) = vo
+                Next
+            End Sub)
+
+        Dim table As DataTable = Nothing
+        Dim listed As List(Of VisitorHost) = Nothing
+        Run(Sub(s)
+                table = Provider.VisitorHost.GetDataTable(s, New IVisitorHostServices.GetListOptions With {
+                    .LocalOption = IVisitorHostServices.LocalListOption.VisitorWithHost, .LocationID = kept.ID.Number, .DontShowVisitor = True})
+                listed = Provider.VisitorHost.GetList(s, New IVisitorHostServices.GetListOptions With {.FieldFilterValue = "Kiosk Kept"})
+            End Sub)
+        Assert.Equal({"Kiosk Kept Office"}, table.Rows.Cast(Of DataRow)().Where(Function(r) Not IsDBNull(r("visitoccasionId")) AndAlso CLng(r("visitoccasionId")) <> 0).Select(Function(r) CStr(r("visitorname"))))
+        Assert.Equal(description, listed.Single().Description)
+
+        Run(Sub(s) Provider.Location.Delete(s, gone.ID.Number.ToString()))
+        Dim open = Function(vo As VisitOccasion)
+                       Dim result As List(Of VisitOccasion) = Nothing
+                       Run(Sub(s) result = Provider.VisitOccasion.GetList(New UserDefinedFieldSettings(), s, New IVisitOccasionServices.GetListOptions With {
+                           .FieldFilter = IVisitOccasionServices.FieldFilterType.VisitorCardID,
+                           .FieldFilterOp = IVisitOccasionServices.FieldFilterOperation.Equals,
+                           .FieldFilterValue = vo.ID.Number}))
+                       Return result.Count
+                   End Function
+        Assert.Equal({1, 0}, {open(visits(kept)), open(visits(gone))})
+    End Sub
+
+    ''' <summary>
+    ''' Each computer's local settings keep their own contact pictures and their own stamp when
+    ''' another computer saves its settings.
+    ''' </summary>
+    <Fact>
+    Public Sub LocalSettings_OfEachComputerKeepTheirContactPicturesAndStamp()
+        Dim load = Function(pc As String)
+                       Dim result As SolveZoLocalSettings = Nothing
+                       Run(Sub(s) result = Provider.Settings.GetLocal(s.Transaction, pc))
+                       Return result
+                   End Function
+        For Each pc In {"KIOSK-A", "KIOSK-B"}
+            Dim sets = load(pc)
+            sets.SkypeContactList.Add(New SkypeContact With {.ID = Guid.NewGuid().ToString(), .SkypeName = pc, .ProfileImage = New System.Drawing.Bitmap(4, 4)})
+            Run(Sub(s) Provider.Settings.SaveLocal(s.Transaction, sets, pc))
+            Threading.Thread.Sleep(50)
+        Next
+        Dim a = load("KIOSK-A")
+        Assert.True(a.LastUpdated.Value < load("KIOSK-B").LastUpdated.Value)
+
+        Run(Sub(s) Provider.Settings.SaveLocal(s.Transaction, a, "KIOSK-A"))
+        Assert.NotNull(load("KIOSK-B").SkypeContactList.Single().ProfileImage)
+    End Sub
+
+    ''' <summary>
+    ''' The cloud message window of a visit asks for the host's messages only.
+    ''' </summary>
+    <Fact>
+    Public Sub CloudMessages_OfOneSenderAreTheOnlyOnesListedForIt()
+        Dim vo As New VisitOccasion
+        Run(Sub(s)
+                vo.Visitor = SaveVisitor(s, "Sms Visitor")
+                Provider.VisitOccasion.Save(s, vo)
+                For Each sender In {"Host", "Visitor", "Host"}
+                    Dim insert As New Alnovik.Provider.GenericSql.SqlTransactionCommand(s.Transaction, DirectCast(Provider, Alnovik.Provider.GenericSql.IDBProvider),
+                        "INSERT INTO CloudMessage (VisitOccasionID, SentFrom, MessageText) VALUES (@vo, @sender, @text)")
+                    insert.AddNamedParameter("vo", vo.ID.Number)
+                    insert.AddNamedParameter("sender", sender)
+                    insert.AddNamedParameter("text", "from " & sender)
+                    insert.ExecuteNonQuery()
+                Next
+            End Sub)
+
+        Dim messages As CloudMessage.List = Nothing
+        Run(Sub(s) messages = Provider.CloudMessage.GetColudMessageList(s.Transaction, vo.ID.Number, "host"))
+        Assert.Equal({"from Host", "from Host"}, messages.Select(Function(m) m.MessageText))
+    End Sub
+
     <Fact>
     Public Sub SoftDeletedRows_AreHiddenFromReads()
         Dim host As New Host With {.FullName = "Deleted Host"}
