@@ -40,6 +40,33 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
+    Public Sub Question_NewAfterEditingOne_StartsFromTheBlankSizes()
+        WithMainWindow(
+            Sub(app)
+                Dim edited As New Question("Helmet") With {.Text = "Wear a helmet?", .Type = "single", .HorizontalSize = 200, .VerticalSize = 300}
+                edited.Choices.Add("Yes")
+                edited.Answers.Add("Yes")
+                edited.ChoiceXml = edited.ToChoiceXml()
+                edited.AnswerXml = edited.ToAnswerXml()
+                Call New BsQuestionSave(edited).Execute()
+                app.Pages.TryShowPage(SurveyListUI.Provider)
+                Dim list As Control = DirectCast(app.Pages.ActivePage, Control)
+                Dim tabs As TabControl = Find(Of TabControl)(list, "tcSurveyQuestion")
+                tabs.SelectedTab = tabs.TabPages("tpQuestions")
+                Find(Of ListView)(list, "lvwQuestions").Items(0).Selected = True
+                Dim tools As ToolStrip = Find(Of ToolStrip)(list, "ToolStrip1")
+                tools.Items("tsbQuestionEdit").PerformClick()
+                Dim page As SingleSelectQuestionTypeUI = Assert.IsType(Of SingleSelectQuestionTypeUI)(app.Pages.ActivePage)
+                Assert.Equal(200D, Find(Of NumericUpDown)(page, "numHorizontal").Value)
+                app.Pages.TryShowPage(SurveyListUI.Provider)
+                OnDialog(Of QuestionTypeUI)(Sub() tools.Items("tsbQuestionNew").PerformClick(), Sub(dlg) Press(dlg, "btnNext"))
+                Assert.Same(page, app.Pages.ActivePage)
+                Assert.Equal({False, False}, {Find(Of CheckBox)(page, "chkStretchText").Checked, Find(Of CheckBox)(page, "chkActivateSignArea").Checked})
+                Assert.Equal({60D, 60D}, {Find(Of NumericUpDown)(page, "numHorizontal").Value, Find(Of NumericUpDown)(page, "numVertical").Value})
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AddManyUsers_SavesOneUserPerLine()
         WithMainWindow(
             Sub(app)

@@ -366,6 +366,50 @@ Public Class ReceptionTests
     End Sub
 
     <Fact>
+    Public Sub QuickAddGroup_ATypedNewHost_BooksTheGroupWithOneHostAndTheLocation()
+        WithMainWindow(
+            Sub(app)
+                Answering(Of QuickAddGroupUI)(
+                    Sub(dlg)
+                        Find(Of TextBox)(dlg, "txtGroupVisitor").Text = "Bo Visitor" & vbCrLf & "Cy Visitor"
+                        Find(Of Control)(dlg, "txtHostName").Text = "Nina Host"
+                        Find(Of Button)(dlg, "btnPrebook").PerformClick()
+                        Assert.Equal(DialogResult.OK, dlg.DialogResult)
+                    End Sub,
+                    Sub() app.Commands.QuickAddGroup.Execute(app.MainForm))
+                app.Pages.TryShowPage(OnHoldVisitsUI.Provider)
+                Assert.Equal({"Bo Visitor", "Cy Visitor"}, ListOf(app.Pages.ActivePage).CurrentList.Select(Function(v) v.Visitor.FullName).OrderBy(Function(n) n))
+                Assert.Equal("Nina Host", app.Lists.GetHostList(True, Nothing).Single().FullName)
+                Dim search As New BsVisitorGetSearchList(New IVisitorServices.GetListOptions With {.LocationID = "0"})
+                search.Execute()
+                Dim location As String = app.AllowedLocationList.Single(Function(l) l.ID.Number = app.SelectedLocationID).LocationName
+                Assert.All(search.Result, Sub(v) Assert.Equal(location, v.Location))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PrintPrebooked_AnEarlierVisitDate_MovesTheValidityBack()
+        WithMainWindow(
+            Sub(app)
+                app.GlobalSettings.ForceManualLogOut = True
+                Dim vo As New VisitOccasion With {.Visitor = New Visitor("Bo Visitor", "ACME")}
+                vo.Location.ID.Number = app.SelectedLocationID
+                vo.PrebookedTime.Value = Date.Today.AddDays(7).AddHours(9)
+                Call New BsOccasionSave(vo, False).Execute()
+                Answering(Of PrintPrebookedUI)(
+                    Sub(dlg)
+                        Find(Of RadioButton)(dlg, "radUseNewTime").Checked = True
+                        Dim visitDate As DateTimePicker = Find(Of DateTimePicker)(dlg, "dpVisitDate")
+                        visitDate.Value = Date.Today.AddDays(5)
+                        visitDate.Value = Date.Today.AddDays(2)
+                        Find(Of Button)(dlg, "btnOk").PerformClick()
+                    End Sub,
+                    Sub() Assert.True(New PrintPrebookedUI().ShowDialog(app.MainForm, New VisitOccasion.List From {vo}, app.MainForm)))
+                Assert.Equal(Date.Today.AddDays(2), vo.ValidToTime.Value.Date)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub VisitInfoAndHistory_ShowTheSelectedVisit()
         WithMainWindow(
             Sub(app)
