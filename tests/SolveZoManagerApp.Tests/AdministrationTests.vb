@@ -40,6 +40,33 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
+    Public Sub Question_NewAfterEditingOne_StartsFromTheBlankSizes()
+        WithMainWindow(
+            Sub(app)
+                Dim edited As New Question("Helmet") With {.Text = "Wear a helmet?", .Type = "single", .HorizontalSize = 200, .VerticalSize = 300}
+                edited.Choices.Add("Yes")
+                edited.Answers.Add("Yes")
+                edited.ChoiceXml = edited.ToChoiceXml()
+                edited.AnswerXml = edited.ToAnswerXml()
+                Call New BsQuestionSave(edited).Execute()
+                app.Pages.TryShowPage(SurveyListUI.Provider)
+                Dim list As Control = DirectCast(app.Pages.ActivePage, Control)
+                Dim tabs As TabControl = Find(Of TabControl)(list, "tcSurveyQuestion")
+                tabs.SelectedTab = tabs.TabPages("tpQuestions")
+                Find(Of ListView)(list, "lvwQuestions").Items(0).Selected = True
+                Dim tools As ToolStrip = Find(Of ToolStrip)(list, "ToolStrip1")
+                tools.Items("tsbQuestionEdit").PerformClick()
+                Dim page As SingleSelectQuestionTypeUI = Assert.IsType(Of SingleSelectQuestionTypeUI)(app.Pages.ActivePage)
+                Assert.Equal(200D, Find(Of NumericUpDown)(page, "numHorizontal").Value)
+                app.Pages.TryShowPage(SurveyListUI.Provider)
+                OnDialog(Of QuestionTypeUI)(Sub() tools.Items("tsbQuestionNew").PerformClick(), Sub(dlg) Press(dlg, "btnNext"))
+                Assert.Same(page, app.Pages.ActivePage)
+                Assert.Equal({False, False}, {Find(Of CheckBox)(page, "chkStretchText").Checked, Find(Of CheckBox)(page, "chkActivateSignArea").Checked})
+                Assert.Equal({60D, 60D}, {Find(Of NumericUpDown)(page, "numHorizontal").Value, Find(Of NumericUpDown)(page, "numVertical").Value})
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AddManyUsers_SavesOneUserPerLine()
         WithMainWindow(
             Sub(app)
@@ -166,6 +193,29 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
+    Public Sub Users_EditedTogether_TheirRowsShowTheNewGroup()
+        WithMainWindow(
+            Sub(app)
+                Call New BsGroupSaveAll(New Group With {.GroupName = "Front desk"}, New AllowedUserList).Execute()
+                ImportUserUI.SaveUsers("anna;Anna" & vbCrLf & "bo;Bo")
+                app.Pages.TryShowPage(UserFunctionUI.Provider)
+                Dim page As UserPage = Find(Of UserPage)(app.Pages.ActivePage, "lstUserPage")
+                page.ShowUserList()
+                Dim users As ListView = Find(Of ListView)(page, "lvwUsers")
+                For Each row As ListViewItem In users.Items
+                    row.Selected = True
+                Next
+                OnDialog(Of MultiEditUserUI)(Sub() Press(page, "btnEdit"),
+                    Sub(dlg)
+                        Check(Find(Of TreeView)(dlg, "trvGroups"), "Front desk")
+                        Find(Of TreeView)(dlg, "trvLocations").Nodes(0).Checked = True
+                        Press(dlg, "btnOK")
+                    End Sub)
+                Assert.Equal({"Front desk", "Front desk"}, users.Items.Cast(Of ListViewItem)().Select(Function(row) row.SubItems(3).Text))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Location_AddedAndEdited()
         WithMainWindow(
             Sub(app)
@@ -210,6 +260,22 @@ Public Class AdministrationTests
                 Assert.True(field.Active)
                 Assert.Equal("Department", field.Name)
                 Assert.Equal({"Sales", "IT"}, field.List.Values.Select(Function(v) v.Value))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub KioskLanguages_SaveKeepsTheTextOfAnInactiveField()
+        WithMainWindow(
+            Sub(app)
+                Dim field As UserDefinedField = app.GlobalSettings.UserDefinedFields.TextField1
+                Assert.False(field.Active)
+                app.GlobalSettings.VisitorScreenLanguage.LanguageList.Single(Function(l) l.ID = VisitorScreenLanguageSettings.LANGID_ENG).SetElementValue(field.ID, "Badge number")
+                Call New BsGlobalSettingsSave(app.GlobalSettings).Execute()
+                app.Pages.TryShowPage(VisitorScreenLanguageSettingsUI.Provider)
+                Assert.True(Assert.IsType(Of VisitorScreenLanguageSettingsUI)(app.Pages.ActivePage).SavePage())
+                Dim reload As New BsGlobalSettingsGet()
+                reload.Execute()
+                Assert.Equal("Badge number", reload.Result.VisitorScreenLanguage.LanguageList.Single(Function(l) l.ID = VisitorScreenLanguageSettings.LANGID_ENG).GetElementValue(field.ID))
             End Sub)
     End Sub
 

@@ -198,6 +198,24 @@ Public Class KioskTests
     End Sub
 
     <Fact>
+    Public Sub J3_AnIDNumberTypedWithALeadingZeroKeepsItInTheDashedMask()
+        Dim idField = _app.GlobalSettings.UserDefinedFields.VisitorIDNumberField7
+        Dim mask = idField.IdInputMaskFormat
+        idField.IdInputMaskFormat = "######-####"
+        Try
+            ' ID scan is turned on after the form opens, so that this form does not listen on
+            ' the ID scan pipe once it is closed.
+            OpenKiosk()
+            _app.LocalSettings.ActivateIDScanFunctionAtKiosk = True
+            Field(Of Control)("udfVisitorIDNumber").Text = "0501011234"
+            Assert.Equal("050101-1234", Field(Of Control)("udfVisitorIDNumber").Text)
+        Finally
+            idField.IdInputMaskFormat = mask
+            _app.LocalSettings.ActivateIDScanFunctionAtKiosk = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J8_ThePurposeTappedOnTheLogoPageIsStoredInListField1_ThePassCheckComesFirst()
         AddHost("Lotta Logo")
         Dim list1 = _app.GlobalSettings.UserDefinedFields.ListField1
@@ -321,6 +339,63 @@ Public Class KioskTests
     End Sub
 
     <Fact>
+    Public Sub J1_ASecondSubmitOfTheSameVisitorAndHostWithinTheMinuteMakesNoSecondVisit()
+        AddHost("Dora Double")
+        OpenKiosk()
+        ' Both submits fall in the same minute.
+        If Date.Now.Second >= 50 Then Threading.Thread.Sleep((61 - Date.Now.Second) * 1000)
+        SignIn("Dan Double", "Dora Double")
+        SignIn("Dan Double", "Dora Double")
+        Assert.Equal(1L, CLng(LastVisit("Dan Double", "COUNT(*)")))
+    End Sub
+
+    <Fact>
+    Public Sub J1_AHiddenHostFieldKeepsItsDefaultHostForTheNextVisitor()
+        Dim host = AddHost("Hilda Hidden")
+        _app.LocalSettings.HideHostField = True
+        _app.LocalSettings.HideHostID = CInt(host.ID.Number)
+        Try
+            OpenKiosk()
+            For Each v In {"Hugo Hidden", "Hans Hidden"}
+                Field(Of TextBox)("txtVisitorName").Text = v
+                Field(Of Control)("txtVisitorCompany").Text = "ACME"
+                Run("TryApply")
+                Assert.Equal("Hilda Hidden", LastVisit(v, "h.fullname"))
+            Next
+        Finally
+            _app.LocalSettings.HideHostField = False
+            _app.LocalSettings.HideHostID = 0
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J1_AFieldHiddenForThisKioskTakesNoSlotSoTheNextFieldGetsItsValue()
+        AddHost("Tora Text")
+        Dim fields = _app.GlobalSettings.UserDefinedFields
+        fields.TextField1.Active = True
+        fields.TextField1.Visibility = UserDefinedField.FieldVisibility.SelectedClients
+        fields.TextField1.SelectedClients.Add("another-kiosk")
+        fields.TextField2.Active = True
+        fields.FieldOrderIDList.AddRange({"T1", "T2"})
+        _app.LocalSettings.ActivateStartScreenAtKiosk = True
+        Try
+            OpenKiosk()
+            Invoke(Field(Of StartPageUI)("_startPage"), GetType(StartPageUI), "pbVisitor_Click", Nothing, EventArgs.Empty)
+            Field(Of Control)("udfValueA").Text = "Blue"
+            SignIn("Tim Text", "Tora Text")
+            Assert.Equal("Blue", LastVisit("Tim Text", "o.udftext2"))
+        Finally
+            fields.TextField1.Active = False
+            fields.TextField1.Visibility = UserDefinedField.FieldVisibility.AllClients
+            fields.TextField1.SelectedClients.Clear()
+            fields.TextField2.Active = False
+            fields.FieldOrderIDList.Remove("T1")
+            fields.FieldOrderIDList.Remove("T2")
+            _app.LocalSettings.ActivateStartScreenAtKiosk = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J5_J4_PreRegisterGivesAPinAndThePinSignsTheVisitorIn()
         AddHost("Paul Pin")
         _app.LocalSettings.ActivateGetPinCodeSecurityModule = True
@@ -384,6 +459,47 @@ Public Class KioskTests
 
         Assert.True(answered)
         Assert.Equal("PASSED", LastVisit("Sam Surveyed", "o.surveyresultbadgetext"))
+    End Sub
+
+    <Fact>
+    Public Sub J11_ASurveyWithAnIntroductionStoresOneAnswerPerQuestion()
+        AddHost("Ivan Intro")
+        OpenKiosk()
+        Dim question As New Question With {.Name = "Q1", .Text = "Helmet on?", .Index = 0, .IsActivateSignArea = False}
+        question.Choices.AddRange({"Yes", "No"})
+        question.ChoiceXml = question.ToChoiceXml()
+        question.Answers.Add("Yes")
+        question.AnswerXml = question.ToAnswerXml()
+        Call New BsQuestionSave(question).Execute()
+        Dim survey As New Survey With {.Name = "Site", .IntroductionText = "Welcome to the site", .Status = SurveyStatus.Active.ToString(), .LanguageID = Field(Of VisitorLanguage)("_language").ID, .CorrectTextBadge = "PASSED", .FailureTextBadge = "FAILED"}
+        Call New BsSurveySave(survey).Execute()
+        Call New BsSurveyLocationSave(New SurveyLocation With {.SurveyId = survey.ID.Number, .LocationId = _app.LocalSettings.LocationId}).Execute()
+        Call New BsSurveyQuestionSave(New SurveyQuestion With {.SurveyId = survey.ID.Number, .QuestionId = question.ID.Number, .QuestionOrder = 1}).Execute()
+        Run("UpdateSurveyCacheList")
+
+        ' The visitor taps Start on the introduction, then Yes.
+        Dim visitor As New Timer With {.Interval = 300}
+        AddHandler visitor.Tick, Sub()
+                                     For Each dlg In Application.OpenForms.OfType(Of SurveyUI)().ToList()
+                                         Dim start = Member(Of PictureBox)(dlg, "pbNext")
+                                         Dim yes = FindAll(dlg).OfType(Of Button)().FirstOrDefault(Function(b) b.Visible AndAlso b.Text = "Yes")
+                                         If start.Visible AndAlso "START".Equals(start.Tag) Then
+                                             Invoke(dlg, GetType(SurveyUI), "pbNext_Click", start, EventArgs.Empty)
+                                         ElseIf yes IsNot Nothing Then
+                                             yes.PerformClick()
+                                         End If
+                                     Next
+                                 End Sub
+        visitor.Start()
+        Try
+            SignIn("Ines Intro", "Ivan Intro")
+        Finally
+            visitor.Stop()
+            Call New BsSurveyDelete(survey).Execute()
+        End Try
+
+        Assert.Equal("PASSED", LastVisit("Ines Intro", "o.surveyresultbadgetext"))
+        Assert.Equal(1L, CLng(LastVisit("Ines Intro", "(SELECT count(*) FROM visitorsurveyhistory h WHERE h.visitoccasionid = o.id)")))
     End Sub
 
     Private Shared Iterator Function FindAll(ByVal parent As Control) As IEnumerable(Of Control)
@@ -499,6 +615,34 @@ Public Class KioskTests
     End Sub
 
     <Fact>
+    Public Sub J17_J18_WithSelectEmployeeOnTooTheStaffClocksByNumberAndMyLogsShowTheTime()
+        AddHost("Nils Number", "S-27")
+        Dim selectEmployee = _app.LocalSettings.StaffSignInFromSelectEmployee
+        _app.LocalSettings.ActivateStaffModule = True
+        _app.LocalSettings.StaffSignInFromEmployeeNumber = True
+        _app.LocalSettings.StaffSignInFromSelectEmployee = True
+        Try
+            OpenKiosk()
+            Dim page = Field(Of StaffClockUI)("_staffClockPage")
+            For Each action In {"btnCheckIn_Click", "btnCheckOut_Click", "btnDetails_Click"}
+                Run("ShowStaffPage", False)
+                Assert.True(page.Visible)
+                Member(Of TextBox)(page, "txtEmployeeNo").Text = "S-27"
+                Invoke(page, GetType(StaffClockUI), action, Nothing, EventArgs.Empty)
+            Next
+            Dim details = Member(Of StaffDetailsUI)(page, "_staffDetailsPage")
+            Invoke(details, GetType(StaffDetailsUI), "btnMyLogsHistory_Click", Nothing, EventArgs.Empty)
+            Dim rows = Member(Of Control)(details, "pnlStaffLogList").Controls.OfType(Of StaffLogTemplate)()
+            ' Clocked out within the minute: no hours, no minutes.
+            Assert.Equal({"0:00"}, rows.Select(Function(r) Member(Of Label)(r, "lblDuration").Text))
+        Finally
+            _app.LocalSettings.ActivateStaffModule = False
+            _app.LocalSettings.StaffSignInFromEmployeeNumber = False
+            _app.LocalSettings.StaffSignInFromSelectEmployee = selectEmployee
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub J18_MyLogsHistoryListsTheStaffMembersOwnClockIns()
         AddHost("Mia Mine", "S-18")
         AddHost("Otto Other", "S-19")
@@ -579,6 +723,30 @@ Public Class KioskTests
         Assert.Equal(2, sent.Length)
         Assert.Contains("0702222222", sent(1))
         Assert.Contains("0709999999", sent(1))
+    End Sub
+
+    <Fact>
+    Public Sub J22_HelpKeepsTheKioskRunningWhenTheCloudApiCannotBeReached()
+        ' Nobody listens at the cloud address, so the send fails.
+        Dim tran = _provider.BeginNoTransaction()
+        Call New Alnovik.Provider.GenericSql.SqlTransactionCommand(tran, _provider, "UPDATE xmlconfigdata SET configdata = 'http://127.0.0.1:8131' WHERE configkey = 'apiURL'").ExecuteNonQuery()
+        tran.Finish()
+        Dim screen = _app.GlobalSettings.LocationVisitorScreen.First(Function(l) l.LocationID = _app.LocalSettings.LocationId)
+        screen.IsShowHelpMessageAtKiosk = True
+        screen.ActivateHelpSms = True
+        screen.ActivateHelpSmsReceiverMobileNo = "0709999999"
+        screen.ActivateHelpSmsReceiverMessage = "Visitor at the kiosk needs help"
+        Try
+            OpenKiosk()
+            Run("btnHelpMessage_Click", Nothing, EventArgs.Empty)
+            ' The send runs on a worker thread, where an exception ends the kiosk; the test host
+            ' lets such exceptions pass, so the worker's body is run here.
+            Dim failure = Record.Exception(Sub() Invoke(Field(Of MessageDialogUI)("_HelpMessagePage"), GetType(MessageDialogUI), "SendSms"))
+            Assert.Null(failure)
+        Finally
+            screen.IsShowHelpMessageAtKiosk = False
+            screen.ActivateHelpSms = False
+        End Try
     End Sub
 
     <Fact>
