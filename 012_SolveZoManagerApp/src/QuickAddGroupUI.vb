@@ -462,8 +462,6 @@ Public Class QuickAddGroupUI
             For Each act As SolveZo.BusinessObjects.AccessGroupRightsList In rco.AccessGroupRightsList
                 Me.cmbAccessGroupVisitor.Items.Add(act)
             Next
-        End If
-        If rco.AccessGroupRightsList IsNot Nothing Then
             For Each act As SolveZo.BusinessObjects.AccessGroupRightsList In rco.AccessGroupRightsList
                 ' The globally configured visitor access group is preselected by Id.
                 If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupOfVisitor IsNot Nothing AndAlso act.Id = ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupOfVisitor.Id Then

@@ -15,13 +15,6 @@ Public Class SingleSelectQuestionTypeUI
 
     Private question As New Question
 
-    ' Designer values of the stretch, size and sign-area controls, taken on the first clear.
-    Private defaultsSaved As Boolean
-    Private defaultStretchText As Boolean
-    Private defaultHorizontal As Decimal
-    Private defaultVertical As Decimal
-    Private defaultActivateSignArea As Boolean
-
     Public Shared Provider As New GenericSingletonPageProvider(Of SingleSelectQuestionTypeUI)
 
 
@@ -118,17 +111,11 @@ Public Class SingleSelectQuestionTypeUI
         Me.cbAnswer.Items.Clear()
         Me.errorProvider.Clear()
 
-        If Not Me.defaultsSaved Then
-            Me.defaultStretchText = Me.chkStretchText.Checked
-            Me.defaultHorizontal = Me.numHorizontal.Value
-            Me.defaultVertical = Me.numVertical.Value
-            Me.defaultActivateSignArea = Me.chkActivateSignArea.Checked
-            Me.defaultsSaved = True
-        End If
-        Me.chkStretchText.Checked = Me.defaultStretchText
-        Me.numHorizontal.Value = Me.defaultHorizontal
-        Me.numVertical.Value = Me.defaultVertical
-        Me.chkActivateSignArea.Checked = Me.defaultActivateSignArea
+        ' The designer values of the stretch, size and sign-area controls.
+        Me.chkStretchText.Checked = False
+        Me.numHorizontal.Value = 60
+        Me.numVertical.Value = 60
+        Me.chkActivateSignArea.Checked = False
 
     End Sub
 

@@ -139,12 +139,7 @@ Public Class SqlCloudMessageServices
                               WHERE VisitOccasionID = {0}", visitOccasionID)
 
 		Dim filterSentFrom As Boolean = sentFrom <> "all" AndAlso Not String.IsNullOrWhiteSpace(sentFrom)
-		If filterSentFrom Then
-			selectSql = String.Format("{0} AND SentFrom = @SentFrom", selectSql)
-		End If
-		selectSql = String.Format("{0};", selectSql)
-
-		Dim cmd As New SqlTransactionCommand(tran, _provider, selectSql)
+		Dim cmd As New SqlTransactionCommand(tran, _provider, selectSql & If(filterSentFrom, " AND SentFrom = @SentFrom;", ";"))
 		If filterSentFrom Then
 			cmd.AddNamedParameter(FIELD_SENTFROM, sentFrom)
 		End If
