@@ -1,4 +1,4 @@
-// A stand-in for the HR time-stamping web API that 008 caltenoAppService imports staff attendance from,
+// A stand-in for the HR time-stamping web API that Solvezo.caltenoAppService imports staff attendance from,
 // because that service can't be had here. It serves, on this machine only, the users and time rows
 // kept in a JSON data file: { "Authorization": "...", "Users": [ {Id, CardBadgeId, Active, Employee:{...}} ],
 // "TimeRows": { "<Id>": [ {FromTime, TomTime} ] } }. A user without Active counts as active. A time row
