@@ -14,21 +14,21 @@ Partial Public Class VisitorBaseUI
 #End Region
 
 #Region "properties"
- ' Declared WithEvents in VisitorBaseUI.2.vb/.vb: Private Property _engKeyboard As TouchKeyboard
- ' Declared WithEvents in VisitorBaseUI.2.vb/.vb: Private Property _sweKeyboard As TouchKeyboard
- ' Declared WithEvents in VisitorBaseUI.2.vb/.vb: Private Property _numKeyboard As TouchKeyboard
- ' Declared WithEvents in VisitorBaseUI.2.vb/.vb: Private Property _norwayKeyboard As TouchKeyboard
- ' Declared WithEvents in VisitorBaseUI.2.vb/.vb: Private Property _denmarkKeyboard As TouchKeyboard
- ' Declared WithEvents in VisitorBaseUI.2.vb/.vb: Private Property _germanyKeyboard As TouchKeyboard
- ' Declared WithEvents in VisitorBaseUI.2.vb/.vb: Private Property _austriaKeyboard As TouchKeyboard
- ' Declared WithEvents in VisitorBaseUI.2.vb/.vb: Private Property _polishKeyboard As TouchKeyboard
- ' Declared WithEvents in VisitorBaseUI.2.vb/.vb: Private Property _finnishKeyboard As TouchKeyboard
- ' Declared WithEvents in VisitorBaseUI.2.vb/.vb: Private Property _estoniaKeyboard As TouchKeyboard
- ' Declared WithEvents in VisitorBaseUI.2.vb/.vb: Private Property _latvianKeyboard As TouchKeyboard
- ' Declared WithEvents in VisitorBaseUI.2.vb/.vb: Private Property _italianKeyboard As TouchKeyboard
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb/.vb: Private Property _engKeyboard As TouchKeyboard
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb/.vb: Private Property _sweKeyboard As TouchKeyboard
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb/.vb: Private Property _numKeyboard As TouchKeyboard
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb/.vb: Private Property _norwayKeyboard As TouchKeyboard
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb/.vb: Private Property _denmarkKeyboard As TouchKeyboard
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb/.vb: Private Property _germanyKeyboard As TouchKeyboard
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb/.vb: Private Property _austriaKeyboard As TouchKeyboard
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb/.vb: Private Property _polishKeyboard As TouchKeyboard
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb/.vb: Private Property _finnishKeyboard As TouchKeyboard
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb/.vb: Private Property _estoniaKeyboard As TouchKeyboard
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb/.vb: Private Property _latvianKeyboard As TouchKeyboard
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb/.vb: Private Property _italianKeyboard As TouchKeyboard
 
- ' Declared WithEvents in VisitorBaseUI.2.vb: Private Property _startPage As StartPageUI
- ' Declared WithEvents in VisitorBaseUI.2.vb: Private Property _staffClockPage As StaffClockUI
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb: Private Property _startPage As StartPageUI
+ ' Declared WithEvents in VisitorBaseUI.CacheLists.vb: Private Property _staffClockPage As StaffClockUI
 
 #End Region
 

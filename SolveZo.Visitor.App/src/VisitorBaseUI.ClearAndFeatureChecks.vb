@@ -11,9 +11,9 @@ Partial Public Class VisitorBaseUI
     Inherits System.Windows.Forms.Form
     Implements CheckInCommand.ICheckinUI
 
-    ' Declared WithEvents in VisitorBaseUI.2.vb: Private Property _signoutPage As SignoutUI
+    ' Declared WithEvents in VisitorBaseUI.CacheLists.vb: Private Property _signoutPage As SignoutUI
 
-    ' Declared WithEvents in VisitorBaseUI.2.vb: Private Property _appSurveyUI As SurveyUI
+    ' Declared WithEvents in VisitorBaseUI.CacheLists.vb: Private Property _appSurveyUI As SurveyUI
 
     'fingerprint
 
