@@ -1,5 +1,0 @@
-Imports SolveZo.BusinessObjects
-Imports Alnovik.BusinessServices
-
-Partial Public Interface IVisitOccasionServices
-End Interface
