@@ -177,23 +177,23 @@ Public Class VisitorTotalHoursCalculation
             ' to at least two digits and widens as needed.
             If ShowDays Then
                 'Setting the tsDays
-                tsDays = Format(CType(TS.Days, Integer), "#########00")
+                tsDays = Format(TS.Days, "#########00")
                 'Setting the tsHours
-                tsHours = Format(CType(TS.Hours, Integer), "00")
+                tsHours = Format(TS.Hours, "00")
                 'Setting the tsMinutes
-                tsMinutes = Format(CType(TS.Minutes, Integer), "00")
+                tsMinutes = Format(TS.Minutes, "00")
                 'Setting the tsSeconds
-                tsSeconds = Format(CType(TS.Seconds, Integer), "00")
+                tsSeconds = Format(TS.Seconds, "00")
                 'completing the conversion string
                 m_date = tsDays & ":" & tsHours & ":" & tsMinutes & ":" & tsSeconds
             Else
 
                 ' added to hours the days
-                tsHours = Format(CType(TS.Days * 24 + TS.Hours, Integer), "#########00")
+                tsHours = Format(TS.Days * 24 + TS.Hours, "#########00")
                 'Setting the tsMinutes
-                tsMinutes = Format(CType(TS.Minutes, Integer), "00")
+                tsMinutes = Format(TS.Minutes, "00")
                 'Setting the tsSeconds
-                tsSeconds = Format(CType(TS.Seconds, Integer), "00")
+                tsSeconds = Format(TS.Seconds, "00")
 
                 'completing the conversion string
                 m_date = tsHours & ":" & tsMinutes & ":" & tsSeconds
