@@ -91,20 +91,20 @@ Public Class TimeReportExcelSheetViewRender
     Public Sub DrawPart(ByVal excelSheet As WorkBook, ByVal list As List(Of VisitOccasion), ByVal savePath As String)
 
         Dim strTotal As String
-        Dim Stringcompare As String
-        Dim hostStringcompare As String
+        Dim previousName As String
+        Dim previousHostName As String
         With VisitorTimeReportApplication.Singleton.Resources.Strings
             ' "&H0" converts to 0, so an empty list saves and opens a heading-only file.
             If list.Count <> "&H0" Then
                 ' Seeded with the first visitor so the first row takes the same-visitor branch.
-                Dim strCompare As Integer = CInt(list(0).Visitor.ID.Number)
+                Dim previousId As Integer = CInt(list(0).Visitor.ID.Number)
                 strTotal = String.Empty
-                Stringcompare = String.Empty
-                hostStringcompare = String.Empty
+                previousName = String.Empty
+                previousHostName = String.Empty
                 row = 1
                 For Each visitor As VisitOccasion In list
-                    If strCompare = visitor.Visitor.ID.Number Then
-                        If visitor.Visitor.FullName <> Stringcompare Then
+                    If previousId = visitor.Visitor.ID.Number Then
+                        If visitor.Visitor.FullName <> previousName Then
                             excelSheet.setText(row, column, visitor.Visitor.FullName)
                             excelSheet.setText(row, column + 1, visitor.Visitor.Company)
                             excelSheet.setText(row, column + 2, visitor.Host.FullName)
@@ -114,7 +114,7 @@ Public Class TimeReportExcelSheetViewRender
                         Else
                             ' Within one visitor, consecutive visits to the same host leave the
                             ' host column blank.
-                            If visitor.Host.FullName <> hostStringcompare Then
+                            If visitor.Host.FullName <> previousHostName Then
                                 excelSheet.setText(row, column + 2, visitor.Host.FullName)
                                 excelSheet.setText(row, column + 3, visitor.LoginTime.ToFormatString(True))
                                 excelSheet.setText(row, column + 4, visitor.LogoutTime.ToFormatString(True))
@@ -125,14 +125,14 @@ Public Class TimeReportExcelSheetViewRender
                                 excelSheet.setText(row, column + 5, visitor.VisitorHoursPerVisit)
                             End If
                         End If
-                        strCompare = CInt(visitor.Visitor.ID.Number)
+                        previousId = CInt(visitor.Visitor.ID.Number)
                         strTotal = visitor.VisitorTotalHours
-                        Stringcompare = visitor.Visitor.FullName
-                        hostStringcompare = visitor.Host.FullName
+                        previousName = visitor.Visitor.FullName
+                        previousHostName = visitor.Host.FullName
                     Else
                         ' A new visitor closes the previous block. Its sum goes on this row, one
                         ' row is left blank, and the new visitor starts two rows down.
-                        excelSheet.setText(row, column + 4, .VisitorTimeReport_sumFor + Stringcompare)
+                        excelSheet.setText(row, column + 4, .VisitorTimeReport_sumFor + previousName)
                         excelSheet.setText(row, column + 5, strTotal)
                         row = row + 2
                         excelSheet.setText(row, column, visitor.Visitor.FullName)
@@ -143,9 +143,9 @@ Public Class TimeReportExcelSheetViewRender
                         excelSheet.setText(row, column + 5, visitor.VisitorHoursPerVisit)
                         ' A visitor with a single visit keeps this per-visit time as the sum.
                         strTotal = visitor.VisitorHoursPerVisit
-                        Stringcompare = visitor.Visitor.FullName
-                        hostStringcompare = visitor.Host.FullName
-                        strCompare = CInt(visitor.Visitor.ID.Number)
+                        previousName = visitor.Visitor.FullName
+                        previousHostName = visitor.Host.FullName
+                        previousId = CInt(visitor.Visitor.ID.Number)
                     End If
 
                     row = row + 1
@@ -154,7 +154,7 @@ Public Class TimeReportExcelSheetViewRender
                     excelSheet.write(savePath)
                 Next
 
-                excelSheet.setText(row, column + 4, .VisitorTimeReport_sumFor + Stringcompare)
+                excelSheet.setText(row, column + 4, .VisitorTimeReport_sumFor + previousName)
                 excelSheet.setText(row, column + 5, strTotal)
 
                 ' The grand total is optional; an empty or Nothing value skips the row.

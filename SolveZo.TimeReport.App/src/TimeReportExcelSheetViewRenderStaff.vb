@@ -102,22 +102,22 @@ Public Class TimeReportExcelSheetViewRenderStaff
     Public Sub DrawPart(ByVal excelSheet As WorkBook, ByVal list As List(Of VisitOccasion), ByVal savePath As String)
 
         Dim strTotal As String
-        Dim Stringcompare As String
+        Dim previousName As String
         With VisitorTimeReportApplication.Singleton.Resources.Strings
             ' "&H0" converts to the number 0, so this branch runs only when the list has entries.
             ' An empty list still saves and opens a file with just the heading.
             If list.Count <> "&H0" Then
                 ' Seeded with the first host so the first visit takes the same-host branch instead
                 ' of writing a sum row for no host.
-                Dim strCompare As Integer = CInt(list(0).Host.ID.Number)
+                Dim previousId As Integer = CInt(list(0).Host.ID.Number)
                 strTotal = String.Empty
-                Stringcompare = String.Empty
+                previousName = String.Empty
                 row = 1
                 For Each visitor As VisitOccasion In list
-                    If strCompare = visitor.Host.ID.Number Then
+                    If previousId = visitor.Host.ID.Number Then
                         ' The host name is written only on the first row of a group, so later rows
                         ' of the same host leave column A empty.
-                        If visitor.Host.FullName <> Stringcompare Then
+                        If visitor.Host.FullName <> previousName Then
                             excelSheet.setText(row, column + 0, visitor.Host.FullName)
                             excelSheet.setText(row, column + 1, visitor.LoginTime.ToFormatString(True))
                             excelSheet.setText(row, column + 2, visitor.LogoutTime.ToFormatString(True))
@@ -127,16 +127,16 @@ Public Class TimeReportExcelSheetViewRenderStaff
                             excelSheet.setText(row, column + 2, visitor.LogoutTime.ToFormatString(True))
                             excelSheet.setText(row, column + 3, visitor.VisitorHoursPerVisit)
                         End If
-                        strCompare = CInt(visitor.Host.ID.Number)
+                        previousId = CInt(visitor.Host.ID.Number)
                         ' The last visit of a group carries the running total set by
                         ' HostTotalHoursCalculation, so this ends up holding the host's full
                         ' total.
                         strTotal = visitor.VisitorTotalHours
-                        Stringcompare = visitor.Host.FullName
+                        previousName = visitor.Host.FullName
                     Else
                         ' A new host closes the previous group. Its sum goes in columns C and D on
                         ' this row, one row is left blank, and the new host starts two rows down.
-                        excelSheet.setText(row, column + 2, .VisitorTimeReport_sumFor + Stringcompare)
+                        excelSheet.setText(row, column + 2, .VisitorTimeReport_sumFor + previousName)
                         excelSheet.setText(row, column + 3, strTotal)
                         row = row + 2
                         excelSheet.setText(row, column + 0, visitor.Host.FullName)
@@ -146,8 +146,8 @@ Public Class TimeReportExcelSheetViewRenderStaff
                         ' Seeds the total with this visit's own time, which stands if the host has
                         ' only this one visit.
                         strTotal = visitor.VisitorHoursPerVisit
-                        Stringcompare = visitor.Host.FullName
-                        strCompare = CInt(visitor.Host.ID.Number)
+                        previousName = visitor.Host.FullName
+                        previousId = CInt(visitor.Host.ID.Number)
                     End If
 
                     row = row + 1
@@ -157,7 +157,7 @@ Public Class TimeReportExcelSheetViewRenderStaff
                 Next
 
                 ' Closes the last group, since the loop never sees a host change after it.
-                excelSheet.setText(row, column + 2, .VisitorTimeReport_sumFor + Stringcompare)
+                excelSheet.setText(row, column + 2, .VisitorTimeReport_sumFor + previousName)
                 excelSheet.setText(row, column + 3, strTotal)
                 excelSheet.write(savePath)
                 Process.Start(savePath)
@@ -174,30 +174,30 @@ Public Class TimeReportExcelSheetViewRenderStaff
     ''' </summary>
     Public Sub DrawPartSummary(ByVal excelSheet As WorkBook, ByVal list As List(Of VisitOccasion), ByVal savePath As String)
         Dim strTotal As String
-        Dim Stringcompare As String
+        Dim previousName As String
 
-        Dim strCompare As Integer
+        Dim previousId As Integer
 
         With VisitorTimeReportApplication.Singleton.Resources.Strings
 
-            Dim arrayList As New List(Of Host)
+            Dim hosts As New List(Of Host)
 
             ' Distinct hosts by ID number, in order of first appearance. This order sets the row
             ' order.
             For Each occation As VisitOccasion In list
                 Dim aValue As VisitOccasion = occation
-                If arrayList.Exists(Function(a As Host) a.ID.Number = aValue.Host.ID.Number) = False Then
-                    arrayList.Add(aValue.Host)
+                If hosts.Exists(Function(a As Host) a.ID.Number = aValue.Host.ID.Number) = False Then
+                    hosts.Add(aValue.Host)
                 End If
             Next
 
             '(2) Loop in each cell
             If list.Count <> "&H0" Then
-                strCompare = CInt(list(0).Host.ID.Number)
+                previousId = CInt(list(0).Host.ID.Number)
                 strTotal = String.Empty
-                Stringcompare = String.Empty
+                previousName = String.Empty
                 row = 1
-                For Each hostItem As Host In arrayList
+                For Each hostItem As Host In hosts
                     Dim aHost As Host = hostItem
 
                     Dim query = From aVisitOcc In list Where aVisitOcc.Host.ID.Number = aHost.ID.Number

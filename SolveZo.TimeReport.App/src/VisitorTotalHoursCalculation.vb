@@ -159,7 +159,7 @@ Public Class VisitorTotalHoursCalculation
     ' /*== format hours in string HH:MM:SS ==*/
     ' /*=====================================*/
     Function ConvertSecsToString(ByVal TotalSeconds As Double, ByVal ShowDays As Boolean) As String
-        Dim m_date As String = String.Empty
+        Dim retString As String = String.Empty
 
         ' Negative input and NaN fail this test and return "N/A".
         If (TotalSeconds >= &H0 And TotalSeconds <= Double.MaxValue) Then
@@ -185,7 +185,7 @@ Public Class VisitorTotalHoursCalculation
                 'Setting the tsSeconds
                 tsSeconds = Format(TS.Seconds, "00")
                 'completing the conversion string
-                m_date = tsDays & ":" & tsHours & ":" & tsMinutes & ":" & tsSeconds
+                retString = tsDays & ":" & tsHours & ":" & tsMinutes & ":" & tsSeconds
             Else
 
                 ' added to hours the days
@@ -196,18 +196,18 @@ Public Class VisitorTotalHoursCalculation
                 tsSeconds = Format(TS.Seconds, "00")
 
                 'completing the conversion string
-                m_date = tsHours & ":" & tsMinutes & ":" & tsSeconds
+                retString = tsHours & ":" & tsMinutes & ":" & tsSeconds
 
             End If
 
         Else
 
-            m_date = "N/A"
+            retString = "N/A"
 
         End If
 
         'return the string value
-        Return m_date
+        Return retString
     End Function
 
 
