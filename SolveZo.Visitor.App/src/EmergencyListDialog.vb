@@ -13,7 +13,7 @@ Public Class EmergencyListDialog
     Private _printerName As String = String.Empty
 
     Private _textPageClose As String = String.Empty
-    Private _textPrintingEmergencyReportntingReport As String = String.Empty
+    Private _textPrintingEmergencyReport As String = String.Empty
     Private _textPrintingCopyReport As String = String.Empty
 
     Public Sub New()
@@ -37,7 +37,7 @@ Public Class EmergencyListDialog
             ' starts, so it appears over the list once the modal dialog is showing. Clearing the
             ' printer name afterwards means it is shown only once.
             If _tick = 2 Then
-                MessageBox.Show(_textPrintingEmergencyReportntingReport & _printerName, "SolveZo Emergency", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                MessageBox.Show(_textPrintingEmergencyReport & _printerName, "SolveZo Emergency", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 _printerName = String.Empty
             End If
         End If
@@ -91,7 +91,7 @@ Public Class EmergencyListDialog
 
         _textPageClose = VisitorApplication.Singleton.Resources.Strings.EmergencyListDialog_pageClose
         _textPrintingCopyReport = VisitorApplication.Singleton.Resources.Strings.EmergencyListDialog_msgPrintingCopy
-        _textPrintingEmergencyReportntingReport = VisitorApplication.Singleton.Resources.Strings.EmergencyListDialog_msgPrintingEmergency
+        _textPrintingEmergencyReport = VisitorApplication.Singleton.Resources.Strings.EmergencyListDialog_msgPrintingEmergency
 
         btnExit.Text = lang.GetElementValue("EmergencyListExit")
         btnPrintCopy.Text = lang.GetElementValue("EmergencyListPrintACopy")

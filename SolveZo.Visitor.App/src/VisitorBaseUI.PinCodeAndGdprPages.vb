@@ -29,10 +29,10 @@ Partial Public Class VisitorBaseUI
         ' Tickets are counted only while the visit queue module is fully configured. With no
         ' queue address the helper is never restarted.
         If _localSettings.ActivateQueueModule AndAlso _localSettings.ActivateVisitQueueModule AndAlso _localSettings.VisitQueueAddress <> String.Empty Then
-            _tikcetcount += 1
+            _ticketCount += 1
             ' After every 100 closed tickets, the print helper process is killed and started
             ' again from its registered startup command.
-            If _tikcetcount >= 100 Then
+            If _ticketCount >= 100 Then
                 Try
                     For Each oItem As Process In System.Diagnostics.Process.GetProcesses()
                         If (oItem.ProcessName.StartsWith("SilentPrintApp")) Then
@@ -54,7 +54,7 @@ Partial Public Class VisitorBaseUI
                 ' Gives the restarted helper a second before the screen moves on. This blocks
                 ' the UI thread.
                 Thread.Sleep(1000)
-                _tikcetcount = 0
+                _ticketCount = 0
             End If
         End If
         For Each ctl As Control In pnlBack.Controls

@@ -130,7 +130,7 @@ Partial Public Class VisitorBaseUI
     Private _couriermodewithpin As Boolean
 
     ' Check for SolveZo 4.1
-    Private _tikcetcount As Long
+    Private _ticketCount As Long
 
     Private _IsUdfValidate As Boolean
 
