@@ -233,13 +233,13 @@ Public Class CovidPassCheckUI
         Dim transparency As Integer = 125
         ' The setting is read as a packed ARGB value. Its alpha is then replaced by 125, so the
         ' fill is about half transparent.
-        Dim copnt As Color = Color.FromArgb(_localSettings.CovisPassPageBackColor)
+        Dim fillColor As Color = Color.FromArgb(_localSettings.CovisPassPageBackColor)
         Dim rc As Rectangle = Me.ClientRectangle
         ' The fill is inset by 1 pixel on each side so the rounded edge is not clipped at the
         ' control bounds.
         rc.X += 1 : rc.Y += 1 : rc.Width -= 2 : rc.Height -= 2
         Using gp As GraphicsPath = GetPath(rc, borderradius)
-            Using br As New SolidBrush(Color.FromArgb(transparency, copnt))
+            Using br As New SolidBrush(Color.FromArgb(transparency, fillColor))
                 e.Graphics.FillPath(br, gp)
             End Using
         End Using

@@ -250,8 +250,8 @@ Public Class StaffClockUI
 
             ' Label rows scale, for example 21 × 1.5 = 31.5, which rounds to 32. Field rows stay a
             ' fixed 40px. TableLayoutPanel1 must already have at least 14 row styles.
-            Dim from As Integer = CInt(21 * windowsSizeFactor)
-            Dim too As Integer = 40
+            Dim labelRowHeight As Integer = CInt(21 * windowsSizeFactor)
+            Dim fieldRowHeight As Integer = 40
 
             Helper.SetControlSize(.pnlStaffLogHeader, _windowsSizeFactor)
             Helper.SetControlSize(.MyLogsTemplateHeader, _windowsSizeFactor)
@@ -259,21 +259,21 @@ Public Class StaffClockUI
             .pnlStaffLogList.Height = .pnlMyLogsHistory.Height - .pnlStaffLogHeader.Bottom - 4
 
             .MyLogsTemplateHeader.SetForeColor(Color.Black)
-            .TableLayoutPanel1.RowStyles(0) = New RowStyle(SizeType.Absolute, from)
-            .TableLayoutPanel1.RowStyles(1) = New RowStyle(SizeType.Absolute, too)
-            .TableLayoutPanel1.RowStyles(2) = New RowStyle(SizeType.Absolute, from)
-            .TableLayoutPanel1.RowStyles(3) = New RowStyle(SizeType.Absolute, too)
-            .TableLayoutPanel1.RowStyles(4) = New RowStyle(SizeType.Absolute, from)
-            .TableLayoutPanel1.RowStyles(5) = New RowStyle(SizeType.Absolute, too)
-            .TableLayoutPanel1.RowStyles(6) = New RowStyle(SizeType.Absolute, from)
-            .TableLayoutPanel1.RowStyles(7) = New RowStyle(SizeType.Absolute, too)
-            .TableLayoutPanel1.RowStyles(8) = New RowStyle(SizeType.Absolute, from)
+            .TableLayoutPanel1.RowStyles(0) = New RowStyle(SizeType.Absolute, labelRowHeight)
+            .TableLayoutPanel1.RowStyles(1) = New RowStyle(SizeType.Absolute, fieldRowHeight)
+            .TableLayoutPanel1.RowStyles(2) = New RowStyle(SizeType.Absolute, labelRowHeight)
+            .TableLayoutPanel1.RowStyles(3) = New RowStyle(SizeType.Absolute, fieldRowHeight)
+            .TableLayoutPanel1.RowStyles(4) = New RowStyle(SizeType.Absolute, labelRowHeight)
+            .TableLayoutPanel1.RowStyles(5) = New RowStyle(SizeType.Absolute, fieldRowHeight)
+            .TableLayoutPanel1.RowStyles(6) = New RowStyle(SizeType.Absolute, labelRowHeight)
+            .TableLayoutPanel1.RowStyles(7) = New RowStyle(SizeType.Absolute, fieldRowHeight)
+            .TableLayoutPanel1.RowStyles(8) = New RowStyle(SizeType.Absolute, labelRowHeight)
             ' This field row gets an extra 20px, making it 60.
-            .TableLayoutPanel1.RowStyles(9) = New RowStyle(SizeType.Absolute, too + 20)
-            .TableLayoutPanel1.RowStyles(10) = New RowStyle(SizeType.Absolute, from)
-            .TableLayoutPanel1.RowStyles(11) = New RowStyle(SizeType.Absolute, too)
-            .TableLayoutPanel1.RowStyles(12) = New RowStyle(SizeType.Absolute, from)
-            .TableLayoutPanel1.RowStyles(13) = New RowStyle(SizeType.Absolute, too)
+            .TableLayoutPanel1.RowStyles(9) = New RowStyle(SizeType.Absolute, fieldRowHeight + 20)
+            .TableLayoutPanel1.RowStyles(10) = New RowStyle(SizeType.Absolute, labelRowHeight)
+            .TableLayoutPanel1.RowStyles(11) = New RowStyle(SizeType.Absolute, fieldRowHeight)
+            .TableLayoutPanel1.RowStyles(12) = New RowStyle(SizeType.Absolute, labelRowHeight)
+            .TableLayoutPanel1.RowStyles(13) = New RowStyle(SizeType.Absolute, fieldRowHeight)
         End With
     End Sub
 

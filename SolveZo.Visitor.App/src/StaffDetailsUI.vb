@@ -184,13 +184,13 @@ Public Class StaffDetailsUI
     End Sub
 
     Private Sub SendToPipeServer(ByVal hostid As Long)
-        Dim _to As String = String.Empty
+        Dim message As String = String.Empty
         ' The message carries this control's listener pipe name and the host id, e.g.
         ' "server:SolveZo_Pipe_Manager_Server_Kiosk_<guid>,hostid:42", so the tray helper knows
         ' which host is active and which pipe to answer on.
-        _to = String.Format("server:{0},hostid:{1}", _listenServer, hostid.ToString)
+        message = String.Format("server:{0},hostid:{1}", _listenServer, hostid.ToString)
         Dim pipeManager As New NamedPipeManager
-        pipeManager.Send(_to, "SolveZo_Pipe_Tray_Server", 1000)
+        pipeManager.Send(message, "SolveZo_Pipe_Tray_Server", 1000)
     End Sub
 
     Private Sub ClosePipeManager()

@@ -181,8 +181,8 @@ Partial Public Class VisitorBaseUI
                                     _rcocardidentitynum = rco.rcocardidentitynum
                                     _isrcovirtualcard = False
                                     If _rcopinnumber = String.Empty Then
-                                        Dim to1 As New VisitorNotLoggedInUI()
-                                        to1.Show(_language.GetElementValue("You are not logged in!"), 5)
+                                        Dim notLoggedInUI As New VisitorNotLoggedInUI()
+                                        notLoggedInUI.Show(_language.GetElementValue("You are not logged in!"), 5)
                                         ClearUI(Not Me.chkMultiLogin.Checked, True, False)
                                         Exit Sub
                                     End If
@@ -192,8 +192,8 @@ Partial Public Class VisitorBaseUI
 
                             ' Refusing consent aborts before any photo or survey is taken.
                             If Not ShowGDPRWIthConsent() Then
-                                Dim [to] As New VisitorNotLoggedInUI
-                                [to].Show(_language.GetElementValue("You are not logged in!"), 5)
+                                Dim notLoggedInUI As New VisitorNotLoggedInUI
+                                notLoggedInUI.Show(_language.GetElementValue("You are not logged in!"), 5)
                                 ClearUI(Not Me.chkMultiLogin.Checked, True, False)
                                 Exit Sub
                             End If

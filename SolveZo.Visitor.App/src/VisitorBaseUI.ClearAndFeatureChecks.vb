@@ -315,14 +315,14 @@ Partial Public Class VisitorBaseUI
                     _appSurveyUI.InitDialog(_language, tmpSurvey, questionList.Count)
                     _appSurveyUI.VisitorName = txtVisitorName.Text
                     _isSurveyVisible = True
-                    Dim dig As DialogResult = _appSurveyUI.ShowDialog()
+                    Dim surveyResult As DialogResult = _appSurveyUI.ShowDialog()
                     ' ShowDialog blocks until the survey closes, so the flag is True for exactly
                     ' as long as the survey is on screen.
                     _isSurveyVisible = False
                     ' Signature and answers are taken even when the survey is cancelled.
                     _signatureImage = _appSurveyUI.SignatureImage
                     userAnswerList = _appSurveyUI._userAnswerList
-                    If dig = Windows.Forms.DialogResult.Cancel Then Return False
+                    If surveyResult = Windows.Forms.DialogResult.Cancel Then Return False
                 End If
             End If
             ' Also reached when no survey fits this language and location, so a missing survey

@@ -24,8 +24,8 @@ Partial Public Class VisitorBaseUI
                 Case SolveZoLocalSettings.EmergencyListDialogOptions.ShowDialogAtPressEmergencyKey, SolveZoLocalSettings.EmergencyListDialogOptions.ShowDialogAtStartup
                     Dim emergencyListDialog As New EmergencyListDialog
                     emergencyListDialog.BringToFront()
-                    Dim langeges As SolveZoLocalUserSettings = SolveZoLocalUserSettings.Load()
-                    emergencyListDialog.ShowDialog(_language, langeges, _localSettings)
+                    Dim userSettings As SolveZoLocalUserSettings = SolveZoLocalUserSettings.Load()
+                    emergencyListDialog.ShowDialog(_language, userSettings, _localSettings)
 
 
                 Case SolveZoLocalSettings.EmergencyListDialogOptions.AutomaticInitiateAtPressEmergencyKey
