@@ -148,8 +148,6 @@ Partial Public Class VisitorBaseUI
     Return IVisitorHostServices.LocalListOption.Default
   End Function
   Private Function GetFilter() As VisitorNameTextBoxDT.FilterType
-    Dim gs As SolveZoGlobalSettings = _globalSettings
-    Dim ls As SolveZoLocalSettings = _localSettings
 
     ' Global prebook modes take precedence over the local autofill settings. Within each mode, the
     ' exact-match prebook filter is the fallback.
@@ -177,8 +175,8 @@ Partial Public Class VisitorBaseUI
       Return VisitorNameTextBoxDT.FilterType.DoNotShowPrebookedDropdownSuggestFromPrebookedAtExactMatch
     ElseIf _localSettings.UseAutoFill Then
       Return VisitorNameTextBoxDT.FilterType.UseAutoFill
-    ElseIf gs.OnlySuggestFromPrebookedVisitors AndAlso Not gs.SelectFromPrebookedUsersOnlySuggest AndAlso Not ls.UseAutoFill Then
-      If Not ls.UseAutoFillNameCompany Then
+    ElseIf _globalSettings.OnlySuggestFromPrebookedVisitors AndAlso Not _globalSettings.SelectFromPrebookedUsersOnlySuggest AndAlso Not _localSettings.UseAutoFill Then
+      If Not _localSettings.UseAutoFillNameCompany Then
       End If
       Return VisitorNameTextBoxDT.FilterType.SuggestFromPrebookVisitorMatchBegins
     Else

@@ -256,7 +256,6 @@ Partial Public Class VisitorBaseUI
         If TypeOf listFieldControl.SelectedItem Is Common.UserDefinedFieldControl.VisualListValue Then
 
             Dim listVisualValue As Common.UserDefinedFieldControl.VisualListValue = CType(listFieldControl.SelectedItem, Common.UserDefinedFieldControl.VisualListValue)
-            Dim cool As List(Of UserDefinedListValueVisibility) = listVisualValue.ListValue.UserDefinedListValueVisibilityList
             If listVisualValue.ListValue.UserDefinedListValueVisibilityList.Count <> 0 Then
                 Dim fieldSettings As UserDefinedFieldSettings = VisitorApplication.Singleton.GlobalSettings.UserDefinedFields
                 Dim udfList As List(Of UserDefinedField) = fieldSettings.GetAllFields(False)

@@ -384,7 +384,6 @@ Partial Public Class VisitorBaseUI
                     End If
                     If _localSettings.HideHostField = False Then
                         Dim condition As String = String.Empty
-                        Dim opr As String = String.Empty
 
                         ' The first condition is added without its operand and each later one is
                         ' prefixed by its own. Conditions A, B, C give "A" + op(B) + "B" + op(C) +
