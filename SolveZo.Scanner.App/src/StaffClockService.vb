@@ -55,7 +55,7 @@ Public Class StaffClockService
 	''' line ending never counts as a badge scan.
 	''' </summary>
 	Private Sub ReceivedSerialData(data As String)
-		data = data.Replace(Chr(13), "")
+		data = data.Replace(vbCr, "")
 		If data.Trim() = String.Empty Then
 			Return
 		End If

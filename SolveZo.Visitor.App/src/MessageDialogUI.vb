@@ -214,7 +214,7 @@ Public Class MessageDialogUI
 
     Private Sub txtVisitorMobNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtVisitorMobNo.KeyPress
         ' Only backspace, '+' and digits pass; pasted text does not go through KeyPress.
-        If Asc(e.KeyChar) <> 8 Then
+        If Asc(e.KeyChar) <> Keys.Back Then
             If Asc(e.KeyChar) <> 43 Then
                 If Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57 Then
                     e.Handled = True
