@@ -151,20 +151,20 @@ Public Class ScannerController
     End Function
 
     Protected Overrides Function CreateNewMainDialog() As System.Windows.Forms.Form
-        Dim switchDialog As New ScannerUI()
+        Dim mainDialog As New ScannerUI()
         Dim staffClockService As New StaffClockService
 
         ' Both services start listening before Init, so the dialog receives services that are
         ' already running.
-        staffClockService.StartListening(Me, switchDialog.NotifyIcon)
+        staffClockService.StartListening(Me, mainDialog.NotifyIcon)
 
         Dim rcoReaderService As New RCOReaderService
 
-        rcoReaderService.StartListening(Me, switchDialog.NotifyIcon)
+        rcoReaderService.StartListening(Me, mainDialog.NotifyIcon)
 
-        switchDialog.Init(Me, staffClockService, rcoReaderService)
+        mainDialog.Init(Me, staffClockService, rcoReaderService)
 
-        Return switchDialog
+        Return mainDialog
     End Function
 
     Public Shared Shadows ReadOnly Property Singleton() As ScannerController
