@@ -53,12 +53,10 @@ Public Class MessageDialogUI
             Me.lblFormCloseTime.Visible = Not ((_locationvisitorscreensetting.ActivateHelpSms = True AndAlso _locationvisitorscreensetting.ActivateHelpSmsVisitorMobNo = True))
             Me.btnOK.Visible = True
             Me.frmCloseTimer.Stop()
-            'Bug 483
             Me.pnlActivateHelpSms.Visible = ((_locationvisitorscreensetting.ActivateHelpSms = True AndAlso _locationvisitorscreensetting.ActivateHelpSmsVisitorMobNo = True))
             Me.pnlActivateHelpSms.BringToFront()
         Else
             Me.lblFormCloseTime.Visible = Not ((_locationvisitorscreensetting.ActivateHelpSms = True AndAlso _locationvisitorscreensetting.ActivateHelpSmsVisitorMobNo = True))
-            'Bug 483
             Me.pnlActivateHelpSms.Visible = ((_locationvisitorscreensetting.ActivateHelpSms = True AndAlso _locationvisitorscreensetting.ActivateHelpSmsVisitorMobNo = True))
             ' Help SMS without a visitor number needs no typing, so Send is enabled at once.
             If _locationvisitorscreensetting.ActivateHelpSms Then

@@ -17,9 +17,6 @@ Partial Public Class VisitorBaseUI
 
     'fingerprint
 
-    'Bug51858
-
-    'bug 53813 
     Private Sub txtVisitorName_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtVisitorName.Enter
         ' These lookups run only while no key has been touched, so typing does not start a new
         ' refresh on each focus change.
@@ -82,7 +79,7 @@ Partial Public Class VisitorBaseUI
         End If
     End Sub
 
-    'BugDTID441: bug#5119: if user check agian in multiple check-in mode, reset userdefine field to default value
+    'if user check agian in multiple check-in mode, reset userdefine field to default value
     Private Sub ClearUI(ByVal clearAll As Boolean, ByVal needToSetFirstLanguage As Boolean, Optional ByVal cbprebookvisible As Boolean = False)
         _listOfControl.Clear()
         pnlUDFColumn1.Controls.Clear()
@@ -114,7 +111,6 @@ Partial Public Class VisitorBaseUI
         ' group does not have to enter them again.
         If chkMultiLogin.Checked = False Then
             Me.cmbHost.SelectedItem = Nothing
-            'TTID 259990
             If (_localSettings.HideHostField = False AndAlso _localSettings.ActivateCourierSecurityModule = False AndAlso _IsUDFDefaultHost = False) Then
                 Me.txtHostName.Text = String.Empty
             End If
@@ -289,7 +285,6 @@ Partial Public Class VisitorBaseUI
                 ' Exit For below leaves only the location loop, so the outer loop goes on and the
                 ' last matching survey in the list wins, not the first.
                 If _survey.LanguageID = _language.ID Then
-                    'bug 6405
                     For Each _location As Location In _survey.SurveyAllowedLocationList
 
 
@@ -660,7 +655,7 @@ Partial Public Class VisitorBaseUI
         Return False
     End Function
 
-    'TTID 258913  if visitor register, bypass ID scan
+    'if visitor register, bypass ID scan
     Private Sub PreRegisterToGetPinCode()
 
         ' The form passes itself as the ICheckinUI the command reads from and writes back to.

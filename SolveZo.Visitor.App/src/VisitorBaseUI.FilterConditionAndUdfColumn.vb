@@ -204,7 +204,7 @@ Partial Public Class VisitorBaseUI
 
         chkMultiLogin.Checked = False
 
-        'BRT-2508 Close Fingerprint scanner at kioskgo to start screen.
+        ' Close the fingerprint scanner when the kiosk goes to the start screen.
         If (_fingerpintManager IsNot Nothing) Then
             ' Setting InitializeDevice resets the scanner between visitors. The status image is
             ' refreshed to match.
@@ -213,7 +213,7 @@ Partial Public Class VisitorBaseUI
         End If
 
 
-        '#29416: Kiosk - BI ID Number not clear automatically
+        ' With ID scanning on, the ID number field is made editable again.
         If _localSettings.ActivateIDScanFunctionAtKiosk AndAlso cbPrebookedVisitors.Visible = False Then
             udfVisitorIDNumber.Enabled = True
             lblVisitorIDNumber.Text = _language.GetElementValue("VisitorIDNumberEnterOrScan")

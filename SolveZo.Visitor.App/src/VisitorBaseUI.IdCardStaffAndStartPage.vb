@@ -246,7 +246,6 @@ Partial Public Class VisitorBaseUI
         End Try
     End Sub
     Private Sub Keyboard_ChangeKeyboard(ByVal mKeyboardType As TouchKeyboard.KeyboardTypes) Handles _engKeyboard.ChangeKeyboard, _sweKeyboard.ChangeKeyboard, _numKeyboard.ChangeKeyboard, _norwayKeyboard.ChangeKeyboard, _denmarkKeyboard.ChangeKeyboard, _germanyKeyboard.ChangeKeyboard, _austriaKeyboard.ChangeKeyboard, _polishKeyboard.ChangeKeyboard, _finnishKeyboard.ChangeKeyboard, _estoniaKeyboard.ChangeKeyboard, _latvianKeyboard.ChangeKeyboard, _italianKeyboard.ChangeKeyboard
-        'changed as Bug14286 as we are setting the active control in Scan ID 
         If _activeControl Is Nothing Then
         Else
             ' Returns focus to the field that was being edited, so keys from the new keyboard go
