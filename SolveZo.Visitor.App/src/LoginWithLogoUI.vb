@@ -172,7 +172,6 @@ Public Class LoginWithLogoUI
     Public Sub CreateLogoButton()
         DynamicButtonTop = 0
 
-        Dim _templist As List(Of SolveZo.BusinessObjects.UserDefinedListValue) = New List(Of SolveZo.BusinessObjects.UserDefinedListValue)
         'add UDF values depends on if they have been defined as visible or not
         'for UDF list1
         _Values = _globalSetting.UserDefinedFields.ListField1.List.Values
@@ -292,7 +291,6 @@ Public Class LoginWithLogoUI
         Dim _height = img.Height
         Dim _width = img.Width
 
-        Dim fac As Double = _width / _height
 
 
         Dim tmp_h As Double = _height
@@ -336,7 +334,6 @@ Public Class LoginWithLogoUI
     Private Sub LoginWithLogoUI_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim iRadius As Integer = 20
 
-        Dim pageBackColor = Color.FromArgb(_localSettings.VisitQueuePageBackColor)
 
         ' Inset by one pixel on each side so the rounded edge isn't cut by the client area.
         Dim rc = ClientRectangle

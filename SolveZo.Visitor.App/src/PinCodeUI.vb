@@ -142,7 +142,6 @@ Public Class PinCodeUI
         ' With the factor at 1.5 this gives 120 pixels, which makes each PIN box (120 * 3 - 75) /
         ' 4 = 71.25, rounded to 71.
         Dim keybtn_width As Integer = 80 * _windowsSizeFactor
-        Dim keybtn_height As Integer = 50 * _windowsSizeFactor
 
         _numKeyboard = New TouchKeyboard(TouchKeyboard.LayoutTypes.NumericOnly, _localSettings, _globalSettings)
         _numKeyboard.BackColor = Color.Transparent

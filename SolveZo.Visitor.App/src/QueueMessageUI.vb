@@ -133,8 +133,6 @@ Public Class QueueMessageUI
     End Function
     Private Sub QrCodeGuidePage_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim radius As Integer = 20
-        Dim bcol As Color = Color.FromArgb(195, 229, 245)
-        Dim fcol As Color = Color.Black
         Dim rc As Rectangle = Me.ClientRectangle
         ' Insetting by 1 keeps the filled edge inside the client area, so 652x322 gives
         ' (1,1,650,320).

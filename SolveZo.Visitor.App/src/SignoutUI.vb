@@ -285,7 +285,6 @@ Public Class SignoutUI
             If True Then
                 'check if the integration of the passage systems is on
                 Dim mSolveZoGlobalSettings = VisitorApplication.Singleton.GlobalSettings
-                Dim m_ScanHostBadge_ResultMsg As String = String.Empty
 
                 If mSolveZoGlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn Then
                     'check that the arx integration is on

@@ -583,12 +583,8 @@ Public Class SurveyUI
         Me.TableLayoutPanel1.Controls.Clear()
         Me.TableLayoutPanel1.ColumnStyles.Clear()
         Me.TableLayoutPanel1.RowStyles.Clear()
-        Dim wid As Integer = (Me.ClientSize.Width - 200)
-        Dim hig As Integer = (Me.ClientSize.Height - 200)
         ' Left and right margins share what the content column leaves. Example: width 83.33 gives
         ' (100 - 83.33) / 2 = 8.335 percent each.
-        Dim widthLR As Single = CSng((100 - width) / 2)
-        Dim hightTB As Single = CSng((100 - height) / 2)
         Dim widthL As Single = CSng((100 - width) / 2)
         Dim widthR As Single = CSng((100 - width) / 2)
         Dim hightT As Single = CSng((100 - height) / 2)

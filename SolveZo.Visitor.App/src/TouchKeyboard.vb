@@ -308,7 +308,6 @@ Public Partial Class TouchKeyboard
 
         Dim x As Integer = 0
         Dim y As Integer = 0
-        Dim floorHeight As Integer = 0
         Dim spacerPos As Integer = 0
         Dim pos4 As Integer = 0
 
