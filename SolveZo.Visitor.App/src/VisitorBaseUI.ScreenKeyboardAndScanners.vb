@@ -279,7 +279,7 @@ Partial Public Class VisitorBaseUI
             Return CType(createdObj, IFingerprintScannerManager)
         Catch ex As Exception
 
-            CType(VisitorApplication.Singleton.Resources, AppResources).ShowMessage("You need to install Fingerprint scanner drivers " + Environment.NewLine + ex.ToString, "Fingerprint Scanner")
+            VisitorApplication.Singleton.Resources.ShowMessage("You need to install Fingerprint scanner drivers " + Environment.NewLine + ex.ToString, "Fingerprint Scanner")
             _kioskManager.RestoreAccessability()
             ' Application.Exit only queues the shutdown and does not stop this method, so the
             ' caller still gets Nothing back and must check for it.
