@@ -13,8 +13,8 @@ Public Class HostTotalHoursCalculation
         list = list.OrderBy(Function(v) v.Host.ID.Number).ThenBy(Function(v) v.LoginTime.Value).ToList()
         Dim i As Integer = 0
         Dim j As Integer = 0
-        Dim intPerhoursTotal As Integer = 0
-        Dim intPerSecTotal As Integer = 0
+        Dim totalSeconds As Integer = 0
+        Dim visitSeconds As Integer = 0
 
         Dim count As Integer = 0
         count = list.Count
@@ -23,8 +23,8 @@ Public Class HostTotalHoursCalculation
         ' their per-visit time.
         For i = 0 To count - 1
             'Each Visit
-            intPerhoursTotal = CInt(list.Item(i).VisitorSecPerVisit.TotalSeconds())
-            list(i).VisitorHoursPerVisit = ConvertSecsToString(intPerhoursTotal, False)
+            totalSeconds = CInt(list.Item(i).VisitorSecPerVisit.TotalSeconds())
+            list(i).VisitorHoursPerVisit = ConvertSecsToString(totalSeconds, False)
 
             'each visitor
             If i > 0 Then
@@ -33,37 +33,37 @@ Public Class HostTotalHoursCalculation
                     ' rows get "00:25:00" and "00:30:00".
                     For j = i + 1 To count - 1
                         If list(i).Host.ID.Number = list(j).Host.ID.Number Then
-                            intPerSecTotal = CInt(list(j).VisitorSecPerVisit.TotalSeconds())
-                            intPerhoursTotal += intPerSecTotal
+                            visitSeconds = CInt(list(j).VisitorSecPerVisit.TotalSeconds())
+                            totalSeconds += visitSeconds
                         Else
                             ' The first row of a group gets the full total only here, when a row
                             ' of another host follows it.
-                            list(i).VisitorTotalHours = ConvertSecsToString(intPerhoursTotal, False)
+                            list(i).VisitorTotalHours = ConvertSecsToString(totalSeconds, False)
                             Exit For
                         End If
-                        list(j).VisitorTotalHours = ConvertSecsToString(intPerhoursTotal, False)
+                        list(j).VisitorTotalHours = ConvertSecsToString(totalSeconds, False)
                     Next
                 End If
             Else
                 If count = 1 Then
-                    list(i).VisitorTotalHours = ConvertSecsToString(intPerhoursTotal, False)
+                    list(i).VisitorTotalHours = ConvertSecsToString(totalSeconds, False)
                 Else
                     For j = i + 1 To count - 1
                         If list(i).Host.ID.Number = list(j).Host.ID.Number Then
-                            intPerSecTotal = CInt(list(j).VisitorSecPerVisit.TotalSeconds())
-                            intPerhoursTotal += intPerSecTotal
+                            visitSeconds = CInt(list(j).VisitorSecPerVisit.TotalSeconds())
+                            totalSeconds += visitSeconds
                         Else
-                            list(i).VisitorTotalHours = ConvertSecsToString(intPerhoursTotal, False)
+                            list(i).VisitorTotalHours = ConvertSecsToString(totalSeconds, False)
                             Exit For
                         End If
-                        list(j).VisitorTotalHours = ConvertSecsToString(intPerhoursTotal, False)
+                        list(j).VisitorTotalHours = ConvertSecsToString(totalSeconds, False)
                     Next
                 End If
 
             End If
 
             ' Reset so the next group's sum starts from that row's own seconds.
-            intPerhoursTotal = 0
+            totalSeconds = 0
         Next
 
         ' Runs only after all totals are set, since DrawPart reads VisitorTotalHours.
