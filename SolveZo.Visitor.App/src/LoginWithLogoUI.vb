@@ -181,14 +181,14 @@ Public Class LoginWithLogoUI
                 If UdfListValue.Visible AndAlso Not UdfListValue.Logoimage Is Nothing Then
 
                     'new panel control:
-                    Dim _pnlPic As Panel = createPanel(UdfListValue.Logoimage, UdfListValue.Value)
+                    Dim _pnlPic As Panel = createLogoPanel(UdfListValue.Logoimage, UdfListValue.Value)
                     pnlButton.Controls.Add(_pnlPic)
                 End If
 
                 If UdfListValue.Visible AndAlso UdfListValue.Logoimage Is Nothing Then
 
                     'new panel control:
-                    Dim _pnlPic As Panel = createpanel1(UdfListValue.Value)
+                    Dim _pnlPic As Panel = createTextPanel(UdfListValue.Value)
                     pnlButton.Controls.Add(_pnlPic)
                 End If
             Next
@@ -221,7 +221,7 @@ Public Class LoginWithLogoUI
     End Sub
 
     'Create and configure Picturebox
-    Private Function createPanel(ByVal bitmap As Image, ByVal strUdfListValue As String) As Panel
+    Private Function createLogoPanel(ByVal bitmap As Image, ByVal strUdfListValue As String) As Panel
         Dim btnDynamicButton As New PictureBox()
         ' The click handler reads the chosen value from Tag; a click on the panel around the
         ' picture has no handler.
@@ -250,7 +250,7 @@ Public Class LoginWithLogoUI
     End Function
 
     'Create and configure Button
-    Private Function createpanel1(ByVal strUdfListValue As String) As Panel
+    Private Function createTextPanel(ByVal strUdfListValue As String) As Panel
         Dim btnDynamicButtonLabel As New Label
         btnDynamicButtonLabel.TextAlign = ContentAlignment.MiddleCenter
         btnDynamicButtonLabel.Text = strUdfListValue
