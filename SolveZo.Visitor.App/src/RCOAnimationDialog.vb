@@ -85,7 +85,7 @@ Public Class RCOAnimationDialog
     Private Sub RCOAnimationDialog_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         Dim r As Integer = 20
         ' Alpha 125 of 255 is roughly half opacity.
-        Dim opacty As Integer = 125
+        Dim opacity As Integer = 125
         Dim c As Color = Color.FromArgb(_localSettings.WebCamBackColor)
         Dim rc As Rectangle = ClientRectangle
         ' Inset by 1 px on each side: 654x338 becomes (1,1,652,336).
@@ -95,7 +95,7 @@ Public Class RCOAnimationDialog
         rc.Height -= 2
         ' fill a rounded rectangle
         Using path As GraphicsPath = GetPath(rc, r)
-            Using br As Brush = New SolidBrush(Color.FromArgb(opacty, c))
+            Using br As Brush = New SolidBrush(Color.FromArgb(opacity, c))
                 e.Graphics.FillPath(br, path)
             End Using
         End Using

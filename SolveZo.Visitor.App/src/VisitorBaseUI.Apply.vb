@@ -138,8 +138,8 @@ Partial Public Class VisitorBaseUI
                                     _rcocardidentitynum = CInt(_rcowebapiresponse.CardIdentityNum)
                                     _isrcovirtualcard = True
                                 Else
-                                    Dim vs As New VisitorNotAllowedUI
-                                    vs.Show(_rcowebapiresponse.ErrorMessage, 2, VisitorNotAllowedUI.IconTypes.StopHand)
+                                    Dim notAllowedUI As New VisitorNotAllowedUI
+                                    notAllowedUI.Show(_rcowebapiresponse.ErrorMessage, 2, VisitorNotAllowedUI.IconTypes.StopHand)
                                     ClearUI(Not Me.chkMultiLogin.Checked, True, False)
                                     Exit Sub
                                 End If
@@ -150,8 +150,8 @@ Partial Public Class VisitorBaseUI
                                     _rcocardidentitynum = CInt(_rcowebapiresponse.CardIdentityNum)
                                     _isrcovirtualcard = True
                                 Else
-                                    Dim vs As New VisitorNotAllowedUI
-                                    vs.Show(_rcowebapiresponse.ErrorMessage, 2, VisitorNotAllowedUI.IconTypes.StopHand)
+                                    Dim notAllowedUI As New VisitorNotAllowedUI
+                                    notAllowedUI.Show(_rcowebapiresponse.ErrorMessage, 2, VisitorNotAllowedUI.IconTypes.StopHand)
                                     ClearUI(Not Me.chkMultiLogin.Checked, True, False)
                                     Exit Sub
                                 End If
@@ -168,8 +168,8 @@ Partial Public Class VisitorBaseUI
                                         _rcocardidentitynum = rco.rcocardidentitynum
                                         _isrcovirtualcard = False
                                     Else
-                                        Dim vs As New VisitorNotAllowedUI
-                                        vs.Show(rco.rcowebapiresponse.ErrorMessage, 2, VisitorNotAllowedUI.IconTypes.StopHand)
+                                        Dim notAllowedUI As New VisitorNotAllowedUI
+                                        notAllowedUI.Show(rco.rcowebapiresponse.ErrorMessage, 2, VisitorNotAllowedUI.IconTypes.StopHand)
                                         ClearUI(Not Me.chkMultiLogin.Checked, True, False)
                                         Exit Sub
                                     End If
@@ -275,8 +275,8 @@ Partial Public Class VisitorBaseUI
 
                 End If
             Else
-                Dim vs As New VisitorNotAllowedUI
-                vs.Show(_language.GetElementValue("VisitorNotAllowedDialogText"), 2, VisitorNotAllowedUI.IconTypes.StopHand)
+                Dim notAllowedUI As New VisitorNotAllowedUI
+                notAllowedUI.Show(_language.GetElementValue("VisitorNotAllowedDialogText"), 2, VisitorNotAllowedUI.IconTypes.StopHand)
 
                 Exit Sub
             End If

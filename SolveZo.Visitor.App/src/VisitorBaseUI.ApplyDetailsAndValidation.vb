@@ -19,17 +19,17 @@ Partial Public Class VisitorBaseUI
   Private Function GetPinCode() As Int16
 
     Dim tmpPinCode As Int16 = Nothing
-    Dim tmp As RNGCryptoServiceProvider
+    Dim rng As RNGCryptoServiceProvider
     Dim tmpBS As BsVisitorPinCodeNumberIsExist
     Dim tmpBytes(3) As Byte
 
-    tmp = New RNGCryptoServiceProvider()
+    rng = New RNGCryptoServiceProvider()
 
     ' Draws again until the service reports that the PIN is not already in use. The loop
     ' therefore ends only on a PIN that is free at the time of the check.
     Do
 
-      tmp.GetBytes(tmpBytes)
+      rng.GetBytes(tmpBytes)
       ' Four random bytes read as UInt32, reduced mod 8999 and offset by 1000, give a PIN from
       ' 1000 to 9998, which always fits Int16. For example, a value of 20000 gives 20000 mod
       ' 8999 = 2002, so the PIN is 3002.
@@ -45,7 +45,7 @@ Partial Public Class VisitorBaseUI
         Continue Do
       End If
     Loop While tmpBS.Result = True
-    tmp.Dispose()
+    rng.Dispose()
     Return tmpPinCode
   End Function
 

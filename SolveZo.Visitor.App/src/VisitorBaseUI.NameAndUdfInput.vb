@@ -484,8 +484,8 @@ Partial Public Class VisitorBaseUI
           ApplyIDCardNumber(udfVisitorIDNumber.Text, _localSettings.ActiveOtherScanIdTypeValueInt)
         End If
       Else
-        Dim vh As New VisitorNotAllowedUI()
-        vh.Show(_language.GetElementValue("VisitorIDNumberNotFound"), 2, VisitorNotAllowedUI.IconTypes.StopHand)
+        Dim notAllowedUI As New VisitorNotAllowedUI()
+        notAllowedUI.Show(_language.GetElementValue("VisitorIDNumberNotFound"), 2, VisitorNotAllowedUI.IconTypes.StopHand)
         udfVisitorIDNumber.Select()
         Return
       End If
