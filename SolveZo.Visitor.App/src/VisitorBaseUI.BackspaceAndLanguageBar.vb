@@ -105,12 +105,12 @@ Partial Public Class VisitorBaseUI
         backspacePictureBox.SizeMode = PictureBoxSizeMode.StretchImage
         backspacePictureBox.Visible = False
 
-        Dim utg As New BackClearTag()
-        utg.ClearButton = clearButton
-        utg.BackspacePictureBox = backspacePictureBox
+        Dim clearTag As New BackClearTag()
+        clearTag.ClearButton = clearButton
+        clearTag.BackspacePictureBox = backspacePictureBox
         ' con.Tag is replaced here and must stay a BackClearTag, because the TextChanged
         ' handler casts it directly.
-        con.Tag = utg
+        con.Tag = clearTag
 
         con.BringToFront()
 
@@ -154,12 +154,12 @@ Partial Public Class VisitorBaseUI
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub txtClearBackspaceControl_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
-        Dim utc As Control = DirectCast(sender, Control)
-        Dim utg As BackClearTag = DirectCast(utc.Tag, BackClearTag)
+        Dim field As Control = DirectCast(sender, Control)
+        Dim clearTag As BackClearTag = DirectCast(field.Tag, BackClearTag)
         ' Both buttons are visible only while the field holds at least one character, so
         ' clearing or emptying the field hides them again.
-        utg.ClearButton.Visible = utc.Text.Length >= 1
-        utg.BackspacePictureBox.Visible = utc.Text.Length >= 1
+        clearTag.ClearButton.Visible = field.Text.Length >= 1
+        clearTag.BackspacePictureBox.Visible = field.Text.Length >= 1
     End Sub
 
     ''' <summary>
@@ -169,15 +169,15 @@ Partial Public Class VisitorBaseUI
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub btnClear_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim utc As Control = DirectCast(DirectCast(sender, Button).Tag, Control)
-        If TypeOf utc Is TextBox Then
-            Dim txt As TextBox = TryCast(utc, TextBox)
+        Dim field As Control = DirectCast(DirectCast(sender, Button).Tag, Control)
+        If TypeOf field Is TextBox Then
+            Dim txt As TextBox = TryCast(field, TextBox)
             txt.Text = String.Empty
             txt.Focus()
-        ElseIf TypeOf utc Is ComboBox Then
-            Dim utcb As ComboBox = DirectCast(utc, ComboBox)
-            utcb.Text = String.Empty
-            utcb.Focus()
+        ElseIf TypeOf field Is ComboBox Then
+            Dim combo As ComboBox = DirectCast(field, ComboBox)
+            combo.Text = String.Empty
+            combo.Focus()
         End If
     End Sub
 
@@ -187,21 +187,21 @@ Partial Public Class VisitorBaseUI
     ''' becomes "acd" with the caret at 1. At position 0 nothing happens.
     ''' </summary>
     Private Sub btnBackspace_click(ByVal sender As Object, ByVal args As EventArgs)
-        Dim utc As Control = DirectCast(DirectCast(sender, PictureBox).Tag, Control)
-        If TypeOf utc Is TextBox Then
-            Dim txt As TextBox = TryCast(utc, TextBox)
+        Dim field As Control = DirectCast(DirectCast(sender, PictureBox).Tag, Control)
+        If TypeOf field Is TextBox Then
+            Dim txt As TextBox = TryCast(field, TextBox)
             Dim pos As Integer = txt.SelectionStart
             If pos > 0 Then
                 txt.Text = txt.Text.Remove(pos - 1, 1)
                 txt.SelectionStart = pos - 1
             End If
-        ElseIf TypeOf utc Is ComboBox Then
-            Dim utcb As ComboBox = DirectCast(utc, ComboBox)
+        ElseIf TypeOf field Is ComboBox Then
+            Dim combo As ComboBox = DirectCast(field, ComboBox)
 
-            Dim pos As Integer = utcb.SelectionStart
+            Dim pos As Integer = combo.SelectionStart
             If pos > 0 Then
-                utcb.Text = utcb.Text.Remove(pos - 1, 1)
-                utcb.SelectionStart = pos - 1
+                combo.Text = combo.Text.Remove(pos - 1, 1)
+                combo.SelectionStart = pos - 1
             End If
         End If
 
