@@ -185,31 +185,31 @@ Public Class VisitQueueTicketUI
                 If _locationVisitorScreenSettings.ButtonColor.ActualColor <> Nothing Then navigateButton.BackColor = _locationVisitorScreenSettings.ButtonColor.ActualColor
                 If _locationVisitorScreenSettings.ButtonBorderColor.ActualColor <> Nothing Then navigateButton.ExtraBorderColor = _locationVisitorScreenSettings.ButtonBorderColor.ActualColor
                 Select Case _locationVisitorScreenSettings.ButtonSize
-                    Case ControlSizeSometimesServer.Small
+                    Case KioskButtonSize.Small
                         navigateButton.Height = 45
                         navigateButton.Width = 180
-                    Case ControlSizeSometimesServer.Medium
+                    Case KioskButtonSize.Medium
                         navigateButton.Height = 55
                         navigateButton.Width = 185
-                    Case ControlSizeSometimesServer.Large
+                    Case KioskButtonSize.Large
                         navigateButton.Height = 65
                         navigateButton.Width = 190
-                    Case ControlSizeSometimesServer.ExtremlyLarge
+                    Case KioskButtonSize.ExtremlyLarge
                         navigateButton.Height = 75
                         navigateButton.Width = 195
-                    Case ControlSizeSometimesServer.ExtremlyLarge_Height16
+                    Case KioskButtonSize.ExtremlyLarge_Height16
                         navigateButton.Height = 95
                         navigateButton.Width = 205
-                    Case ControlSizeSometimesServer.ExtremlyLarge_Height17
+                    Case KioskButtonSize.ExtremlyLarge_Height17
                         navigateButton.Height = 105
                         navigateButton.Width = 210
-                    Case ControlSizeSometimesServer.ExtremlyLarge_Height18
+                    Case KioskButtonSize.ExtremlyLarge_Height18
                         navigateButton.Height = 115
                         navigateButton.Width = 215
-                    Case ControlSizeSometimesServer.ExtremlyLarge_Height19
+                    Case KioskButtonSize.ExtremlyLarge_Height19
                         navigateButton.Height = 120
                         navigateButton.Width = 220
-                    Case ControlSizeSometimesServer.ExtremlyLarge_Height20
+                    Case KioskButtonSize.ExtremlyLarge_Height20
                         navigateButton.Height = 125
                         navigateButton.Width = 225
                     ' Any size not listed gets 85 by 200 before scaling.
@@ -279,31 +279,31 @@ Public Class VisitQueueTicketUI
                 If _locationVisitorScreenSettings.ButtonColor.ActualColor <> Nothing Then navigateButton.BackColor = _locationVisitorScreenSettings.ButtonColor.ActualColor
                 If _locationVisitorScreenSettings.ButtonBorderColor.ActualColor <> Nothing Then navigateButton.ExtraBorderColor = _locationVisitorScreenSettings.ButtonBorderColor.ActualColor
                 Select Case _locationVisitorScreenSettings.ButtonSize
-                    Case ControlSizeSometimesServer.Small
+                    Case KioskButtonSize.Small
                         navigateButton.Height = 45
                         navigateButton.Width = 180
-                    Case ControlSizeSometimesServer.Medium
+                    Case KioskButtonSize.Medium
                         navigateButton.Height = 55
                         navigateButton.Width = 185
-                    Case ControlSizeSometimesServer.Large
+                    Case KioskButtonSize.Large
                         navigateButton.Height = 65
                         navigateButton.Width = 190
-                    Case ControlSizeSometimesServer.ExtremlyLarge
+                    Case KioskButtonSize.ExtremlyLarge
                         navigateButton.Height = 75
                         navigateButton.Width = 195
-                    Case ControlSizeSometimesServer.ExtremlyLarge_Height16
+                    Case KioskButtonSize.ExtremlyLarge_Height16
                         navigateButton.Height = 95
                         navigateButton.Width = 205
-                    Case ControlSizeSometimesServer.ExtremlyLarge_Height17
+                    Case KioskButtonSize.ExtremlyLarge_Height17
                         navigateButton.Height = 105
                         navigateButton.Width = 210
-                    Case ControlSizeSometimesServer.ExtremlyLarge_Height18
+                    Case KioskButtonSize.ExtremlyLarge_Height18
                         navigateButton.Height = 115
                         navigateButton.Width = 215
-                    Case ControlSizeSometimesServer.ExtremlyLarge_Height19
+                    Case KioskButtonSize.ExtremlyLarge_Height19
                         navigateButton.Height = 120
                         navigateButton.Width = 220
-                    Case ControlSizeSometimesServer.ExtremlyLarge_Height20
+                    Case KioskButtonSize.ExtremlyLarge_Height20
                         navigateButton.Height = 125
                         navigateButton.Width = 225
                     Case Else

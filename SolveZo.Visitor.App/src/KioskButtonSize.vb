@@ -2,7 +2,7 @@
 ''' The button size of a kiosk location (LocationVisitorScreenSettings.ButtonSize, a number from
 ''' 11 up; 15 and above 20 have no name and get the default size).
 ''' </summary>
-Public Enum ControlSizeSometimesServer
+Public Enum KioskButtonSize
     Small = 11
     Medium = 12
     Large = 13
