@@ -31,7 +31,7 @@ Public Class ActivateOnHoldOccasionCommand
             msg = app.Resources.Strings.ActivateOnHoldOccasionCommand_UserConfirmPrintMultiple
         End If
 
-        '#8949 check if RCO system is active
+        'check if RCO system is active
         Dim RCOOpenDoorPin As String = "0"
         ' These defaults are what every occasion receives when neither card step below
         ' applies.
@@ -133,7 +133,7 @@ Public Class ActivateOnHoldOccasionCommand
                 vo.VisitorRcoCardIdentity = RCOOpenDoorid
                 vo.IsRcoVirtualCard = IsRcoVirtualCard
 
-                '#9295 Test to see if parking system should run
+                'Test to see if parking system should run
                 _locationVisitorScreenSettings = ManagerApplication.Singleton.GlobalSettings.LocationVisitorScreen.Where(Function(l) l.LocationID = vo.Location.ID.Number).FirstOrDefault
                 ' A LocationVisitorScreen entry must exist for each occasion's location,
                 ' because FirstOrDefault returns Nothing when none matches.
@@ -186,7 +186,6 @@ Public Class ActivateOnHoldOccasionCommand
 
                     End Try
                 End If
-                '#9484
                 If dlg_onhold.IsParkingPrintBadges Then
                     Dim badge As Badge = BadgeHandler.GetParkingBadge(app.GlobalSettings, "")
                     If BadgeHandler.HasParkingBadgeControls(badge, vo) Then
@@ -371,7 +370,7 @@ Public Class DeleteOnLunchCommand
             Dim session As New ServiceSession
 
             'search for the visitors on lunch and make concatinated string 
-            '#6143 All on hold options must only affect visits with remember
+            'All on hold options must only affect visits with remember
             Dim visitorIds As String = String.Empty
             ' Only occasions that are on lunch and whose visitor has an identity are deleted,
             ' even when more are selected.

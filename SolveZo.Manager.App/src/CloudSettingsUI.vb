@@ -195,7 +195,7 @@ Public Class CloudSettingsUI
         ' and Nothing is returned, which the caller leaves out of the list.
         objMsgSetting = (From msg In Me.GlobalSettings.HostMessagingSettings Where msg.LocationID = LocationId).FirstOrDefault
 
-        'Repair bad sms data (Bug #14818) Ubuntu - Cloud - SMS API: "An Invalid URL was supplied." in Manager not updated at Cloud
+        'Repair bad sms data: Ubuntu - Cloud - SMS API: "An Invalid URL was supplied." in Manager not updated at Cloud
         If objMsgSetting IsNot Nothing AndAlso _
             objMsgSetting.SMSMailSettings.SendSMSToHost = False AndAlso _
             objMsgSetting.SMSMailSettings.SendSMSToHost = False AndAlso _

@@ -197,7 +197,6 @@ Public Class UserPage
         ' SelectedItems(0) needs a selection; the remove button and menu item are enabled only
         ' when one exists.
         Dim firstUser As User = CType(Me.lvwUsers.SelectedItems(0), UserListViewItem).User
-        'Bug#4331
         'Check How many user will be delete
         If Me.lvwUsers.SelectedItems.Count > 1 Then
             strMsg = ManagerApplication.Singleton.Resources.Strings.ApplyMacros(ManagerApplication.Singleton.Resources.Strings.UserFunctionUI_TextDeleteMultiUsersQuestion, Me.lvwUsers.SelectedItems.Count)
@@ -277,7 +276,6 @@ Public Class UserPage
     Private Sub DoAfterUpdateList()
         Me.btnRemoveAll.Enabled = lvwUsers.Items.Count > 0
         Me.tsmRemoveAll.Enabled = lvwUsers.Items.Count > 0
-        'Bug#4346
         Me.lblRecordCount.Text = String.Format("{0} : {1}", ManagerApplication.Singleton.Resources.Strings.CommonApplication_RecordCountText, Me.lvwUsers.Items.Count)
     End Sub
 
@@ -341,7 +339,7 @@ Public Class UserPage
         Me.tsmRemoveAll.Text = stringTable.UserFunctionUI_btnRemoveAll
         Me.tsmResetPassword.Text = stringTable.UserFunctionUI_btnResetPass
 
-        stringTable = Nothing 'Bug 5017
+        stringTable = Nothing
 
     End Sub
 

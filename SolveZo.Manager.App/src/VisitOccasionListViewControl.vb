@@ -742,7 +742,6 @@ Public Class VisitOccasionListViewControl : Inherits ListView
             Next
             If vocList.Count = 0 Then Exit Sub
 
-            ' SolveZo BUG #0000166
             ' the Load-Event for ActivateOnHoldOccasion-Command checks if it is
             ' possible to find at least 1 Visitor-Occasion in Hold and whose visit
             ' is valid today. If all on Hold Visitors' visits aren't valid today,
