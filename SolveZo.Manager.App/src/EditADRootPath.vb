@@ -57,7 +57,7 @@ Public Class EditADRootPath
 
 #Region " ILocalizable Members "
     Public Sub Localize() Implements Alnovik.ApplicationFramework.ILocalizable.Localize
-        Dim strings As ManagerStringTable = CType(ManagerApplication.Singleton.Resources.Strings, ManagerStringTable)
+        Dim strings As ManagerStringTable = ManagerApplication.Singleton.Resources.Strings
 
         Me.Text = strings.EditLDAPUI_Text
         Me.lblInfoText.Text = strings.EditLDAPUI_lblInfoText

@@ -47,7 +47,7 @@ Public Class EditWIFIScratchCodeDate
 #Region "ILocalizable Members"
 
     Public Sub Localize() Implements ILocalizable.Localize
-        With CType(ManagerApplication.Singleton.Resources.Strings, ManagerStringTable)
+        With ManagerApplication.Singleton.Resources.Strings
             If _isNew Then
                 Me.Text = .HostListUI_tsbNew
             Else

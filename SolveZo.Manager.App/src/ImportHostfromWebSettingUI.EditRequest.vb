@@ -36,36 +36,33 @@ Partial Public Class ImportHostfromWebSettingUI
         dlg.hdrTop.InfoHeaderText = ManagerApplication.Singleton.Resources.Strings.ImportWebApiSettingUI_EdithttprequestHeader
         dlg.hdrTop.InfoText = ManagerApplication.Singleton.Resources.Strings.ImportWebApiSettingUI_EdithttprequestHeaderinfo
         If _Azuresettings = "Azure" Then
-            ' The Azure setting is held in a field that is cast to ImportHostWebSetting on every
-            ' access. If it holds any other type, CType throws InvalidCastException. These casts
-            ' run before the Try below, so that exception is not caught in this method.
-            dlg.HttpRequest = CType(_importHostWebSettingAzure, ImportHostWebSetting).APIUrl
-            dlg.Username = CType(_importHostWebSettingAzure, ImportHostWebSetting).UserName
-            dlg.Password = CType(_importHostWebSettingAzure, ImportHostWebSetting).Password
-            dlg.HttpMethod = CType(_importHostWebSettingAzure, ImportHostWebSetting).HttpMethod
-            dlg.HttpContentType = CType(_importHostWebSettingAzure, ImportHostWebSetting).ContentType
-            dlg.HTTPCompanyName = CType(_importHostWebSettingAzure, ImportHostWebSetting).CompanyName
+            dlg.HttpRequest = _importHostWebSettingAzure.APIUrl
+            dlg.Username = _importHostWebSettingAzure.UserName
+            dlg.Password = _importHostWebSettingAzure.Password
+            dlg.HttpMethod = _importHostWebSettingAzure.HttpMethod
+            dlg.HttpContentType = _importHostWebSettingAzure.ContentType
+            dlg.HTTPCompanyName = _importHostWebSettingAzure.CompanyName
             ' An empty company name is given a fixed default, so the dialog never receives a blank
             ' value. The company name controls are hidden below, so the user cannot edit it here.
             If dlg.HTTPCompanyName = "" Then
                 dlg.HTTPCompanyName = "Sample Vendor Ltd"
             End If
-            dlg.ProviderName = CType(_importHostWebSettingAzure, ImportHostWebSetting).ProviderName
-            dlg.HTTPAuthorizationType = CType(_importHostWebSettingAzure, ImportHostWebSetting).httpPAuthorizationType
-            dlg.HTTPBasicAuthorizationUserName = CType(_importHostWebSettingAzure, ImportHostWebSetting).HTTPBasicAuthorizationUserName
-            dlg.HTTPBasicAuthorizationPassword = CType(_importHostWebSettingAzure, ImportHostWebSetting).HTTPBasicAuthorizationPassword
-            dlg.HttpCharset = CType(_importHostWebSettingAzure, ImportHostWebSetting).CharSet
-            dlg.HTTPBodyType = CType(_importHostWebSettingAzure, ImportHostWebSetting).httpBodyType
+            dlg.ProviderName = _importHostWebSettingAzure.ProviderName
+            dlg.HTTPAuthorizationType = _importHostWebSettingAzure.httpPAuthorizationType
+            dlg.HTTPBasicAuthorizationUserName = _importHostWebSettingAzure.HTTPBasicAuthorizationUserName
+            dlg.HTTPBasicAuthorizationPassword = _importHostWebSettingAzure.HTTPBasicAuthorizationPassword
+            dlg.HttpCharset = _importHostWebSettingAzure.CharSet
+            dlg.HTTPBodyType = _importHostWebSettingAzure.httpBodyType
             ' A saved list that is Nothing is not assigned, so whatever list the dialog already
             ' holds is kept.
-            If CType(_importHostWebSettingAzure, ImportHostWebSetting).httpParameterList IsNot Nothing Then
-                dlg.HttpParameterList = CType(_importHostWebSettingAzure, ImportHostWebSetting).httpParameterList
+            If _importHostWebSettingAzure.httpParameterList IsNot Nothing Then
+                dlg.HttpParameterList = _importHostWebSettingAzure.httpParameterList
             End If
-            dlg.HTTPBodyRowData = CType(_importHostWebSettingAzure, ImportHostWebSetting).httpBodyRowData
+            dlg.HTTPBodyRowData = _importHostWebSettingAzure.httpBodyRowData
             dlg.lblCompanyName.Visible = False
             dlg.txtCompanyName.Visible = False
             dlg.lblRequiredField.Visible = False
-            dlg.GrantType = CType(_importHostWebSettingAzure, ImportHostWebSetting).GrantType
+            dlg.GrantType = _importHostWebSettingAzure.GrantType
             If _Azuresettings = "Azure" Then
                 ' In the Azure branch the default-setting combo is locked and the token panel is
                 ' shown.
@@ -100,11 +97,11 @@ Partial Public Class ImportHostfromWebSettingUI
                     httpparamList.Add(httpsContentTypeMultipart)
                     dlg.HttpParameterList = httpparamList
                 End If
-                dlg.HttpTokenRequest = CType(_importHostWebSettingAzure, ImportHostWebSetting).httpTokenApiUrl
-                dlg.HttpTokenClientId = CType(_importHostWebSettingAzure, ImportHostWebSetting).httpTokenclinetId
-                dlg.HttpTokenClientSecret = CType(_importHostWebSettingAzure, ImportHostWebSetting).httpTokenclinetSecret
-                If CType(_importHostWebSettingAzure, ImportHostWebSetting).httpGroupList IsNot Nothing Then
-                    dlg.HttpGroupList = CType(_importHostWebSettingAzure, ImportHostWebSetting).httpGroupList
+                dlg.HttpTokenRequest = _importHostWebSettingAzure.httpTokenApiUrl
+                dlg.HttpTokenClientId = _importHostWebSettingAzure.httpTokenclinetId
+                dlg.HttpTokenClientSecret = _importHostWebSettingAzure.httpTokenclinetSecret
+                If _importHostWebSettingAzure.httpGroupList IsNot Nothing Then
+                    dlg.HttpGroupList = _importHostWebSettingAzure.httpGroupList
                 End If
                 ' Tab pages are addressed by index here. The text must be set before the Remove
                 ' calls below, because removing pages shifts the index of every page after them.
@@ -129,8 +126,8 @@ Partial Public Class ImportHostfromWebSettingUI
                 dlg.TabControl1.TabPages.Remove(dlg.tpAccessGroup)
                 dlg.TabControl1.TabPages.Remove(dlg.tpMapping)
             End If
-            dlg.BearerLoginTokenUrl = CType(_importHostWebSettingAzure, ImportHostWebSetting).BearerLoginTokenURL
-            dlg.BearerLoginToken = CType(_importHostWebSettingAzure, ImportHostWebSetting).BearerLoginToken
+            dlg.BearerLoginTokenUrl = _importHostWebSettingAzure.BearerLoginTokenURL
+            dlg.BearerLoginToken = _importHostWebSettingAzure.BearerLoginToken
             ' IsChange is reset only after every property has been loaded. On OK, settings are
             ' copied back and the service is called only when IsChange is True.
             dlg.IsChange = False
@@ -236,48 +233,48 @@ Partial Public Class ImportHostfromWebSettingUI
                         ' Each value is stored both on the form and on the setting object. The
                         ' setting object is what GetDataFromWebApi receives, so it must be fully
                         ' updated before the call.
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).APIUrl = txtWebApiUrl.Text
+                        _importHostWebSettingAzure.APIUrl = txtWebApiUrl.Text
                         _httpUsername = dlg.Username
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).UserName = _httpUsername
+                        _importHostWebSettingAzure.UserName = _httpUsername
                         _httpPassword = dlg.Password
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).Password = _httpPassword
+                        _importHostWebSettingAzure.Password = _httpPassword
                         _httpRequest = dlg.HttpRequest
                         _httpMethod = dlg.HttpMethod
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).HttpMethod = _httpMethod
+                        _importHostWebSettingAzure.HttpMethod = _httpMethod
                         _httpContentType = dlg.HttpContentType
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).ContentType = _httpContentType
+                        _importHostWebSettingAzure.ContentType = _httpContentType
                         _httpCompanyName = dlg.HTTPCompanyName
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).CompanyName = _httpCompanyName
+                        _importHostWebSettingAzure.CompanyName = _httpCompanyName
                         txtName.Text = dlg.ProviderName
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).ProviderName = txtName.Text
+                        _importHostWebSettingAzure.ProviderName = txtName.Text
                         _httpPAuthorizationType = dlg.HTTPAuthorizationType
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).httpPAuthorizationType = _httpPAuthorizationType
+                        _importHostWebSettingAzure.httpPAuthorizationType = _httpPAuthorizationType
                         _httpBasicAuthorizationUserName = dlg.HTTPBasicAuthorizationUserName
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).HTTPBasicAuthorizationUserName = _httpBasicAuthorizationUserName
+                        _importHostWebSettingAzure.HTTPBasicAuthorizationUserName = _httpBasicAuthorizationUserName
                         _httpBasicAuthorizationPassword = dlg.HTTPBasicAuthorizationPassword
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).HTTPBasicAuthorizationPassword = _httpBasicAuthorizationPassword
+                        _importHostWebSettingAzure.HTTPBasicAuthorizationPassword = _httpBasicAuthorizationPassword
                         _httpCharset = dlg.HttpCharset
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).CharSet = _httpCharset
+                        _importHostWebSettingAzure.CharSet = _httpCharset
                         _httpBodyType = dlg.HTTPBodyType
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).httpBodyType = _httpBodyType
+                        _importHostWebSettingAzure.httpBodyType = _httpBodyType
                         _httpBodyRowData = dlg.HTTPBodyRowData
                         _httpParameterList = dlg.HttpParameterList
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).httpParameterList = _httpParameterList
+                        _importHostWebSettingAzure.httpParameterList = _httpParameterList
                         _httpBodyRowData = dlg.HTTPBodyRowData
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).httpBodyRowData = _httpBodyRowData
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).httpGroupList = dlg.HttpGroupList
+                        _importHostWebSettingAzure.httpBodyRowData = _httpBodyRowData
+                        _importHostWebSettingAzure.httpGroupList = dlg.HttpGroupList
                         If _Azuresettings = "Azure" Then
-                            CType(_importHostWebSettingAzure, ImportHostWebSetting).httpTokenApiUrl = dlg.HttpTokenRequest
-                            CType(_importHostWebSettingAzure, ImportHostWebSetting).httpTokenclinetId = dlg.HttpTokenClientId
-                            CType(_importHostWebSettingAzure, ImportHostWebSetting).httpTokenclinetSecret = dlg.HttpTokenClientSecret
+                            _importHostWebSettingAzure.httpTokenApiUrl = dlg.HttpTokenRequest
+                            _importHostWebSettingAzure.httpTokenclinetId = dlg.HttpTokenClientId
+                            _importHostWebSettingAzure.httpTokenclinetSecret = dlg.HttpTokenClientSecret
                         Else
-                            CType(_importHostWebSettingAzure, ImportHostWebSetting).httpTokenApiUrl = String.Empty
-                            CType(_importHostWebSettingAzure, ImportHostWebSetting).httpTokenclinetId = String.Empty
-                            CType(_importHostWebSettingAzure, ImportHostWebSetting).httpTokenclinetSecret = String.Empty
+                            _importHostWebSettingAzure.httpTokenApiUrl = String.Empty
+                            _importHostWebSettingAzure.httpTokenclinetId = String.Empty
+                            _importHostWebSettingAzure.httpTokenclinetSecret = String.Empty
                         End If
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).BearerLoginTokenURL = dlg.BearerLoginTokenUrl
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).BearerLoginToken = dlg.BearerLoginToken
-                        CType(_importHostWebSettingAzure, ImportHostWebSetting).GrantType = dlg.GrantType
+                        _importHostWebSettingAzure.BearerLoginTokenURL = dlg.BearerLoginTokenUrl
+                        _importHostWebSettingAzure.BearerLoginToken = dlg.BearerLoginToken
+                        _importHostWebSettingAzure.GrantType = dlg.GrantType
 
                         ' Data is fetched with the new settings straight away, so the column
                         ' combos can be filled from the response.
@@ -285,7 +282,7 @@ Partial Public Class ImportHostfromWebSettingUI
                         ' _dt is cleared before the call. If GetDataFromWebApi throws, _dt stays
                         ' Nothing rather than holding the previous response.
                         _dt = Nothing
-                        _dt = hrmanager.GetDataFromWebApi(CType(_importHostWebSettingAzure, ImportHostWebSetting))
+                        _dt = hrmanager.GetDataFromWebApi(_importHostWebSettingAzure)
                         ' Nothing means the request gave no usable data. The resource string holds
                         ' a literal backslash-n sequence, and it is replaced with a real line
                         ' break before display.
@@ -313,21 +310,21 @@ Partial Public Class ImportHostfromWebSettingUI
                         FillColumnNumber()
                         ' Saved column numbers are reapplied after FillColumnNumber has run for
                         ' the new response, so each combo shows the stored mapping.
-                        SetComboSelectedItem(cbFullNameColumnNo, CType(_importHostWebSettingAzure, ImportHostWebSetting).FullNameColumnNo)
-                        SetComboSelectedItem(cbFullNameExColumnNo, CType(_importHostWebSettingAzure, ImportHostWebSetting).FullNameExColumnNo)
-                        SetComboSelectedItem(cbEmailColumnNo, CType(_importHostWebSettingAzure, ImportHostWebSetting).EmailColumnNo)
-                        SetComboSelectedItem(cbPhoneColumnNo, CType(_importHostWebSettingAzure, ImportHostWebSetting).PhoneColumnNo)
-                        SetComboSelectedItem(cbCellPhoneColumnNo, CType(_importHostWebSettingAzure, ImportHostWebSetting).CellPhoneColumnNo)
-                        SetComboSelectedItem(cbDepartmentColumnNo, CType(_importHostWebSettingAzure, ImportHostWebSetting).DepartmentColumnNo)
-                        SetComboSelectedItem(cbLocationColumnNo, CType(_importHostWebSettingAzure, ImportHostWebSetting).LocationColumnNo)
-                        SetComboSelectedItem(cbCompanyColumnNo, CType(_importHostWebSettingAzure, ImportHostWebSetting).CompanyColumnNo)
-                        SetComboSelectedItem(cbExternalIdColumnNo, CType(_importHostWebSettingAzure, ImportHostWebSetting).ExternalIdColumnNo)
-                        SetComboSelectedItem(cbUserIdColumnNo, CType(_importHostWebSettingAzure, ImportHostWebSetting).UserIdColumnNo)
-                        chkAddImportedUsersAsUsersOn.Checked = CType(_importHostWebSettingAzure, ImportHostWebSetting).AddImportedUsersAsUsersOn
+                        SetComboSelectedItem(cbFullNameColumnNo, _importHostWebSettingAzure.FullNameColumnNo)
+                        SetComboSelectedItem(cbFullNameExColumnNo, _importHostWebSettingAzure.FullNameExColumnNo)
+                        SetComboSelectedItem(cbEmailColumnNo, _importHostWebSettingAzure.EmailColumnNo)
+                        SetComboSelectedItem(cbPhoneColumnNo, _importHostWebSettingAzure.PhoneColumnNo)
+                        SetComboSelectedItem(cbCellPhoneColumnNo, _importHostWebSettingAzure.CellPhoneColumnNo)
+                        SetComboSelectedItem(cbDepartmentColumnNo, _importHostWebSettingAzure.DepartmentColumnNo)
+                        SetComboSelectedItem(cbLocationColumnNo, _importHostWebSettingAzure.LocationColumnNo)
+                        SetComboSelectedItem(cbCompanyColumnNo, _importHostWebSettingAzure.CompanyColumnNo)
+                        SetComboSelectedItem(cbExternalIdColumnNo, _importHostWebSettingAzure.ExternalIdColumnNo)
+                        SetComboSelectedItem(cbUserIdColumnNo, _importHostWebSettingAzure.UserIdColumnNo)
+                        chkAddImportedUsersAsUsersOn.Checked = _importHostWebSettingAzure.AddImportedUsersAsUsersOn
                         ' The group is matched on ID.Number. If no group matches, the combo keeps
                         ' its current selection.
                         For Each userGroup As Group In cboAddAsImportedUsersGroup.Items
-                            If userGroup.ID.Number = CType(_importHostWebSettingAzure, ImportHostWebSetting).AddAsUserGroupID Then
+                            If userGroup.ID.Number = _importHostWebSettingAzure.AddAsUserGroupID Then
                                 cboAddAsImportedUsersGroup.SelectedItem = userGroup
                                 Exit For
                             End If

@@ -494,8 +494,8 @@ Public Class VisitOccasionList
                     mnuActivatePrebooked.Visible = .ActivateOnHoldOccasion.Enabled AndAlso selectedItem.PrebookedTime.HasValue
                     mnuLogIn.Visible = .LoginOnHoldOccasion.Enabled AndAlso selectedItem.PrebookedTime.HasValue
                     tsbActivatePrebooked.Enabled = .ActivateOnHoldOccasion.Enabled AndAlso selectedItem.PrebookedTime.HasValue
-                    mnuPrintBadge.Visible = (ManagerApplication.Singleton.SelectedUser.IsSuperUser OrElse ManagerApplication.Singleton.AllowedUserCommandList.IsCommandAllowed(RoleCommand.UserRoleCommand.EnablePrint)) AndAlso CType(.ActivateOnHoldOccasion, AppCommand).Enabled AndAlso selectedItem.PrebookedTime.HasValue
-                    tsbPrintBadge.Enabled = (ManagerApplication.Singleton.SelectedUser.IsSuperUser OrElse ManagerApplication.Singleton.AllowedUserCommandList.IsCommandAllowed(RoleCommand.UserRoleCommand.EnablePrint)) AndAlso CType(.ActivateOnHoldOccasion, AppCommand).Enabled AndAlso selectedItem.PrebookedTime.HasValue
+                    mnuPrintBadge.Visible = (ManagerApplication.Singleton.SelectedUser.IsSuperUser OrElse ManagerApplication.Singleton.AllowedUserCommandList.IsCommandAllowed(RoleCommand.UserRoleCommand.EnablePrint)) AndAlso .ActivateOnHoldOccasion.Enabled AndAlso selectedItem.PrebookedTime.HasValue
+                    tsbPrintBadge.Enabled = (ManagerApplication.Singleton.SelectedUser.IsSuperUser OrElse ManagerApplication.Singleton.AllowedUserCommandList.IsCommandAllowed(RoleCommand.UserRoleCommand.EnablePrint)) AndAlso .ActivateOnHoldOccasion.Enabled AndAlso selectedItem.PrebookedTime.HasValue
                     mnuVisitDelete.Visible = .DeleteOnHoldOccasion.Enabled AndAlso selectedItem.PrebookedTime.HasValue
                     tsbDelete.Enabled = .DeleteOnHoldOccasion.Enabled AndAlso selectedItem.PrebookedTime.HasValue
 
@@ -568,15 +568,15 @@ Public Class VisitOccasionList
 
             Dim c = ManagerApplication.Singleton.Commands
             If _occasionListViewType = OccasionListViewType.PrebookedOccasion Then
-                tsbActivatePrebooked.Enabled = allIsPrebooked AndAlso CType(c.ActivateOnHoldOccasion, AppCommand).Enabled
-                mnuActivatePrebooked.Enabled = allIsPrebooked AndAlso CType(c.ActivateOnHoldOccasion, AppCommand).Enabled
-                tsbDelete.Enabled = allIsPrebooked AndAlso CType(c.DeleteOnHoldOccasion, AppCommand).Enabled
-                mnuVisitDelete.Enabled = allIsPrebooked AndAlso CType(c.DeleteOnHoldOccasion, AppCommand).Enabled
+                tsbActivatePrebooked.Enabled = allIsPrebooked AndAlso c.ActivateOnHoldOccasion.Enabled
+                mnuActivatePrebooked.Enabled = allIsPrebooked AndAlso c.ActivateOnHoldOccasion.Enabled
+                tsbDelete.Enabled = allIsPrebooked AndAlso c.DeleteOnHoldOccasion.Enabled
+                mnuVisitDelete.Enabled = allIsPrebooked AndAlso c.DeleteOnHoldOccasion.Enabled
             Else
-                tsbDelete.Enabled = allLogedOut AndAlso CType(c.DeleteOnLunchOccasion, AppCommand).Enabled
-                mnuVisitDelete.Visible = allLogedOut AndAlso CType(c.DeleteOnLunchOccasion, AppCommand).Enabled
-                tsbLogOut.Enabled = CType(c.CheckOut, AppCommand).Enabled
-                mnuLogOut.Visible = CType(c.CheckOut, AppCommand).Enabled
+                tsbDelete.Enabled = allLogedOut AndAlso c.DeleteOnLunchOccasion.Enabled
+                mnuVisitDelete.Visible = allLogedOut AndAlso c.DeleteOnLunchOccasion.Enabled
+                tsbLogOut.Enabled = c.CheckOut.Enabled
+                mnuLogOut.Visible = c.CheckOut.Enabled
             End If
 
             mnuOnlunch.Visible = Not isOnLunch AndAlso Not allIsPrebooked
