@@ -28,7 +28,7 @@ Public Class ActivateHelpSmsUI
     End Sub
     Private Sub txtReceiverMobNo_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtReceiverMobNo.KeyPress
         ' Backspace (8) passes so typed characters can still be deleted.
-        If Asc(e.KeyChar) <> 8 Then
+        If Asc(e.KeyChar) <> Keys.Back Then
             ' And binds tighter than Or, so only '+' (43) and digits 48-57 get through.
             If Asc(e.KeyChar) <> 43 And Asc(e.KeyChar) < 48 Or Asc(e.KeyChar) > 57 Then
                 e.Handled = True
