@@ -53,8 +53,7 @@ Partial Public Class EditADSettingUI
     Private Function GetSelectedDirectoryType() As DirectoryType
         ' Returns Nothing when no type is selected, so callers must check before dereferencing.
         If (cmbDirectoryType.SelectedItem IsNot Nothing) Then
-            Dim selectedType As DirectoryType = CType(cmbDirectoryType.SelectedItem, DirectoryType)
-            Return selectedType
+            Return CType(cmbDirectoryType.SelectedItem, DirectoryType)
         End If
 
         Return Nothing

@@ -99,8 +99,7 @@ Public Class ImportScratchListUI
 
    Private Function ReadList() As SolveZo.BusinessObjects.WIFIScratchCodeList
       Dim manager As New ImportWIFIScratchCodeListManager(_router)
-      Dim users As WIFIScratchCodeList = manager.ReadVisitorListFromFile(txtFile.Text)
-      Return users
+      Return manager.ReadVisitorListFromFile(txtFile.Text)
    End Function
    Public Sub Localize() Implements Alnovik.ApplicationFramework.ILocalizable.Localize
       Dim s As ManagerStringTable = ManagerApplication.Singleton.Resources.Strings

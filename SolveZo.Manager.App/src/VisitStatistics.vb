@@ -494,14 +494,11 @@ Public Class VisitStatistics
     Private Function GetUnitKey(ByVal theDate As Date, ByVal calenderUnit As VisitStatistics.ReportCalenderUnit) As String
         Select Case calenderUnit
             Case ReportCalenderUnit.PerWeek
-                Dim sKey As String = GetWeekString(theDate)
-                Return sKey
+                Return GetWeekString(theDate)
             Case ReportCalenderUnit.PerMonth
-                Dim sKey As String = GetMonthString(theDate)
-                Return sKey
+                Return GetMonthString(theDate)
             Case ReportCalenderUnit.PerHour
-                Dim sKey As String = GetHourString(theDate)
-                Return sKey
+                Return GetHourString(theDate)
             Case Else
                 Return String.Empty
         End Select
@@ -515,8 +512,7 @@ Public Class VisitStatistics
     End Sub
 
     Private Function DateToDouble(ByVal year As Integer, ByVal month As Integer, ByVal day As Integer) As Double
-        Dim xdate As New ZedGraph.XDate(year, month, day)
-        Return xdate.XLDate
+        Return New ZedGraph.XDate(year, month, day).XLDate
     End Function
     Private Function DateToDouble(ByVal dt As Date) As Double
         Return New ZedGraph.XDate(dt).XLDate
@@ -557,26 +553,22 @@ Public Class VisitStatistics
         Dim weekYear As Integer = inDate.Year
         If inDate.Month = 12 AndAlso weekNo = 1 Then weekYear += 1
         If inDate.Month = 1 AndAlso weekNo >= 52 Then weekYear -= 1
-        Dim result As String = "(" & weekYear.ToString & ") " & weekNo.ToString("00")
-        Return result
+        Return "(" & weekYear.ToString & ") " & weekNo.ToString("00")
     End Function
 
     Private Function GetMonthString(ByVal inDate As Date) As String
         ' The numeric year-month prefix decides the sort order; the culture's month abbreviation
         ' is only for display.
-        Dim result As String = "(" & inDate.Year.ToString & "-" & inDate.Month.ToString("00") & ") " & inDate.ToString("MMM")
-        Return result
+        Return "(" & inDate.Year.ToString & "-" & inDate.Month.ToString("00") & ") " & inDate.ToString("MMM")
     End Function
 
     Private Function GetDayString(ByVal inDate As Date) As Date
-        Dim result As Date = New Date(inDate.Year, inDate.Month, inDate.Day)
-        Return result
+        Return New Date(inDate.Year, inDate.Month, inDate.Day)
     End Function
     Private Function GetHourString(ByVal inDate As Date) As String
         ' 24-hour, two-digit format, so the same hour on different days shares one bucket and keys
         ' sort 00 to 23.
-        Dim result As String = inDate.ToString("HH")
-        Return result
+        Return inDate.ToString("HH")
     End Function
 
     ''' <summary>
