@@ -856,12 +856,12 @@ Public Class BadgePrintSettingsUI
             If ValidateSettings() Then
                 UpdateSettings()
                 SaveSettings()
-                Dim visitOcuupation As New VisitOccasion()
-                visitOcuupation.Host.FullName = "Sample Host"
-                visitOcuupation.Visitor.FullName = "Sample Visitor"
-                visitOcuupation.Visitor.Company = "Sample Company"
+                Dim sampleOccasion As New VisitOccasion()
+                sampleOccasion.Host.FullName = "Sample Host"
+                sampleOccasion.Visitor.FullName = "Sample Visitor"
+                sampleOccasion.Visitor.Company = "Sample Company"
                 Dim badge As Badge = DirectCast(lstPrintOutTemp.SelectedItem, Badge)
-                ManagerApplication.Singleton.Commands.PrintPriviousBadge.Execute(sender, visitOcuupation, badge, True)
+                ManagerApplication.Singleton.Commands.PrintPriviousBadge.Execute(sender, sampleOccasion, badge, True)
             End If
         End If
     End Sub

@@ -21,22 +21,22 @@ Public Class ChangeUserUI
     ''' Method that perform localization of UI
     ''' </summary>
     Public Sub Localize() Implements ILocalizable.Localize
-        Dim manheStrs As ManagerStringTable = ManagerApplication.Singleton.Resources.Strings
+        Dim strings As ManagerStringTable = ManagerApplication.Singleton.Resources.Strings
 
-        Text = manheStrs.ChangeUserUI_Text
+        Text = strings.ChangeUserUI_Text
 
         'Label
-        lblChangeUserHeader.Text = manheStrs.ChangeUserUI_Text
-        lblChangeUserInfo.Text = manheStrs.ChangeUserUI_lblChangeUserInfo
-        lblUsername.Text = manheStrs.LoginUI_txtUsername
-        lblPassword.Text = manheStrs.LoginUI_txtPassword
-        lblFailedMessage.Text = manheStrs.LoginUI_lblFailedMessage
+        lblChangeUserHeader.Text = strings.ChangeUserUI_Text
+        lblChangeUserInfo.Text = strings.ChangeUserUI_lblChangeUserInfo
+        lblUsername.Text = strings.LoginUI_txtUsername
+        lblPassword.Text = strings.LoginUI_txtPassword
+        lblFailedMessage.Text = strings.LoginUI_lblFailedMessage
 
         'Button
-        btnOk.Text = manheStrs.ButtonOK
-        btnCancel.Text = manheStrs.ButtonCancel
+        btnOk.Text = strings.ButtonOK
+        btnCancel.Text = strings.ButtonCancel
 
-        manheStrs = Nothing
+        strings = Nothing
     End Sub
 
     ''' <summary>

@@ -97,13 +97,13 @@ Public Class DoorOpenSettingUI
     Private Sub tsbDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbDelete.Click
         Dim dr As DataGridViewRow
         For Each dr In dgvRelayIpList.SelectedRows
-            Dim relaysMag As UserDefinedListValue
+            Dim listValue As UserDefinedListValue
             ' Deletion is refused when any list value with a door signal set uses a relay of the
             ' same name.
-            For Each relaysMag In _udflistvalue1.ListField1.List.Values
-                If Not relaysMag Is Nothing Then
+            For Each listValue In _udflistvalue1.ListField1.List.Values
+                If Not listValue Is Nothing Then
 
-                    If relaysMag.IsSetSendDoorSignal AndAlso relaysMag.UdfRelayIp.Relayname = CType(dr.DataBoundItem, SolveZoDoorOpenerWEB.RelayIp).Relayname Then
+                    If listValue.IsSetSendDoorSignal AndAlso listValue.UdfRelayIp.Relayname = CType(dr.DataBoundItem, SolveZoDoorOpenerWEB.RelayIp).Relayname Then
                         ManagerApplication.Singleton.Resources.ShowMessage(ManagerApplication.Singleton.Resources.Strings.LocalSettingsUI_Relaysetting_DeleteWaring, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
                         ' Return ends the whole delete: later selected rows are not removed; the
                         ' grid is rebound first.
@@ -125,14 +125,14 @@ Public Class DoorOpenSettingUI
 
     Private Sub btnTestConnection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestConnection.Click
         Me.Cursor = Cursors.WaitCursor
-        Dim Cus As New SolveZoDoorOpenerWEB
-        Dim upd As New SolveZoDoorOpenerWEB.RelayIp
+        Dim doorOpener As New SolveZoDoorOpenerWEB
+        Dim relay As New SolveZoDoorOpenerWEB.RelayIp
 
         Dim dr As DataGridViewRow
         For Each dr In dgvRelayIpList.SelectedRows
-            upd = dr.DataBoundItem
+            relay = dr.DataBoundItem
             ' Shows one message per selected row.
-            If Cus.getWebrelayListState(upd) Then
+            If doorOpener.getWebrelayListState(relay) Then
                 MessageBox.Show("Connected")
             Else
                 MessageBox.Show("Not Connected")
@@ -145,14 +145,14 @@ Public Class DoorOpenSettingUI
     Private Sub btnIPWork_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIPWork.Click
         Me.Cursor = Cursors.WaitCursor
 
-        Dim Cus As New SolveZoDoorOpenerWEB
-        Dim upd As New SolveZoDoorOpenerWEB.RelayIp
+        Dim doorOpener As New SolveZoDoorOpenerWEB
+        Dim relay As New SolveZoDoorOpenerWEB.RelayIp
 
         Dim dr As DataGridViewRow
         For Each dr In dgvRelayIpList.SelectedRows
-            upd = dr.DataBoundItem
+            relay = dr.DataBoundItem
 
-            Cus.sendRequestToOpenDoorList("2", upd)
+            doorOpener.sendRequestToOpenDoorList("2", relay)
         Next
 
         Me.Cursor = Cursors.Default
@@ -163,14 +163,14 @@ Public Class DoorOpenSettingUI
 
         For Each dr In dgvRelayIpList.SelectedRows
             Dim doorOpener As New SolveZoDoorOpenerWEB
-            Dim upd As New SolveZoDoorOpenerWEB.RelayIp
-            upd = dr.DataBoundItem
-            Using f As New HostFilterConditionUI(upd.HostFilterList, "relay")
+            Dim relay As New SolveZoDoorOpenerWEB.RelayIp
+            relay = dr.DataBoundItem
+            Using f As New HostFilterConditionUI(relay.HostFilterList, "relay")
 
                 ' The filter list is replaced only when the rule dialog returns OK.
                 If f.ShowDialog(Me) = DialogResult.OK Then
-                    upd.HostFilterList.Clear()
-                    upd.HostFilterList.AddRange(f.HostFilterList)
+                    relay.HostFilterList.Clear()
+                    relay.HostFilterList.AddRange(f.HostFilterList)
                 End If
             End Using
         Next

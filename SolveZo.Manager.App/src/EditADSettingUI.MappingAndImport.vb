@@ -322,15 +322,15 @@ Partial Public Class EditADSettingUI
         Else
             If Not lstSource.SelectedItem Is Nothing Then
                 For Each tempObj As Object In lstSource.SelectedItems
-                    Dim IdenDuplicator As Boolean = False
+                    Dim isDuplicate As Boolean = False
                     For Each tempdest As Object In lstDestination.Items
                         ' Every item in both lists must be a DirectoryClass or this cast
                         ' throws. Duplicates are detected by DirectoryPath only.
                         If CType(tempObj, DirectoryClass).DirectoryPath = CType(tempdest, DirectoryClass).DirectoryPath Then
-                            IdenDuplicator = True
+                            isDuplicate = True
                         End If
                     Next
-                    If IdenDuplicator = False Then
+                    If isDuplicate = False Then
                         lstDestination.Items.Add(tempObj)
                     End If
                 Next

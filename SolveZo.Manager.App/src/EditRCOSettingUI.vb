@@ -99,8 +99,8 @@ Public Class EditRCOSettingUI
         ' Copies the text boxes into the settings first, because RcoHandler is built from
         ' _localSettings and must see what was typed.
         UpdateInformation()
-        Dim manger As New RcoHandler(_localSettings)
-        Dim unitAllFromDatabase As RCOUnitsList = manger.GetUnits
+        Dim handler As New RcoHandler(_localSettings)
+        Dim unitAllFromDatabase As RCOUnitsList = handler.GetUnits
 
         '---dictionary เพื่อเช็ค Item
         Dim unitDictFromDatabase As RCOUnitsDictionary = RCOUnitsDictionary.CastToDictinonary(_localSettings.RCOSettings.InOrOutUnitList)

@@ -315,10 +315,10 @@ Public Class ImportPrebookedListManager : Inherits ImportVisitorListManager
       Dim strHeaders() As String
       Dim autoDelimiter As Char = ","c
 
-      Dim HeaderSS As New StreamReader(fs, System.Text.Encoding.Default)
+      Dim reader As New StreamReader(fs, System.Text.Encoding.Default)
       ' An empty file leaves strLine as Nothing, and the Split below then throws. The caller
       ' reports that error.
-      strLine = HeaderSS.ReadLine()
+      strLine = reader.ReadLine()
 
       If methodType = MethodType.CSVcommon Then
         strHeaders = strLine.Split(New Char() {","c})
@@ -355,7 +355,7 @@ Public Class ImportPrebookedListManager : Inherits ImportVisitorListManager
         Next
       End If
 
-      strLine = HeaderSS.ReadLine()
+      strLine = reader.ReadLine()
 
       Do While strLine IsNot Nothing
 
@@ -508,7 +508,7 @@ Public Class ImportPrebookedListManager : Inherits ImportVisitorListManager
             ResultList.Add(VisitOccasion)
           End If
         End If
-        strLine = HeaderSS.ReadLine()
+        strLine = reader.ReadLine()
       Loop
     End Using
 

@@ -71,8 +71,8 @@ Public Class RcoScanDailog
         Dim data As String = String.Empty
         data = String.Format("server:{0}", _listenServer)
 
-        Dim testoutbound As New NamedPipeManager()
-        testoutbound.Send(data, "SolveZo_Pipe_Rco_Server", 1000)
+        Dim outboundPipe As New NamedPipeManager()
+        outboundPipe.Send(data, "SolveZo_Pipe_Rco_Server", 1000)
     End Sub
 
 

@@ -529,9 +529,9 @@ Public Class SignInPreebookFromList
                     If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.CreateVirtualCard Then
                         If _listID <> 0 Then
 
-                            Dim objstriang As String
-                            objstriang = ValidDateManager.GetRCOtimeBooking(dtpValidDate.Value.Date, dtpValidDate.Value.TimeOfDay, dtpValidTime.Value.TimeOfDay)
-                            _rcoWebApiResponse = ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.CreateRcoCardDetail("", 0, _visitorName, objstriang)
+                            Dim rcoTimeBooking As String
+                            rcoTimeBooking = ValidDateManager.GetRCOtimeBooking(dtpValidDate.Value.Date, dtpValidDate.Value.TimeOfDay, dtpValidTime.Value.TimeOfDay)
+                            _rcoWebApiResponse = ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.CreateRcoCardDetail("", 0, _visitorName, rcoTimeBooking)
                             If _rcoWebApiResponse.IsSuccess Then
                                 _rcoPinNumber = _rcoWebApiResponse.CardPinNum
                                 ' An empty identity number keeps 0. Any other value must be

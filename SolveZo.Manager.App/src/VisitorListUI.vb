@@ -814,9 +814,9 @@ Partial Public Class VisitorListUI : Inherits PageBase : Implements ISettingPage
             ' Runs backwards because removing a row shrinks SelectedItems. Only the visitor chosen
             ' in the dialog, matched by ID number, keeps its row and cache entry.
             For i As Integer = Me.lvwVisitors.SelectedItems.Count - 1 To 0 Step -1
-                Dim visior As Visitor = CType(Me.lvwVisitors.SelectedItems(i), VisitorListViewItem).Visitor
-                If visior.ID.Number <> mergeForm.SelectedVisitor.ID.Number Then
-                    _visitorList.Remove(visior)
+                Dim visitor As Visitor = CType(Me.lvwVisitors.SelectedItems(i), VisitorListViewItem).Visitor
+                If visitor.ID.Number <> mergeForm.SelectedVisitor.ID.Number Then
+                    _visitorList.Remove(visitor)
                     Me.lvwVisitors.SelectedItems(i).Remove()
                 End If
             Next
