@@ -30,7 +30,7 @@ Partial Public Class LocalSettingsUI
     Private _firstNodeText As String = String.Empty
     Private _locationList As List(Of Location) = New List(Of Location)
     Private _previousScrollPosition As System.Drawing.Point = New System.Drawing.Point(0, 0)
-    Private _testpin As Boolean = True
+    Private _visitQueuePinChecked As Boolean = True
 
     Private _addvisitorextrafieldsuigrouptext As String = String.Empty
     Private _addvisitorextrafieldsuiformtext As String = String.Empty

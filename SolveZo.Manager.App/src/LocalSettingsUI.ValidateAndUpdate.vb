@@ -92,22 +92,22 @@ Partial Class LocalSettingsUI
     End If
     'Getpinnumber access only if password is right
     'Validate the visitq password from the VQServer(through web service call)
-    If _testpin = False Then
+    If _visitQueuePinChecked = False Then
       ' The PIN is checked against the VisitQ server only when both queue options are on and both
       ' the address and the PIN are filled in. Otherwise validation passes without any call.
       If chkActivateQueueModule.Checked = True Then
         If chkActivateVisitQueueModule.Checked = True Then
           If txtVisitQueueAddress.Text <> String.Empty AndAlso txtVisitQueuePin.Text <> String.Empty Then
             Try
-              Dim objchecktimeinterval As New SolveZo.BusinessObjects.VisitQueueTicketSetting
-              Dim visitqTimeinterval As New SolveZo.BusinessObjects.VisitQueueTicketSetting.VisitQueueTicketRespond
-              visitqTimeinterval = objchecktimeinterval.SendValidatePinRequest(txtVisitQueueAddress.Text, txtVisitQueuePin.Text)
+              Dim ticketSetting As New SolveZo.BusinessObjects.VisitQueueTicketSetting
+              Dim pinResponse As New SolveZo.BusinessObjects.VisitQueueTicketSetting.VisitQueueTicketRespond
+              pinResponse = ticketSetting.SendValidatePinRequest(txtVisitQueueAddress.Text, txtVisitQueuePin.Text)
               ' The server reply counts as valid only when message is exactly "true".
-              If visitqTimeinterval.message = "true" Then
+              If pinResponse.message = "true" Then
                 _localSettings.VisitQueuePin = txtVisitQueuePin.Text
-                ' After one successful check, _testpin skips the server call on later validations
-                ' of this page.
-                _testpin = True
+                ' After one successful check, _visitQueuePinChecked skips the server call on later
+                ' validations of this page.
+                _visitQueuePinChecked = True
                 ' This check comes last, so returning True here leaves no earlier rule unchecked.
                 Return True
               Else

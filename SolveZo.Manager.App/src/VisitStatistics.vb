@@ -274,17 +274,17 @@ Public Class VisitStatistics
 
             ' X values are the index j because the X axis is a text axis whose labels are matched
             ' by position; the day labels use the current culture's date format.
-            Dim ssd(sd.Count - 1) As String
+            Dim dayLabels(sd.Count - 1) As String
             For j As Integer = 0 To sd.Count - 1
                 Dim theDate As Date = sd.Keys(j)
-                ssd(j) = CStr(theDate)
+                dayLabels(j) = CStr(theDate)
                 If useAverage Then
                     myPointList.Add(j, averageByDate(theDate))
                 Else
                     myPointList.Add(j, CDbl(sd(theDate)))
                 End If
             Next
-            typedArray = ssd
+            typedArray = dayLabels
         ElseIf calenderUnit = ReportCalenderUnit.PerWeek Or calenderUnit = ReportCalenderUnit.PerMonth Or calenderUnit = ReportCalenderUnit.PerHour Then
             For Each visit As VisitOccasion In visitList
                 If IsWithinDateRange(visit.LoginTime, fromDate, toDate) Then
@@ -462,7 +462,7 @@ Public Class VisitStatistics
     End Sub
 
     Private Sub InitiateUnitPerDay(ByVal list As SortedList(Of Date, Integer), ByVal theDate As Date, ByVal calenderUnit As VisitStatistics.ReportCalenderUnit)
-        Dim sKey As Date = GetDayString(theDate)
+        Dim sKey As Date = GetDayKey(theDate)
         If Not list.ContainsKey(sKey) Then
             list.Add(sKey, 0)
         End If
@@ -480,7 +480,7 @@ Public Class VisitStatistics
     End Sub
 
     Private Sub IncreaseUnitCountPerDay(ByVal list As SortedList(Of Date, Integer), ByVal theDate As Date, ByVal calenderUnit As VisitStatistics.ReportCalenderUnit)
-        Dim sKey As Date = GetDayString(theDate)
+        Dim sKey As Date = GetDayKey(theDate)
         If list.ContainsKey(sKey) Then
             list(sKey) += 1
         Else
@@ -489,7 +489,7 @@ Public Class VisitStatistics
     End Sub
 
     ''' <summary>
-    ''' Day buckets use GetDayString instead; PerDay falls to Case Else and gets an empty key.
+    ''' Day buckets use GetDayKey instead; PerDay falls to Case Else and gets an empty key.
     ''' </summary>
     Private Function GetUnitKey(ByVal theDate As Date, ByVal calenderUnit As VisitStatistics.ReportCalenderUnit) As String
         Select Case calenderUnit
@@ -562,7 +562,7 @@ Public Class VisitStatistics
         Return "(" & inDate.Year.ToString & "-" & inDate.Month.ToString("00") & ") " & inDate.ToString("MMM")
     End Function
 
-    Private Function GetDayString(ByVal inDate As Date) As Date
+    Private Function GetDayKey(ByVal inDate As Date) As Date
         Return New Date(inDate.Year, inDate.Month, inDate.Day)
     End Function
     Private Function GetHourString(ByVal inDate As Date) As String
