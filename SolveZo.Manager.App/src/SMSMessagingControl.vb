@@ -857,7 +857,7 @@ Public Class SMSMessagingControl
     ''' Keystroke filter for the port. Only digits and backspace (character 8) pass.
     ''' </summary>
     Private Sub txtSMSPort_TextChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        Dim strInt As String = "0123456789" & Chr(8) 'Code 8 is for backspace
+        Dim strInt As String = "0123456789" & ControlChars.Back
 
         ' InStr is 1-based and returns 0 when the key is not in the allowed list.
         If InStr(strInt, e.KeyChar.ToString) = 0 Then
