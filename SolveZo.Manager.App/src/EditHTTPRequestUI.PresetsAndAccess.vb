@@ -338,11 +338,11 @@ Partial Public Class EditHTTPRequestUI
                 _rcoSetting.ImportAccessGroupAtHours = ImportAccessGroupAtHours
                 _rcoSetting.httpRcoEnable = httpRcoEnable
 
-                Dim Resquestresult As String = String.Empty
-                Resquestresult = _rcoSetting.GetAccessToken()
+                Dim tokenResult As String = String.Empty
+                tokenResult = _rcoSetting.GetAccessToken()
                 ' Success means a non-empty result that does not start with "Error". On failure
                 ' the raw result is appended to the message.
-                If Resquestresult <> String.Empty AndAlso Not Resquestresult.StartsWith("Error") Then
+                If tokenResult <> String.Empty AndAlso Not tokenResult.StartsWith("Error") Then
                     _httpRcoEnable = True
                     _rcoSetting.httpRcoEnable = True
 
@@ -356,7 +356,7 @@ Partial Public Class EditHTTPRequestUI
                     _httpRcoEnable = False
                     _rcoSetting.httpRcoEnable = False
 
-                    Dim msg As String = ManagerApplication.Singleton.Resources.Strings.ImportWebApiSettingUI_ResponseFail.Replace("\n", Environment.NewLine) & vbNewLine & vbNewLine & Resquestresult
+                    Dim msg As String = ManagerApplication.Singleton.Resources.Strings.ImportWebApiSettingUI_ResponseFail.Replace("\n", Environment.NewLine) & vbNewLine & vbNewLine & tokenResult
                     ManagerApplication.Singleton.Resources.ShowMessage(msg, "RCO Alert")
 
                 End If

@@ -24,12 +24,12 @@ Public Class ImportPrebookedListManager : Inherits ImportVisitorListManager
     Dim listOfFields As String = String.Empty
     With ManagerApplication.Singleton.GlobalSettings.UserDefinedFields
       Dim AllUsedUserDefinedFields As List(Of UserDefinedField) = .GetAllFields(True)
-      Dim ComonName As String = My.Computer.Name
+      Dim computerName As String = My.Computer.Name
       For Each fieldId As String In .FieldOrderIDList
         For Each UDField As UserDefinedField In AllUsedUserDefinedFields
           If UDField.Active Then
             If UDField.ID.ToLower() = fieldId.ToLower Then
-              If UDField.IsVisibleForClient(ComonName) Then
+              If UDField.IsVisibleForClient(computerName) Then
                 If Not UDField.ID.StartsWith("F") Then
                   ' VB does not escape "\n", so these two characters are inserted literally.
                   listOfFields = listOfFields & "\n" & UDField.Name

@@ -46,17 +46,17 @@ Public Class SignInOnHoldUI
         ' When the service returns no locations, the host field keeps its existing filter
         ' conditions.
         If locationList IsNot Nothing AndAlso locationList.Count > 0 Then
-            Dim FilteList As New List(Of FilterCondition)
-            FilteList.Clear()
+            Dim filterList As New List(Of FilterCondition)
+            filterList.Clear()
             For Each location As Location In locationList
                 If location.HostFilterList IsNot Nothing Then
-                    FilteList.AddRange(location.HostFilterList)
+                    filterList.AddRange(location.HostFilterList)
                 End If
             Next
-            If FilteList IsNot Nothing AndAlso FilteList.Count > 0 Then
-                txtHostName.AddLocationHostFilterConditionList(FilteList)
+            If filterList IsNot Nothing AndAlso filterList.Count > 0 Then
+                txtHostName.AddLocationHostFilterConditionList(filterList)
             Else
-                txtHostName.AddLocationHostFilterConditionList(FilteList)
+                txtHostName.AddLocationHostFilterConditionList(filterList)
             End If
 
         End If
