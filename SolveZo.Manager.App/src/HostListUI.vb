@@ -248,10 +248,10 @@ Public Class HostListUI
                     Else
                         Dim svGetList As New BsHostGetByRFIDNumber(rfidCode, New IHostServices.GetListOptions)
                         svGetList.Execute()
-                        Dim visitor As Host = svGetList.Result
+                        Dim rfidOwner As Host = svGetList.Result
 
                         ManagerApplication.Singleton.Resources.ShowMessage("The RFID Code : " & rfidCode & " belong to " _
-                                                & visitor.FullName & ". " _
+                                                & rfidOwner.FullName & ". " _
                                                 & "If you want to replace this id, please remove from other person first.", _
                                                 "RFID Code Exist")
                     End If

@@ -45,16 +45,16 @@ Public Class ImportScratchListUI
       Try
          Me.Cursor = Cursors.WaitCursor
          'Get a list of scratch codes to import:
-         Dim users As WIFIScratchCodeList = ReadList()
+         Dim scratchCodes As WIFIScratchCodeList = ReadList()
 
-         If users Is Nothing Then
+         If scratchCodes Is Nothing Then
             'The operation failed and the user have already got a message on the screen:
             Return False
-         ElseIf users.Count = 0 Then
+         ElseIf scratchCodes.Count = 0 Then
             ShowNoResult()
             Return False
-         ElseIf AskImport(users.Count) Then
-            Dim bs As New SolveZo.BusinessServices.BsWIFIScratchCodeSaveList(users, _router)
+         ElseIf AskImport(scratchCodes.Count) Then
+            Dim bs As New SolveZo.BusinessServices.BsWIFIScratchCodeSaveList(scratchCodes, _router)
             Dim serviceSession As New Alnovik.BusinessServices.ServiceSession()
             serviceSession.ExecuteService(bs)
 

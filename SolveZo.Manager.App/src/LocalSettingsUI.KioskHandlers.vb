@@ -586,12 +586,12 @@ Partial Public Class LocalSettingsUI
 
 #If Not MONO Then
     Private Sub btnAddLoggedInLocation_Click(sender As Object, e As EventArgs) Handles btnAddLoggedInLocation.Click
-        Dim locationSetting As EditLoggedInLocationUI = New EditLoggedInLocationUI(_globalSettings.LoggedInLocationList, _locationList)
+        Dim loggedInLocationUI As EditLoggedInLocationUI = New EditLoggedInLocationUI(_globalSettings.LoggedInLocationList, _locationList)
         ' Global settings are saved and pushed to the application at once, not when the page is
         ' saved. Both selections are read before LoadLoggedInLocation, because clearing the items
         ' loses them.
-        If locationSetting.ShowDialog = DialogResult.OK AndAlso locationSetting._isChangeLocation Then
-            _ChnageLocationName = locationSetting._isChangeLocation
+        If loggedInLocationUI.ShowDialog = DialogResult.OK AndAlso loggedInLocationUI._isChangeLocation Then
+            _ChnageLocationName = loggedInLocationUI._isChangeLocation
             Dim service As New BsGlobalSettingsSave(_globalSettings)
             service.Execute()
             ManagerApplication.Singleton.SetNewGlobalSettings(_globalSettings)

@@ -520,9 +520,9 @@ Public Class SurveyListUI
             lvwQuestions.BeginUpdate()
             lvwQuestions.ListViewItemSorter = Nothing
             lvwQuestions.Items.Clear()
-            Dim findSurveyBs As New BsQuestionFind(txtQuestionName.Text)
-            session.ExecuteService(findSurveyBs)
-            Dim allQuestion As Question.List = findSurveyBs.Result
+            Dim findQuestionBs As New BsQuestionFind(txtQuestionName.Text)
+            session.ExecuteService(findQuestionBs)
+            Dim allQuestion As Question.List = findQuestionBs.Result
             If allQuestion IsNot Nothing Then
                 allQuestion.SortByName()
                 For Each question As Question In allQuestion
