@@ -138,22 +138,22 @@ Public Class BsApplicationCheckin
 		' They are written back to the request so later steps and the caller see them.
 		If Me.Request.LocalSettings Is Nothing Then
 			Dim ls As New BsLocalSettingsGet
-			Dim ssxz As New Alnovik.BusinessServices.ServiceSession
-			ssxz.ExecuteDataContextService(ls)
+			Dim localSettingsSession As New Alnovik.BusinessServices.ServiceSession
+			localSettingsSession.ExecuteDataContextService(ls)
 			Me.Request.LocalSettings = ls.Result
 		End If
 
 		If Me.Request.GlobalSettings Is Nothing Then
 			Dim gsv As New BsGlobalSettingsGet
-			Dim sssv As New Alnovik.BusinessServices.ServiceSession
-			sssv.ExecuteDataContextService(gsv)
+			Dim globalSettingsSession As New Alnovik.BusinessServices.ServiceSession
+			globalSettingsSession.ExecuteDataContextService(gsv)
 			Me.Request.GlobalSettings = gsv.Result
 		End If
 
 		If Me.Request.GDPRSettings Is Nothing Then
 			Dim gS As New BsGDPRSettingsGet(Nothing)
-			Dim ssgs As New Alnovik.BusinessServices.ServiceSession
-			ssgs.ExecuteDataContextService(gS)
+			Dim gdprSettingsSession As New Alnovik.BusinessServices.ServiceSession
+			gdprSettingsSession.ExecuteDataContextService(gS)
 			Me.Request.GDPRSettings = gS.Result
 		End If
 

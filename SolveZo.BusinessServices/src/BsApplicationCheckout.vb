@@ -55,11 +55,11 @@ Public Class BsApplicationCheckout
     End Property
 
     Protected Overrides Sub ExecuteTask(ByVal session As Alnovik.BusinessServices.ServiceSession)
-        Dim isle As SolveZoLocalSettings = Nothing
-        Dim ssgl As New Alnovik.BusinessServices.ServiceSession
-        Dim sqgl As New BsLocalSettingsGet
-        ssgl.ExecuteDataContextService(sqgl)
-        isle = sqgl.Result
+        Dim localSettings As SolveZoLocalSettings = Nothing
+        Dim localSettingsSession As New Alnovik.BusinessServices.ServiceSession
+        Dim localSettingsGet As New BsLocalSettingsGet
+        localSettingsSession.ExecuteDataContextService(localSettingsGet)
+        localSettings = localSettingsGet.Result
 
 
         Dim strIDs As String = String.Empty
@@ -86,7 +86,7 @@ Public Class BsApplicationCheckout
             ' The offset is taken at the logout time itself, so daylight saving on that date
             ' is applied.
             curOccasion.CheckOutSource.UTCTimeSpan = System.TimeZone.CurrentTimeZone.GetUtcOffset(curOccasion.LogoutTime.Value)
-            curOccasion.CheckOutSource.Create(_sourceType, isle.Location)
+            curOccasion.CheckOutSource.Create(_sourceType, localSettings.Location)
 
             ' Builds a comma list of IDs, such as "12,15,20", for the bulk calls below.
             If strIDs = String.Empty Then
@@ -124,7 +124,7 @@ Public Class BsApplicationCheckout
         End Select
         ' A throwaway occasion only supplies the check-out source for the bulk call.
         Dim vo As New VisitOccasion
-        vo.CheckOutSource.Create(_sourceType, isle.Location)
+        vo.CheckOutSource.Create(_sourceType, localSettings.Location)
         Dim req As New BsOccasionCheckOut(logoutTime, myLogoutTime, validToTime, myValidToTime, vo.CheckOutSource, strIDs, StaffLogOutMessage)
         session.ExecuteService(req)
 

@@ -68,11 +68,11 @@ Public Class BsApplicationOffLunch
         ' Local settings are read through their own new session, not the session passed in. Their
         ' Location becomes the check-in source.
         Dim sessionloc As New Alnovik.BusinessServices.ServiceSession
-        Dim gitloc As New BsLocalSettingsGet
+        Dim localSettingsGet As New BsLocalSettingsGet
 
-        sessionloc.ExecuteDataContextService(gitloc)
+        sessionloc.ExecuteDataContextService(localSettingsGet)
 
-        setloc = gitloc.Result
+        setloc = localSettingsGet.Result
 
 
         ' An empty list makes no changes, but the local settings are still loaded first.

@@ -64,11 +64,11 @@ Public Class BsApplicationOnLunch
         ' Local settings are read through their own new session. Their Location becomes the
         ' check-out source.
         Dim sessionloc As New Alnovik.BusinessServices.ServiceSession
-        Dim gitloc As New BsLocalSettingsGet
+        Dim localSettingsGet As New BsLocalSettingsGet
 
-        sessionloc.ExecuteDataContextService(gitloc)
+        sessionloc.ExecuteDataContextService(localSettingsGet)
 
-        setloc = gitloc.Result
+        setloc = localSettingsGet.Result
 
         For Each occ As VisitOccasion In Me._occasionList
 
