@@ -49,8 +49,8 @@ Public Class ARXSetting
 			End If
 			webRequest.Headers.Add(HttpRequestHeader.Authorization, "Basic " & System.Convert.ToBase64String(Encoding.GetEncoding("ISO-8859-1").GetBytes(UserName + ":" + Password)))
 			Dim myxml As String
-			Using sendMultiVisitorRequest = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
-				Using stream As StreamReader = New StreamReader(sendMultiVisitorRequest.GetResponseStream())
+			Using webResponse = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
+				Using stream As StreamReader = New StreamReader(webResponse.GetResponseStream())
 					myxml = stream.ReadToEnd
 				End Using
 			End Using
@@ -75,14 +75,14 @@ Public Class ARXSetting
 
 			Dim nodeReader As XmlNodeReader = New XmlNodeReader(responsexml)
 
-			Dim dssss As DataSet = New DataSet
+			Dim responseData As DataSet = New DataSet
 
-			dssss.ReadXml(nodeReader)
+			responseData.ReadXml(nodeReader)
 
 			If myxml.Substring(0, 1) = "<" Then
-				dt = dssss.Tables(0)
+				dt = responseData.Tables(0)
 			Else
-				dt = dssss.Tables(1)
+				dt = responseData.Tables(1)
 			End If
 
 			Return dt
@@ -468,8 +468,8 @@ Public Class ARXSetting
 			End Using
 
 			'Send Request and read response.
-			Using sendMultiVisitorRequest = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
-				Using stream As StreamReader = New StreamReader(sendMultiVisitorRequest.GetResponseStream())
+			Using webResponse = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
+				Using stream As StreamReader = New StreamReader(webResponse.GetResponseStream())
 					Me.httpresponse = stream.ReadToEnd()
 				End Using
 			End Using

@@ -75,8 +75,8 @@ Public Class CovidPassCheckSetting
 
             'Send Request and read response.
             Dim responseStr As String
-            Using sendMultiVisitorRequest = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
-                Using stream As StreamReader = New StreamReader(sendMultiVisitorRequest.GetResponseStream())
+            Using webResponse = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
+                Using stream As StreamReader = New StreamReader(webResponse.GetResponseStream())
                     responseStr = stream.ReadToEnd()
                 End Using
             End Using
