@@ -30,8 +30,8 @@ Public Class AlertRecipientSettings
         End If
 
         If triggerActionMatched Then
-            Dim mathced = CheckCondition(vo, globalSetting)
-            If (mathced) Then
+            Dim matched = CheckCondition(vo, globalSetting)
+            If (matched) Then
                 Return True
             End If
         Else

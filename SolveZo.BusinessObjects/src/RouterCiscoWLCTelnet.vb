@@ -69,8 +69,8 @@ Public Class RouterCiscoWLCTelnet
             If _lastReceivedData.Contains(dataValue) Then
                 bContinue = False
             Else
-                Dim klart As Long = DateDiff(DateInterval.Second, start, Date.Now)
-                If klart > timeout Then
+                Dim elapsedSeconds As Long = DateDiff(DateInterval.Second, start, Date.Now)
+                If elapsedSeconds > timeout Then
                     bContinue = False
                 Else
                     Application.DoEvents()

@@ -78,8 +78,8 @@ Public Class BsGetLoginUser
 
     Function GetAllowedGroupList(ByVal user As User) As AllowedGroupList
         Dim cmd As BsUserGroupGetAllowedGroupList = New BsUserGroupGetAllowedGroupList(user)
-        Dim ats As ServiceSession = New ServiceSession()
-        ats.ExecuteDataContextService(cmd)
+        Dim session As ServiceSession = New ServiceSession()
+        session.ExecuteDataContextService(cmd)
         Return cmd.Result
     End Function
 

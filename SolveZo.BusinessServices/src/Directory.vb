@@ -1318,72 +1318,72 @@ Public Class Directory
         If ads.DirectoryType = DirectoryTypes.NOVELL_EDIRECTORY Then
             Return hostList
         End If
-        Dim de As DirectorySearcher = Nothing
-        Dim ade As DirectoryEntry = Nothing
+        Dim searcher As DirectorySearcher = Nothing
+        Dim ouEntry As DirectoryEntry = Nothing
         Try
             For Each ds As DirectoryClass In ads.OUList
-                If Not de Is Nothing Then
-                    de.Dispose()
+                If Not searcher Is Nothing Then
+                    searcher.Dispose()
                 End If
-                If Not ade Is Nothing Then
-                    ade.Dispose()
+                If Not ouEntry Is Nothing Then
+                    ouEntry.Dispose()
                 End If
 
                 ' Anonymous settings bind without credentials. With SSL the configured
                 ' AuthenticationType is passed; otherwise the default one is used.
                 If ads.IsAnonymous Then
-                    ade = New DirectoryEntry(ds.DirectoryPath)
+                    ouEntry = New DirectoryEntry(ds.DirectoryPath)
                 Else
                     If ads.UseSSLConnect Then
-                        ade = New DirectoryEntry(ds.DirectoryPath, ads.UserName, ads.Password, ads.AuthenticationType)
+                        ouEntry = New DirectoryEntry(ds.DirectoryPath, ads.UserName, ads.Password, ads.AuthenticationType)
                     Else
-                        ade = New DirectoryEntry(ds.DirectoryPath, ads.UserName, ads.Password)
+                        ouEntry = New DirectoryEntry(ds.DirectoryPath, ads.UserName, ads.Password)
                     End If
                 End If
 
-                de = New DirectorySearcher(ade)
+                searcher = New DirectorySearcher(ouEntry)
 
                 If ds.DirectoryFilter = String.Empty Then
-                    de.Filter = "(&(objectClass=user)(objectCategory=person))"
+                    searcher.Filter = "(&(objectClass=user)(objectCategory=person))"
                 Else
-                    de.Filter = ds.DirectoryFilter
+                    searcher.Filter = ds.DirectoryFilter
                 End If
 
                 ' An unknown scope leaves the DirectorySearcher default, Subtree.
                 Select Case ds.DirectoryScope
                     Case DirectoryClass.ScopeType.BASE
-                        de.SearchScope = SearchScope.Base
+                        searcher.SearchScope = SearchScope.Base
                     Case DirectoryClass.ScopeType.ONELEVEL
-                        de.SearchScope = SearchScope.OneLevel
+                        searcher.SearchScope = SearchScope.OneLevel
                     Case DirectoryClass.ScopeType.SUBTREE
-                        de.SearchScope = SearchScope.Subtree
+                        searcher.SearchScope = SearchScope.Subtree
                 End Select
                 ' A nonzero PageSize makes DirectorySearcher fetch results in pages of 1000 on its
                 ' own, so large OUs are not cut off at the server's size limit.
-                de.PageSize = 1000
+                searcher.PageSize = 1000
                 If ads.FullName = "Full name (First name + Last name)" Then
-                    de.PropertiesToLoad.Add("givenname")
-                    de.PropertiesToLoad.Add("sa")
+                    searcher.PropertiesToLoad.Add("givenname")
+                    searcher.PropertiesToLoad.Add("sa")
                 Else
-                    de.PropertiesToLoad.Add(ads.FullName)
+                    searcher.PropertiesToLoad.Add(ads.FullName)
                 End If
-                de.PropertiesToLoad.Add(ads.Email)
-                de.PropertiesToLoad.Add(ads.Phone)
+                searcher.PropertiesToLoad.Add(ads.Email)
+                searcher.PropertiesToLoad.Add(ads.Phone)
                 If Not ads.Department.Contains("{%FIXED_VALUE%}") Then
-                    de.PropertiesToLoad.Add(ads.Department)
+                    searcher.PropertiesToLoad.Add(ads.Department)
                 End If
                 If Not ads.Location.Contains("{%FIXED_VALUE%}") Then
-                    de.PropertiesToLoad.Add(ads.Location)
+                    searcher.PropertiesToLoad.Add(ads.Location)
                 End If
                 If Not ads.Company.Contains("{%FIXED_VALUE%}") Then
-                    de.PropertiesToLoad.Add(ads.Company)
+                    searcher.PropertiesToLoad.Add(ads.Company)
                 End If
-                de.PropertiesToLoad.Add(ads.CellPhone)
-                de.PropertiesToLoad.Add(ads.HostUserID)
-                de.PropertiesToLoad.Add(ads.HostImage)
-                de.PropertiesToLoad.Add("objectGUID")
+                searcher.PropertiesToLoad.Add(ads.CellPhone)
+                searcher.PropertiesToLoad.Add(ads.HostUserID)
+                searcher.PropertiesToLoad.Add(ads.HostImage)
+                searcher.PropertiesToLoad.Add("objectGUID")
 
-                Using coll As SearchResultCollection = de.FindAll
+                Using coll As SearchResultCollection = searcher.FindAll
 
                 For Each dResult As SearchResult In coll
                     ' GetDirectoryEntry binds each result again, so values are read from the entry
@@ -1438,11 +1438,11 @@ Public Class Directory
             LogEvent.AddEventLog("Directory", "Directory:GetHostFromOU:" + ex.Message + innerMessage, "SolveZo", EventLogEntryType.Error, 0)
             Return Nothing
         Finally
-            If Not de Is Nothing Then
-                de.Dispose()
+            If Not searcher Is Nothing Then
+                searcher.Dispose()
             End If
-            If Not ade Is Nothing Then
-                ade.Dispose()
+            If Not ouEntry Is Nothing Then
+                ouEntry.Dispose()
             End If
 
         End Try

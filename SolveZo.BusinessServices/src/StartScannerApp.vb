@@ -81,9 +81,9 @@ Public Class StartScannerApp
                                 Try
                                     If CurrentTime > TargetTime Then
                                         bWaitUntilTime = True
-                                        Dim prscan As New Process
-                                        prscan.StartInfo.FileName = GetScannerPath()
-                                        prscan.Start()
+                                        Dim scannerProcess As New Process
+                                        scannerProcess.StartInfo.FileName = GetScannerPath()
+                                        scannerProcess.Start()
                                     End If
                                 Catch ex As Exception
                                     LogEvent.AddEventLog(Me, "StartScannerApp:StartScanner:" & ex.Message, "SolveZo", EventLogEntryType.Information, 0)

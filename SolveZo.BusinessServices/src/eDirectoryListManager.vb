@@ -81,7 +81,7 @@ Public Class eDirectoryListManager
     End Sub
 
     Public Shared Function GetProperties(domainPath As String, ldapPort As Integer, Optional username As String = "", Optional pwd As String = "", Optional ByRef erroMsg As Exception = Nothing) As List(Of String)
-        Dim prp As New List(Of String)
+        Dim propertyNames As New List(Of String)
         Dim connect As New LdapConnection
         Try
             'We connect(not secure) to the LDAP server
@@ -102,15 +102,15 @@ Public Class eDirectoryListManager
 
                 Dim attributeSet As LdapAttributeSet = nextValue.getAttributeSet()
                 For Each ldapAttribute As LdapAttribute In attributeSet
-                    prp.Add(ldapAttribute.Name)
+                    propertyNames.Add(ldapAttribute.Name)
                 Next
                 Exit While
             End While
-            Return prp
+            Return propertyNames
         Catch ex As Exception
             LogEvent.AddEventLog("eDirectoryListManager : GetProperties", "Error : " & ex.Message, "SolveZo", Diagnostics.EventLogEntryType.Error, 0)
             erroMsg = ex
-            Return prp
+            Return propertyNames
         Finally
             If connect IsNot Nothing Then
                 connect.Disconnect()
