@@ -162,7 +162,7 @@ Public Class RouterArubaClearPass
 
         If Url IsNot Nothing AndAlso Url.Contains("https") Then
             Try
-                System.Net.ServicePointManager.SecurityProtocol = DirectCast((System.Net.SecurityProtocolType.Tls11 Or System.Net.SecurityProtocolType.Tls12), System.Net.SecurityProtocolType)
+                System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls11 Or System.Net.SecurityProtocolType.Tls12
             Catch ex As Exception
             End Try
         End If
@@ -205,7 +205,7 @@ Public Class RouterArubaClearPass
 
         If commandURL IsNot Nothing AndAlso commandURL.Contains("https") Then
             Try
-                System.Net.ServicePointManager.SecurityProtocol = DirectCast((System.Net.SecurityProtocolType.Tls11 Or System.Net.SecurityProtocolType.Tls12), System.Net.SecurityProtocolType)
+                System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls11 Or System.Net.SecurityProtocolType.Tls12
             Catch ex As Exception
             End Try
         End If

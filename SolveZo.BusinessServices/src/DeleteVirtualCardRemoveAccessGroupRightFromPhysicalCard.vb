@@ -109,7 +109,7 @@ Public Class DeleteVirtualCardRemoveAccessGroupRightFromPhysicalCard
                         ' A pass that ran this branch also falls through to the 30-minute wait
                         ' below, so it waits 40 minutes in all.
                         Thread.Sleep(600000)
-                    ElseIf _globalSetting.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Arx AndAlso DirectCast(_globalSetting.ArxSystemSetting, RCOSetting).httpRcoEnable = True Then
+                    ElseIf _globalSetting.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Arx AndAlso _globalSetting.ArxSystemSetting.httpRcoEnable = True Then
                         ' For Arx, only virtual cards are deleted. Physical cards and host rights
                         ' are left as they are.
                         For Each visitoccasionx As VisitOccasion In visitoccasionlist

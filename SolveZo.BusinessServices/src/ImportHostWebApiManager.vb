@@ -690,21 +690,21 @@ Public Class ImportHostWebApiManager
                 ' The second pass repeats the same steps with the second setting. Both passes
                 ' share one Try, so an exception in the first pass also skips the second.
                 ' SetEndImport still runs from the Finally block.
-                ImportInterval = DirectCast(_globalSettings.ImportHostWEBSettingAzure, ImportHostWebSetting).ImportInterval
+                ImportInterval = _globalSettings.ImportHostWEBSettingAzure.ImportInterval
                 internalHostList = Me.ReadInternalHostList
                 Dim dt1 As DataTable = GetDataFromWebApi(_globalSettings.ImportHostWEBSettingAzure)
                 importedHostList = ImportSqlManager.GetWebApiHostList(_globalSettings.ImportHostWEBSettingAzure, dt1)
-                filterList = ImportHostListManager.GetFilterList(DirectCast(_globalSettings.ImportHostWEBSettingAzure, ImportHostWebSetting).FilterList, importedHostList)
+                filterList = ImportHostListManager.GetFilterList(_globalSettings.ImportHostWEBSettingAzure.FilterList, importedHostList)
                 If filterList IsNot Nothing AndAlso filterList.Count > 0 Then
                     Dim newHostList As Host.List = Nothing
-                    If DirectCast(_globalSettings.ImportHostWEBSettingAzure, ImportHostWebSetting).ExternalIdColumnNo <> "[NONE]" Then
+                    If _globalSettings.ImportHostWEBSettingAzure.ExternalIdColumnNo <> "[NONE]" Then
                         newHostList = Me.MergeHostListID(filterList, internalHostList)
                     Else
                         newHostList = Me.MergeHostListName(filterList, internalHostList)
                     End If
 
                     If newHostList IsNot Nothing Then
-                        Dim saveHosts As New BsHostWebApiImportMappedFieldSave(newHostList, DirectCast(_globalSettings.ImportHostWEBSettingAzure, ImportHostWebSetting))
+                        Dim saveHosts As New BsHostWebApiImportMappedFieldSave(newHostList, _globalSettings.ImportHostWEBSettingAzure)
                         saveHosts.Execute()
                     End If
                     ' Delete Hosts thet are not in newHostList
@@ -1011,8 +1011,8 @@ Public Class ImportHostWebApiManager
         End If
         If _globalSettings.ImportHostWEBSettingAzure IsNot Nothing Then
             importTime = New DateTime(DateTime.Now.Year, DateTime.Now.Month, DateTime.Now.Day,
-                                                         DirectCast(_globalSettings.ImportHostWEBSettingAzure, ImportHostWebSetting).ImportAtTime.Hour,
-                                                         DirectCast(_globalSettings.ImportHostWEBSettingAzure, ImportHostWebSetting).ImportAtTime.Minute, 0)
+                                                         _globalSettings.ImportHostWEBSettingAzure.ImportAtTime.Hour,
+                                                         _globalSettings.ImportHostWEBSettingAzure.ImportAtTime.Minute, 0)
         End If
         _importSetting.EndTime = importTime.AddDays(1)
         Dim saveService As New BsImportSettingSave(ImportSettingKey, _importSetting)
