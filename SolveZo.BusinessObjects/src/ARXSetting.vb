@@ -96,8 +96,7 @@ Public Class ARXSetting
 	End Function
 
 	Public Function CreateArxCardDetail(Optional cardidnumber As String = "", Optional accessgroupvisitorid As Integer = 0, Optional rcocardname As String = "ArxVirtual", Optional validDateTime As NullableDate = Nothing, Optional accessgroupvisitorname As String = "No Access") As WebServiceApiResponse
-		Dim webServiceApiResponse As WebServiceApiResponse = SendHTTPReguestCreateArxVirtualCard(cardidnumber, accessgroupvisitorid, rcocardname, validDateTime, accessgroupvisitorname)
-		Return webServiceApiResponse
+		Return SendHTTPReguestCreateArxVirtualCard(cardidnumber, accessgroupvisitorid, rcocardname, validDateTime, accessgroupvisitorname)
 	End Function
 	Public Function SendHTTPReguestCreateArxVirtualCard(Optional cardidnumber As String = "", Optional accessgroupvisitorid As Integer = 0, Optional rcocardname As String = "ArxVirtual", Optional validDateTime As NullableDate = Nothing, Optional accessgroupvisitorname As String = "No Access") As WebServiceApiResponse
 		'xmlstring

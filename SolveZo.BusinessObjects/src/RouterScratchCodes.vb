@@ -68,8 +68,7 @@ Public Class RouterScratchCodes
         visitor.Visitor.Phone = "080000000"
         visitor.ValidToTime.Value = DateTime.Now.AddDays(1)
 
-        Dim response As RouterResponse = GetResponse(visitor, globalSettings, RequestCommandType.Login)
-        Return response
+        Return GetResponse(visitor, globalSettings, RequestCommandType.Login)
     End Function
 
 End Class

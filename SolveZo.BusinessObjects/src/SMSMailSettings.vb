@@ -420,8 +420,7 @@ Public Class SMSMailSettings
         Catch ex As Exception
             ' ex.ToString includes the stack trace, so the returned text can be long.
             If TypeOf ex Is WebException AndAlso DirectCast(ex, WebException).Response IsNot Nothing Then DirectCast(ex, WebException).Response.Close()
-            Dim output = "Error! " & ex.ToString
-            Return output
+            Return "Error! " & ex.ToString
         Finally
             If writer IsNot Nothing Then
                 writer.Close()

@@ -74,8 +74,7 @@ Public Class SolveZoLocalSettings
         ' exe must therefore sit beside whichever app makes the call. If the caller is
         ' "<dir>\Manager.exe", the stored value is "<dir>\SolveZo.Visitor.App.exe".
         Dim processingDirectory As String = Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location)
-        Dim filePath As String = Path.Combine(processingDirectory, RUN_EXE_FILENAME)
-        Return filePath
+        Return Path.Combine(processingDirectory, RUN_EXE_FILENAME)
     End Function
 
 #End Region

@@ -330,11 +330,10 @@ Public Class MailMessage
             Dim sr1 = New StreamReader(response.GetResponseStream())
             Dim responseStr = sr1.ReadToEnd()
 
-            Dim V As JObject = JObject.Parse(responseStr)
+            Dim tokenObject As JObject = JObject.Parse(responseStr)
             ' A non-success status makes GetResponse throw. A reply without access_token makes
             ' this line throw. Both come back as "error:" text.
-            Dim value As String = CStr(V("access_token").ToString())
-            Return value
+            Return tokenObject("access_token").ToString()
 
         Catch ex As Exception
             Return "error:" & ex.Message

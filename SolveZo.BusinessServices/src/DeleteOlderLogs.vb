@@ -69,8 +69,7 @@ Public Class DeleteOlderLogs
 
     Private Shared Function GetCommonDataSettingsFolder(ByVal appShortName As String) As String
         ' The common application data folder is defined once on the machine
-        Dim folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), appShortName)
-        Return folder
+        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), appShortName)
     End Function
 
 End Class

@@ -491,8 +491,7 @@ Public Class Directory
             ' marker and all square brackets are removed and the rest is returned. Example:
             ' "{%FIXED_VALUE%}[Head office]" gives "Head office".
             If propName.Contains("{%FIXED_VALUE%}") = True Then
-                Dim fixedString As String = propName.Replace("{%FIXED_VALUE%}", "").Replace("[", "").Replace("]", "")
-                Return fixedString
+                Return propName.Replace("{%FIXED_VALUE%}", "").Replace("[", "").Replace("]", "")
             End If
             Dim props As PropertyValueCollection = de.Properties(propName)
             If props.Count > 0 Then
@@ -513,8 +512,7 @@ Public Class Directory
             ' not requested from the server, so it is absent from the entry and gives an empty
             ' string.
             If propName.Contains("{%FIXED_VALUE%}") = True Then
-                Dim fixedstring As String = propName.Replace("{%FIXED_VALUE%}", "").Replace("[", "").Replace("]", "")
-                Return fixedstring
+                Return propName.Replace("{%FIXED_VALUE%}", "").Replace("[", "").Replace("]", "")
             Else
                 Dim props As DirectoryServices.Protocols.DirectoryAttribute = de.Attributes(propName)
                 If Not props Is Nothing AndAlso props.Count > 0 Then

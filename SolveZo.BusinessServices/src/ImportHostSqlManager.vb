@@ -41,8 +41,7 @@ Public Class ImportHostSqlManager
         Dim readHost As New BsHostGetList(opt)
         Dim Session As New Alnovik.BusinessServices.ServiceSession
         Session.ExecuteDataContextService(readHost)
-        Dim currentHostList As Host.List = readHost.Result
-        Return currentHostList
+        Return readHost.Result
     End Function
 
     ''' <summary>

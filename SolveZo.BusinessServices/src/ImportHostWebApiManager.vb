@@ -517,8 +517,7 @@ Public Class ImportHostWebApiManager
             _httpResponse = responseReader.ReadToEnd()
 
             Dim tokenObject As JObject = JObject.Parse(_httpResponse)
-            Dim authToken1 = tokenObject("access_token").ToString()
-            Return authToken1
+            Return tokenObject("access_token").ToString()
 
         Catch ex As Exception
             objResponse.IsSuccess = False
@@ -576,8 +575,7 @@ Public Class ImportHostWebApiManager
             _httpResponse = responseReader.ReadToEnd()
 
             Dim tokenObject As JObject = JObject.Parse(_httpResponse)
-            Dim authToken1 = tokenObject("access_token").ToString()
-            Return authToken1
+            Return tokenObject("access_token").ToString()
 
         Catch ex As Exception
             objResponse.IsSuccess = False
