@@ -11,7 +11,7 @@ Public Class ImportTextFileSetting
     ''' <summary>
     ''' Defaults to whichever DataDelimiterType member has the value 0.
     ''' </summary>
-    Public Property DataDelimiterMethodType As DataDelimiterType = CType(0, DataDelimiterType)
+    Public Property DataDelimiterMethodType As DataDelimiterType = DataDelimiterType.Comma
     Public Property FullNameColumnNo As Integer = 0
     Public Property FullNameExColumnNo As Integer = 0
     Public Property EmailColumnNo As Integer = 0

@@ -353,7 +353,7 @@ Public Class BsApplicationCheckin
 		' when BookingIDFormat is on. Other prebooked visits keep the occasion's own PinCode,
 		' and non-prebooked ones take the request's PIN.
 		If Me.Request.PrebookedTime.HasValue Then
-			If globalSettings.BookingIDFormat = True AndAlso (Request.SourceType = 1 OrElse Request.SourceType = 5) Then
+			If globalSettings.BookingIDFormat = True AndAlso (Request.SourceType = SolveZo.BusinessObjects.VisitOccasion.SourceType.PreBooker OrElse Request.SourceType = SolveZo.BusinessObjects.VisitOccasion.SourceType.Web) Then
 				vo.PinCode = GetPinCode(globalSettings.BookingIDPINFormat)
 			End If
 		Else

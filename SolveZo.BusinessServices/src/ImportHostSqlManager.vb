@@ -345,7 +345,7 @@ Public Class ImportHostSqlManager
             End If
         End If
         ' This is set for every merged host, unlike the fields above.
-        mergedHost.State = 0            'nollställ om borttagen eller redigerad under pågående synk
+        mergedHost.State = StatefulBusinessObject.ObjectState.Normal            'nollställ om borttagen eller redigerad under pågående synk
         If newHost.DNPath <> String.Empty Then
             mergedHost.DNPath = newHost.DNPath
         End If
