@@ -419,9 +419,9 @@ Public Class BsApplicationCheckin
 
 		End Select
 		Dim ssVisitor As New Alnovik.BusinessServices.ServiceSession
-		Dim rqvisitor As New BsVisitorPinCodeNumberIsExist(BookingPin)
-		ssVisitor.ExecuteService(rqvisitor)
-		Dim isExistCurrentNumber As Boolean = rqvisitor.Result
+		Dim pinExistsCheck As New BsVisitorPinCodeNumberIsExist(BookingPin)
+		ssVisitor.ExecuteService(pinExistsCheck)
+		Dim isExistCurrentNumber As Boolean = pinExistsCheck.Result
 		' A PIN already in use sends control back to label 1 to draw again. Each check opens a
 		' new ServiceSession.
 		If isExistCurrentNumber = True Then

@@ -618,8 +618,8 @@ Public Class ImportHostListManager
         Try
             _importSetting.StartTime = DateTime.Now.ToString("yyyy/MM/dd HH:mm:ss")
             _importSetting.EndTime = Nothing
-            Dim isSvc As New BsImportSettingSave(ImportSettingKey, _importSetting)
-            isSvc.Execute()
+            Dim saveService As New BsImportSettingSave(ImportSettingKey, _importSetting)
+            saveService.Execute()
         Catch ex As Exception
             LogEvent.AddEventLog(Me, "ImportHostListManager:SetStartImport:" & ex.Message, "SolveZo", EventLogEntryType.Information, 0)
         End Try
@@ -630,8 +630,8 @@ Public Class ImportHostListManager
         If _importSetting Is Nothing Then Return
         Dim importsetTime As DateTime = New DateTime(DateTime.Now.Year, DateTime.Now.Month, DateTime.Now.Day, _localSetting.ImportTextSetting.ImportAtTime.Hour, _localSetting.ImportTextSetting.ImportAtTime.Minute, 0)
         _importSetting.EndTime = importsetTime.AddDays(1)
-        Dim isSvc As New BsImportSettingSave(ImportSettingKey, _importSetting)
-        isSvc.Execute()
+        Dim saveService As New BsImportSettingSave(ImportSettingKey, _importSetting)
+        saveService.Execute()
     End Sub
     Private Function NeedToImport() As Boolean
         ' A one-off run (runAlways False) skips the schedule check entirely.

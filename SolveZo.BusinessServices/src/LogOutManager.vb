@@ -62,9 +62,9 @@ Public Class LogOutManager
                 SettingsManager.LoadGlobalSettings(_globalSettings)
 
                 If Not (_globalSettings.ForceManualLogOut) Then
-                    Dim be As New BsOccasionNextDayAutoLoggedOut()
+                    Dim nextDayLogout As New BsOccasionNextDayAutoLoggedOut()
                     servicesSession = New ServiceSession()
-                    servicesSession.ExecuteDataContextService(be)
+                    servicesSession.ExecuteDataContextService(nextDayLogout)
                     ' 30,000,000 ms is 500 minutes, about 8 hours 20 minutes between runs.
                     System.Threading.Thread.Sleep(30000000)
                 Else
