@@ -107,24 +107,24 @@ Public Class ARXSetting
 			'Add the form data boundary 
 			Dim formDataBoundary As String = ("----------------------------" + DateTime.Now.Ticks.ToString("x"))
 
-			Dim sendMultiVisitorRequest = CType(System.Net.HttpWebRequest.Create(Me.APIUrl), System.Net.HttpWebRequest)
+			Dim webRequest = CType(System.Net.HttpWebRequest.Create(Me.APIUrl), System.Net.HttpWebRequest)
 
-			sendMultiVisitorRequest.ContentType = "multipart/form-data; boundary=" & formDataBoundary
+			webRequest.ContentType = "multipart/form-data; boundary=" & formDataBoundary
 
-			sendMultiVisitorRequest.Method = Me.HttpMethod
+			webRequest.Method = Me.HttpMethod
 
 
-			sendMultiVisitorRequest.KeepAlive = True
+			webRequest.KeepAlive = True
 			If (Me.httpPAuthorizationType = SMSMailSettings.HTTPAuthorizationTypes.NoAuth) Then
-				sendMultiVisitorRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
+				webRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
 			ElseIf (Me.httpPAuthorizationType = SMSMailSettings.HTTPAuthorizationTypes.BasicAuth) Then
 				'Adding Authorization Header with the values provided by the users.
-				sendMultiVisitorRequest.Headers.Add(HttpRequestHeader.Authorization, ("Basic " + Convert.ToBase64String(System.Text.Encoding.GetEncoding("ISO-8859-1").GetBytes((Me.UserName + (":" + Me.Password))))))
+				webRequest.Headers.Add(HttpRequestHeader.Authorization, ("Basic " + Convert.ToBase64String(System.Text.Encoding.GetEncoding("ISO-8859-1").GetBytes((Me.UserName + (":" + Me.Password))))))
 			ElseIf Me.httpPAuthorizationType = SMSMailSettings.HTTPAuthorizationTypes.Bearer Then
-				sendMultiVisitorRequest.Headers.Add(HttpRequestHeader.Authorization, ("Bearer " + Me.ImportWebApiServiceSendBearerTokenReguest(Me.APIUrl, "", Me.UserName, Me.Password, Me.ContentType)))
-				sendMultiVisitorRequest.ContentLength = 0
+				webRequest.Headers.Add(HttpRequestHeader.Authorization, ("Bearer " + Me.ImportWebApiServiceSendBearerTokenReguest(Me.APIUrl, "", Me.UserName, Me.Password, Me.ContentType)))
+				webRequest.ContentLength = 0
 			Else
-				sendMultiVisitorRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
+				webRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
 			End If
 
 			Dim requestStream As Stream = New MemoryStream()
@@ -139,8 +139,8 @@ Public Class ARXSetting
 			requestStream.Write(formItemBytes, 0, formItemBytes.Length)
 			requestStream.Write(trailer, 0, trailer.Length)
 
-			sendMultiVisitorRequest.ContentLength = requestStream.Length
-			Using httpRequestStream As Stream = sendMultiVisitorRequest.GetRequestStream()
+			webRequest.ContentLength = requestStream.Length
+			Using httpRequestStream As Stream = webRequest.GetRequestStream()
 
 				requestStream.Position = 0
 				Dim tempBuffer As Byte() = New Byte((requestStream.Length) - 1) {}
@@ -150,7 +150,7 @@ Public Class ARXSetting
 			End Using
 
 			'Send Request and read response.
-			Using httpresponse = CType(sendMultiVisitorRequest.GetResponse(), System.Net.HttpWebResponse)
+			Using httpresponse = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
 				Using stream As StreamReader = New StreamReader(httpresponse.GetResponseStream())
 					Me.httpresponse = stream.ReadToEnd
 				End Using
@@ -228,24 +228,24 @@ Public Class ARXSetting
 		Dim reader As XmlTextReader = Nothing
 		Dim sr As StringReader = Nothing
 		Try
-			Dim sendMultiVisitorRequest = CType(System.Net.HttpWebRequest.Create(Me.APIUrl.Replace("import", "export" + "?include_accesscategory_id=true")), System.Net.HttpWebRequest)
+			Dim webRequest = CType(System.Net.HttpWebRequest.Create(Me.APIUrl.Replace("import", "export" + "?include_accesscategory_id=true")), System.Net.HttpWebRequest)
 
 
-			sendMultiVisitorRequest.Method = Me.HttpMethod
+			webRequest.Method = Me.HttpMethod
 
 			If (Me.httpPAuthorizationType = SMSMailSettings.HTTPAuthorizationTypes.NoAuth) Then
-				sendMultiVisitorRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
+				webRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
 			ElseIf (Me.httpPAuthorizationType = SMSMailSettings.HTTPAuthorizationTypes.BasicAuth) Then
 				'Adding Authorization Header with the values provided by the users.
-				sendMultiVisitorRequest.Headers.Add(HttpRequestHeader.Authorization, ("Basic " + Convert.ToBase64String(System.Text.Encoding.GetEncoding("ISO-8859-1").GetBytes((Me.UserName + (":" + Me.Password))))))
+				webRequest.Headers.Add(HttpRequestHeader.Authorization, ("Basic " + Convert.ToBase64String(System.Text.Encoding.GetEncoding("ISO-8859-1").GetBytes((Me.UserName + (":" + Me.Password))))))
 			ElseIf Me.httpPAuthorizationType = SMSMailSettings.HTTPAuthorizationTypes.Bearer Then
-				sendMultiVisitorRequest.Headers.Add(HttpRequestHeader.Authorization, ("Bearer " + Me.ImportWebApiServiceSendBearerTokenReguest(Me.APIUrl, "", Me.UserName, Me.Password, Me.ContentType)))
-				sendMultiVisitorRequest.ContentLength = 0
+				webRequest.Headers.Add(HttpRequestHeader.Authorization, ("Bearer " + Me.ImportWebApiServiceSendBearerTokenReguest(Me.APIUrl, "", Me.UserName, Me.Password, Me.ContentType)))
+				webRequest.ContentLength = 0
 			Else
-				sendMultiVisitorRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
+				webRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
 			End If
 
-			Using httpresponse = CType(sendMultiVisitorRequest.GetResponse(), System.Net.HttpWebResponse)
+			Using httpresponse = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
 				Using stream As StreamReader = New StreamReader(httpresponse.GetResponseStream())
 					Me.httpresponse = stream.ReadToEnd
 				End Using
@@ -282,26 +282,26 @@ Public Class ARXSetting
 			'Add the form data boundary 
 			Dim formDataBoundary As String = ("----------------------------" + DateTime.Now.Ticks.ToString("x"))
 
-			Dim sendMultiVisitorRequest = CType(System.Net.HttpWebRequest.Create(Me.APIUrl), System.Net.HttpWebRequest)
+			Dim webRequest = CType(System.Net.HttpWebRequest.Create(Me.APIUrl), System.Net.HttpWebRequest)
 
-			sendMultiVisitorRequest.ContentType = "multipart/form-data; boundary=" & formDataBoundary
+			webRequest.ContentType = "multipart/form-data; boundary=" & formDataBoundary
 
-			sendMultiVisitorRequest.Method = Me.HttpMethod
+			webRequest.Method = Me.HttpMethod
 
 
-			sendMultiVisitorRequest.KeepAlive = True
+			webRequest.KeepAlive = True
 			If (Me.httpPAuthorizationType = SMSMailSettings.HTTPAuthorizationTypes.NoAuth) Then
-				sendMultiVisitorRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
+				webRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
 			ElseIf (Me.httpPAuthorizationType = SMSMailSettings.HTTPAuthorizationTypes.BasicAuth) Then
 				'Adding Authorization Header with the values provided by the users.
-				sendMultiVisitorRequest.Headers.Add(HttpRequestHeader.Authorization, ("Basic " + Convert.ToBase64String(System.Text.Encoding.GetEncoding("ISO-8859-1").GetBytes((Me.UserName + (":" + Me.Password))))))
+				webRequest.Headers.Add(HttpRequestHeader.Authorization, ("Basic " + Convert.ToBase64String(System.Text.Encoding.GetEncoding("ISO-8859-1").GetBytes((Me.UserName + (":" + Me.Password))))))
 
 			ElseIf Me.httpPAuthorizationType = SMSMailSettings.HTTPAuthorizationTypes.Bearer Then
-				sendMultiVisitorRequest.Headers.Add(HttpRequestHeader.Authorization, ("Bearer " + Me.ImportWebApiServiceSendBearerTokenReguest(Me.APIUrl, "", Me.UserName, Me.Password, Me.ContentType)))
-				sendMultiVisitorRequest.ContentLength = 0
+				webRequest.Headers.Add(HttpRequestHeader.Authorization, ("Bearer " + Me.ImportWebApiServiceSendBearerTokenReguest(Me.APIUrl, "", Me.UserName, Me.Password, Me.ContentType)))
+				webRequest.ContentLength = 0
 
 			Else
-				sendMultiVisitorRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
+				webRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
 			End If
 
 			Dim requestStream As Stream = New MemoryStream()
@@ -317,8 +317,8 @@ Public Class ARXSetting
 			requestStream.Write(trailer, 0, trailer.Length)
 
 
-			sendMultiVisitorRequest.ContentLength = requestStream.Length
-			Using httpRequestStream As Stream = sendMultiVisitorRequest.GetRequestStream()
+			webRequest.ContentLength = requestStream.Length
+			Using httpRequestStream As Stream = webRequest.GetRequestStream()
 
 				requestStream.Position = 0
 				Dim tempBuffer As Byte() = New Byte((requestStream.Length) - 1) {}
@@ -328,7 +328,7 @@ Public Class ARXSetting
 			End Using
 
 			'Send Request and read response.
-			Using httpresponse = CType(sendMultiVisitorRequest.GetResponse(), System.Net.HttpWebResponse)
+			Using httpresponse = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
 				Using stream As StreamReader = New StreamReader(httpresponse.GetResponseStream())
 					Me.httpresponse = stream.ReadToEnd
 				End Using
@@ -357,24 +357,24 @@ Public Class ARXSetting
 			'Add the form data boundary 
 			Dim formDataBoundary As String = ("----------------------------" + DateTime.Now.Ticks.ToString("x"))
 
-			Dim sendMultiVisitorRequest = CType(System.Net.HttpWebRequest.Create(Me.APIUrl), System.Net.HttpWebRequest)
+			Dim webRequest = CType(System.Net.HttpWebRequest.Create(Me.APIUrl), System.Net.HttpWebRequest)
 
-			sendMultiVisitorRequest.ContentType = "multipart/form-data; boundary=" & formDataBoundary
+			webRequest.ContentType = "multipart/form-data; boundary=" & formDataBoundary
 
-			sendMultiVisitorRequest.Method = Me.HttpMethod
+			webRequest.Method = Me.HttpMethod
 
 
-			sendMultiVisitorRequest.KeepAlive = True
+			webRequest.KeepAlive = True
 			If (Me.httpPAuthorizationType = SMSMailSettings.HTTPAuthorizationTypes.NoAuth) Then
-				sendMultiVisitorRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
+				webRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
 			ElseIf (Me.httpPAuthorizationType = SMSMailSettings.HTTPAuthorizationTypes.BasicAuth) Then
 				'Adding Authorization Header with the values provided by the users.
-				sendMultiVisitorRequest.Headers.Add(HttpRequestHeader.Authorization, ("Basic " + Convert.ToBase64String(System.Text.Encoding.GetEncoding("ISO-8859-1").GetBytes((Me.UserName + (":" + Me.Password))))))
+				webRequest.Headers.Add(HttpRequestHeader.Authorization, ("Basic " + Convert.ToBase64String(System.Text.Encoding.GetEncoding("ISO-8859-1").GetBytes((Me.UserName + (":" + Me.Password))))))
 			ElseIf Me.httpPAuthorizationType = SMSMailSettings.HTTPAuthorizationTypes.Bearer Then
-				sendMultiVisitorRequest.Headers.Add(HttpRequestHeader.Authorization, ("Bearer " + Me.ImportWebApiServiceSendBearerTokenReguest(Me.APIUrl, "", Me.UserName, Me.Password, Me.ContentType)))
-				sendMultiVisitorRequest.ContentLength = 0
+				webRequest.Headers.Add(HttpRequestHeader.Authorization, ("Bearer " + Me.ImportWebApiServiceSendBearerTokenReguest(Me.APIUrl, "", Me.UserName, Me.Password, Me.ContentType)))
+				webRequest.ContentLength = 0
 			Else
-				sendMultiVisitorRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
+				webRequest.Credentials = New System.Net.NetworkCredential(Me.UserName, Me.Password)
 			End If
 
 			Dim requestStream As Stream = New MemoryStream()
@@ -389,8 +389,8 @@ Public Class ARXSetting
 			requestStream.Write(formItemBytes, 0, formItemBytes.Length)
 			requestStream.Write(trailer, 0, trailer.Length)
 
-			sendMultiVisitorRequest.ContentLength = requestStream.Length
-			Using httpRequestStream As Stream = sendMultiVisitorRequest.GetRequestStream()
+			webRequest.ContentLength = requestStream.Length
+			Using httpRequestStream As Stream = webRequest.GetRequestStream()
 
 				requestStream.Position = 0
 				Dim tempBuffer As Byte() = New Byte((requestStream.Length) - 1) {}
@@ -400,7 +400,7 @@ Public Class ARXSetting
 			End Using
 
 			'Send Request and read response.
-			Using httpresponse = CType(sendMultiVisitorRequest.GetResponse(), System.Net.HttpWebResponse)
+			Using httpresponse = CType(webRequest.GetResponse(), System.Net.HttpWebResponse)
 				Using stream As StreamReader = New StreamReader(httpresponse.GetResponseStream())
 					Me.httpresponse = stream.ReadToEnd
 				End Using
