@@ -1963,7 +1963,7 @@ Public Class DatabaseVersionManager
         Dim OptSetting As System.Xml.XmlNode = xmlDoc.SelectSingleNode("/SolveZoGlobalSettings/VisitorScreen/OptSetting")
         Dim RightAlignFields As System.Xml.XmlNode = xmlDoc.SelectSingleNode("/SolveZoGlobalSettings/VisitorScreen/RightAlignFields")
         Dim showrivlogo As System.Xml.XmlNode = xmlDoc.SelectSingleNode("/SolveZoGlobalSettings/VisitorScreen/ShowTelvaliaLogo")
-        Dim topalignfiect As System.Xml.XmlNode = xmlDoc.SelectSingleNode("/SolveZoGlobalSettings/VisitorScreen/TopAlignFields")
+        Dim topAlignFields As System.Xml.XmlNode = xmlDoc.SelectSingleNode("/SolveZoGlobalSettings/VisitorScreen/TopAlignFields")
 
         ' Each setting is applied only if its node exists, so a missing node leaves the
         ' VisitorScreen default in place. CInt and FromArgb expect numeric text; anything else
@@ -2004,8 +2004,8 @@ Public Class DatabaseVersionManager
             VisitorScreen.ShowTelvaliaLogo = GetBoolValue(showrivlogo.InnerText)
         End If
 
-        If Not topalignfiect Is Nothing Then
-            VisitorScreen.TopAlignFields = GetBoolValue(topalignfiect.InnerText)
+        If Not topAlignFields Is Nothing Then
+            VisitorScreen.TopAlignFields = GetBoolValue(topAlignFields.InnerText)
         End If
 
         VisitorScreen.LocationID = 1

@@ -812,9 +812,9 @@ Friend Class SqlHostServices
       End If
 
       If TypeOf obj Is Image Then
-         Dim Luffy1 As Byte() = Nothing
-         ImageToByteArray(obj, Luffy1)
-         Return Luffy1
+         Dim imageBytes As Byte() = Nothing
+         ImageToByteArray(obj, imageBytes)
+         Return imageBytes
       End If
       Return Nothing
    End Function
@@ -958,15 +958,15 @@ Friend Class SqlHostServices
 
       Dim cmd1 As New SqlTransactionCommand(tran, _provider)
       cmd1.QueryText = sqlWhere
-      Dim OpList1 As Host.List = GetList(tran, cmd1, Options)
+      Dim hosts As Host.List = GetList(tran, cmd1, Options)
 
-      Dim OpList2 As New Host.Dictionary
-      For Each procOp As Host In OpList1
+      Dim hostsById As New Host.Dictionary
+      For Each listedHost As Host In hosts
          ' The dictionary is keyed by host id.
-         OpList2.Add(procOp.ID.Number, procOp)
+         hostsById.Add(listedHost.ID.Number, listedHost)
       Next
 
-      Return OpList2
+      Return hostsById
 
    End Function
 
@@ -1110,9 +1110,9 @@ Friend Class SqlHostServices
       cmd.AddNamedParameter("id", hostId)
       cmd.AddNamedParameter(FIELD_IDNUMBER, idNumber)
 
-      Dim No As Integer = cmd.ExecuteScalarInt32(0)
+      Dim matchCount As Integer = cmd.ExecuteScalarInt32(0)
 
-      If No > 0 Then
+      If matchCount > 0 Then
          Return True
       Else
          Return False
@@ -1136,9 +1136,9 @@ Friend Class SqlHostServices
       cmd.AddNamedParameter("id", hostId)
       cmd.AddNamedParameter(FIELD_RFIDCODE, rfidCode)
 
-      Dim No As Integer = cmd.ExecuteScalarInt32(0)
+      Dim matchCount As Integer = cmd.ExecuteScalarInt32(0)
 
-      If No > 0 Then
+      If matchCount > 0 Then
          Return True
       Else
          Return False
@@ -1409,11 +1409,11 @@ Friend Class SqlHostServices
    Public Sub Merge(ByVal tran As IServiceTransaction, ByVal mergeIntoHost As BusinessObjects.Host, ByVal mergedHostList As BusinessObjects.Host.List) Implements IHostServices.Merge
 
       Dim hostIds As String = String.Empty
-      For Each go As Host In mergedHostList
+      For Each mergedHost As Host In mergedHostList
          If hostIds = String.Empty Then
-            hostIds = hostIds & go.ID.Number
+            hostIds = hostIds & mergedHost.ID.Number
          Else
-            hostIds = hostIds & "," & go.ID.Number
+            hostIds = hostIds & "," & mergedHost.ID.Number
          End If
       Next
 

@@ -879,7 +879,7 @@ Friend Class SqlVisitOccasionServices
 	''' visitoccasion row when this returns.
 	''' </summary>
 	Public Sub SaveLocationHistory(ByVal session As ServiceSession, ByVal vo As VisitOccasion) Implements IVisitOccasionServices.SaveLocationHistory
-		Dim hid As Long = vo.ID.Number
+		Dim liveId As Long = vo.ID.Number
 		Dim sb As New SqlSaveBOCommand(session.Transaction, _provider, vo, TABLE_NAME_HISTORY)
 
 		sb.AddNamedParameter(FIELD_VISITOCCASIONID, vo.ID.Number)
@@ -954,7 +954,7 @@ Friend Class SqlVisitOccasionServices
 		sb.Execute()
 		' Restores the id that ClearIdentity replaced. Save reads vo.ID again after this
 		' returns, and so do its callers.
-		vo.ID.Number = hid
+		vo.ID.Number = liveId
 	End Sub
 
 	''' <summary>

@@ -153,15 +153,15 @@ Public Class SqlVisitorHostServices
     ''' private GetList reads for the same LocalOption.
     ''' </summary>
     Private Function QueryVisitorHostJoin(ByVal options As BusinessServices.IVisitorHostServices.GetListOptions) As String
-        Dim usertest As String = String.Empty
+        Dim userStateFilter As String = String.Empty
 
 
         ' UserState maps Visitor to userstate 0 and Employee to userstate 1. Any other value
         ' leaves the list unfiltered by user state.
         If options.UserState = BusinessServices.IVisitorHostServices.UserStateOption.Visitor Then
-            usertest = " AND userstate = 0"
+            userStateFilter = " AND userstate = 0"
         ElseIf options.UserState = BusinessServices.IVisitorHostServices.UserStateOption.Employee Then
-            usertest = " AND userstate = 1"
+            userStateFilter = " AND userstate = 1"
         End If
 
         Select Case options.LocalOption
@@ -170,12 +170,12 @@ Public Class SqlVisitorHostServices
                 ' The filter value has single quotes doubled so it stays inside the SQL
                 ' literal. The trailing % makes it a prefix match on the name. A % or _ inside
                 ' the value still acts as a LIKE wildcard.
-                Return QUERY_SELECT_VISITOR_HOST_FROM_VISITOCCASION & usertest & " AND fullname Like '" & Replace(CStr(options.FieldFilterValue), "'", "''") & "%' ORDER BY id, visitoccasionId Desc, fullname ASC"
+                Return QUERY_SELECT_VISITOR_HOST_FROM_VISITOCCASION & userStateFilter & " AND fullname Like '" & Replace(CStr(options.FieldFilterValue), "'", "''") & "%' ORDER BY id, visitoccasionId Desc, fullname ASC"
 
             Case BusinessServices.IVisitorHostServices.LocalListOption.PrebookedVisitor
                 ' visitor.fullname is qualified because host also has a fullname column in
                 ' this join. Without the prefix the column name would be ambiguous.
-                Return QUERY_SELECT_PREBOOKED_VISITORS_HOST_FROM_VISITOCCASION & usertest & " AND visitor.fullname  Like '" & Replace(CStr(options.FieldFilterValue), "'", "''") & "%'  ORDER BY visitor.fullname ASC"
+                Return QUERY_SELECT_PREBOOKED_VISITORS_HOST_FROM_VISITOCCASION & userStateFilter & " AND visitor.fullname  Like '" & Replace(CStr(options.FieldFilterValue), "'", "''") & "%'  ORDER BY visitor.fullname ASC"
 
 
             Case BusinessServices.IVisitorHostServices.LocalListOption.LoggedInVisitor
@@ -184,7 +184,7 @@ Public Class SqlVisitorHostServices
                 Return QUERY_SELECT_LOGGEDIN_VISITORS
 
             Case Else
-                Return QUERY_SELECT_VISITORS & usertest & " AND visitor.fullname Like '" & Replace(CStr(options.FieldFilterValue), "'", "''") & "%' ORDER BY visitor.fullname"
+                Return QUERY_SELECT_VISITORS & userStateFilter & " AND visitor.fullname Like '" & Replace(CStr(options.FieldFilterValue), "'", "''") & "%' ORDER BY visitor.fullname"
         End Select
     End Function
 

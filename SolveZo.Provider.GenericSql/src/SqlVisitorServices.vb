@@ -151,7 +151,7 @@ Friend Class SqlVisitorServices
                              ByVal conuterloopend As Integer,
                             ByRef loopendcountertime As Date) As Long Implements IVisitorServices.GetMaxVisitorQueueNum
         Dim cmd As New SqlTransactionCommand(tran, _provider, QUERY_SELECT_MAXQUEUENUM_COUNTERPERDAY_FROM_Visitor)
-        Dim VisitorName As Long
+        Dim queueNumber As Long
         Dim SearchBaseTime As Date
         If iscounterperday Then
 
@@ -181,36 +181,36 @@ Friend Class SqlVisitorServices
         ' Loop mode builds a new command and replaces any per-day command, so when both flags
         ' are set only the loop rules apply.
         If isconuterloop Then
-            Dim queryLooptring As String
-            queryLooptring = QUERY_SELECT_MAXQUEUENUM_LOOPEND_FROM_Visitor
+            Dim loopQuery As String
+            loopQuery = QUERY_SELECT_MAXQUEUENUM_LOOPEND_FROM_Visitor
             ' Only visits after the last recorded loop reset count. The caller must store
             ' loopendcountertime between calls, since it is updated here through ByRef.
-            queryLooptring = queryLooptring & " and starttime2 > '" & loopendcountertime.ToString("yyyy-MM-dd HH:mm:ss.fff") & "'"
+            loopQuery = loopQuery & " and starttime2 > '" & loopendcountertime.ToString("yyyy-MM-dd HH:mm:ss.fff") & "'"
             ' The HAVING keeps the single aggregate row only while the highest number is
             ' within conuterloopend. If the row is filtered out, the final check below turns
             ' the result into 1.
-            queryLooptring = queryLooptring & " having isnull(max(convert(numeric,fullname)),0)<=" & conuterloopend
-            cmd = New SqlTransactionCommand(tran, _provider, queryLooptring)
+            loopQuery = loopQuery & " having isnull(max(convert(numeric,fullname)),0)<=" & conuterloopend
+            cmd = New SqlTransactionCommand(tran, _provider, loopQuery)
 
         End If
 
-        VisitorName = cmd.ExecuteScalarInt64(0)
+        queueNumber = cmd.ExecuteScalarInt64(0)
         If isconuterloop Then
             ' With conuterloopend 99 and highest number 99, the query gives 100. The counter
             ' then restarts at 1 and the reset time becomes now, so later calls count only
             ' newer visits.
-            If VisitorName > conuterloopend Then
+            If queueNumber > conuterloopend Then
                 loopendcountertime = DateTime.Now
-                VisitorName = 1
+                queueNumber = 1
             End If
         End If
         ' A result of zero or less, including an empty scalar, is returned as 1, so the
         ' smallest queue number is always 1.
-        If VisitorName > 0 Then
-            Return VisitorName
+        If queueNumber > 0 Then
+            Return queueNumber
         Else
-            VisitorName = 1
-            Return VisitorName
+            queueNumber = 1
+            Return queueNumber
         End If
     End Function
     ''' <summary>
