@@ -153,13 +153,13 @@ Partial Public Class GlobalSettingsVersionManager
     With _globalSettings.UserDefinedFields
 
       ' The three fixed fields are switched on and named with a leading "* ".
-      CType(.FixedField1, UserDefinedField).Active = True
-      CType(.FixedField2, UserDefinedField).Active = True
-      CType(.FixedField3, UserDefinedField).Active = True
+      .FixedField1.Active = True
+      .FixedField2.Active = True
+      .FixedField3.Active = True
 
-      CType(.FixedField1, UserDefinedField).Name = "* Visitor"
-      CType(.FixedField2, UserDefinedField).Name = "* Company"
-      CType(.FixedField3, UserDefinedField).Name = "* Host"
+      .FixedField1.Name = "* Visitor"
+      .FixedField2.Name = "* Company"
+      .FixedField3.Name = "* Host"
 
       ' Inserting at index 0 in reverse order puts the fixed fields first, in the order F1, F2,
       ' F3. For example {"U1"} becomes {"F1","F2","F3","U1"}. Nothing checks for IDs that are
@@ -565,9 +565,8 @@ Partial Public Class GlobalSettingsVersionManager
     Dim ss As New ServiceSession()
     ss.ExecuteDataContextService(bs)
 
-    ' CType throws if the result is not a Location.List. When there are no locations nothing is
-    ' added, but the version still moves to 38.
-    Dim locations As BusinessObjects.Location.List = CType(bs.Result, BusinessObjects.Location.List)
+    ' When there are no locations nothing is added, but the version still moves to 38.
+    Dim locations As BusinessObjects.Location.List = bs.Result
 
     For Each currentLocation As BusinessObjects.Location In locations
       'now grab all we can and inseert record in every location

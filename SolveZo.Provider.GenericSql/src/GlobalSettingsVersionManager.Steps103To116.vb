@@ -156,9 +156,9 @@ Partial Public Class GlobalSettingsVersionManager
 
         ' Any badge that already carries the ticket template's ID is dropped first. Running this
         ' step again therefore replaces the template instead of adding a second copy.
-        For Each bage110 As Badge In CType(_globalSettings.BadgeList, System.Collections.Generic.List(Of SolveZo.BusinessObjects.Badge))
+        For Each bage110 As Badge In _globalSettings.BadgeList
             If bage110.ID = "f0cc6bc70ec1489baeedb7aa6678938b" Then
-                CType(_globalSettings.BadgeList, System.Collections.Generic.List(Of SolveZo.BusinessObjects.Badge)).Remove(bage110)
+                _globalSettings.BadgeList.Remove(bage110)
                 ' Removing an item inside For Each invalidates the list's enumerator, so leaving
                 ' the loop right after Remove is what stops the next iteration from throwing. At
                 ' most one badge with this ID is removed.
@@ -274,9 +274,7 @@ Partial Public Class GlobalSettingsVersionManager
         queueRegisteredForInfo.BadgePrintSetting.ControlInfoList.Add(visit_queue_arrival_datetime)
 
 
-        ' As in the removal loop, BadgeList must be a List(Of Badge) at run time for this cast to
-        ' succeed.
-        CType(_globalSettings.BadgeList, System.Collections.Generic.List(Of SolveZo.BusinessObjects.Badge)).Add(queueRegisteredForInfo)
+        _globalSettings.BadgeList.Add(queueRegisteredForInfo)
 
         _globalSettings.GlobalVersion = 110
         Return
@@ -339,9 +337,7 @@ Partial Public Class GlobalSettingsVersionManager
 
         Dim locationVisitorScreenListToSave As LocationVisitorScreenSettings.List = New LocationVisitorScreenSettings.List()
 
-        ' The cast requires LocationVisitorScreen to be a List(Of LocationVisitorScreenSettings)
-        ' at run time; any other type throws InvalidCastException.
-        For Each item As LocationVisitorScreenSettings In CType(_globalSettings.LocationVisitorScreen, List(Of LocationVisitorScreenSettings))
+        For Each item As LocationVisitorScreenSettings In _globalSettings.LocationVisitorScreen
 
             ' A Nothing entry skips the edits but is still added below, so the new list keeps the
             ' old count and order.

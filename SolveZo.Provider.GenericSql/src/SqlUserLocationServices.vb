@@ -96,7 +96,7 @@ Public Class SqlUserLocationServices
 
     Private Function XmlStringToObject(ByVal xmlString As String, ByVal objectType As System.Type) As Object
 
-        If CStr(xmlString) = String.Empty Then Return Nothing
+        If xmlString = String.Empty Then Return Nothing
 
         With New System.Xml.Serialization.XmlSerializer(objectType)
             Using sr As New System.IO.StringReader(xmlString)

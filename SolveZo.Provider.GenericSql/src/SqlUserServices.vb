@@ -37,7 +37,7 @@ Public Class SqlUserServices
 
         Dim sql As String = String.Empty
 
-        If CStr(boString) = String.Empty Then
+        If boString = String.Empty Then
             sql = String.Format("{0} UPDATE [user] SET [isrowdeleted]=1, [needtosync]=1;", sql + System.Environment.NewLine)
             sql = String.Format("{0} UPDATE [userrolecommand] SET [isrowdeleted]=1, [needtosync]=1;", sql + System.Environment.NewLine)
             sql = String.Format("{0} UPDATE [userlocation] SET [isrowdeleted]=1, [needtosync]=1;", sql + System.Environment.NewLine)
