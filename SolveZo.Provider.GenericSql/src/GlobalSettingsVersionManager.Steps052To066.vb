@@ -178,25 +178,25 @@ Partial Public Class GlobalSettingsVersionManager
   End Sub
 
   Private Sub UpgradeGlobalVersion59()
-    Dim denish As New VisitorLanguage()
-    denish.ID = "_language_id_den"
-    denish.LanguageDisplayName = "Danish"
-    denish.IsVisibleAtKiosk = False
-    denish.SetElementValue("Code", "den")
-    denish.LanguageFlag = My.Resources.flag_dk
+    Dim danish As New VisitorLanguage()
+    danish.ID = "_language_id_den"
+    danish.LanguageDisplayName = "Danish"
+    danish.IsVisibleAtKiosk = False
+    danish.SetElementValue("Code", "den")
+    danish.LanguageFlag = My.Resources.flag_dk
     ' No check for an existing entry with this ID is made before adding. The language is hidden at
     ' the kiosk until it is switched on.
-    _globalSettings.VisitorScreenLanguage.LanguageList.Add(denish)
+    _globalSettings.VisitorScreenLanguage.LanguageList.Add(danish)
 
-    Dim ger As New VisitorLanguage()
-    ger.ID = "_language_id_ger"
-    ger.LanguageDisplayName = "German"
-    ger.IsVisibleAtKiosk = False
-    ger.SetElementValue("Code", "ger")
-    ger.LanguageFlag = My.Resources.flag_ge
+    Dim german As New VisitorLanguage()
+    german.ID = "_language_id_ger"
+    german.LanguageDisplayName = "German"
+    german.IsVisibleAtKiosk = False
+    german.SetElementValue("Code", "ger")
+    german.LanguageFlag = My.Resources.flag_ge
     ' As with Danish, the language is hidden at the kiosk and is added without checking for an
     ' existing ID.
-    _globalSettings.VisitorScreenLanguage.LanguageList.Add(ger)
+    _globalSettings.VisitorScreenLanguage.LanguageList.Add(german)
 
 
     _globalSettings.GlobalVersion = 59

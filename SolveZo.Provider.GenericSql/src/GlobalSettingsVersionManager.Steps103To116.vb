@@ -156,9 +156,9 @@ Partial Public Class GlobalSettingsVersionManager
 
         ' Any badge that already carries the ticket template's ID is dropped first. Running this
         ' step again therefore replaces the template instead of adding a second copy.
-        For Each bage110 As Badge In _globalSettings.BadgeList
-            If bage110.ID = "f0cc6bc70ec1489baeedb7aa6678938b" Then
-                _globalSettings.BadgeList.Remove(bage110)
+        For Each existingBadge As Badge In _globalSettings.BadgeList
+            If existingBadge.ID = "f0cc6bc70ec1489baeedb7aa6678938b" Then
+                _globalSettings.BadgeList.Remove(existingBadge)
                 ' Removing an item inside For Each invalidates the list's enumerator, so leaving
                 ' the loop right after Remove is what stops the next iteration from throwing. At
                 ' most one badge with this ID is removed.

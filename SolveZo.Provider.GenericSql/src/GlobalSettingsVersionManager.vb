@@ -852,24 +852,24 @@ Partial Public Class GlobalSettingsVersionManager
 		' settings.
 		Dim localSettings As SolveZoLocalSettings = LoadLocalSettings()
 
-		Dim bp As BadgePrinter = New BadgePrinter
-		Dim bpp As BadgePrinter = New BadgePrinter
+		Dim visitorBadgePrinter As BadgePrinter = New BadgePrinter
+		Dim parkingBadgePrinter As BadgePrinter = New BadgePrinter
 
-		bp.BadgeId = badge.ID
-		bpp.BadgeId = parkingBadge.ID
+		visitorBadgePrinter.BadgeId = badge.ID
+		parkingBadgePrinter.BadgeId = parkingBadge.ID
 
 		' The old local printer fields are copied into the printer entries here, before they are
 		' cleared below. The parking entry takes the Parking variants of the fields.
-		bp.BadgePrinterSpecificID = localSettings.BadgePrinterSpecificID
-		bp.UseBadgePrinting = localSettings.UseBadgePrinting
-		bp.BadgePrinterUseDefault = localSettings.BadgePrinterUseDefault
+		visitorBadgePrinter.BadgePrinterSpecificID = localSettings.BadgePrinterSpecificID
+		visitorBadgePrinter.UseBadgePrinting = localSettings.UseBadgePrinting
+		visitorBadgePrinter.BadgePrinterUseDefault = localSettings.BadgePrinterUseDefault
 
-		bpp.BadgePrinterSpecificID = localSettings.BadgePrinterSpecificIDParking
-		bpp.UseBadgePrinting = localSettings.UseBadgePrintingParking
-		bpp.BadgePrinterUseDefault = localSettings.BadgePrinterUseDefaultParking
+		parkingBadgePrinter.BadgePrinterSpecificID = localSettings.BadgePrinterSpecificIDParking
+		parkingBadgePrinter.UseBadgePrinting = localSettings.UseBadgePrintingParking
+		parkingBadgePrinter.BadgePrinterUseDefault = localSettings.BadgePrinterUseDefaultParking
 
-		localSettings.BadgePrinterList.Add(bp)
-		localSettings.BadgePrinterList.Add(bpp)
+		localSettings.BadgePrinterList.Add(visitorBadgePrinter)
+		localSettings.BadgePrinterList.Add(parkingBadgePrinter)
 
 		localSettings.RemeberLastOptions.UseContactInfo = False
 		localSettings.RemeberLastOptions.UsePrintoutOptionVisible = False
