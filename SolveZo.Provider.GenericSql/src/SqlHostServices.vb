@@ -1436,8 +1436,7 @@ Friend Class SqlHostServices
    ''' then reads the bytes back using its default UTF-8.
    ''' </summary>
    Public Shared Function RemoveAccents(ByVal text As String) As String
-      Dim urlDecodedFrom7bit As String = System.Web.HttpUtility.UrlDecode(System.Web.HttpUtility.UrlEncode(text, System.Text.Encoding.GetEncoding("iso-8859-7")))
-      Return urlDecodedFrom7bit
+      Return System.Web.HttpUtility.UrlDecode(System.Web.HttpUtility.UrlEncode(text, System.Text.Encoding.GetEncoding("iso-8859-7")))
    End Function
 
 End Class

@@ -136,8 +136,7 @@ Friend Class SqlSettingsServices
 
     Public Function GetLocalList(tran As IServiceTransaction) As List(Of SolveZoLocalSettings) Implements ISettingsServices.GetLocalList
 
-        Dim sysList = _xmlManager.GetLocalSettingList(LOCALSETTINGS_ID, tran, _provider, LOCALSETTINGS_VERSION)
-        Return sysList
+        Return _xmlManager.GetLocalSettingList(LOCALSETTINGS_ID, tran, _provider, LOCALSETTINGS_VERSION)
 
     End Function
     ''' <summary>

@@ -2605,9 +2605,7 @@ Friend Class SqlVisitOccasionServices
 		cmd.QueryText = Query
 		cmd.AddNamedParameter("id", visitOccasionID)
 
-		Dim result As String = cmd.ExecuteScalarString("")
-
-		Return result
+		Return cmd.ExecuteScalarString("")
 
 	End Function
 
