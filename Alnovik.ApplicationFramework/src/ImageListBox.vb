@@ -65,8 +65,7 @@ Public Class ImageListBox
       If TypeOf itemData Is IImageItem Then
         imageItem = CType(itemData, IImageItem)
         If Not imageItem.DisplayImage Is Nothing Then
-          ' The offset of 4 matches MarginImageLeft and MarginImageTop.
-          e.Graphics.DrawImage(imageItem.DisplayImage, New System.Drawing.Rectangle(e.Bounds.X + 4, e.Bounds.Y + 4, _imageSize.Width, _imageSize.Height))
+          e.Graphics.DrawImage(imageItem.DisplayImage, New System.Drawing.Rectangle(e.Bounds.X + MarginImageLeft, e.Bounds.Y + MarginImageTop, _imageSize.Width, _imageSize.Height))
         End If
       End If
       ' Draw the text.
