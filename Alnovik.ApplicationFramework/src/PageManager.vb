@@ -27,12 +27,12 @@ Public Class PageManager
     ''' Container has not been set.
     ''' </summary>
     Public Function GetContainerPages() As List(Of IPage)
-        Dim li As New List(Of IPage)()
+        Dim pages As New List(Of IPage)()
         For Each c As Object In _container.Controls
             If TypeOf c Is IPage Then _
-                li.Add(DirectCast(c, IPage))
+                pages.Add(DirectCast(c, IPage))
         Next
-        Return li
+        Return pages
     End Function
 
     ''' <summary>

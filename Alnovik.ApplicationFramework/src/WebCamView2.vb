@@ -79,7 +79,7 @@ Public Class WebCamView2
     End Sub
 
     Public Shared Function GetVideoSourceList() As System.Collections.Specialized.StringCollection
-        Dim sc As New System.Collections.Specialized.StringCollection()
+        Dim driverNames As New System.Collections.Specialized.StringCollection()
         ' Buffers are padded to 80 spaces to match the 80 passed as the size. Trim drops the
         ' padding.
         Dim strName As String = New String(ChrW(32), 80)
@@ -88,11 +88,11 @@ Public Class WebCamView2
         ' position equals the driver index only while no earlier index was empty.
         For i As Short = 0 To 9
             If capGetDriverDescriptionA(i, strName, 80, strVer, 80) Then
-                sc.Add(strName.Trim)
+                driverNames.Add(strName.Trim)
             End If
         Next
 
-        Return sc
+        Return driverNames
     End Function
 
     Public Function CaptureImage() As Image
@@ -138,11 +138,11 @@ Public Class WebCamView2
             Exit Sub
         End If
 
-        Dim ih As CAPDRIVERCAPS
+        Dim driverCaps As CAPDRIVERCAPS
         ' The structure size goes in wParam, so CAPDRIVERCAPS field order and count must follow
         ' the native layout.
-        SendMessage(_captureHwnd, WM_CAP_DRIVER_GET_CAPS, Runtime.InteropServices.Marshal.SizeOf(CObj(ih)), ih)
-        If (ih.fHasOverlay <> 0) Then
+        SendMessage(_captureHwnd, WM_CAP_DRIVER_GET_CAPS, Runtime.InteropServices.Marshal.SizeOf(CObj(driverCaps)), driverCaps)
+        If (driverCaps.fHasOverlay <> 0) Then
             SendMessage(_captureHwnd, WM_CAP_SET_OVERLAY, 1, 0)
         End If
 

@@ -39,9 +39,9 @@ Public Class ProviderInfo
         ' Once any readable settings file is found, the per-user providersettings.dat is
         ' removed, so the older per-user location never competes with it.
         If File.Exists(providerInfoFilePath) Then
-            Dim localProvierInfo = GetProviderInfoFilePath(appShortName)
-            If File.Exists(localProvierInfo) Then
-                File.Delete(localProvierInfo)
+            Dim localProviderInfoFilePath = GetProviderInfoFilePath(appShortName)
+            If File.Exists(localProviderInfoFilePath) Then
+                File.Delete(localProviderInfoFilePath)
             End If
         End If
 
