@@ -962,12 +962,12 @@ Public Class DatabaseVersionManager
 
         Dim scripts As String = String.Empty
         Using fileStream As New FileStream(updateScriptFile, FileMode.Open, FileAccess.Read)
-            Dim text As StreamReader = New StreamReader(fileStream, System.Text.Encoding.Default)
-            scripts = text.ReadToEnd
+            Dim reader As StreamReader = New StreamReader(fileStream, System.Text.Encoding.Default)
+            scripts = reader.ReadToEnd
         End Using
         scripts = scripts.Replace("/*EXECUTE*/", "¤")
-        Dim ss() As String = scripts.Split("¤"c)
-        For Each cmd As String In ss
+        Dim scriptParts() As String = scripts.Split("¤"c)
+        For Each cmd As String In scriptParts
             cmd = cmd.Replace(vbTab, " ")
             ' Line breaks become spaces, so each command reaches the server as a single line. A
             ' "--" comment in the file would therefore hide everything after it up to the next
@@ -1659,15 +1659,15 @@ Public Class DatabaseVersionManager
 
         ' This default location is the one that every existing visit and history row is pointed at
         ' below.
-        Dim var As String = "INSERT INTO location ( locationname,isdefault) VALUES ('Default Location', 1)"
-        ExecuteQuery(var, tran, SprovMan)
+        Dim insertDefaultLocation As String = "INSERT INTO location ( locationname,isdefault) VALUES ('Default Location', 1)"
+        ExecuteQuery(insertDefaultLocation, tran, SprovMan)
 
         ' The value read here is concatenated as the location id for every visit and history row
         ' that exists at this point.
-        Dim v As Long = SqlUtils.GetIdentity(tran, SprovMan)
-        Dim query As String = "UPDATE visitoccasion SET locationid = " & v
+        Dim defaultLocationId As Long = SqlUtils.GetIdentity(tran, SprovMan)
+        Dim query As String = "UPDATE visitoccasion SET locationid = " & defaultLocationId
         ExecuteQuery(query, tran, SprovMan)
-        Dim query2 As String = "UPDATE visitoccasionhistory SET locationid = " & v
+        Dim query2 As String = "UPDATE visitoccasionhistory SET locationid = " & defaultLocationId
         ExecuteQuery(query2, tran, SprovMan)
 
     End Sub
@@ -3252,8 +3252,8 @@ Public Class DatabaseVersionManager
         Dim scripts As String = Me.GetResourceContent(scriptName)
         scripts = scripts.Replace("/*EXECUTE*/", "¤")
 
-        Dim ss() As String = scripts.Split("¤"c)
-        For Each cmd As String In ss
+        Dim scriptParts() As String = scripts.Split("¤"c)
+        For Each cmd As String In scriptParts
             cmd = cmd.Replace(vbTab, " ")
             cmd = cmd.Replace("GO", "").Replace("Go", "")
             cmd = cmd.Trim()
