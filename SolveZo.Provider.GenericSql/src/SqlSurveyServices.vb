@@ -91,14 +91,14 @@ Friend Class SqlSurveyServices
     Public Function Find(ByVal tran As Alnovik.BusinessServices.IServiceTransaction, ByVal surveyStatus As String, ByVal surveyLanguageID As String) As BusinessObjects.Survey.List Implements SolveZo.BusinessServices.ISurveyServices.Find
         ' An empty language id drops the language filter. In Visual Basic, Nothing compares equal
         ' to String.Empty, so Nothing does the same.
-        Dim qury As String = String.Empty
+        Dim query As String = String.Empty
         If surveyLanguageID <> String.Empty Then
-            qury = QUERY_SELECT_FROM_STATUS_LANGUAGEID
+            query = QUERY_SELECT_FROM_STATUS_LANGUAGEID
         Else
-            qury = QUERY_SELECT_FROM_STATUS
+            query = QUERY_SELECT_FROM_STATUS
         End If
 
-        Dim cmd As New SqlTransactionCommand(tran, Me._provider, qury)
+        Dim cmd As New SqlTransactionCommand(tran, Me._provider, query)
         cmd.AddNamedParameter(FIELD_SURVEYSTATUS, surveyStatus)
         If surveyLanguageID <> String.Empty Then
             cmd.AddNamedParameter(FIELD_LANGUAGEID, surveyLanguageID)

@@ -224,16 +224,16 @@ Public Class SqlUserServices
     End Function
 
     Public Function GetDictionary(ByVal tran As IServiceTransaction) As BusinessObjects.User.Dictionary Implements BusinessServices.IUserServices.GetDictionary
-        Dim list As New BusinessObjects.User.Dictionary
+        Dim usersById As New BusinessObjects.User.Dictionary
 
         Dim cmd As New SqlTransactionCommand(tran, _provider, BuildSelectListQuery)
 
-        Dim ls As BusinessObjects.User.List = GetList(tran, cmd)
-        For Each obj As BusinessObjects.User In ls
-            list.Add(obj.ID.Number, obj)
+        Dim users As BusinessObjects.User.List = GetList(tran, cmd)
+        For Each obj As BusinessObjects.User In users
+            usersById.Add(obj.ID.Number, obj)
         Next
 
-        Return list
+        Return usersById
     End Function
 
     Public Sub Import(ByVal tran As IServiceTransaction, ByVal dt As System.Data.DataTable, ByVal allowedGroupID As Long) Implements BusinessServices.IUserServices.Import
