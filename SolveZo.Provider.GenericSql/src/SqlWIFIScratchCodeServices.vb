@@ -161,8 +161,8 @@ Public Class SqlWIFIScratchCodeServices
             ' listed columns.
             cmd.AddNamedParameter("@search", "%" & searchOptions.Key & "%")
         End If
-        ' An Active value of -1 means no filter on isactive.
-        If CInt(searchOptions.Active) <> -1 Then
+        ' All means no filter on isactive.
+        If searchOptions.Active <> SolveZo.BusinessServices.SearchOptions.ActiveState.All Then
             query &= WHERE_ACTIVE
             cmd.AddNamedParameter("@isactive", CInt(searchOptions.Active))
         End If
