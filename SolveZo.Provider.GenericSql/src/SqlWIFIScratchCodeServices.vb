@@ -120,9 +120,9 @@ Public Class SqlWIFIScratchCodeServices
         ' Deactivate the code in the same transaction that read it, so it is handed out only
         ' once. When no active code exists, nothing is updated and Nothing is returned.
         If Not scratchCode Is Nothing Then
-            Dim rcmd As New SqlTransactionCommand(tran, _provider, QUERY_UPDATE_INACTIVE_KEY)
-            rcmd.AddNamedParameter("@Id", scratchCode.Id)
-            rcmd.ExecuteNonQuery()
+            Dim deactivateCmd As New SqlTransactionCommand(tran, _provider, QUERY_UPDATE_INACTIVE_KEY)
+            deactivateCmd.AddNamedParameter("@Id", scratchCode.Id)
+            deactivateCmd.ExecuteNonQuery()
         End If
         Return scratchCode
     End Function
