@@ -303,14 +303,14 @@ Friend Class SqlHostServices
       ' The logo is keyed by the Company value, not by the host. Replacing it therefore changes
       ' the entry shared by every host with the same company name.
       If host.ClearLogo = True Then
-         'Create a new directory manager
-         Dim configdir As New BinaryConfigDataManager
+         'Create a new binary config manager
+         Dim binaryConfig As New BinaryConfigDataManager
 
          'Delete existing one if there is any
-         configdir.DelObject(host.Company, String.Empty, tran, _provider)
+         binaryConfig.DelObject(host.Company, String.Empty, tran, _provider)
 
          'Create the new one
-         configdir.SaveImage(host.Company, host.CompanyLogo, tran, _provider)
+         binaryConfig.SaveImage(host.Company, host.CompanyLogo, tran, _provider)
       End If
 
    End Sub
@@ -760,9 +760,9 @@ Friend Class SqlHostServices
 
    End Function
 
-   Private Function GetImage(ByVal xCom As String, ByVal tran As IServiceTransaction) As Image
-      Dim configdir As New BinaryConfigDataManager
-      Return configdir.LoadImage(xCom, tran, _provider)
+   Private Function GetImage(ByVal company As String, ByVal tran As IServiceTransaction) As Image
+      Dim binaryConfig As New BinaryConfigDataManager
+      Return binaryConfig.LoadImage(company, tran, _provider)
    End Function
    Public Function LoadObject(ByVal objectKey As String, ByVal objectType As Type, ByVal tran As IServiceTransaction, ByVal provider As IDBProvider) As Object
       Return Nothing
