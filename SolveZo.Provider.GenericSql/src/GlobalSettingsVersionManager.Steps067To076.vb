@@ -148,18 +148,18 @@ Partial Public Class GlobalSettingsVersionManager
                 If adSetting.LdapRootPath = String.Empty Then
 
                     For Each i As DirectoryClass In adSetting.OUList
-                        Dim S As String = i.DirectoryPath
-                        ' IndexOf returns -1 when the path has no ",DC" part, so P + 1 is 0 and
-                        ' the whole path becomes the root. For "OU=Sales,DC=corp,DC=local", P is 8
-                        ' and the root becomes "DC=corp,DC=local".
-                        Dim P As Integer = S.IndexOf(",DC")
+                        Dim ouPath As String = i.DirectoryPath
+                        ' IndexOf returns -1 when the path has no ",DC" part, so dcIndex + 1 is 0
+                        ' and the whole path becomes the root. For "OU=Sales,DC=corp,DC=local",
+                        ' dcIndex is 8 and the root becomes "DC=corp,DC=local".
+                        Dim dcIndex As Integer = ouPath.IndexOf(",DC")
 
                         ' An empty path is skipped and the next OU is tried. Only the first
                         ' non-empty path sets the root. If every path is empty or the list is
                         ' empty, LdapRootPath stays empty.
-                        If S.Length > 0 Then
+                        If ouPath.Length > 0 Then
 
-                            adSetting.LdapRootPath = S.Substring(P + 1, S.Length - P - 1)
+                            adSetting.LdapRootPath = ouPath.Substring(dcIndex + 1, ouPath.Length - dcIndex - 1)
 
                             Exit For
 
