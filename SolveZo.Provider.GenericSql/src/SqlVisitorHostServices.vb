@@ -344,16 +344,16 @@ Public Class SqlVisitorHostServices
                                     "       [visitor].[isrowdeleted] = 0 " & _
                                     " {0}" & _
                                     " ORDER BY [visitor].[fullname] ASC"
-        Dim usersstate As String = String.Empty
+        Dim userStateFilter As String = String.Empty
 
         If Options.UserState = BusinessServices.IVisitorHostServices.UserStateOption.Visitor Then 'visitor
-            usersstate = " And visitor.userstate=0"
+            userStateFilter = " And visitor.userstate=0"
         ElseIf Options.UserState = BusinessServices.IVisitorHostServices.UserStateOption.Employee Then   'employee
-            usersstate = " And visitor.userstate=1"
+            userStateFilter = " And visitor.userstate=1"
         End If
-        ' A blank usersstate replaces {0} with nothing, which leaves the WHERE clause
+        ' A blank userStateFilter replaces {0} with nothing, which leaves the WHERE clause
         ' complete.
-        str = String.Format(str, usersstate)
+        str = String.Format(str, userStateFilter)
 
         Return str
     End Function
