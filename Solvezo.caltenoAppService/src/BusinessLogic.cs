@@ -181,7 +181,7 @@ namespace Solvezo.caltenoAppService
 
 
             }
-            catch (Exception e) { LogEvent.AddEventLog("QuavoTro", "SyncOccasion : " + e.Message.ToString(), "SolveZo", EventLogEntryType.Error); }
+            catch (Exception e) { LogEvent.AddEventLog("QuavoTro", "SyncOccasion : " + e.Message, "SolveZo", EventLogEntryType.Error); }
         }
 
 
@@ -381,7 +381,7 @@ namespace Solvezo.caltenoAppService
                     }
                     catch (Exception e)
                     {
-                        LogEvent.AddEventLog("QuavoTro", "API Call : " + e.Message.ToString(), "SolveZo", EventLogEntryType.Error);
+                        LogEvent.AddEventLog("QuavoTro", "API Call : " + e.Message, "SolveZo", EventLogEntryType.Error);
                     }
                 }
             }
@@ -416,7 +416,7 @@ namespace Solvezo.caltenoAppService
             String log = "";
             if (ConfigurationManager.AppSettings["Log"] != null)
             {
-                log = ConfigurationManager.AppSettings["Log"].ToString();
+                log = ConfigurationManager.AppSettings["Log"];
             }
             if (log.ToUpper() == "TRUE")
             {

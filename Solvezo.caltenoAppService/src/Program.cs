@@ -18,7 +18,7 @@ namespace Solvezo.caltenoAppService
             {
                 // Last-chance handler so the process ends with an event log entry instead of an
                 // unhandled exception.
-                LogEvent.AddEventLog("QuavoTro", "Main Error: " + e.Message.ToString(), "SolveZo", System.Diagnostics.EventLogEntryType.Error);
+                LogEvent.AddEventLog("QuavoTro", "Main Error: " + e.Message, "SolveZo", System.Diagnostics.EventLogEntryType.Error);
             }
         }
     }
