@@ -43,8 +43,7 @@ namespace Solvezo.caltenoAppService
             try
             {
                 writetotext("SyncOccasion Start");
-                ProviderInfo prov = new ProviderInfo();
-                prov = ProviderInfo.Load("SolveZo");
+                ProviderInfo prov = ProviderInfo.Load("SolveZo");
                 CreateProvider(prov);
                 ServiceSession session = new ServiceSession();
                 BsLocalSettingsGet localGet = new BsLocalSettingsGet();
@@ -69,9 +68,8 @@ namespace Solvezo.caltenoAppService
                 writetotext("externallyLogin Count: " + logTime + "   voList Count: " + voCount);
                 foreach (VisitOccasion ev in externallyLogin)
                 {
-                    VisitOccasion vo = new VisitOccasion();
-                    Host host = new Host();
-                    host = hostList.Where(a => a.ExternalID == ev.Host.ExternalID).FirstOrDefault();
+                    VisitOccasion vo;
+                    Host host = hostList.Where(a => a.ExternalID == ev.Host.ExternalID).FirstOrDefault();
                     if (host != null)
                     {
                         vo = voList.Where(a => (a.Host.ExternalID == ev.Host.ExternalID && a.LoginTime.Value == ev.LoginTime.Value)).FirstOrDefault();
