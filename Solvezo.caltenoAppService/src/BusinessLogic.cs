@@ -55,17 +55,17 @@ namespace Solvezo.caltenoAppService
                 Host.List hostList = LoadInternallyHosts();
                 VisitOccasion.List externallyLogin = GetEventsLogedIn();
                 VisitOccasion.List voList = GetHostVisitOccasionList();
-                string logTime = " ";
+                string loginCount = " ";
                 string voCount = " ";
                 if (externallyLogin != null)
                 {
-                    logTime = externallyLogin.Count.ToString();
+                    loginCount = externallyLogin.Count.ToString();
                 }
                 if (voList != null)
                 {
                     voCount = voList.Count.ToString();
                 }
-                writetotext("externallyLogin Count: " + logTime + "   voList Count: " + voCount);
+                writetotext("externallyLogin Count: " + loginCount + "   voList Count: " + voCount);
                 foreach (VisitOccasion ev in externallyLogin)
                 {
                     VisitOccasion vo;
@@ -248,11 +248,11 @@ namespace Solvezo.caltenoAppService
         private Host.List LoadInternallyHosts()
         {
             // An empty HostStatus is passed so the host list is not narrowed by status.
-            var opt = new BsHostGetList(new IHostServices.GetListOptions { HostStatus = string.Empty });
+            var hostGet = new BsHostGetList(new IHostServices.GetListOptions { HostStatus = string.Empty });
 
             var session = new ServiceSession();
-            session.ExecuteDataContextService(opt);
-            return opt.Result;
+            session.ExecuteDataContextService(hostGet);
+            return hostGet.Result;
 
         }
         /// <summary>
@@ -265,7 +265,7 @@ namespace Solvezo.caltenoAppService
             Crpthlp crp = new Crpthlp();
             Authorization = crp.unpack(ConfigurationManager.AppSettings["Authorization"], "CRYPTO_KEY_PLACEHOLDER");
 
-            VisitOccasion.List _visitlist = new VisitOccasion.List();
+            VisitOccasion.List visitList = new VisitOccasion.List();
             var client = new HttpClient();
             var uri = ConfigurationManager.AppSettings["baseUrl"] + "users?active=true";
 
@@ -374,7 +374,7 @@ namespace Solvezo.caltenoAppService
                                 vo.LoginTime.Value = Convert.ToDateTime(employeeList[i].LoginTime);
                             if (employeeList[i].ValidToTime != null && employeeList[i].ValidToTime != "")
                                 vo.LogoutTime.Value = Convert.ToDateTime(employeeList[i].ValidToTime);
-                            _visitlist.Add(vo);
+                            visitList.Add(vo);
                         }
                     }
                     catch (Exception e)
@@ -384,12 +384,12 @@ namespace Solvezo.caltenoAppService
                 }
             }
 
-            return _visitlist;
+            return visitList;
         }
 
         public VisitOccasion.List GetEventsLogedOut()
         {
-            VisitOccasion.List _visitlist = new VisitOccasion.List();
+            VisitOccasion.List visitList = new VisitOccasion.List();
             VisitOccasion vo = new VisitOccasion();
             vo.Host.FullName = "";
             vo.Host.Email = "";
@@ -402,7 +402,7 @@ namespace Solvezo.caltenoAppService
 
 
 
-            return _visitlist;
+            return visitList;
         }
 
         /// <summary>
