@@ -4,7 +4,7 @@ Imports SolveZo.Visitor.App
 
 ''' <summary>
 ''' The kiosk's jobs on a new stand-in database: the kiosk form is opened as the program opens it
-''' and each job is run from its own buttons and handlers. The licence check at start (J30) is left
+''' and each job is run from its own buttons and handlers. The licence check at start is left
 ''' out of these forms, since without a licence it closes the kiosk.
 ''' </summary>
 Public Class KioskTests
