@@ -140,7 +140,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J2_AScannedCodeSignsInTheScannedPrebookingOfTheVisitor()
+    Public Sub AScannedCodeSignsInTheScannedPrebookingOfTheVisitor()
         AddHost("Bo Barcode")
         AddHost("Britt Barcode")
         Dim sven = Prebook("Sven Scan", "Bo Barcode", 30)
@@ -161,7 +161,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J3_AnIDNumberTypedOrSentOnThePipeSignsInItsVisitor()
+    Public Sub AnIDNumberTypedOrSentOnThePipeSignsInItsVisitor()
         AddHost("Ivar Ident")
         For Each v In {"Ida Ident", "Ola Ident"}
             Call New BsApplicationCheckin(New BsApplicationCheckin.CheckinRequest With {.NewVisitorName = v, .NewVisitorCompany = "ACME", .NewHostName = "Ivar Ident",
@@ -198,7 +198,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J3_AnIDNumberTypedWithALeadingZeroKeepsItInTheDashedMask()
+    Public Sub AnIDNumberTypedWithALeadingZeroKeepsItInTheDashedMask()
         Dim idField = _app.GlobalSettings.UserDefinedFields.VisitorIDNumberField7
         Dim mask = idField.IdInputMaskFormat
         idField.IdInputMaskFormat = "######-####"
@@ -216,7 +216,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J8_ThePurposeTappedOnTheLogoPageIsStoredInListField1_ThePassCheckComesFirst()
+    Public Sub ThePurposeTappedOnTheLogoPageIsStoredInListField1_ThePassCheckComesFirst()
         AddHost("Lotta Logo")
         Dim list1 = _app.GlobalSettings.UserDefinedFields.ListField1
         Dim values = {"Meeting", "Delivery"}.Select(Function(v) New UserDefinedListValue With {.Value = v, .Logoimage = New System.Drawing.Bitmap(8, 8)}).ToList()
@@ -248,7 +248,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J20_TheVisitQueuePinOfTheLocalSettingsIsAccepted()
+    Public Sub TheVisitQueuePinOfTheLocalSettingsIsAccepted()
         _app.LocalSettings.ActivateGetPinCodeSecurityModule = True
         _app.LocalSettings.VisitQueueAddress = "http://127.0.0.1:8089"
         _app.LocalSettings.VisitQueuePin = "4321"
@@ -279,7 +279,7 @@ Public Class KioskTests
     End Function
 
     <Fact>
-    Public Sub J26_TouchKeysTypeIntoTheNameBox()
+    Public Sub TouchKeysTypeIntoTheNameBox()
         _app.LocalSettings.UseTouchKeybooard = True
         _app.LocalSettings.UseInbuiltKeybooard = True
         Try
@@ -306,7 +306,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J28_CloseKeepsTheKioskOpenOnAWrongPasswordAndClosesItOnTheRightOne()
+    Public Sub CloseKeepsTheKioskOpenOnAWrongPasswordAndClosesItOnTheRightOne()
         _app.GlobalSettings.VisitorScreen.ClosePassword = "4711"
         Try
             OpenKiosk()
@@ -327,7 +327,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J1_SignInByTheFormCreatesAVisitForTheChosenHost()
+    Public Sub SignInByTheFormCreatesAVisitForTheChosenHost()
         AddHost("Hanna Host")
         OpenKiosk()
 
@@ -339,7 +339,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J1_ASecondSubmitOfTheSameVisitorAndHostWithinTheMinuteMakesNoSecondVisit()
+    Public Sub ASecondSubmitOfTheSameVisitorAndHostWithinTheMinuteMakesNoSecondVisit()
         AddHost("Dora Double")
         OpenKiosk()
         ' Both submits fall in the same minute.
@@ -350,7 +350,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J1_AHiddenHostFieldKeepsItsDefaultHostForTheNextVisitor()
+    Public Sub AHiddenHostFieldKeepsItsDefaultHostForTheNextVisitor()
         Dim host = AddHost("Hilda Hidden")
         _app.LocalSettings.HideHostField = True
         _app.LocalSettings.HideHostID = CInt(host.ID.Number)
@@ -369,7 +369,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J1_AFieldHiddenForThisKioskTakesNoSlotSoTheNextFieldGetsItsValue()
+    Public Sub AFieldHiddenForThisKioskTakesNoSlotSoTheNextFieldGetsItsValue()
         AddHost("Tora Text")
         Dim fields = _app.GlobalSettings.UserDefinedFields
         fields.TextField1.Active = True
@@ -396,7 +396,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J5_J4_PreRegisterGivesAPinAndThePinSignsTheVisitorIn()
+    Public Sub PreRegisterGivesAPinAndThePinSignsTheVisitorIn()
         AddHost("Paul Pin")
         _app.LocalSettings.ActivateGetPinCodeSecurityModule = True
         Try
@@ -427,7 +427,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J11_TheSurveyIsAnsweredAtSignInAndItsResultStoredWithTheVisit()
+    Public Sub TheSurveyIsAnsweredAtSignInAndItsResultStoredWithTheVisit()
         AddHost("Siri Survey")
         OpenKiosk()
         Dim question As New Question With {.Name = "Q1", .Text = "Safety shoes on?", .Index = 0, .IsActivateSignArea = False}
@@ -462,7 +462,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J11_ASurveyWithAnIntroductionStoresOneAnswerPerQuestion()
+    Public Sub ASurveyWithAnIntroductionStoresOneAnswerPerQuestion()
         AddHost("Ivan Intro")
         OpenKiosk()
         Dim question As New Question With {.Name = "Q1", .Text = "Helmet on?", .Index = 0, .IsActivateSignArea = False}
@@ -512,7 +512,7 @@ Public Class KioskTests
     End Function
 
     <Fact>
-    Public Sub J6_CourierSignsInForTheCourierHost()
+    Public Sub CourierSignsInForTheCourierHost()
         Dim host = AddHost("Carla Courier Desk")
         _app.LocalSettings.ActivateCourierSecurityModule = True
         _app.LocalSettings.DefaultHostIdCourierVisitor = CInt(host.ID.Number)
@@ -532,7 +532,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J10_TheConsentPageShowsTheNoticeAndAgreeSignsTheVisitorIn()
+    Public Sub TheConsentPageShowsTheNoticeAndAgreeSignsTheVisitorIn()
         AddHost("Gerd GDPR")
         Dim gdpr = _app.GDPRSettings
         gdpr.GDPRActivated = True
@@ -568,7 +568,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J16_SignOutEndsTheSignedInVisitAndNotALaterPrebooking()
+    Public Sub SignOutEndsTheSignedInVisitAndNotALaterPrebooking()
         AddHost("Olga Out")
         Dim booked = Prebook("Otto Outgoing", "Olga Out", 120)
         _app.LocalSettings.ActivateManuallySignOutAtKiosk = True
@@ -593,7 +593,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J17_StaffClocksInAndOutByEmployeeNumber()
+    Public Sub StaffClocksInAndOutByEmployeeNumber()
         AddHost("Stina Staff", "S-17")
         _app.LocalSettings.ActivateStaffModule = True
         Try
@@ -615,7 +615,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J17_J18_WithSelectEmployeeOnTooTheStaffClocksByNumberAndMyLogsShowTheTime()
+    Public Sub WithSelectEmployeeOnTooTheStaffClocksByNumberAndMyLogsShowTheTime()
         AddHost("Nils Number", "S-27")
         Dim selectEmployee = _app.LocalSettings.StaffSignInFromSelectEmployee
         _app.LocalSettings.ActivateStaffModule = True
@@ -643,7 +643,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J18_MyLogsHistoryListsTheStaffMembersOwnClockIns()
+    Public Sub MyLogsHistoryListsTheStaffMembersOwnClockIns()
         AddHost("Mia Mine", "S-18")
         AddHost("Otto Other", "S-19")
         _app.LocalSettings.ActivateStaffModule = True
@@ -671,7 +671,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J19_QueueNumbersCountUpForTheQueueHost()
+    Public Sub QueueNumbersCountUpForTheQueueHost()
         Dim host = AddHost("Quentin Queue")
         _app.LocalSettings.ActivateQueueModule = True
         _app.LocalSettings.ActivateSimpleQueueModule = True
@@ -690,7 +690,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J22_HelpSendsTheVisitorsMessageToReceptionThroughTheCloudApi()
+    Public Sub HelpSendsTheVisitorsMessageToReceptionThroughTheCloudApi()
         Dim messages = Path.Combine(Path.GetTempPath(), "help_" & Guid.NewGuid().ToString("N") & ".txt")
         Dim cloud As New CloudApiStandIn.CloudApi("http://127.0.0.1:8131/", messages)
         cloud.Start()
@@ -726,7 +726,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J22_HelpKeepsTheKioskRunningWhenTheCloudApiCannotBeReached()
+    Public Sub HelpKeepsTheKioskRunningWhenTheCloudApiCannotBeReached()
         ' Nobody listens at the cloud address, so the send fails.
         Dim tran = _provider.BeginNoTransaction()
         Call New Alnovik.Provider.GenericSql.SqlTransactionCommand(tran, _provider, "UPDATE xmlconfigdata SET configdata = 'http://127.0.0.1:8131' WHERE configkey = 'apiURL'").ExecuteNonQuery()
@@ -750,7 +750,7 @@ Public Class KioskTests
     End Sub
 
     <Fact>
-    Public Sub J23_EmergencyKeyListsWhoIsSignedIn()
+    Public Sub EmergencyKeyListsWhoIsSignedIn()
         AddHost("Egon Exit")
         _app.LocalSettings.EmergencyListDialog = SolveZoLocalSettings.EmergencyListDialogOptions.ShowDialogAtPressEmergencyKey
         OpenKiosk()
