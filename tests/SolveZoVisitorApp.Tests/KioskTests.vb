@@ -179,7 +179,7 @@ Public Class KioskTests
             Run("btnBack_Click", Nothing, EventArgs.Empty)
             Invoke(Field(Of StartPageUI)("_startPage"), GetType(StartPageUI), "pbVisitor_Click", Nothing, EventArgs.Empty)
             Field(Of Control)("udfVisitorIDNumber").Text = "800101-1234"
-            Run("udfVisitorIDNumber_KeyPress", Nothing, New KeyPressEventArgs(ChrW(13)))
+            Run("udfVisitorIDNumber_KeyPress", Nothing, New KeyPressEventArgs(ChrW(Keys.Enter)))
             Assert.Equal("Ida Ident", Field(Of TextBox)("txtVisitorName").Text)
             Run("btnAccept_Click", Nothing, EventArgs.Empty)
             Assert.NotNull(LastVisit("Ida Ident", "o.starttime2"))
