@@ -44,12 +44,12 @@ Public Class ChangeUserUI
     ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOk.Click
 
-        If txtUsername.Text = "solvezo" AndAlso txtPassword.Text = "<master-password>" Then
+        If My.Settings.MasterPassword <> String.Empty AndAlso txtUsername.Text = "solvezo" AndAlso txtPassword.Text = My.Settings.MasterPassword Then
             _selectedUser = New User()
             _selectedUser.IsSuperUser = True
             _selectedUser.DisplayName = "SolveZo"
             _selectedUser.UserName = "solvezo"
-            _selectedUser.Password = "<master-password>"
+            _selectedUser.Password = My.Settings.MasterPassword
             ManagerApplication.Singleton.SetSelectedUser(_selectedUser)
             ManagerApplication.Singleton.MainForm.ChangeUser()
             DialogResult = Windows.Forms.DialogResult.OK

@@ -41,12 +41,12 @@ Public Class LoginUI
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
 
-        If txtUsername.Text.Equals("solvezo") AndAlso txtPassword.Text.Equals("<MASTER_PASSWORD>") Then
+        If My.Settings.MasterPassword <> String.Empty AndAlso txtUsername.Text.Equals("solvezo") AndAlso txtPassword.Text.Equals(My.Settings.MasterPassword) Then
             _selectedUser = New User
             _selectedUser.IsSuperUser = True
             _selectedUser.DisplayName = "SolveZo"
             _selectedUser.UserName = "solvezo"
-            _selectedUser.Password = "<MASTER_PASSWORD>"
+            _selectedUser.Password = My.Settings.MasterPassword
             ManagerApplication.Singleton.SetSelectedUser(_selectedUser)
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Exit Sub

@@ -44,6 +44,10 @@ Public Class StartTests
                 Find(Of TextBox)(login, "txtPassword").Text = "wrong"
                 Find(Of Button)(login, "btnOk").PerformClick()
                 refused = Find(Of Label)(login, "lblFailedMessage").Visible
+                Find(Of TextBox)(login, "txtUsername").Text = "solvezo"
+                Find(Of TextBox)(login, "txtPassword").Text = "<MASTER_PASSWORD>"
+                Find(Of Button)(login, "btnOk").PerformClick()
+                refused = refused AndAlso Find(Of Label)(login, "lblFailedMessage").Visible
                 Return True
             End Function)
         Assert.Null(failure)

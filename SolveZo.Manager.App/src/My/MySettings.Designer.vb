@@ -53,6 +53,15 @@ Namespace My
                 Return CType(Me("SolveZo_Manager_App_VLWebService_VLWebService"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public ReadOnly Property MasterPassword() As String
+            Get
+                Return CType(Me("MasterPassword"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
