@@ -80,11 +80,16 @@ Public Class eDirectoryListManager
         End Try
     End Sub
 
-    Public Shared Function GetProperties(domainPath As String, ldapPort As Integer, Optional username As String = "", Optional pwd As String = "", Optional ByRef erroMsg As Exception = Nothing) As List(Of String)
+    Public Shared Function GetProperties(domainPath As String, ldapPort As Integer, Optional username As String = "", Optional pwd As String = "", Optional ByRef erroMsg As Exception = Nothing, Optional useSSLConnect As Boolean = False) As List(Of String)
         Dim propertyNames As New List(Of String)
         Dim connect As New LdapConnection
         Try
-            'We connect(not secure) to the LDAP server
+            If useSSLConnect Then
+                connect.SecureSocketLayer = True
+                Dim d As New eDirectoryListManager
+                AddHandler connect.UserDefinedServerCertValidationDelegate, AddressOf d.MySSLHandler
+            End If
+            'We connect to the LDAP server, over SSL when asked to
             connect.Connect(domainPath, ldapPort)
             'Connecting the correct user
             connect.Bind(username, pwd)
@@ -123,7 +128,12 @@ Public Class eDirectoryListManager
         If ads.DirectoryType = DirectoryTypes.none Then Return HostList
         Dim connect As New LdapConnection
         Try
-            'We connect(not secure) to the LDAP server
+            If ads.UseSSLConnect Then
+                connect.SecureSocketLayer = True
+                Dim d As New eDirectoryListManager
+                AddHandler connect.UserDefinedServerCertValidationDelegate, AddressOf d.MySSLHandler
+            End If
+            'We connect to the LDAP server, over SSL when the setting asks for it
             connect.Connect(ads.DomainName, ads.DomainPort)
             'Connecting the correct user
             connect.Bind(ads.UserName, ads.Password)

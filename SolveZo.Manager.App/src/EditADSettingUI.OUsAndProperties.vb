@@ -466,7 +466,7 @@ Partial Public Class EditADSettingUI
 
             Dim readException As Exception = Nothing
             _ADPropertylist = eDirectoryListManager.GetProperties(txtDomainName.Text, _
-                                                                  If(txtDomainPort.Text <> String.Empty, CInt(txtDomainPort.Text), 389), txtUserName.Text, txtPassword.Text, readException)
+                                                                  If(txtDomainPort.Text <> String.Empty, CInt(txtDomainPort.Text), 389), txtUserName.Text, txtPassword.Text, readException, _currentAD.UseSSLConnect)
 
 
             ' The error is shown and the returned list is still assigned, but the domain is cached

@@ -88,4 +88,25 @@ Public Class ImportHostListTests
         Assert.Equal("Sales", current.Department)
     End Sub
 
+    <Fact>
+    Public Sub eDirectoryGetHost_ConnectsWithSsl_WhenTheSettingAsksForIt()
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim firstByte = Task.Run(Function()
+                                     Using client = listener.AcceptTcpClient()
+                                         client.ReceiveTimeout = 10000
+                                         Return client.GetStream().ReadByte()
+                                     End Using
+                                 End Function)
+        Dim ads As New ADSetting With {.DirectoryType = DirectoryTypes.eDirectory, .DomainName = "127.0.0.1",
+            .DomainPort = CType(listener.LocalEndpoint, Net.IPEndPoint).Port, .UseSSLConnect = True, .UserName = "cn=reader", .Password = "secret"}
+        Try
+            eDirectoryListManager.GetHost(ads, False)
+            ' A TLS handshake record (22) comes first, not an LDAP bind message (48) in plain text.
+            Assert.Equal(22, firstByte.Result)
+        Finally
+            listener.Stop()
+        End Try
+    End Sub
+
 End Class
