@@ -545,7 +545,8 @@ Public Class Directory
 
     ''' <summary>
     ''' A server certificate is accepted only when a chain can be built for it with the default
-    ''' X509Chain policy. A missing certificate is rejected. This callback is set on every LDAP
+    ''' X509Chain policy and it is issued for the server the connection was made to (see
+    ''' IsIssuedForServer). A missing certificate is rejected. This callback is set on every LDAP
     ''' connection here except GetHostFromOUADSSL.
     ''' </summary>
     Public Shared Function ServerCallback(ByVal connection As DirectoryServices.Protocols.LdapConnection, ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate) As Boolean
@@ -553,7 +554,26 @@ Public Class Directory
             Return False
         End If
         Dim chain As New System.Security.Cryptography.X509Certificates.X509Chain()
-        Return chain.Build(New System.Security.Cryptography.X509Certificates.X509Certificate2(certificate))
+        Dim serverCertificate As New System.Security.Cryptography.X509Certificates.X509Certificate2(certificate)
+        Return chain.Build(serverCertificate) AndAlso IsIssuedForServer(serverCertificate, DirectCast(connection.Directory, DirectoryServices.Protocols.LdapDirectoryIdentifier).Servers(0))
+    End Function
+    ''' <summary>
+    ''' True when the certificate names the server, ignoring case and any ":port" after the server
+    ''' name: one of its subject alternative names (or, without them, its DNS name) equals the server
+    ''' name, or is a "*." name that equals it past its first label.
+    ''' </summary>
+    Public Shared Function IsIssuedForServer(ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate2, ByVal server As String) As Boolean
+        server = server.Split(":"c)(0)
+        Dim names As String() = {certificate.GetNameInfo(System.Security.Cryptography.X509Certificates.X509NameType.DnsName, False)}
+        Dim altNames As System.Security.Cryptography.X509Certificates.X509Extension = certificate.Extensions("2.5.29.17")
+        If altNames IsNot Nothing Then names = altNames.Format(True).Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+        For Each name As String In names
+            ' Each alternative name reads "<kind>=<name>"; only the part after "=" is compared.
+            name = name.Substring(name.IndexOf("="c) + 1)
+            If String.Equals(name, server, StringComparison.OrdinalIgnoreCase) Then Return True
+            If name.StartsWith("*.") AndAlso server.IndexOf("."c) > 0 AndAlso String.Equals(name.Substring(1), server.Substring(server.IndexOf("."c)), StringComparison.OrdinalIgnoreCase) Then Return True
+        Next
+        Return False
     End Function
     ''' <summary>
     ''' Reads one directory setting over LDAP v3 with a simple bind and one unpaged search per OU.

@@ -1239,12 +1239,13 @@ Public Class ImportHostListManager
 
 
     Public Shared Function ServerCallback(ByVal connection As LdapConnection, ByVal certificate As System.Security.Cryptography.X509Certificates.X509Certificate) As Boolean
-        ' A missing certificate is rejected. Otherwise acceptance depends only on whether a chain
-        ' can be built for the certificate; revocation is not consulted.
+        ' A missing certificate is rejected. Otherwise it is accepted when a chain can be built for
+        ' it and it is issued for the server the connection was made to; revocation is not consulted.
         If certificate Is Nothing Then Return False
         Dim chain As New X509Chain()
         chain.ChainPolicy.RevocationMode = X509RevocationMode.NoCheck
-        Return chain.Build(New X509Certificate2(certificate))
+        Dim serverCertificate As New X509Certificate2(certificate)
+        Return chain.Build(serverCertificate) AndAlso BusinessServices.Directory.IsIssuedForServer(serverCertificate, DirectCast(connection.Directory, LdapDirectoryIdentifier).Servers(0))
     End Function
 
     ''' <summary>
