@@ -59,6 +59,7 @@ Public Class RouterArubaTelnet
 			Catch exInnder As Exception
 
 			End Try
+			If tc IsNot Nothing Then tc.Close()
 			response.ErrorMessage = ex.Message & exMsg
 			response.IsSuccess = False
 			Return response
@@ -89,11 +90,14 @@ Public Class RouterArubaTelnet
                 response.IsSuccess = False
                 Return response
 
+            Finally
+                tc.Close()
             End Try
             response.Password = password
             response.UserName = username
             response.IsSuccess = True
         Else
+            tc.Close()
             response.ErrorMessage = "Telnet connection to " & Connection.IPAdress & " and port:" & Connection.Port & " failed"
             response.IsSuccess = False
         End If

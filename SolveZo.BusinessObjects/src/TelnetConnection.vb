@@ -13,6 +13,10 @@ Public Class TelnetConnection
         _tcpSocket = New TcpClient(hostname, port)
     End Sub
 
+    Public Sub Close()
+        If _tcpSocket IsNot Nothing Then _tcpSocket.Close()
+    End Sub
+
     Public ReadOnly Property IsConnected As Boolean
         Get
             Return _tcpSocket IsNot Nothing AndAlso _tcpSocket.Connected

@@ -111,4 +111,37 @@ Public Class BusinessObjectRulesTests
         Assert.Equal(New Object() {"Tea & coffee"}, amp.Answers.ToArray())
     End Sub
 
+    <Fact>
+    Public Sub ArubaTelnetTestConnectionClosesTheRouterConnection()
+        ' A router on this machine: it prompts for login and password, answers each line with a
+        ' prompt and ends when the program closes the connection.
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim routerSide = Threading.Tasks.Task.Run(Function()
+                                                     Using client As Net.Sockets.TcpClient = listener.AcceptTcpClient()
+                                                         client.GetStream().ReadTimeout = 5000
+                                                         Dim reader As New IO.StreamReader(client.GetStream())
+                                                         Dim writer As New IO.StreamWriter(client.GetStream()) With {.AutoFlush = True}
+                                                         writer.Write("login: ")
+                                                         reader.ReadLine()
+                                                         writer.Write("password: ")
+                                                         Do While reader.ReadLine() IsNot Nothing
+                                                             writer.Write("> ")
+                                                         Loop
+                                                         Return True
+                                                     End Using
+                                                 End Function)
+        Dim router As New RouterArubaTelnet
+        router.NewConnectionInfo()
+        router.Connection.IPAdress = "127.0.0.1"
+        router.Connection.Port = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        router.Connection.UserName = "admin"
+        router.Connection.PassWord = "secret"
+        router.SetRequestCommand(RequestCommandType.Login, router.DefaultTextRequestCommand())
+
+        Assert.True(router.TestConnection(New SolveZoGlobalSettings).IsSuccess)
+        Assert.True(routerSide.Wait(10000) AndAlso routerSide.Result)
+        listener.Stop()
+    End Sub
+
 End Class
