@@ -131,8 +131,9 @@ Public Class EditWiFiConnection
     Private Sub UpdateObject()
 
         _router.Connection.IPAdress = txtIpadress.Text.Trim
-        ' CInt throws if the port text is empty or not numeric.
-        _router.Connection.Port = CInt(txtPort.Text)
+        ' A blank or non-numeric port falls back to 23, the default port of a router connection.
+        Dim port As Integer
+        _router.Connection.Port = If(Integer.TryParse(txtPort.Text.Trim, port), port, 23)
         _router.Connection.UserName = txtUserName.Text.Trim
         _router.Connection.PassWord = txtPassword.Text.Trim
         _router.Connection.GeneratedUserNameLength = Convert.ToInt32(numUsernameLength.Value)

@@ -264,6 +264,22 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
+    Public Sub WiFiConnection_BlankPortFallsBackToTheDefaultPort()
+        WithMainWindow(
+            Sub(app)
+                Dim router As New RouterArubaTelnet()
+                router.NewConnectionInfo()
+                router.Connection.Port = 2323
+                OnDialog(Of EditWiFiConnection)(Sub() Assert.True(New EditWiFiConnection().ShowDialog(app.MainForm, router)),
+                    Sub(dlg)
+                        Find(Of TextBox)(dlg, "txtPort").Text = String.Empty
+                        Press(dlg, "btnOK")
+                    End Sub)
+                Assert.Equal(23, router.Connection.Port)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub KioskLanguages_SaveKeepsTheTextOfAnInactiveField()
         WithMainWindow(
             Sub(app)
