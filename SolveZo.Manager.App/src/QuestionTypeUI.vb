@@ -30,6 +30,9 @@ Public Class QuestionTypeUI
             Me.btnNext.Text = .QuestionTypeUI_btnNext
             Me.cbQuestionTypes.Items.Clear()
             Me.cbQuestionTypes.Items.Add(.QuestiontypeUI_SingleOption)
+            Me.cbQuestionTypes.Items.Add(.QuestiontypeUI_MultiOption)
+            Me.cbQuestionTypes.Items.Add(.QuestiontypeUI_CommentOption)
+            Me.cbQuestionTypes.Items.Add(.QuestiontypeUI_MultiscaleOption)
         End With
     End Sub
 

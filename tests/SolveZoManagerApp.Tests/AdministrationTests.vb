@@ -59,7 +59,11 @@ Public Class AdministrationTests
                 Dim page As SingleSelectQuestionTypeUI = Assert.IsType(Of SingleSelectQuestionTypeUI)(app.Pages.ActivePage)
                 Assert.Equal(200D, Find(Of NumericUpDown)(page, "numHorizontal").Value)
                 app.Pages.TryShowPage(SurveyListUI.Provider)
-                OnDialog(Of QuestionTypeUI)(Sub() tools.Items("tsbQuestionNew").PerformClick(), Sub(dlg) Press(dlg, "btnNext"))
+                OnDialog(Of QuestionTypeUI)(Sub() tools.Items("tsbQuestionNew").PerformClick(),
+                    Sub(dlg)
+                        Assert.Equal(4, Find(Of ComboBox)(dlg, "cbQuestionTypes").Items.Count)
+                        Press(dlg, "btnNext")
+                    End Sub)
                 Assert.Same(page, app.Pages.ActivePage)
                 Assert.Equal({False, False}, {Find(Of CheckBox)(page, "chkStretchText").Checked, Find(Of CheckBox)(page, "chkActivateSignArea").Checked})
                 Assert.Equal({60D, 60D}, {Find(Of NumericUpDown)(page, "numHorizontal").Value, Find(Of NumericUpDown)(page, "numVertical").Value})
