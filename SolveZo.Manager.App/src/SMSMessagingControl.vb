@@ -140,12 +140,17 @@ Public Class SMSMessagingControl
         _smsMailSetting.ActivatePreRegisterCancelVisitorSMS = smsMailSetting.ActivatePreRegisterCancelVisitorSMS
         _smsMailSetting.ActivatePreRegisterHostSMS = smsMailSetting.ActivatePreRegisterHostSMS
         _smsMailSetting.ActivatePreRegisterVisitorSMS = smsMailSetting.ActivatePreRegisterVisitorSMS
-        ' Only the body this messaging type does not keep in MessageBody is copied per type. Host
-        ' messaging takes the visitor confirm body; visitor messaging takes the host confirm body.
+        ' Every messaging type takes both confirm bodies: ShowSettings shows them over the one in
+        ' MessageBody, so an old one left here would replace the new text.
         Select Case _messagingType
             Case MailSMSControl.MessagingTypes.HostMessaging
                 _smsMailSetting.SMSBodyToVisitor = smsMailSetting.SMSBodyToVisitor
+                _smsMailSetting.SMSBodyConfirmHost = smsMailSetting.SMSBodyConfirmHost
             Case MailSMSControl.MessagingTypes.VisiorMassaging
+                _smsMailSetting.SMSBodyConfirmHost = smsMailSetting.SMSBodyConfirmHost
+                _smsMailSetting.SMSBodyToVisitor = smsMailSetting.SMSBodyToVisitor
+            Case MailSMSControl.MessagingTypes.AlertRecipientMessaging
+                _smsMailSetting.SMSBodyToVisitor = smsMailSetting.SMSBodyToVisitor
                 _smsMailSetting.SMSBodyConfirmHost = smsMailSetting.SMSBodyConfirmHost
         End Select
         _smsMailSetting.SMSBodyPreRegisterCancelVisitor = smsMailSetting.SMSBodyPreRegisterCancelVisitor

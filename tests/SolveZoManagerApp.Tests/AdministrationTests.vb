@@ -284,6 +284,17 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
+    Public Sub SMSSettings_SetTakesTheNewBodies()
+        WithMainWindow(
+            Sub(app)
+                Dim control As New SMSMessagingControl
+                control.Init(New SMSMailSettings With {.MessageBody = "Old", .SMSBodyConfirmHost = "Old"}, MailSMSControl.MessagingTypes.HostMessaging, String.Empty, False, False)
+                control.SetSMSSetting(New SMSMailSettings With {.MessageBody = "New", .SMSBodyConfirmHost = "New"})
+                Assert.Equal("New", control.GetSMSSettings().MessageBody)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub KioskLanguages_SaveKeepsTheTextOfAnInactiveField()
         WithMainWindow(
             Sub(app)
