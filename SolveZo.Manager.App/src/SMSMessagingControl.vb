@@ -136,10 +136,12 @@ Public Class SMSMessagingControl
         _smsMailSetting.SMSBodyReminderHost = smsMailSetting.SMSBodyReminderHost
         _smsMailSetting.SMSBodyVisitorSignoutToVisitor = smsMailSetting.SMSBodyVisitorSignoutToVisitor
         _smsMailSetting.SMSBodyVisitorSignout = smsMailSetting.SMSBodyVisitorSignout
+        _smsMailSetting.SMSBodyCourierSigninHost = smsMailSetting.SMSBodyCourierSigninHost
         'Below commonsettings are overriting thats why we need to aplly the same settings again
         _smsMailSetting.ActivatePreRegisterCancelVisitorSMS = smsMailSetting.ActivatePreRegisterCancelVisitorSMS
         _smsMailSetting.ActivatePreRegisterHostSMS = smsMailSetting.ActivatePreRegisterHostSMS
         _smsMailSetting.ActivatePreRegisterVisitorSMS = smsMailSetting.ActivatePreRegisterVisitorSMS
+        _smsMailSetting.ActivateCourierSigninHostSMS = smsMailSetting.ActivateCourierSigninHostSMS
         ' Every messaging type takes both confirm bodies: ShowSettings shows them over the one in
         ' MessageBody, so an old one left here would replace the new text.
         Select Case _messagingType
@@ -194,6 +196,7 @@ Public Class SMSMessagingControl
         _smsMailSetting.HTTPBodyType = smsMailSetting.HTTPBodyType
         _smsMailSetting.HTTPParameterList = smsMailSetting.HTTPParameterList
         _smsMailSetting.HTTPBodyRawData = smsMailSetting.HTTPBodyRawData
+        _smsMailSetting.HTTPCompanyName = smsMailSetting.HTTPCompanyName
         'for Https sms tecnik api
         _smsMailSetting.IsSendSMSWithSMSTeknik = smsMailSetting.IsSendSMSWithSMSTeknik
         _smsMailSetting.SMSTeknikWebserviceId = smsMailSetting.SMSTeknikWebserviceId

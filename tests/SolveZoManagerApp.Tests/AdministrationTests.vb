@@ -289,8 +289,8 @@ Public Class AdministrationTests
             Sub(app)
                 Dim control As New SMSMessagingControl
                 control.Init(New SMSMailSettings With {.MessageBody = "Old", .SMSBodyConfirmHost = "Old"}, MailSMSControl.MessagingTypes.HostMessaging, String.Empty, False, False)
-                control.SetSMSSetting(New SMSMailSettings With {.MessageBody = "New", .SMSBodyConfirmHost = "New"})
-                Assert.Equal("New", control.GetSMSSettings().MessageBody)
+                control.SetSMSSetting(New SMSMailSettings With {.MessageBody = "New", .SMSBodyConfirmHost = "New", .SMSBodyCourierSigninHost = "Courier"})
+                Assert.Equal({"New", "Courier"}, {control.GetSMSSettings().MessageBody, control.GetSMSSettings().SMSBodyCourierSigninHost})
             End Sub)
     End Sub
 
