@@ -117,6 +117,7 @@ Partial Public Class UserDefinedFieldSettingsUI
         Dim allOfLocations = ManagerApplication.Singleton.GetLocations()
         With GlobalSettings.UserDefinedFields
             If (.TextField1.UserDefinedTextFieldAllowedLocationList Is Nothing) Then
+                .TextField1.UserDefinedTextFieldAllowedLocationList = New AllowedLocationList
                 For Each loc As Location In allOfLocations
                     .TextField1.UserDefinedTextFieldAllowedLocationList.Add(loc)
                 Next

@@ -295,6 +295,19 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
+    Public Sub UserDefinedTextField_AllowedLocationsOpenWhenNeverSet()
+        WithMainWindow(
+            Sub(app)
+                app.GlobalSettings.UserDefinedFields.TextField1.UserDefinedTextFieldAllowedLocationList = Nothing
+                app.Pages.TryShowPage(UserDefinedFieldSettingsUI.Provider)
+                Dim page As UserDefinedFieldSettingsUI = Assert.IsType(Of UserDefinedFieldSettingsUI)(app.Pages.ActivePage)
+                Find(Of CheckBox)(page, "chkActiveText1").Checked = True
+                OnDialog(Of SelectLocationUI)(Sub() Press(page, "btnUserDefinedtextField1AllowedLocation"), Sub(dlg) Press(dlg, "btnOK"))
+                Assert.Equal(app.GetLocations().Count, app.GlobalSettings.UserDefinedFields.TextField1.UserDefinedTextFieldAllowedLocationList.Count)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub KioskLanguages_SaveKeepsTheTextOfAnInactiveField()
         WithMainWindow(
             Sub(app)
