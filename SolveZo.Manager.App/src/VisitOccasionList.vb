@@ -1538,7 +1538,7 @@ Public Class VisitOccasionList
                     Case VisitOccasionListColumnManager.ColumnTypeEnum.WIFIUsername
                         dr(i) = occasionItem.WifiUserName.ToString()
                     Case VisitOccasionListColumnManager.ColumnTypeEnum.WIFIPassword
-                        dr(i) = occasionItem.WifiUserName.ToString()
+                        dr(i) = occasionItem.WifiPassword.ToString()
                     Case VisitOccasionListColumnManager.ColumnTypeEnum.Building
                         dr(i) = occasionItem.Building.ToString()
                     Case VisitOccasionListColumnManager.ColumnTypeEnum.Room

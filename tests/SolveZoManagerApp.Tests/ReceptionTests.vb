@@ -534,6 +534,23 @@ Public Class ReceptionTests
     End Sub
 
     <Fact>
+    Public Sub ActiveList_ExportWithTheWifiPasswordColumn_WritesThePassword()
+        Dim settings As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "SolveZo", "SolveZoLocalUserSettings.dat")
+        If File.Exists(settings) Then File.Delete(settings)
+        WithMainWindow(
+            Sub(app)
+                app.Pages.TryShowPage(ActiveVisitsUI.Provider)
+                Dim page As Control = DirectCast(app.Pages.ActivePage, Control)
+                Dim column As String = VisitOccasionListColumnManager.GetColumnText(ColumnTypeEnum.WIFIPassword, Nothing)
+                DirectCast(Item(page, "mnuVisitSelectFields1"), ToolStripDropDownItem).DropDownItems.Cast(Of ToolStripItem)().Single(Function(i) i.Text = column).PerformClick()
+                Dim vo As New VisitOccasion With {.Visitor = New Visitor("Anna Visitor", "ACME"), .WifiUserName = "guest", .WifiPassword = "s3cret"}
+                Dim export As Reflection.MethodInfo = GetType(VisitOccasionList).GetMethod("GetDatatable", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dim table As DataTable = DirectCast(export.Invoke(ListOf(page), {New List(Of VisitOccasion) From {vo}}), DataTable)
+                Assert.Equal("s3cret", table.Rows(0)(column))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PrebookFromTheVisitorRegister_KeepsEachVisitorsRecord()
         WithMainWindow(
             Sub(app)
