@@ -45,8 +45,9 @@ Public Class ActivateOnHoldOccasionCommand
         Dim bookedsolveZoinTime As DateTime = DateTime.Now
         Dim bookedvisitValidToTime As TimeSpan = DateTime.Now.TimeOfDay
 
-        ' Each pass overwrites these values, so only the last occasion in the list decides the
-        ' card. LoginTime and ValidToTime must have values, or Value throws.
+        ' Each pass overwrites these values, so only the last occasion in the list is left in
+        ' them; the card steps below take each occasion's own. LoginTime and ValidToTime must
+        ' have values, or Value throws.
         For Each vo As VisitOccasion In list
             VisitorId = vo.AccessGroupVisitorId
             VisitorFullName = vo.Visitor.FullName
@@ -69,54 +70,69 @@ Public Class ActivateOnHoldOccasionCommand
         Dim onholdResult As DialogResult = dlg_onhold.ShowDialog()
         If onholdResult <> DialogResult.Yes Then Exit Sub
 
-        ' A virtual card is created only with Onguard passage integration, RCO enabled,
-        ' CreateVirtualCard set and a non-zero visitor id. If creation fails, a warning is
-        ' shown and the method returns before any occasion is activated.
-        If app.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso
-           app.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Onguard AndAlso
-           app.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable AndAlso
-           app.GlobalSettings.RcoRCardM5SystemSetting.CreateVirtualCard AndAlso
-           VisitorId <> 0 Then
+        ' The card steps run once for each occasion, for its own visitor, and leave that card's
+        ' pin, card id and virtual flag on the occasion.
+        For Each vo As VisitOccasion In list
+            VisitorId = vo.AccessGroupVisitorId
+            VisitorFullName = vo.Visitor.FullName
+            bookedvisitValidToTime = vo.ValidToTime.Value.TimeOfDay
+            RCOOpenDoorPin = "0"
+            RCOOpenDoorid = 0
+            IsRcoVirtualCard = False
 
-            Dim ValidFromDate As Date = DateTime.Now.Date
-            Dim ValidFromTime As TimeSpan = DateTime.Now.TimeOfDay
+            ' A virtual card is created only with Onguard passage integration, RCO enabled,
+            ' CreateVirtualCard set and a non-zero visitor id. If creation fails, a warning is
+            ' shown and the method returns before any occasion is activated.
+            If app.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso
+               app.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Onguard AndAlso
+               app.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable AndAlso
+               app.GlobalSettings.RcoRCardM5SystemSetting.CreateVirtualCard AndAlso
+               VisitorId <> 0 Then
 
-            ' The card is valid from now until the time of day of the booked ValidToTime.
-            Dim Rcovalidfromtime = ValidDateManager.GetRCOtimeBooking(ValidFromDate, ValidFromTime, bookedvisitValidToTime)
+                Dim ValidFromDate As Date = DateTime.Now.Date
+                Dim ValidFromTime As TimeSpan = DateTime.Now.TimeOfDay
 
-            webapiresponse = app.GlobalSettings.RcoRCardM5SystemSetting.CreateRcoCardDetail("", VisitorId, VisitorFullName, Rcovalidfromtime).Clone
-            If webapiresponse.IsSuccess Then
-                RCOOpenDoorPin = webapiresponse.CardPinNum
-                RCOOpenDoorid = webapiresponse.CardIdentityNum
-                IsRcoVirtualCard = True
-            Else
-                ManagerApplication.Singleton.Resources.ShowMessage(webapiresponse.ErrorMessage, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
-                Exit Sub
-            End If
+                ' The card is valid from now until the time of day of the booked ValidToTime.
+                Dim Rcovalidfromtime = ValidDateManager.GetRCOtimeBooking(ValidFromDate, ValidFromTime, bookedvisitValidToTime)
 
-        End If
-
-        ' If both card options are on, a successfully scanned physical card replaces the
-        ' virtual card's pin and id. Any dialog result other than Yes keeps the earlier
-        ' values.
-        If app.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso
-           app.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Onguard AndAlso
-           app.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable AndAlso
-           app.GlobalSettings.RcoRCardM5SystemSetting.ActivatePhisicalCard AndAlso VisitorId <> 0 Then
-
-            Dim dlg = New RcoScanDailog(app.GlobalSettings, ScreenLanguage, VisitorId, VisitorFullName)
-            If dlg.ShowDialog() = DialogResult.Yes Then
-                If dlg.rcowebapiresponse.IsSuccess Then
-                    RCOOpenDoorPin = dlg.rcopinnumber
-                    RCOOpenDoorid = dlg.rcocardidentitynum
-                    IsRcoVirtualCard = False
+                webapiresponse = app.GlobalSettings.RcoRCardM5SystemSetting.CreateRcoCardDetail("", VisitorId, VisitorFullName, Rcovalidfromtime).Clone
+                If webapiresponse.IsSuccess Then
+                    RCOOpenDoorPin = webapiresponse.CardPinNum
+                    RCOOpenDoorid = webapiresponse.CardIdentityNum
+                    IsRcoVirtualCard = True
                 Else
-                    ManagerApplication.Singleton.Resources.ShowMessage(dlg.rcowebapiresponse.ErrorMessage, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
+                    ManagerApplication.Singleton.Resources.ShowMessage(webapiresponse.ErrorMessage, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
                     Exit Sub
                 End If
+
             End If
 
-        End If
+            ' If both card options are on, a successfully scanned physical card replaces the
+            ' virtual card's pin and id. Any dialog result other than Yes keeps the earlier
+            ' values.
+            If app.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso
+               app.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Onguard AndAlso
+               app.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable AndAlso
+               app.GlobalSettings.RcoRCardM5SystemSetting.ActivatePhisicalCard AndAlso VisitorId <> 0 Then
+
+                Dim dlg = New RcoScanDailog(app.GlobalSettings, ScreenLanguage, VisitorId, VisitorFullName)
+                If dlg.ShowDialog() = DialogResult.Yes Then
+                    If dlg.rcowebapiresponse.IsSuccess Then
+                        RCOOpenDoorPin = dlg.rcopinnumber
+                        RCOOpenDoorid = dlg.rcocardidentitynum
+                        IsRcoVirtualCard = False
+                    Else
+                        ManagerApplication.Singleton.Resources.ShowMessage(dlg.rcowebapiresponse.ErrorMessage, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
+                        Exit Sub
+                    End If
+                End If
+
+            End If
+
+            vo.VisitorRcoPinNumber = RCOOpenDoorPin
+            vo.VisitorRcoCardIdentity = RCOOpenDoorid
+            vo.IsRcoVirtualCard = IsRcoVirtualCard
+        Next
 
 
         ' The card steps above run after the confirmation, so a card exists only when the user
@@ -127,11 +143,6 @@ Public Class ActivateOnHoldOccasionCommand
             Dim session As New ServiceSession
 
             For Each vo As VisitOccasion In list
-
-                ' Every occasion in the list receives the same pin, card id and virtual flag.
-                vo.VisitorRcoPinNumber = RCOOpenDoorPin
-                vo.VisitorRcoCardIdentity = RCOOpenDoorid
-                vo.IsRcoVirtualCard = IsRcoVirtualCard
 
                 'Test to see if parking system should run
                 _locationVisitorScreenSettings = ManagerApplication.Singleton.GlobalSettings.LocationVisitorScreen.Where(Function(l) l.LocationID = vo.Location.ID.Number).FirstOrDefault

@@ -496,9 +496,9 @@ Public Class SignInPreebookFromList
     End Function
 
     ''' <summary>
-    ''' Card creation and scanning run once before the loop, so every selected visitor gets the same
-    ''' PIN and card number. A check-in request is then built and executed separately for each
-    ''' selected visitor.
+    ''' Card creation and scanning run for each selected visitor in turn before the loop, so every
+    ''' selected visitor gets its own PIN and card number. A check-in request is then built and
+    ''' executed separately for each selected visitor.
     ''' </summary>
     Private Sub TryApply()
         Dim _visitorCompany As String = txtVisitorCompany.Text
@@ -511,6 +511,10 @@ Public Class SignInPreebookFromList
         Dim _isVirtualRcoCard As Boolean = True
         Dim _Language As VisitorLanguage
         Dim _visitorName As String = String.Empty
+        ' The card of each selected visitor, in the order of the selection.
+        Dim _rcoPinNumbers As New List(Of String)
+        Dim _rcoCardIdentitynumbers As New List(Of Int64)
+        Dim _isVirtualRcoCards As New List(Of Boolean)
 
         ' The Windows culture gives a three-letter code such as "eng".
         If ManagerApplication.Singleton.LocalSettings.LanguageUseWindows Then
@@ -518,87 +522,94 @@ Public Class SignInPreebookFromList
         Else
             _Language = ManagerApplication.Singleton.GlobalSettings.GetLanguageByLanguageCode(ManagerApplication.Singleton.LocalSettings.LanguageSpecificShortName)
         End If
-        ' The card name likewise comes from the last selected visitor.
+        ' Each card is made for one selected visitor and named after that visitor.
         For Each objVisitorList As VisitorListUI.VisitorListViewItem In _objVisitorList.SelectedItems
             _visitorName = objVisitorList.Visitor.FullName
-        Next
+            _rcoPinNumber = "0"
+            _rcoCardIdentitynumber = 0
+            _isVirtualRcoCard = True
 
-        If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn Then
-            If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.RCOSetting Then
+            If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn Then
+                If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.RCOSetting Then
+                    If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
+                        If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.CreateVirtualCard Then
+                            If _listID <> 0 Then
+
+                                Dim rcoTimeBooking As String
+                                rcoTimeBooking = ValidDateManager.GetRCOtimeBooking(dtpValidDate.Value.Date, dtpValidDate.Value.TimeOfDay, dtpValidTime.Value.TimeOfDay)
+                                _rcoWebApiResponse = ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.CreateRcoCardDetail("", 0, _visitorName, rcoTimeBooking)
+                                If _rcoWebApiResponse.IsSuccess Then
+                                    _rcoPinNumber = _rcoWebApiResponse.CardPinNum
+                                    ' An empty identity number keeps 0. Any other value must be
+                                    ' numeric text, because Convert.ToInt64 throws on anything else.
+                                    If _rcoWebApiResponse.CardIdentityNum <> String.Empty Then _rcoCardIdentitynumber = Convert.ToInt64(_rcoWebApiResponse.CardIdentityNum)
+                                    _isVirtualRcoCard = True
+                                Else
+                                    ' Exit Sub returns before any visitor is checked in, and
+                                    ' OK_Button_Click still closes the dialog.
+                                    ManagerApplication.Singleton.Resources.ShowMessage(_rcoWebApiResponse.ErrorMessage, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
+                                    Exit Sub
+                                End If
+                            End If
+                        End If
+                    End If
+                End If
+            End If
+            If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn Then
+                If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.ArxSystem Then
+                    If ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.httpRcoEnable Then
+                        If ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.CreateVirtualCard Then
+                            Dim validUntilDateTime As New NullableDate(ValidDateManager.ConcatDateTime(dtpValidDate.Value, dtpValidTime.Value.TimeOfDay))
+                            For Each ArxAccesGroupRigths As AccessGroupRightsList In ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.AccessGroupRightsList
+                                If Not ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.AccessGroupOfVisitor Is Nothing AndAlso ArxAccesGroupRigths.Id = ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.AccessGroupOfVisitor.Id Then
+                                    _listID = ArxAccesGroupRigths.Id
+                                    _listIDtitle = ArxAccesGroupRigths.Name
+                                    Exit For
+                                End If
+                            Next
+                            If _listID <> 0 Then
+                                _rcoWebApiResponse = ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.CreateArxCardDetail("", _listID, _visitorName, validUntilDateTime, _listIDtitle)
+                                If _rcoWebApiResponse.IsSuccess Then
+                                    _rcoPinNumber = _rcoWebApiResponse.CardPinNum
+                                    If _rcoWebApiResponse.CardIdentityNum <> String.Empty Then _rcoCardIdentitynumber = Convert.ToInt64(_rcoWebApiResponse.CardIdentityNum)
+                                    _isVirtualRcoCard = True
+                                Else
+                                    ManagerApplication.Singleton.Resources.ShowMessage(_rcoWebApiResponse.ErrorMessage, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
+                                    Exit Sub
+                                End If
+                            End If
+                        End If
+                    End If
+                End If
+            End If
+
+            If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.RCOSetting Then
                 If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
-                    If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.CreateVirtualCard Then
+                    If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.ActivatePhisicalCard Then
                         If _listID <> 0 Then
+                            Dim _scanCardDialog As New RcoScanDailog(ManagerApplication.Singleton.GlobalSettings, _Language, _listID, _visitorName)
+                            _scanCardDialog._language = _Language
+                            ' Only Yes applies the scanned card. Any other result keeps the earlier
+                            ' card values and goes on to check in.
+                            If _scanCardDialog.ShowDialog = DialogResult.Yes Then
+                                If _scanCardDialog.rcowebapiresponse.IsSuccess Then
+                                    _rcoPinNumber = _scanCardDialog.rcopinnumber
+                                    _rcoCardIdentitynumber = Convert.ToInt64(_scanCardDialog.rcocardidentitynum)
+                                    _isVirtualRcoCard = False
+                                Else
+                                    ManagerApplication.Singleton.Resources.ShowMessage(_scanCardDialog.rcowebapiresponse.ErrorMessage, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
+                                    Exit Sub
+                                End If
+                            End If
+                        End If
+                    End If
+                End If
+            End If
 
-                            Dim rcoTimeBooking As String
-                            rcoTimeBooking = ValidDateManager.GetRCOtimeBooking(dtpValidDate.Value.Date, dtpValidDate.Value.TimeOfDay, dtpValidTime.Value.TimeOfDay)
-                            _rcoWebApiResponse = ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.CreateRcoCardDetail("", 0, _visitorName, rcoTimeBooking)
-                            If _rcoWebApiResponse.IsSuccess Then
-                                _rcoPinNumber = _rcoWebApiResponse.CardPinNum
-                                ' An empty identity number keeps 0. Any other value must be
-                                ' numeric text, because Convert.ToInt64 throws on anything else.
-                                If _rcoWebApiResponse.CardIdentityNum <> String.Empty Then _rcoCardIdentitynumber = Convert.ToInt64(_rcoWebApiResponse.CardIdentityNum)
-                                _isVirtualRcoCard = True
-                            Else
-                                ' Exit Sub returns before any visitor is checked in, and
-                                ' OK_Button_Click still closes the dialog.
-                                ManagerApplication.Singleton.Resources.ShowMessage(_rcoWebApiResponse.ErrorMessage, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
-                                Exit Sub
-                            End If
-                        End If
-                    End If
-                End If
-            End If
-        End If
-        If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn Then
-            If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.ArxSystem Then
-                If ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.httpRcoEnable Then
-                    If ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.CreateVirtualCard Then
-                        Dim validUntilDateTime As New NullableDate(ValidDateManager.ConcatDateTime(dtpValidDate.Value, dtpValidTime.Value.TimeOfDay))
-                        For Each ArxAccesGroupRigths As AccessGroupRightsList In ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.AccessGroupRightsList
-                            If Not ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.AccessGroupOfVisitor Is Nothing AndAlso ArxAccesGroupRigths.Id = ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.AccessGroupOfVisitor.Id Then
-                                _listID = ArxAccesGroupRigths.Id
-                                _listIDtitle = ArxAccesGroupRigths.Name
-                                Exit For
-                            End If
-                        Next
-                        If _listID <> 0 Then
-                            _rcoWebApiResponse = ManagerApplication.Singleton.GlobalSettings.ArxSystemSetting.CreateArxCardDetail("", _listID, _visitorName, validUntilDateTime, _listIDtitle)
-                            If _rcoWebApiResponse.IsSuccess Then
-                                _rcoPinNumber = _rcoWebApiResponse.CardPinNum
-                                If _rcoWebApiResponse.CardIdentityNum <> String.Empty Then _rcoCardIdentitynumber = Convert.ToInt64(_rcoWebApiResponse.CardIdentityNum)
-                                _isVirtualRcoCard = True
-                            Else
-                                ManagerApplication.Singleton.Resources.ShowMessage(_rcoWebApiResponse.ErrorMessage, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
-                                Exit Sub
-                            End If
-                        End If
-                    End If
-                End If
-            End If
-        End If
-
-        If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.RCOSetting Then
-            If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
-                If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.ActivatePhisicalCard Then
-                    If _listID <> 0 Then
-                        Dim _scanCardDialog As New RcoScanDailog(ManagerApplication.Singleton.GlobalSettings, _Language, _listID, _visitorName)
-                        _scanCardDialog._language = _Language
-                        ' Only Yes applies the scanned card. Any other result keeps the earlier
-                        ' card values and goes on to check in.
-                        If _scanCardDialog.ShowDialog = DialogResult.Yes Then
-                            If _scanCardDialog.rcowebapiresponse.IsSuccess Then
-                                _rcoPinNumber = _scanCardDialog.rcopinnumber
-                                _rcoCardIdentitynumber = Convert.ToInt64(_scanCardDialog.rcocardidentitynum)
-                                _isVirtualRcoCard = False
-                            Else
-                                ManagerApplication.Singleton.Resources.ShowMessage(_scanCardDialog.rcowebapiresponse.ErrorMessage, ManagerApplication.Singleton.Resources.Strings.CommonApplication_WarningText)
-                                Exit Sub
-                            End If
-                        End If
-                    End If
-                End If
-            End If
-        End If
+            _rcoPinNumbers.Add(_rcoPinNumber)
+            _rcoCardIdentitynumbers.Add(_rcoCardIdentitynumber)
+            _isVirtualRcoCards.Add(_isVirtualRcoCard)
+        Next
 
         Dim _newVos As VisitOccasion.List = New VisitOccasion.List
         For Each objVisitorList As VisitorListUI.VisitorListViewItem In _objVisitorList.SelectedItems
@@ -694,9 +705,11 @@ Public Class SignInPreebookFromList
             _checkinRequest.CreatedBy = ManagerApplication.Singleton.SelectedUser
             _checkinRequest.LocalSettings = ManagerApplication.Singleton.LocalSettings
             _checkinRequest.GlobalSettings = ManagerApplication.Singleton.GlobalSettings
-            _checkinRequest.RequestRcoPinNumber = _rcoPinNumber
-            _checkinRequest.RequestRcoCardIdentityNum = _rcoCardIdentitynumber
-            _checkinRequest.IsRcoVirtualCard = _isVirtualRcoCard
+            ' _newVos holds the visitors checked in so far, so its count is this visitor's place
+            ' in the selection.
+            _checkinRequest.RequestRcoPinNumber = _rcoPinNumbers(_newVos.Count)
+            _checkinRequest.RequestRcoCardIdentityNum = _rcoCardIdentitynumbers(_newVos.Count)
+            _checkinRequest.IsRcoVirtualCard = _isVirtualRcoCards(_newVos.Count)
             ' When the checkbox is hidden, the request keeps its own default for notifying the
             ' host.
             If chkDonotSendNotification.Visible Then _checkinRequest.IsSendNotificationToHost = Not chkDonotSendNotification.Checked

@@ -67,6 +67,49 @@ Public Class ReceptionTests
     End Sub
 
     ''' <summary>
+    ''' Turns on the RCO card system with virtual cards, its web API a stand-in on this machine that
+    ''' keeps the name of each card made, in order; the card ids are 1, 2, ...
+    ''' </summary>
+    Private Shared Function CardServer(ByVal app As ManagerApplication, ByVal cards As List(Of String)) As Net.HttpListener
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim url As String = "http://127.0.0.1:" & DirectCast(probe.LocalEndpoint, Net.IPEndPoint).Port & "/"
+        probe.Stop()
+        Dim listener As New Net.HttpListener
+        listener.Prefixes.Add(url)
+        listener.Start()
+        Dim serve As New Threading.Thread(
+            Sub()
+                Try
+                    Do
+                        Dim context As Net.HttpListenerContext = listener.GetContext()
+                        Dim reply As String = "{""accesstoken"": ""token""}"
+                        If context.Request.Url.AbsolutePath = "/card" Then
+                            cards.Add(Newtonsoft.Json.Linq.JObject.Parse(New StreamReader(context.Request.InputStream).ReadToEnd())("name").ToString())
+                            reply = "{""id"": """ & cards.Count & """}"
+                        End If
+                        Dim body As Byte() = Text.Encoding.UTF8.GetBytes(reply)
+                        context.Response.OutputStream.Write(body, 0, body.Length)
+                        context.Response.Close()
+                    Loop
+                Catch ex As Exception
+                End Try
+            End Sub) With {.IsBackground = True}
+        serve.Start()
+        app.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn = True
+        app.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.Rco
+        With app.GlobalSettings.RcoRCardM5SystemSetting
+            .httpRcoEnable = True
+            .CreateVirtualCard = True
+            .APIUrl = url & "login"
+            .httpBodyRowData = "{""username"": ""#USERNAME#""}"
+            .HttpMethod = "POST"
+            .ContentType = "application/json"
+        End With
+        Return listener
+    End Function
+
+    ''' <summary>
     ''' Selects the one row of the page's list whose visit matches.
     ''' </summary>
     Private Shared Sub SelectOnly(ByVal page As Control, ByVal match As Func(Of VisitOccasion, Boolean))
@@ -264,6 +307,29 @@ Public Class ReceptionTests
                 Assert.Empty(ListOf(app.Pages.ActivePage).CurrentList)
                 app.Pages.TryShowPage(ActiveVisitsUI.Provider)
                 Assert.Equal("Bo Visitor", ListOf(app.Pages.ActivePage).CurrentList.Single().Visitor.FullName)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ActivatePrebooked_WithVirtualCards_GivesEachVisitorItsOwnCard()
+        WithMainWindow(
+            Sub(app)
+                Dim cards As New List(Of String)
+                Using server As Net.HttpListener = CardServer(app, cards)
+                    Dim visits As New VisitOccasion.List
+                    For Each name As String In {"Anna Visitor", "Bo Visitor"}
+                        Dim vo As New VisitOccasion With {.Visitor = New Visitor(name, "ACME"), .AccessGroupVisitorId = 7}
+                        vo.Location.ID.Number = app.SelectedLocationID
+                        vo.PrebookedTime.Value = Date.Today.AddHours(9)
+                        vo.ValidToTime.Value = Date.Today.AddHours(17)
+                        Call New BsOccasionSave(vo, False).Execute()
+                        visits.Add(vo)
+                    Next
+                    Answering(Of ActivatePrebookedVisitUI)(Sub(dlg) Find(Of Button)(dlg, "btnYes").PerformClick(),
+                        Sub() app.Commands.ActivateOnHoldOccasion.Execute(app.MainForm, visits))
+                    Assert.Equal({"Anna Visitor", "Bo Visitor"}, cards)
+                    Assert.Equal({1L, 2L}, visits.Select(Function(v) v.VisitorRcoCardIdentity))
+                End Using
             End Sub)
     End Sub
 
