@@ -533,11 +533,18 @@ Public Class SignInPreebookFromList
                 If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.RCOSetting Then
                     If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
                         If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.CreateVirtualCard Then
+                            For Each RcoAccesGroupRigths As AccessGroupRightsList In ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupRightsList
+                                If Not ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupOfVisitor Is Nothing AndAlso RcoAccesGroupRigths.Id = ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupOfVisitor.Id Then
+                                    _listID = RcoAccesGroupRigths.Id
+                                    _listIDtitle = RcoAccesGroupRigths.Name
+                                    Exit For
+                                End If
+                            Next
                             If _listID <> 0 Then
 
                                 Dim rcoTimeBooking As String
                                 rcoTimeBooking = ValidDateManager.GetRCOtimeBooking(dtpValidDate.Value.Date, dtpValidDate.Value.TimeOfDay, dtpValidTime.Value.TimeOfDay)
-                                _rcoWebApiResponse = ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.CreateRcoCardDetail("", 0, _visitorName, rcoTimeBooking)
+                                _rcoWebApiResponse = ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.CreateRcoCardDetail("", _listID, _visitorName, rcoTimeBooking)
                                 If _rcoWebApiResponse.IsSuccess Then
                                     _rcoPinNumber = _rcoWebApiResponse.CardPinNum
                                     ' An empty identity number keeps 0. Any other value must be
@@ -586,6 +593,13 @@ Public Class SignInPreebookFromList
             If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.RCOSetting Then
                 If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
                     If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.ActivatePhisicalCard Then
+                        For Each RcoAccesGroupRigths As AccessGroupRightsList In ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupRightsList
+                            If Not ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupOfVisitor Is Nothing AndAlso RcoAccesGroupRigths.Id = ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupOfVisitor.Id Then
+                                _listID = RcoAccesGroupRigths.Id
+                                _listIDtitle = RcoAccesGroupRigths.Name
+                                Exit For
+                            End If
+                        Next
                         If _listID <> 0 Then
                             Dim _scanCardDialog As New RcoScanDailog(ManagerApplication.Singleton.GlobalSettings, _Language, _listID, _visitorName)
                             _scanCardDialog._language = _Language

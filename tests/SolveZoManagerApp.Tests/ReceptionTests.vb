@@ -644,6 +644,35 @@ Public Class ReceptionTests
     End Sub
 
     <Fact>
+    Public Sub PrebookFromTheVisitorRegister_WithRcoVirtualCards_GivesEachVisitorACard()
+        WithMainWindow(
+            Sub(app)
+                CheckIn(app, "Anna Visitor", "Hugo Host")
+                CheckIn(app, "Bo Visitor", "Hugo Host")
+                Dim cards As New List(Of String)
+                Using server As Net.HttpListener = CardServer(app, cards)
+                    Dim group As New AccessGroupRightsList With {.Id = 7, .Name = "Visitors"}
+                    app.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupRightsList.Add(group)
+                    app.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupOfVisitor = group
+                    app.Commands.ViewVisitorList.Execute(app.MainForm)
+                    Dim page As VisitorListUI = Assert.IsType(Of VisitorListUI)(app.Pages.ActivePage)
+                    For Each row As ListViewItem In Find(Of ListView)(page, "lvwVisitors").Items
+                        row.Selected = True
+                    Next
+                    Answering(Of SignInPreebookFromList)(
+                        Sub(dlg)
+                            Find(Of Control)(dlg, "txtHostName").Text = "Hugo Host"
+                            Find(Of Button)(dlg, "btnOk").PerformClick()
+                        End Sub,
+                        Sub() Item(page, "tsbPrebook").PerformClick())
+                End Using
+                Assert.Equal({"Anna Visitor", "Bo Visitor"}, cards.OrderBy(Function(n) n))
+                app.Pages.TryShowPage(OnHoldVisitsUI.Provider)
+                Assert.Equal(cards, ListOf(app.Pages.ActivePage).CurrentList.OrderBy(Function(v) v.VisitorRcoCardIdentity).Select(Function(v) v.Visitor.FullName))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ImportPrebooked_TheSampleFile_TakesTheDefaultValidTime()
         WithMainWindow(
             Sub(app)
