@@ -366,6 +366,8 @@ Public Class SurveyUI
         If _count <> _questionList.Count Then
             lblButtonTag.Text = "Next"
             pbNext.Tag = "NEXT"
+            ' A single-choice answer button goes on by itself; check boxes, comment and grid need Next.
+            pbNext.Visible = _questionList(_count).Index <> 0
         End If
     End Sub
     Private Sub ShowEndText()

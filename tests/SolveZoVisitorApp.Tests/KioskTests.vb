@@ -502,6 +502,60 @@ Public Class KioskTests
         Assert.Equal(1L, CLng(LastVisit("Ines Intro", "(SELECT count(*) FROM visitorsurveyhistory h WHERE h.visitoccasionid = o.id)")))
     End Sub
 
+    <Fact>
+    Public Sub AGridQuestionIsLeftByNextAndShowsTheRowsAnsweredOnPrevious()
+        AddHost("Greta Grid")
+        OpenKiosk()
+        Dim grid As New Question With {.Name = "G1", .Text = "Your gear?", .Index = 3, .IsActivateSignArea = False}
+        grid.Choices.AddRange({"Helmet", "Shoes", "Vest"})
+        grid.ColumnChoices.AddRange({"On", "Off"})
+        grid.ChoiceXml = grid.ToChoiceXml()
+        grid.Answers.AddRange({"On", "On", "On"})
+        grid.AnswerXml = grid.ToAnswerXml()
+        Dim rules As New Question With {.Name = "Q2", .Text = "Rules read?", .Index = 0, .IsActivateSignArea = False}
+        rules.Choices.AddRange({"Yes", "No"})
+        rules.ChoiceXml = rules.ToChoiceXml()
+        rules.Answers.Add("Yes")
+        rules.AnswerXml = rules.ToAnswerXml()
+        Dim survey As New Survey With {.Name = "Gear", .Status = SurveyStatus.Active.ToString(), .LanguageID = Field(Of VisitorLanguage)("_language").ID}
+        Call New BsSurveySave(survey).Execute()
+        Call New BsSurveyLocationSave(New SurveyLocation With {.SurveyId = survey.ID.Number, .LocationId = _app.LocalSettings.LocationId}).Execute()
+        For Each q In {grid, rules}
+            Call New BsQuestionSave(q).Execute()
+            Call New BsSurveyQuestionSave(New SurveyQuestion With {.SurveyId = survey.ID.Number, .QuestionId = q.ID.Number, .QuestionOrder = If(q Is grid, 1, 2)}).Execute()
+        Next
+
+        ' The visitor leaves Helmet open, sets Shoes Off and Vest On, goes on, comes back, goes on and answers Yes.
+        Dim nextShown = False, checkedOnReturn As TableLayoutPanelCellPosition() = Nothing
+        Dim visitor As New Timer With {.Interval = 300}
+        AddHandler visitor.Tick, Sub()
+                                     For Each dlg In Application.OpenForms.OfType(Of SurveyUI)().ToList()
+                                         Dim cells = Member(Of TableLayoutPanel)(dlg, "tlpQuestionAnswers"), pbNext = Member(Of PictureBox)(dlg, "pbNext")
+                                         Dim yes = FindAll(dlg).OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Yes")
+                                         If yes IsNot Nothing Then
+                                             yes.PerformClick()
+                                         ElseIf checkedOnReturn Is Nothing Then
+                                             CType(cells.GetControlFromPosition(2, 2), RadioButton).PerformClick()
+                                             CType(cells.GetControlFromPosition(1, 3), RadioButton).PerformClick()
+                                             nextShown = pbNext.Visible
+                                             Invoke(dlg, GetType(SurveyUI), "pbNext_Click", pbNext, EventArgs.Empty)
+                                             Invoke(dlg, GetType(SurveyUI), "pbPrevious_Click", Nothing, EventArgs.Empty)
+                                             checkedOnReturn = cells.Controls.OfType(Of RadioButton)().Where(Function(r) r.Checked).Select(Function(r) cells.GetCellPosition(r)).ToArray()
+                                             Invoke(dlg, GetType(SurveyUI), "pbNext_Click", pbNext, EventArgs.Empty)
+                                         End If
+                                     Next
+                                 End Sub
+        visitor.Start()
+        Try
+            SignIn("Gus Grid", "Greta Grid")
+        Finally
+            visitor.Stop()
+            Call New BsSurveyDelete(survey).Execute()
+        End Try
+
+        Assert.True(nextShown)
+    End Sub
+
     Private Shared Iterator Function FindAll(ByVal parent As Control) As IEnumerable(Of Control)
         For Each c As Control In parent.Controls
             Yield c
