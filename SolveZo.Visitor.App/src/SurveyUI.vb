@@ -342,10 +342,11 @@ Public Class SurveyUI
                     Next
 
                     For i As Integer = 0 To _userAnswerList(_count).Answers.Count - 1
-                        ' Entry i of Answers is taken as the choice for row i + 1, and its column
-                        ' is its position in ColumnChoices plus one. Answers must therefore hold
-                        ' one column text per row, in row order. If two column choices share a
+                        ' Entry i of Answers is the choice for row i + 1, and its column is its
+                        ' position in ColumnChoices plus one. A row left open has an empty entry,
+                        ' which names no column and is skipped. If two column choices share a
                         ' text, IndexOf always picks the first.
+                        If Convert.ToInt32(RowPosition(i)) = 0 Then Continue For
                         Dim rb As RadioButton = tlpQuestionAnswers.GetControlFromPosition(Convert.ToInt32(RowPosition(i)), i + 1)
                         RemoveHandler rb.CheckedChanged, AddressOf rb_CheckedChanged
                         rb.Checked = True
@@ -492,14 +493,15 @@ Public Class SurveyUI
             Case 3
                 _userAnswerList(_count).Answers.Clear()
                 _userAnswerList(_count).ParseChoiceXml()
+                _userAnswerList(_count).Answers.AddRange(Enumerable.Repeat(String.Empty, _questionList(_count).Choices.Count).ToArray())
                 For Each control As Control In tlpQuestionAnswers.Controls
                     If TypeOf control Is Windows.Forms.RadioButton Then
                         Dim radio As RadioButton = CType(control, RadioButton)
                         If radio.Checked Then
                             Dim rowpos As TableLayoutPanelCellPosition = tlpQuestionAnswers.GetCellPosition(radio)
-                            ' Controls were added row by row, so answers come out in row order. A
-                            ' row with nothing checked adds no entry.
-                            _userAnswerList(_count).Answers.Add(_questionList(_count).ColumnChoices(rowpos.Column - 1))
+                            ' Each row has its own entry, so the answers stay in row order and a
+                            ' row with nothing checked keeps an empty entry.
+                            _userAnswerList(_count).Answers(rowpos.Row - 1) = _questionList(_count).ColumnChoices(rowpos.Column - 1)
                         End If
                     End If
                 Next

@@ -510,7 +510,7 @@ Public Class KioskTests
         grid.Choices.AddRange({"Helmet", "Shoes", "Vest"})
         grid.ColumnChoices.AddRange({"On", "Off"})
         grid.ChoiceXml = grid.ToChoiceXml()
-        grid.Answers.AddRange({"On", "On", "On"})
+        grid.Answers.AddRange({"On", "Off", "On"})
         grid.AnswerXml = grid.ToAnswerXml()
         Dim rules As New Question With {.Name = "Q2", .Text = "Rules read?", .Index = 0, .IsActivateSignArea = False}
         rules.Choices.AddRange({"Yes", "No"})
@@ -525,7 +525,7 @@ Public Class KioskTests
             Call New BsSurveyQuestionSave(New SurveyQuestion With {.SurveyId = survey.ID.Number, .QuestionId = q.ID.Number, .QuestionOrder = If(q Is grid, 1, 2)}).Execute()
         Next
 
-        ' The visitor leaves Helmet open, sets Shoes Off and Vest On, goes on, comes back, goes on and answers Yes.
+        ' The visitor leaves Helmet open, sets Shoes Off and Vest On, goes on, comes back, sets Helmet On, goes on and answers Yes.
         Dim nextShown = False, checkedOnReturn As TableLayoutPanelCellPosition() = Nothing
         Dim visitor As New Timer With {.Interval = 300}
         AddHandler visitor.Tick, Sub()
@@ -541,6 +541,7 @@ Public Class KioskTests
                                              Invoke(dlg, GetType(SurveyUI), "pbNext_Click", pbNext, EventArgs.Empty)
                                              Invoke(dlg, GetType(SurveyUI), "pbPrevious_Click", Nothing, EventArgs.Empty)
                                              checkedOnReturn = cells.Controls.OfType(Of RadioButton)().Where(Function(r) r.Checked).Select(Function(r) cells.GetCellPosition(r)).ToArray()
+                                             CType(cells.GetControlFromPosition(1, 1), RadioButton).PerformClick()
                                              Invoke(dlg, GetType(SurveyUI), "pbNext_Click", pbNext, EventArgs.Empty)
                                          End If
                                      Next
@@ -554,6 +555,7 @@ Public Class KioskTests
         End Try
 
         Assert.True(nextShown)
+        Assert.Equal({New TableLayoutPanelCellPosition(2, 2), New TableLayoutPanelCellPosition(1, 3)}, checkedOnReturn)
     End Sub
 
     Private Shared Iterator Function FindAll(ByVal parent As Control) As IEnumerable(Of Control)
