@@ -59,7 +59,11 @@ Public Class AdministrationTests
                 Dim page As SingleSelectQuestionTypeUI = Assert.IsType(Of SingleSelectQuestionTypeUI)(app.Pages.ActivePage)
                 Assert.Equal(200D, Find(Of NumericUpDown)(page, "numHorizontal").Value)
                 app.Pages.TryShowPage(SurveyListUI.Provider)
-                OnDialog(Of QuestionTypeUI)(Sub() tools.Items("tsbQuestionNew").PerformClick(), Sub(dlg) Press(dlg, "btnNext"))
+                OnDialog(Of QuestionTypeUI)(Sub() tools.Items("tsbQuestionNew").PerformClick(),
+                    Sub(dlg)
+                        Assert.Equal(4, Find(Of ComboBox)(dlg, "cbQuestionTypes").Items.Count)
+                        Press(dlg, "btnNext")
+                    End Sub)
                 Assert.Same(page, app.Pages.ActivePage)
                 Assert.Equal({False, False}, {Find(Of CheckBox)(page, "chkStretchText").Checked, Find(Of CheckBox)(page, "chkActivateSignArea").Checked})
                 Assert.Equal({60D, 60D}, {Find(Of NumericUpDown)(page, "numHorizontal").Value, Find(Of NumericUpDown)(page, "numVertical").Value})
@@ -260,6 +264,46 @@ Public Class AdministrationTests
                 Assert.True(field.Active)
                 Assert.Equal("Department", field.Name)
                 Assert.Equal({"Sales", "IT"}, field.List.Values.Select(Function(v) v.Value))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WiFiConnection_BlankPortFallsBackToTheDefaultPort()
+        WithMainWindow(
+            Sub(app)
+                Dim router As New RouterArubaTelnet()
+                router.NewConnectionInfo()
+                router.Connection.Port = 2323
+                OnDialog(Of EditWiFiConnection)(Sub() Assert.True(New EditWiFiConnection().ShowDialog(app.MainForm, router)),
+                    Sub(dlg)
+                        Find(Of TextBox)(dlg, "txtPort").Text = String.Empty
+                        Press(dlg, "btnOK")
+                    End Sub)
+                Assert.Equal(23, router.Connection.Port)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SMSSettings_SetTakesTheNewBodies()
+        WithMainWindow(
+            Sub(app)
+                Dim control As New SMSMessagingControl
+                control.Init(New SMSMailSettings With {.MessageBody = "Old", .SMSBodyConfirmHost = "Old"}, MailSMSControl.MessagingTypes.HostMessaging, String.Empty, False, False)
+                control.SetSMSSetting(New SMSMailSettings With {.MessageBody = "New", .SMSBodyConfirmHost = "New", .SMSBodyCourierSigninHost = "Courier"})
+                Assert.Equal({"New", "Courier"}, {control.GetSMSSettings().MessageBody, control.GetSMSSettings().SMSBodyCourierSigninHost})
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UserDefinedTextField_AllowedLocationsOpenWhenNeverSet()
+        WithMainWindow(
+            Sub(app)
+                app.GlobalSettings.UserDefinedFields.TextField1.UserDefinedTextFieldAllowedLocationList = Nothing
+                app.Pages.TryShowPage(UserDefinedFieldSettingsUI.Provider)
+                Dim page As UserDefinedFieldSettingsUI = Assert.IsType(Of UserDefinedFieldSettingsUI)(app.Pages.ActivePage)
+                Find(Of CheckBox)(page, "chkActiveText1").Checked = True
+                OnDialog(Of SelectLocationUI)(Sub() Press(page, "btnUserDefinedtextField1AllowedLocation"), Sub(dlg) Press(dlg, "btnOK"))
+                Assert.Equal(app.GetLocations().Count, app.GlobalSettings.UserDefinedFields.TextField1.UserDefinedTextFieldAllowedLocationList.Count)
             End Sub)
     End Sub
 
