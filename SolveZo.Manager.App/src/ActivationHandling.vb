@@ -42,19 +42,7 @@ Public Class ActivateOnHoldOccasionCommand
 
         Dim VisitorId As Integer = 0
         Dim VisitorFullName As String = String.Empty
-        Dim bookedsolveZoinTime As DateTime = DateTime.Now
         Dim bookedvisitValidToTime As TimeSpan = DateTime.Now.TimeOfDay
-
-        ' Each pass overwrites these values, so only the last occasion in the list is left in
-        ' them; the card steps below take each occasion's own. LoginTime and ValidToTime must
-        ' have values, or Value throws.
-        For Each vo As VisitOccasion In list
-            VisitorId = vo.AccessGroupVisitorId
-            VisitorFullName = vo.Visitor.FullName
-            bookedsolveZoinTime = vo.LoginTime.Value
-            bookedvisitValidToTime = vo.ValidToTime.Value.TimeOfDay
-
-        Next
 
         'check the screen language by the setting setting screen of the proces
         Dim ScreenLanguage As VisitorLanguage
