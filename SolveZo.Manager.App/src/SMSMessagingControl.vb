@@ -144,17 +144,8 @@ Public Class SMSMessagingControl
         _smsMailSetting.ActivateCourierSigninHostSMS = smsMailSetting.ActivateCourierSigninHostSMS
         ' Every messaging type takes both confirm bodies: ShowSettings shows them over the one in
         ' MessageBody, so an old one left here would replace the new text.
-        Select Case _messagingType
-            Case MailSMSControl.MessagingTypes.HostMessaging
-                _smsMailSetting.SMSBodyToVisitor = smsMailSetting.SMSBodyToVisitor
-                _smsMailSetting.SMSBodyConfirmHost = smsMailSetting.SMSBodyConfirmHost
-            Case MailSMSControl.MessagingTypes.VisiorMassaging
-                _smsMailSetting.SMSBodyConfirmHost = smsMailSetting.SMSBodyConfirmHost
-                _smsMailSetting.SMSBodyToVisitor = smsMailSetting.SMSBodyToVisitor
-            Case MailSMSControl.MessagingTypes.AlertRecipientMessaging
-                _smsMailSetting.SMSBodyToVisitor = smsMailSetting.SMSBodyToVisitor
-                _smsMailSetting.SMSBodyConfirmHost = smsMailSetting.SMSBodyConfirmHost
-        End Select
+        _smsMailSetting.SMSBodyToVisitor = smsMailSetting.SMSBodyToVisitor
+        _smsMailSetting.SMSBodyConfirmHost = smsMailSetting.SMSBodyConfirmHost
         _smsMailSetting.SMSBodyPreRegisterCancelVisitor = smsMailSetting.SMSBodyPreRegisterCancelVisitor
         _smsMailSetting.SMSBodyPreRegisterHost = smsMailSetting.SMSBodyPreRegisterHost
         _smsMailSetting.SMSBodyPreRegisterVisitor = smsMailSetting.SMSBodyPreRegisterVisitor
