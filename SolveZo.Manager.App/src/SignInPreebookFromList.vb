@@ -522,6 +522,16 @@ Public Class SignInPreebookFromList
         Else
             _Language = ManagerApplication.Singleton.GlobalSettings.GetLanguageByLanguageCode(ManagerApplication.Singleton.LocalSettings.LanguageSpecificShortName)
         End If
+        ' The RCO card steps below make and scan each visitor's card in the visitor access group.
+        If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.RCOSetting AndAlso ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
+            For Each RcoAccesGroupRigths As AccessGroupRightsList In ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupRightsList
+                If Not ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupOfVisitor Is Nothing AndAlso RcoAccesGroupRigths.Id = ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupOfVisitor.Id Then
+                    _listID = RcoAccesGroupRigths.Id
+                    _listIDtitle = RcoAccesGroupRigths.Name
+                    Exit For
+                End If
+            Next
+        End If
         ' Each card is made for one selected visitor and named after that visitor.
         For Each objVisitorList As VisitorListUI.VisitorListViewItem In _objVisitorList.SelectedItems
             _visitorName = objVisitorList.Visitor.FullName
@@ -533,13 +543,6 @@ Public Class SignInPreebookFromList
                 If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.RCOSetting Then
                     If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
                         If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.CreateVirtualCard Then
-                            For Each RcoAccesGroupRigths As AccessGroupRightsList In ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupRightsList
-                                If Not ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupOfVisitor Is Nothing AndAlso RcoAccesGroupRigths.Id = ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupOfVisitor.Id Then
-                                    _listID = RcoAccesGroupRigths.Id
-                                    _listIDtitle = RcoAccesGroupRigths.Name
-                                    Exit For
-                                End If
-                            Next
                             If _listID <> 0 Then
 
                                 Dim rcoTimeBooking As String
@@ -593,13 +596,6 @@ Public Class SignInPreebookFromList
             If ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.IsPassageSystemIntegrationOn AndAlso ManagerApplication.Singleton.GlobalSettings.PassageSystemSetting.PassageSystemModelType = PassageSystemSettings.PassageSystemModelTypes.RCOSetting Then
                 If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.httpRcoEnable Then
                     If ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.ActivatePhisicalCard Then
-                        For Each RcoAccesGroupRigths As AccessGroupRightsList In ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupRightsList
-                            If Not ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupOfVisitor Is Nothing AndAlso RcoAccesGroupRigths.Id = ManagerApplication.Singleton.GlobalSettings.RcoRCardM5SystemSetting.AccessGroupOfVisitor.Id Then
-                                _listID = RcoAccesGroupRigths.Id
-                                _listIDtitle = RcoAccesGroupRigths.Name
-                                Exit For
-                            End If
-                        Next
                         If _listID <> 0 Then
                             Dim _scanCardDialog As New RcoScanDailog(ManagerApplication.Singleton.GlobalSettings, _Language, _listID, _visitorName)
                             _scanCardDialog._language = _Language
