@@ -226,11 +226,12 @@ Public MustInherit Class Router
     '
     ' Workaround for .NET 4 Framework
     '
-    '    1) Set the encoding which was used to create the link's url:
+    '    1) Set the encoding which was used to create the link's url (the routers write their
+    '       requests in UTF-8, so every letter, Greek or other, comes back as it was):
     Public Shared Function GetURLEncode(ByVal value As String) As String
 
         '    2) Encode the string
-        Dim s As String = HttpUtility.UrlEncode(value, System.Text.Encoding.GetEncoding("iso-8859-7"))
+        Dim s As String = HttpUtility.UrlEncode(value, System.Text.Encoding.UTF8)
 
         '    3) Decode it
         Dim v As String = HttpUtility.UrlDecode(s)

@@ -56,7 +56,8 @@ Public Class RouterArubaClearPass
             If Double.TryParse(EndDate, endSeconds) Then
                 enddatex = New Date(1970, 1, 1, 0, 0, 0, DateTimeKind.Utc).AddSeconds(endSeconds).ToLocalTime()
             End If
-            Dim diff As TimeSpan = enddatex - DateTime.Now
+            ' No end time (empty EndDate) leaves no remaining time, so Houres stays 0 like DayVisitor.
+            Dim diff As TimeSpan = If(EndDate = String.Empty, TimeSpan.Zero, enddatex - DateTime.Now)
             Dim Houres As Integer = diff.Hours
             If diff.Minutes > 0 Then
                 Houres += 1

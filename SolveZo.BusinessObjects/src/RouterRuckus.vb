@@ -46,7 +46,7 @@ Public Class RouterRuckus
             Dim newVisitEndDate As String = String.Empty
             Dim validDays As Integer = 0
             ' With ForceManualLogOut and no ValidToTime, the end date stays empty and validDays
-            ' stays 0. Without ForceManualLogOut, the pass ends at the next midnight with
+            ' and validHours stay 0. Without ForceManualLogOut, the pass ends at the next midnight with
             ' validDays 1.
             If globalSettings.ForceManualLogOut Then
                 If visitOccasion.ValidToTime.HasValue Then
@@ -61,13 +61,12 @@ Public Class RouterRuckus
                 validDays = 1
             End If
             Dim visitEndDate As DateTime = Nothing
-            ' An empty end date fails to parse, so visitEndDate stays DateTime.MinValue and the
-            ' hours derived below come out zero or negative. Formatting and parsing again also
-            ' drops any seconds.
+            ' Formatting and parsing again drops any seconds. An empty end date (no end time)
+            ' leaves no remaining time, so validHours stays 0 like validDays.
             DateTime.TryParse(newVisitEndDate, System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, visitEndDate)
             '===============================
             'Declare object validHours
-            Dim remainingTime As TimeSpan = visitEndDate - DateTime.Now
+            Dim remainingTime As TimeSpan = If(newVisitEndDate = String.Empty, TimeSpan.Zero, visitEndDate - DateTime.Now)
             ' Whole hours are taken from TotalHours, so whole days are kept. For
             ' example, at 14:40 with a midnight end the remaining time is 9h20m, which gives 9,
             ' then 10 after rounding up.

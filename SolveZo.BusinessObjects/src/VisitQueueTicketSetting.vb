@@ -183,7 +183,7 @@ Public Class VisitQueueTicketSetting
                     resultvisitqueu.subcategoryname = json1("SubCategoryName").ToString
                     ' The arrival time comes from the kiosk's local clock, not from the service
                     ' response.
-                    resultvisitqueu.arrivaldatetime = DateTime.Now.ToString("yyyy-MM-dd hh:mm")
+                    resultvisitqueu.arrivaldatetime = DateTime.Now.ToString("yyyy-MM-dd HH:mm")
                 End If
 
             End If

@@ -1,3 +1,4 @@
+Imports Alnovik.BusinessServices
 Imports SolveZo.BusinessObjects
 Imports System.Data.SqlClient
 
@@ -9,7 +10,7 @@ Public Class ImportSqlManager
 
     ''' <summary>
     ''' Builds hosts from the configured SQL source. Returns an empty list when the source settings
-    ''' are incomplete or the query yields no rows.
+    ''' are incomplete or the query yields no rows, and Nothing when the source cannot be read.
     ''' </summary>
     Public Shared Function GetHostList(ByVal importHostSQLSetting As ImportHostSqlSetting) As Host.List
         Dim resultList As New Host.List
@@ -20,6 +21,7 @@ Public Class ImportSqlManager
         ' query. Otherwise the server is never contacted.
         If objImportSqlSetting.ServerName.Trim() <> String.Empty AndAlso objImportSqlSetting.UserID.Trim <> String.Empty AndAlso objImportSqlSetting.Password.Trim <> String.Empty AndAlso objImportSqlSetting.DatabaseName.Trim <> String.Empty AndAlso (objImportSqlSetting.TableName.Trim() <> String.Empty OrElse objImportSqlSetting.SQLQuery.Trim() <> String.Empty) Then
             oData = GetDataTable(importHostSQLSetting)
+            If oData Is Nothing Then Return Nothing
             For Each oRow As DataRow In oData.Rows
                 Dim objHost As New Host
                 ' Column numbers are 1-based; 0 means unmapped. When both name columns are set,
@@ -394,7 +396,7 @@ Public Class ImportSqlManager
 
 
     ''' <summary>
-    ''' Always returns a table named "tblQuery"; on any failure it has no rows.
+    ''' Returns a table named "tblQuery"; on any failure the error is logged and Nothing is returned.
     ''' </summary>
     Public Shared Function GetDataTable(ByVal importHostSQLSetting As ImportHostSqlSetting) As DataTable
         Dim oStringBuilder As New SqlConnectionStringBuilder
@@ -407,7 +409,6 @@ Public Class ImportSqlManager
         End With
 
         oDataTable = New DataTable("tblQuery")
-        ' Connection or query errors are swallowed, so callers see zero rows and import nothing.
         Try
             Dim query As String = String.Empty
 
@@ -427,6 +428,8 @@ Public Class ImportSqlManager
             DataAdapter.Fill(oDataTable)
             DataAdapter.Dispose()
         Catch ex As Exception
+            LogEvent.AddEventLog("ImportSqlManager", "ImportSqlManager:GetDataTable: " & ex.Message, "SolveZo", EventLogEntryType.Error, 0)
+            Return Nothing
         End Try
         Return oDataTable
     End Function

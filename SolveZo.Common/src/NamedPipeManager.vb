@@ -5,8 +5,8 @@ Imports Alnovik.BusinessServices
 
 ''' <summary>
 ''' Messages between the SolveZo programs on one PC over named pipes (e.g.
-''' "SolveZo_Pipe_Tray_Server"): StartListen raises PipeMessage for every text sent to the pipe,
-''' Send sends one text to another program's pipe.
+''' "SolveZo_Pipe_Tray_Server"): StartListen raises PipeMessage for every text sent to the pipe
+''' until StopListen, Send sends one text to another program's pipe.
 ''' </summary>
 Public Class NamedPipeManager
 
@@ -20,6 +20,7 @@ Public Class NamedPipeManager
     Private _pipeName As String
     Private _trimLines As Boolean
     Private _thread As Thread
+    Private _stopped As Boolean
 
     Public Sub StartListen(ByVal pipeName As String)
         Listen(pipeName, False)
@@ -32,6 +33,14 @@ Public Class NamedPipeManager
         Listen(pipeName, True)
     End Sub
 
+    ''' <summary>
+    ''' Ends the listening: the waiting pipe is woken by an empty text, which is not raised.
+    ''' </summary>
+    Public Sub StopListen()
+        _stopped = True
+        Send(String.Empty, _pipeName, 1000)
+    End Sub
+
     Private Sub Listen(ByVal pipeName As String, ByVal trimLines As Boolean)
         _pipeName = pipeName
         _trimLines = trimLines
@@ -41,7 +50,7 @@ Public Class NamedPipeManager
     End Sub
 
     Private Sub ListenLoop()
-        While True
+        While Not _stopped
             Try
                 Using server As New NamedPipeServerStream(_pipeName, PipeDirection.In, NamedPipeServerStream.MaxAllowedServerInstances)
                     server.WaitForConnection()
@@ -50,7 +59,7 @@ Public Class NamedPipeManager
                         data = reader.ReadToEnd()
                     End Using
                     If _trimLines Then data = data.Trim(ControlChars.Cr, ControlChars.Lf)
-                    RaiseEvent PipeMessage(data)
+                    If Not _stopped Then RaiseEvent PipeMessage(data)
                 End Using
             Catch ex As Exception
                 LogEvent.AddEventLog("NamedPipeManager:Listen", ex.Message, "SolveZo", EventLogEntryType.Error, 0)

@@ -134,9 +134,9 @@ Public Class ActivateOnHoldOccasionCommand
 
                 'Test to see if parking system should run
                 _locationVisitorScreenSettings = ManagerApplication.Singleton.GlobalSettings.LocationVisitorScreen.Where(Function(l) l.LocationID = vo.Location.ID.Number).FirstOrDefault
-                ' A LocationVisitorScreen entry must exist for each occasion's location,
-                ' because FirstOrDefault returns Nothing when none matches.
-                If _locationVisitorScreenSettings.ParkingSystemSetting.IsParkingSystemIntegrationOn Then
+                ' FirstOrDefault returns Nothing for a location without a LocationVisitorScreen
+                ' entry, and such a location has no parking integration.
+                If _locationVisitorScreenSettings IsNot Nothing AndAlso _locationVisitorScreenSettings.ParkingSystemSetting.IsParkingSystemIntegrationOn Then
                     ' The shared field is replaced per occasion so that
                     ' ApplyParkingInfromation uses the current location's parking settings.
                     ' This runs before activation, so the ticket result is already on the

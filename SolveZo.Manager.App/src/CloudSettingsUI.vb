@@ -216,8 +216,8 @@ Public Class CloudSettingsUI
                                                    "Ditt besök  #VisitorName# från  #VisitorCompany# har kommit och väntar i receptionen.\n\n/Receptionen"
 
                     ElseIf ManagerApplication.Singleton.LocalSettings.LanguageSpecificShortName.ToLower = "no" Then
-                        .SMSBodyConfirmHost = "Hei #HostName#,\n\nDitt besøk #BesøkendeName# fra #VisitorCompany# er ankommet og venter i resepsjonen.\n\n/Mottak"
-                        .MessageBody = "Hei #HostName#,\n\nDitt besøk #BesøkendeName# fra #VisitorCompany# er ankommet og venter i resepsjonen.\n\n/Mottak"
+                        .SMSBodyConfirmHost = "Hei #HostName#,\n\nDitt besøk #VisitorName# fra #VisitorCompany# er ankommet og venter i resepsjonen.\n\n/Mottak"
+                        .MessageBody = "Hei #HostName#,\n\nDitt besøk #VisitorName# fra #VisitorCompany# er ankommet og venter i resepsjonen.\n\n/Mottak"
 
                     Else
                         .SMSBodyConfirmHost = "Hi #HostName#,\n\nYour visit #VisitorName# from #VisitorCompany# has arrived and is waiting at reception.\n\n/Reception"

@@ -196,6 +196,7 @@ Public Class HostListUI
             _runThread = False
             _selectedhost = Nothing
             RemoveHandler _pipeManager.PipeMessage, AddressOf PipeMessage
+            _pipeManager.StopListen()
             _pipeManager = Nothing
             Try
                 If Not _startSendToPipeServerThread Is Nothing Then

@@ -93,6 +93,8 @@ Partial Public Class ImportHostFromSQLSettingUI
             ' Opening the preview tab reads the database again each time, then applies the filters
             ' in memory.
             Dim hostList As SolveZo.BusinessObjects.Host.List = SolveZo.BusinessServices.ImportSqlManager.GetHostList(_importHostSqlSetting)
+            ' A source that cannot be read (its error is in the event log) shows an empty list.
+            If hostList Is Nothing Then hostList = New SolveZo.BusinessObjects.Host.List
             Dim filteredHostList As SolveZo.BusinessObjects.Host.List = SolveZo.BusinessServices.ImportHostListManager.GetFilterList(_importHostSqlSetting.FilterList, hostList)
             ShowHostList(filteredHostList)
         End If

@@ -6,6 +6,11 @@ Public Class MultiEditUserUI
     Implements ILocalizable
 
 #Region " Class Member Declarations "
+    ''' <summary>
+    ''' Separates the entries of each argument of New, one per user. Names, addresses, numbers and
+    ''' comments may hold commas, so the entries are joined with a character that none of them holds.
+    ''' </summary>
+    Friend Const EntrySeparator As Char = ControlChars.NullChar
     Private _initializing As Boolean = True
     Private _availableUserCommands As List(Of String)
     Private _availableAdminCommands As List(Of String)
@@ -49,14 +54,15 @@ Public Class MultiEditUserUI
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
         Localize()
-        ' Each comma-separated argument becomes an array whose nth entry belongs to the nth ID.
-        Arr_Ids = Ids.Split(","c)
-        Arr_UserNms = UserName.Split(","c)
-        Arr_DisplayNms = DisplayName.Split(","c)
-        Arr_Emails = Email.Split(","c)
-        Arr_PhNos = PhNo.Split(","c)
-        Arr_CellNos = CellNo.Split(","c)
-        Arr_Comments = Comments.Split(","c)
+        ' Each argument, its entries separated by EntrySeparator, becomes an array whose nth entry
+        ' belongs to the nth ID.
+        Arr_Ids = Ids.Split(EntrySeparator)
+        Arr_UserNms = UserName.Split(EntrySeparator)
+        Arr_DisplayNms = DisplayName.Split(EntrySeparator)
+        Arr_Emails = Email.Split(EntrySeparator)
+        Arr_PhNos = PhNo.Split(EntrySeparator)
+        Arr_CellNos = CellNo.Split(EntrySeparator)
+        Arr_Comments = Comments.Split(EntrySeparator)
         Try
             ManagerApplication.Singleton.BeginTimelyOperation(True)
             ShowObject()
@@ -329,8 +335,8 @@ Public Class MultiEditUserUI
             Dim storedUsers As User.List = ManagerApplication.Singleton.GetUsers()
 
             ' Each list is indexed by position, so every argument must hold at least as many
-            ' comma-separated entries as Ids, or this loop throws IndexOutOfRangeException. An Ids
-            ' entry that is not an integer makes Convert.ToInt32 throw.
+            ' entries as Ids, or this loop throws IndexOutOfRangeException. An Ids entry that is
+            ' not an integer makes Convert.ToInt32 throw.
             For LnCnt As Integer = 0 To Arr_Ids.Length - 1
                 ' One shared User object is reused. Only the identity and contact fields change
                 ' per pass, so every user is saved with the same rights, locations, groups and

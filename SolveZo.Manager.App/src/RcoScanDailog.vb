@@ -79,6 +79,7 @@ Public Class RcoScanDailog
     Private Sub ClosePipeManager()
         If Me._pipeManager IsNot Nothing Then
             RemoveHandler Me._pipeManager.PipeMessage, AddressOf Me.PipeMessage
+            Me._pipeManager.StopListen()
         End If
         Me._pipeManager = Nothing
         ' Cleared before Abort so the send loop can also stop on its own.

@@ -720,13 +720,13 @@ Public Class SMSMessagingControl
             ' Trim drops leading and trailing spaces from the password and user name on save.
             .AuthenticationPassword = txtSMSPassword.Text.Trim
             .AuthenticationUserName = txtSMSUserName.Text.Trim
-            ' An empty port is saved as 0. Otherwise CInt converts the text and throws if it is
-            ' not a whole number in Integer range; the keystroke filter allows only digits, but
-            ' "99999999999" still overflows.
+            ' An empty port is saved as 0. Otherwise the keystroke filter allows only digits, but
+            ' pasted text passes it; a port that is not a whole number in Integer range, such as
+            ' "25a" or "99999999999", falls back to 25, the default SMTP port that the box shows.
             If txtSMSPort.Text.Trim = String.Empty Then
                 .Port = 0
-            Else
-                .Port = CInt(txtSMSPort.Text)
+            ElseIf Not Integer.TryParse(txtSMSPort.Text.Trim, .Port) Then
+                .Port = 25
             End If
             .AccountEmail = txtSMSAccount.Text.Trim
             .IsPhoneField = rdbPhone.Checked

@@ -736,7 +736,7 @@ Public Class SignInPreebookFromList
             ' Settings are looked up for the selected location on every pass; parking runs only
             ' when that location has it enabled.
             _locationVisitorScreenSettings = ManagerApplication.Singleton.GlobalSettings.LocationVisitorScreen.Where(Function(l As LocationVisitorScreenSettings) l.LocationID = ManagerApplication.Singleton.SelectedLocationID).FirstOrDefault()
-            If _locationVisitorScreenSettings.ParkingSystemSetting.IsParkingSystemIntegrationOn Then
+            If _locationVisitorScreenSettings IsNot Nothing AndAlso _locationVisitorScreenSettings.ParkingSystemSetting.IsParkingSystemIntegrationOn Then
                 ParkingSystemHttpSetting = _locationVisitorScreenSettings.ParkingSystemSetting.ParkingSystemhttpsetting
                 ' Runs before ExecuteService so that the ticket result is saved with the check-in.
                 Call ApplyParkingInfromation(_checkinRequest)

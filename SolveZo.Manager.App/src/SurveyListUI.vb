@@ -767,6 +767,16 @@ Public Class SurveyListUI
                         Dim session As New Alnovik.BusinessServices.ServiceSession()
                         Dim bsSurveySave = New BsSurveySave(survey)
                         session.ExecuteService(bsSurveySave)
+
+                        ' The survey's location links are replaced with the chosen locations.
+                        Dim surveyLocation As New SurveyLocation()
+                        surveyLocation.SurveyId = survey.ID.Number
+                        session.ExecuteService(New BsSurveyLocationDelete(surveyLocation))
+                        Dim surveyLocationList As New SurveyLocation.List()
+                        For Each l As Location In survey.SurveyAllowedLocationList
+                            surveyLocationList.Add(New SurveyLocation With {.SurveyId = survey.ID.Number, .LocationId = l.ID.Number})
+                        Next
+                        session.ExecuteService(New BsSurveyLocationSave(surveyLocationList))
                     End If
                 End If
             End If

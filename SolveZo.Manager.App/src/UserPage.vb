@@ -115,27 +115,27 @@ Public Class UserPage
         strIds = "" : strUserNms = "" : strDisplayNms = "" : strEmails = ""
         strPhNos = "" : strCellNos = "" : strComments = ""
         Dim MUser As New AllowedUserList
-        ' Each field becomes one comma-joined string in selection order. For example, users with
-        ' IDs 3 and 7 give "3,7".
+        ' Each field becomes one string in selection order, its entries joined with
+        ' MultiEditUserUI.EntrySeparator, as names and comments may hold commas.
         For Each lvwUser As UserListViewItem In lvwUsers.SelectedItems
             MUser.Add(lvwUser.User)
-            strIds = strIds & lvwUser.User.ID.Number & ","
-            strUserNms = strUserNms & lvwUser.User.UserName & ","
-            strDisplayNms = strDisplayNms & lvwUser.User.DisplayName & ","
-            strEmails = strEmails & lvwUser.User.Email & ","
-            strPhNos = strPhNos & lvwUser.User.PhoneNumber & ","
-            strCellNos = strCellNos & lvwUser.User.CellPhone & ","
-            strComments = strComments & lvwUser.User.Comments & ","
+            strIds = strIds & lvwUser.User.ID.Number & MultiEditUserUI.EntrySeparator
+            strUserNms = strUserNms & lvwUser.User.UserName & MultiEditUserUI.EntrySeparator
+            strDisplayNms = strDisplayNms & lvwUser.User.DisplayName & MultiEditUserUI.EntrySeparator
+            strEmails = strEmails & lvwUser.User.Email & MultiEditUserUI.EntrySeparator
+            strPhNos = strPhNos & lvwUser.User.PhoneNumber & MultiEditUserUI.EntrySeparator
+            strCellNos = strCellNos & lvwUser.User.CellPhone & MultiEditUserUI.EntrySeparator
+            strComments = strComments & lvwUser.User.Comments & MultiEditUserUI.EntrySeparator
         Next
-        ' Strips the trailing comma. At least one row must be selected: with none, LastIndexOf
+        ' Strips the trailing separator. At least one row must be selected: with none, LastIndexOf
         ' returns -1 and Remove throws.
-        strIds = strIds.Remove(strIds.LastIndexOf(","))
-        strUserNms = strUserNms.Remove(strUserNms.LastIndexOf(","))
-        strDisplayNms = strDisplayNms.Remove(strDisplayNms.LastIndexOf(","))
-        strEmails = strEmails.Remove(strEmails.LastIndexOf(","))
-        strPhNos = strPhNos.Remove(strPhNos.LastIndexOf(","))
-        strCellNos = strCellNos.Remove(strCellNos.LastIndexOf(","))
-        strComments = strComments.Remove(strComments.LastIndexOf(","))
+        strIds = strIds.Remove(strIds.LastIndexOf(MultiEditUserUI.EntrySeparator))
+        strUserNms = strUserNms.Remove(strUserNms.LastIndexOf(MultiEditUserUI.EntrySeparator))
+        strDisplayNms = strDisplayNms.Remove(strDisplayNms.LastIndexOf(MultiEditUserUI.EntrySeparator))
+        strEmails = strEmails.Remove(strEmails.LastIndexOf(MultiEditUserUI.EntrySeparator))
+        strPhNos = strPhNos.Remove(strPhNos.LastIndexOf(MultiEditUserUI.EntrySeparator))
+        strCellNos = strCellNos.Remove(strCellNos.LastIndexOf(MultiEditUserUI.EntrySeparator))
+        strComments = strComments.Remove(strComments.LastIndexOf(MultiEditUserUI.EntrySeparator))
         MultiEditUsers(strIds, strUserNms, strDisplayNms, strEmails, strPhNos, strCellNos, strComments)
     End Sub
     Private Sub EditSelected()

@@ -1563,10 +1563,9 @@ Public Class VisitOccasionList
                         locationVisitorSetting = (From loc As LocationVisitorScreenSettings In ManagerApplication.Singleton.GlobalSettings.LocationVisitorScreen
                                                   Where loc.LocationID = occasionItem.Location.ID.Number).FirstOrDefault
 
-                        ' Every visit's location is expected to have a visitor screen setting.
-                        ' With parking integration off, the messages of a new default setting are
-                        ' used.
-                        If locationVisitorSetting.ParkingSystemSetting.IsParkingSystemIntegrationOn Then
+                        ' A location without a visitor screen setting, or with parking integration
+                        ' off, gives the messages of a new default setting.
+                        If locationVisitorSetting IsNot Nothing AndAlso locationVisitorSetting.ParkingSystemSetting.IsParkingSystemIntegrationOn Then
                             parkingSystemHttpSetting_local = locationVisitorSetting.ParkingSystemSetting.ParkingSystemhttpsetting
                         End If
 

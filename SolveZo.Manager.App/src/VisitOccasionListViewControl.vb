@@ -865,7 +865,8 @@ Public Class VisitOccasionListViewControl : Inherits ListView
                         result = [String].Compare(a.GetIDPrefix, b.GetIDPrefix)
 
                     Case VisitOccasionListColumnManager.ColumnTypeEnum.VisitorID
-                        result = [String].Compare(a.Visitor.VisitorIDPrefix(ManagerApplication.Singleton.GlobalSettings.VisitorIDPrefix, ManagerApplication.Singleton.GlobalSettings.VisitorIDFormat), b.Visitor.VisitorIDPrefix(ManagerApplication.Singleton.GlobalSettings.VisitorIDPrefix, ManagerApplication.Singleton.GlobalSettings.VisitorIDFormat))
+                        Dim globalSettings As SolveZoGlobalSettings = VisitOccasionListViewRenderer.RunningGlobalSettings()
+                        result = [String].Compare(a.Visitor.VisitorIDPrefix(globalSettings.VisitorIDPrefix, globalSettings.VisitorIDFormat), b.Visitor.VisitorIDPrefix(globalSettings.VisitorIDPrefix, globalSettings.VisitorIDFormat))
 
                     Case VisitOccasionListColumnManager.ColumnTypeEnum.ParkingTicketResponse
 
@@ -876,10 +877,10 @@ Public Class VisitOccasionListViewControl : Inherits ListView
                         ' we get the Parking Time Ticket setting from here and filter it by the occasion's location
 
                         Dim availableLocationScreenSetting As LocationVisitorScreenSettings = _
-                            (From oneLocationVisitorScreenSetting As LocationVisitorScreenSettings In ManagerApplication.Singleton.GlobalSettings.LocationVisitorScreen _
+                            (From oneLocationVisitorScreenSetting As LocationVisitorScreenSettings In VisitOccasionListViewRenderer.RunningGlobalSettings().LocationVisitorScreen _
                                  Where oneLocationVisitorScreenSetting.LocationID = a.Location.ID.Number).FirstOrDefault
 
-                        If availableLocationScreenSetting.ParkingSystemSetting.IsParkingSystemIntegrationOn Then
+                        If availableLocationScreenSetting IsNot Nothing AndAlso availableLocationScreenSetting.ParkingSystemSetting.IsParkingSystemIntegrationOn Then
                             parkingResponse = availableLocationScreenSetting.ParkingSystemSetting.ParkingSystemhttpsetting
                         End If
 

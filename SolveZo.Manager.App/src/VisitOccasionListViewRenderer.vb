@@ -429,10 +429,10 @@ Public Class VisitOccasionListViewRenderer
         ' Needs both times, otherwise the cell stays blank.
         If occasion.LoginTime.HasValue AndAlso occasion.LogoutTime.HasValue Then
             Dim tspan As TimeSpan = occasion.LogoutTime.Value - occasion.LoginTime.Value
-            ' Hours and minutes are not padded, and TimeSpan.Hours drops whole days. So 1 h 5
-            ' min shows as 1:5 and 26 h 30 min as 2:30. A logout before the login gives
-            ' negative parts such as -1:-30.
-            textToDraw = tspan.Hours & ":" & tspan.Minutes
+            ' Whole days are folded into the hours, as in the list's total duration, and the
+            ' minutes take two digits. So 1 h 5 min shows as 1:05 and 26 h 30 min as 26:30.
+            ' A logout before the login gives negative parts such as -1:-30.
+            textToDraw = tspan.Hours + tspan.Days * 24 & ":" & tspan.Minutes.ToString("00")
         End If
 
         If Not String.IsNullOrEmpty(textToDraw) Then
@@ -1318,6 +1318,14 @@ Public Class VisitOccasionListViewRenderer
     End Sub
 
 
+    ''' <summary>
+    ''' The global settings of the running SolveZo application, which is not the Manager where the
+    ''' kiosk draws this list for its emergency list; the default settings with no application.
+    ''' </summary>
+    Friend Shared Function RunningGlobalSettings() As SolveZoGlobalSettings
+        Return If(SolveZoApplicationBase.Singleton IsNot Nothing, SolveZoApplicationBase.Singleton.GlobalSettings, New SolveZoGlobalSettings)
+    End Function
+
     'Localization has been added since there are no ManagerApplication while using DLL and ManagerApplication.Singleton.Resources.Strings calls the GlobalSettings which returns exception while using DLL
     Private Function GetTodayText(ByVal resources As Common.ManagerResources) As String
         ' ManagerApplication is used when available, otherwise the passed resources. With
@@ -1367,20 +1375,19 @@ Public Class VisitOccasionListViewRenderer
             Case VisitOccasionListColumnManager.ColumnTypeEnum.VisitOccasionID
                 DrawPartUDF(col, occasion.GetIDPrefix, textbounds, bounds, gfx)
             Case VisitOccasionListColumnManager.ColumnTypeEnum.VisitorID
-                ' Reads ManagerApplication.Singleton without checking SingletonAvailable,
-                ' unlike the Type and IsBadgePrinted cases. This column therefore needs the
-                ' running application.
+                Dim globalSettings As SolveZoGlobalSettings = RunningGlobalSettings()
                 DrawPartUDF(col, occasion.Visitor.VisitorIDPrefix( _
-                               ManagerApplication.Singleton.GlobalSettings.VisitorIDPrefix _
-                               , ManagerApplication.Singleton.GlobalSettings.VisitorIDFormat), textbounds, bounds, gfx)
+                               globalSettings.VisitorIDPrefix _
+                               , globalSettings.VisitorIDFormat), textbounds, bounds, gfx)
             Case VisitOccasionListColumnManager.ColumnTypeEnum.ParkingTicketResponse
                 Dim parkingSystemSetting As New ParkingSystemHttpSetting
                 ' FirstOrDefault gives Nothing when no LocationVisitorScreen entry has the
-                ' occasion's location ID, so such an entry has to exist for this column. The
-                ' messages of a default ParkingSystemHttpSetting are used unless parking
-                ' integration is on for that location.
-                Dim LocationVisitorScreenSetting As LocationVisitorScreenSettings = ManagerApplication.Singleton.GlobalSettings.LocationVisitorScreen.Where(Function(l) l.LocationID = occasion.Location.ID.Number).FirstOrDefault
-                If LocationVisitorScreenSetting.ParkingSystemSetting.IsParkingSystemIntegrationOn Then
+                ' occasion's location ID (a location whose kiosk screen settings were never
+                ' opened). The messages of a default ParkingSystemHttpSetting are used unless
+                ' parking integration is on for that location.
+                Dim globalSettings As SolveZoGlobalSettings = RunningGlobalSettings()
+                Dim LocationVisitorScreenSetting As LocationVisitorScreenSettings = globalSettings.LocationVisitorScreen.Where(Function(l) l.LocationID = occasion.Location.ID.Number).FirstOrDefault
+                If LocationVisitorScreenSetting IsNot Nothing AndAlso LocationVisitorScreenSetting.ParkingSystemSetting.IsParkingSystemIntegrationOn Then
                     parkingSystemSetting = LocationVisitorScreenSetting.ParkingSystemSetting.ParkingSystemhttpsetting
                 End If
 

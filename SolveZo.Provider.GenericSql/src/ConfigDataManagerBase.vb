@@ -18,8 +18,8 @@ Public MustInherit Class ConfigDataManagerBase
     Private Const QUERY_SELECT_LASTUPDATE_FROM_KEY_AND_PARENT As String = "SELECT TOP 1 lastupdated FROM ##TABLE## WHERE configkey=@configkey AND configversion=@configversion AND configparentkey=@configparentkey ORDER BY id DESC"
     Private Const QUERY_SELECT_FROM_KEY As String = "SELECT TOP 1 configdata FROM ##TABLE## WHERE configkey=@configkey AND configversion=@configversion ORDER BY id DESC"
     Private Const QUERY_SELECT_FROM_KEY_AND_PARENT As String = "SELECT TOP 1 configdata FROM ##TABLE## WHERE configkey=@configkey AND configversion=@configversion AND configparentkey=@configparentkey ORDER BY id DESC"
-    Private Const QUERY_DELETE_FROM_KEY As String = "DELETE FROM ##TABLE## WHERE configkey=@configkey AND configversion=@configversion"
-    Private Const QUERY_DELETE_FROM_KEY_AND_PARENT As String = "DELETE FROM ##TABLE## WHERE configkey=@configkey AND configversion=@configversion AND configparentkey=@configparentkey"
+    Private Const QUERY_DELETE_FROM_KEY As String = "DELETE FROM ##TABLE## WHERE configkey=@configkey"
+    Private Const QUERY_DELETE_FROM_KEY_AND_PARENT As String = "DELETE FROM ##TABLE## WHERE configkey=@configkey AND configparentkey=@configparentkey"
     ''' <summary>
     ''' Rows of this version are deleted unless their id is among the ten newest ids of the key,
     ''' and those ten are counted across every version. Rows of this version can therefore be
@@ -365,10 +365,8 @@ Public MustInherit Class ConfigDataManagerBase
                     cmd.AddNamedParameter(FIELD_PARENTKEY, parentKey)
                 End If
 
+                ' The rows of every version of the key are deleted.
                 cmd.AddNamedParameter(FIELD_KEY, objectKey)
-                ' Version is always bound as 0, so only version 0 rows of the key are deleted.
-                ' Rows saved with any other version stay.
-                cmd.AddNamedParameter(FIELD_VERSION, 0, Data.DbType.Int32)
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
                 Throw
@@ -400,8 +398,7 @@ Public MustInherit Class ConfigDataManagerBase
     Public Sub UpdateConfigVersion(ByVal version As Integer, ByVal configKey As String, _
                             ByVal tran As Alnovik.BusinessServices.IServiceTransaction, _
                             ByVal provider As Alnovik.Provider.GenericSql.IDBProvider)
-        ' DelObject removes only version 0 rows, so rows of earlier non-zero versions remain
-        ' beside the new one.
+        ' DelObject removes the rows of every version, so the new one is the only row left.
         DelObject(configKey, Nothing, tran, provider)
         SaveObject(configKey, Nothing, tran, provider, version)
     End Sub

@@ -67,16 +67,15 @@ Friend Class SqlSurveyServices
             cmd.AddNamedParameter(FIELD_SURVEYNAME, surveyName)
         ElseIf String.IsNullOrEmpty(surveyName) And createdFromDate <> Nothing And createdToDate <> Nothing Then
             cmd = New SqlTransactionCommand(tran, Me._provider, QUERY_SELECT_FROM_CREATED_DATE)
-            ' The string round trip keeps only the date part and parses with the current culture's
-            ' date order. A to date of 5 March 14:30 becomes 5 March 00:00, so a row stamped 10:00
-            ' that day lies outside the range.
-            cmd.AddNamedParameter(FIELD_SURVEYCREATEDFROMDATE, Convert.ToDateTime(createdFromDate.ToString("MM/dd/yyyy")))
-            cmd.AddNamedParameter(FIELD_SURVEYCREATEDTODATE, Convert.ToDateTime(createdToDate.ToString("MM/dd/yyyy")))
+            ' Only the date part is kept. A to date of 5 March 14:30 becomes 5 March 00:00, so a
+            ' row stamped 10:00 that day lies outside the range.
+            cmd.AddNamedParameter(FIELD_SURVEYCREATEDFROMDATE, createdFromDate.Date)
+            cmd.AddNamedParameter(FIELD_SURVEYCREATEDTODATE, createdToDate.Date)
         Else
             cmd = New SqlTransactionCommand(tran, Me._provider, QUERY_SELECTED_FROM_BOTH_DATE_AND_NAME)
             cmd.AddNamedParameter(FIELD_SURVEYNAME, surveyName)
-            cmd.AddNamedParameter(FIELD_SURVEYCREATEDFROMDATE, Convert.ToDateTime(createdFromDate.ToString("MM/dd/yyyy")))
-            cmd.AddNamedParameter(FIELD_SURVEYCREATEDTODATE, Convert.ToDateTime(createdToDate.ToString("MM/dd/yyyy")))
+            cmd.AddNamedParameter(FIELD_SURVEYCREATEDFROMDATE, createdFromDate.Date)
+            cmd.AddNamedParameter(FIELD_SURVEYCREATEDTODATE, createdToDate.Date)
         End If
         ' No match returns Nothing, not an empty list.
         Dim isExists As Long = cmd.ExecuteScalarInt64(0)
@@ -245,11 +244,13 @@ Friend Class SqlSurveyServices
 
         Dim query As String = String.Empty
         ' The ids are Long values formatted as digits, and the language goes in as a parameter.
-        ' 'Active' is compared with the stored status text. Example: survey 5 with locations 3 and
-        ' 7, and an Active survey 9 in the same language linked to 7, gives a count of 1 and True.
+        ' 'Active' is compared with the stored status text, and deleted surveys and links don't
+        ' count. Example: survey 5 with locations 3 and 7, and an Active survey 9 in the same
+        ' language linked to 7, gives a count of 1 and True.
         query = String.Format("SELECT COUNT(locationid) FROM survey S 
 						  INNER JOIN surveylocation L ON S.id = L.surveyid 
 						  WHERE S.surveystatus ='Active' AND 
+								S.isrowdeleted = 0 AND L.isrowdeleted = 0 AND 
 								NOT L.surveyid = {0} AND 
 									  S.languageid = @languageid AND 
 										L.locationid IN ({1})", survey.ID.Number, locationListStr)

@@ -181,6 +181,7 @@ Public Class SqlUserServices
                       OR EXISTS (SELECT [userid] FROM [usergroup] 
 														INNER JOIN [group] ON [group].[id] = [usergroup].[groupid]
 																WHERE [usergroup].[userid] = [user].[id]
+															AND [usergroup].[isrowdeleted] = 0 AND [group].[isrowdeleted] = 0
 															AND NOT isnull([group].[ismobileuseronly],0) = 1)
 
 										  --OR EXISTS (SELECT [userid] FROM [userrolecommand] 

@@ -65,6 +65,7 @@ Public Class RCODialog
         Dim cardId As String = data.Trim()
         If cardId = String.Empty OrElse DialogResult <> DialogResult.None Then Return
         RemoveHandler _pipeManager.PipeMessage, AddressOf PipeMessage
+        _pipeManager.StopListen()
         Using anim As New RCOAnimationDialog(_globalSettings, _localSettings, _language, _accessgroupvisitorid, cardId, _visitorName)
             anim.ShowDialog(Me)
             rcowebapiresponse = anim.rcowebapiresponse
@@ -79,6 +80,7 @@ Public Class RCODialog
 
     Private Sub BtnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _btnCancel.Click
         RemoveHandler _pipeManager.PipeMessage, AddressOf PipeMessage
+        _pipeManager.StopListen()
         DialogResult = DialogResult.Cancel
     End Sub
 

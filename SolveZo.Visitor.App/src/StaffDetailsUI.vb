@@ -201,8 +201,9 @@ Public Class StaffDetailsUI
             SendToPipeServer(0)
             If _pipeManager IsNot Nothing Then
                 ' Once the handler is removed, badge scans that arrive later no longer reach
-                ' PipeMessage for this host.
+                ' PipeMessage for this host; the next ShowMe listens on a new pipe.
                 RemoveHandler _pipeManager.PipeMessage, AddressOf PipeMessage
+                _pipeManager.StopListen()
                 _pipeManager = Nothing
             End If
         End If

@@ -396,10 +396,10 @@ Partial Public Class VisitorBaseUI
         ' first visible language.
         If _locationVisitorScreenSettings.KioskDefaultLanguageId <> String.Empty Then
 
-            ' The default ID is used only if that language is visible at the kiosk; there is
-            ' no fallback to another language, so at least one visible match must exist or
-            ' _language is Nothing on the next line.
+            ' The default ID is used only if that language is visible at the kiosk; a hidden or
+            ' unknown default falls back to the first visible language.
             _language = languageSetting.LanguageList.Where(Function(a) a.IsVisibleAtKiosk = True And a.ID.ToString = _locationVisitorScreenSettings.KioskDefaultLanguageId).FirstOrDefault
+            If _language Is Nothing Then _language = languageSetting.LanguageList.Where(Function(a) a.IsVisibleAtKiosk = True).FirstOrDefault
         Else
             _language = languageSetting.LanguageList.Where(Function(a) a.IsVisibleAtKiosk = True).FirstOrDefault
         End If

@@ -116,12 +116,15 @@ Partial Public Class VisitorBaseUI
         If _localSettings.ActivateFingerPrintScannerAtKiosk Then
             _FingerpintManager = GetFingerprintScannerManager()
 
-            AddHandler _FingerpintManager.ApplyScannedVisitor, AddressOf FingerpintManager_ApplyScannedVisitor
-            ' The scanner status picture and panel show only when at least one device is found.
-            _isShowFingerprintScannerStatus = _FingerpintManager.GetNumberOfDevice() > 0
-            _picFingerPrintScannerStatus.Visible = _isShowFingerprintScannerStatus
-            pnlFingerPrintScannerInfo.Visible = _isShowFingerprintScannerStatus
-            SetFingerprintDeviceStatusImage()
+            ' Nothing when the scanner library could not be loaded; the kiosk is then closing.
+            If _FingerpintManager IsNot Nothing Then
+                AddHandler _FingerpintManager.ApplyScannedVisitor, AddressOf FingerpintManager_ApplyScannedVisitor
+                ' The scanner status picture and panel show only when at least one device is found.
+                _isShowFingerprintScannerStatus = _FingerpintManager.GetNumberOfDevice() > 0
+                _picFingerPrintScannerStatus.Visible = _isShowFingerprintScannerStatus
+                pnlFingerPrintScannerInfo.Visible = _isShowFingerprintScannerStatus
+                SetFingerprintDeviceStatusImage()
+            End If
         End If
 
         cmbHost.Visible = False

@@ -299,9 +299,10 @@ Partial Public Class VisitorBaseUI
             Dim frmFingerpintManager As IFingerprintScannerManager = GetFingerprintScannerManager()
             ' The second argument lets the visitor skip the scan only when scanning is not
             ' mandatory.
-            frmFingerpintManager.RunAsDialog(_language, Not (_localSettings.IsFingerPrintScanMandatory), _localSettings.SecondsToShowFingerPrintScanner)
+            ' Nothing when the scanner library could not be loaded: no finger is captured.
+            If frmFingerpintManager IsNot Nothing Then frmFingerpintManager.RunAsDialog(_language, Not (_localSettings.IsFingerPrintScanMandatory), _localSettings.SecondsToShowFingerPrintScanner)
 
-            If frmFingerpintManager.FingerPrintScanFlag = FingerPrintScanFlags.CapturedFingerImage Then
+            If frmFingerpintManager IsNot Nothing AndAlso frmFingerpintManager.FingerPrintScanFlag = FingerPrintScanFlags.CapturedFingerImage Then
                 _fingerpintManager.FingerprintTemplate = frmFingerpintManager.FingerprintTemplate
                 _fingerpintManager.FingerPrintScanFlag = FingerPrintScanFlags.CapturedFingerImage
                 stopFlag = True

@@ -90,13 +90,17 @@ Public Class TSqlConnection
     Public Overrides Sub Open()
         TSqlFunctions.Register()
         _inner.ConnectionString = "Data Source=" & FileName & ";Version=3;BinaryGUID=False;Journal Mode=WAL"
-        _inner.Open()
-        For Each pragma In {"PRAGMA busy_timeout=10000", TSqlBatchRunner.ObjectsTable}
-            Using cmd = _inner.CreateCommand()
-                cmd.CommandText = pragma
-                cmd.ExecuteNonQuery()
-            End Using
-        Next
+        ' In a Finally block, as a command's batch (TSqlCommand.Run): opening binds the T-SQL functions to SQLite.
+        Try
+        Finally
+            _inner.Open()
+            For Each pragma In {"PRAGMA busy_timeout=10000", TSqlBatchRunner.ObjectsTable}
+                Using cmd = _inner.CreateCommand()
+                    cmd.CommandText = pragma
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Try
     End Sub
 
     Public Overrides Sub Close()
@@ -239,11 +243,18 @@ Public Class TSqlCommand
         TSqlBatchRunner.CurrentFile = _connection.FileName
         TSqlBatchRunner.CurrentCatalog = _connection.Catalog
         Dim values = _holder.Parameters.Cast(Of DbParameter)().Select(Function(p) New KeyValuePair(Of String, Object)(p.ParameterName, p.Value)).ToList()
-        If CommandType = CommandType.StoredProcedure Then
-            runner.RunProcedure(CommandText, values)
-        Else
-            runner.RunBatch(CommandText, values)
-        End If
+        ' SQLite calls back into the stand-in's T-SQL functions while a statement runs. A thread aborted in
+        ' such a call (a program stopping its background service) leaves SQLite's memory and locks
+        ' half changed, and the process fails later. The batch runs in a Finally block, which the
+        ' runtime lets end before it aborts the thread.
+        Try
+        Finally
+            If CommandType = CommandType.StoredProcedure Then
+                runner.RunProcedure(CommandText, values)
+            Else
+                runner.RunBatch(CommandText, values)
+            End If
+        End Try
         Return runner
     End Function
 

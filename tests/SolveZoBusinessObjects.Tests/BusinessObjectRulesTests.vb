@@ -144,4 +144,89 @@ Public Class BusinessObjectRulesTests
         listener.Stop()
     End Sub
 
+    <Fact>
+    Public Sub RuckusAndClearPassKeepTheVisitorsLetters()
+        Dim vo As VisitOccasion = Visit("Sales")
+        vo.Visitor.FullName = "Örjan Åberg"
+        vo.Visitor.Company = "Ελληνικά & Co"
+        Dim content As String = "{""guestName"": ""#VisitorName#"", ""remarks"": ""#VisitorCompany#""}"
+        Router.ReplaceHashVisitor(content, vo, True)
+        Assert.Equal("{""guestName"": ""Örjan Åberg"", ""remarks"": ""Ελληνικά & Co""}", content)
+    End Sub
+
+    ''' <summary>
+    ''' A web service on this machine: it answers every request with the given text and keeps
+    ''' the request bodies.
+    ''' </summary>
+    Private Shared Function StartService(ByVal answer As String, ByVal bodies As List(Of String)) As Net.HttpListener
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim service As New Net.HttpListener
+        service.Prefixes.Add("http://127.0.0.1:" & port & "/")
+        service.Start()
+        Threading.Tasks.Task.Run(Sub()
+                                     Try
+                                         Do
+                                             Dim context As Net.HttpListenerContext = service.GetContext()
+                                             Using reader As New IO.StreamReader(context.Request.InputStream)
+                                                 SyncLock bodies
+                                                     bodies.Add(reader.ReadToEnd())
+                                                 End SyncLock
+                                             End Using
+                                             Dim data As Byte() = Text.Encoding.UTF8.GetBytes(answer)
+                                             context.Response.OutputStream.Write(data, 0, data.Length)
+                                             context.Response.Close()
+                                         Loop
+                                     Catch ex As Exception
+                                         ' The service was stopped.
+                                     End Try
+                                 End Sub)
+        Return service
+    End Function
+
+    <Fact>
+    Public Sub GuestPassOfAVisitWithoutEndTimeAsksForNoHours()
+        Dim bodies As New List(Of String)
+        Dim service As Net.HttpListener = StartService("{""serviceTicket"":""t1"",""access_token"":""t1""}", bodies)
+        Dim port As Integer = New Uri(service.Prefixes.First()).Port
+        Dim gs As New SolveZoGlobalSettings With {.ForceManualLogOut = True}
+        Try
+            Dim ruckus As New RouterRuckus
+            ruckus.NewConnectionInfo()
+            ruckus.Connection.IPAdress = "http://127.0.0.1:" & port
+            ruckus.SetRequestCommand(RequestCommandType.Login, "{""hours"": #ValidHours#}")
+            Dim response As RouterResponse = ruckus.GetResponse(Visit("Sales"), gs, RequestCommandType.Login)
+            Assert.True(response.IsSuccess, response.ErrorMessage)
+            Assert.Equal("{""hours"": 0}", bodies.Last())
+
+            Dim clearPass As New RouterArubaClearPass
+            clearPass.NewConnectionInfo()
+            clearPass.Connection.IPAdress = "http://127.0.0.1"
+            clearPass.Connection.Port = port
+            clearPass.Connection.granttype = "client_credentials"
+            clearPass.SetRequestCommand(RequestCommandType.Login, "{""hours"": #ValidHours#}")
+            response = clearPass.GetResponse(Visit("Sales"), gs, RequestCommandType.Login)
+            Assert.True(response.IsSuccess, response.ErrorMessage)
+            Assert.Equal("{""hours"": 0}", bodies.Last())
+        Finally
+            service.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub QueueTicketShowsTheArrivalTimeOnTheTwentyFourHourClock()
+        Dim service As Net.HttpListener = StartService("{""message"":""ok"",""data"":""{\""TicketNoName\"":\""A1\"",\""CategoryName\"":\""Post\"",\""SubCategoryName\"":\""\""}""}", New List(Of String))
+        Try
+            Dim before As String = Date.Now.ToString("yyyy-MM-dd HH:mm")
+            Dim ticket = New VisitQueueTicketSetting().SendGenerateTicketRequest(service.Prefixes.First().TrimEnd("/"c), "1", "0", "en")
+            Assert.Equal("A1", ticket.TicketNoName)
+            ' An afternoon ticket shows 13:05, not 01:05 (before noon both clocks read the same).
+            Assert.Contains(ticket.arrivaldatetime, {before, Date.Now.ToString("yyyy-MM-dd HH:mm")})
+        Finally
+            service.Stop()
+        End Try
+    End Sub
+
 End Class

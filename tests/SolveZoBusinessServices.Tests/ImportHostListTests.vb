@@ -109,4 +109,27 @@ Public Class ImportHostListTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SqlGetHostList_ReportsAServerThatCannotBeRead()
+        ' A server on this machine that closes every connection at once.
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim server = Task.Run(Sub()
+                                  Try
+                                      Do
+                                          listener.AcceptTcpClient().Close()
+                                      Loop
+                                  Catch ex As Exception
+                                  End Try
+                              End Sub)
+        Dim setting As New ImportHostSqlSetting With {
+            .ServerName = "127.0.0.1," & CType(listener.LocalEndpoint, Net.IPEndPoint).Port, .UserID = "reader", .Password = "secret",
+            .DatabaseName = "Staff", .TableName = "Hosts", .FullNameColumnNo = 1}
+        Try
+            Assert.Null(ImportSqlManager.GetHostList(setting))
+        Finally
+            listener.Stop()
+        End Try
+    End Sub
+
 End Class

@@ -40,6 +40,30 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
+    Public Sub Survey_LocationChosenInTheList_IsSaved()
+        WithMainWindow(
+            Sub(app)
+                Dim survey As New Survey With {.Name = "Welcome", .CreatedDate = New Alnovik.BusinessServices.NullableDate(Date.Now)}
+                Call New BsSurveySave(survey).Execute()
+                Call New BsLocationSave(New Location With {.LocationName = "Annex"}).Execute()
+                app.Pages.TryShowPage(SurveyListUI.Provider)
+                Dim list As Control = DirectCast(app.Pages.ActivePage, Control)
+                Dim surveys As ListView = Find(Of ListView)(list, "lvwSurveys")
+                surveys.SelectedItems.Clear()
+                surveys.Items.Cast(Of ListViewItem)().Single(Function(row) row.SubItems(1).Text = "Welcome").Selected = True
+                OnDialog(Of SelectLocationUI)(Sub() Find(Of ToolStrip)(list, "tlsList").Items("tsbSurveysLocation").PerformClick(),
+                    Sub(dlg)
+                        Check(Find(Of TreeView)(dlg, "trvLocations"), "Annex")
+                        Press(dlg, "btnOK")
+                    End Sub)
+                Dim links As New BsSurveyLocationFind(survey.ID.Number, 0)
+                links.Execute()
+                Assert.NotNull(links.Result)
+                Assert.Equal("Annex", surveys.SelectedItems(0).SubItems(4).Text)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Question_NewAfterEditingOne_StartsFromTheBlankSizes()
         WithMainWindow(
             Sub(app)
@@ -220,6 +244,29 @@ Public Class AdministrationTests
     End Sub
 
     <Fact>
+    Public Sub Users_EditedTogether_KeepTheirOwnNamesWithCommas()
+        WithMainWindow(
+            Sub(app)
+                Call New BsUserSave(New User.List From {New User With {.UserName = "anna", .DisplayName = "Svensson, Anna"},
+                                                        New User With {.UserName = "bo", .DisplayName = "Bo", .Comments = "Desk 1, floor 2"}}).Execute()
+                app.Pages.TryShowPage(UserFunctionUI.Provider)
+                Dim page As UserPage = Find(Of UserPage)(app.Pages.ActivePage, "lstUserPage")
+                page.ShowUserList()
+                For Each row As ListViewItem In Find(Of ListView)(page, "lvwUsers").Items
+                    row.Selected = True
+                Next
+                OnDialog(Of MultiEditUserUI)(Sub() Press(page, "btnEdit"),
+                    Sub(dlg)
+                        Find(Of TreeView)(dlg, "trvLocations").Nodes(0).Checked = True
+                        Press(dlg, "btnOK")
+                    End Sub)
+                Dim saved As User.List = app.GetUsers()
+                Assert.Equal("Svensson, Anna", saved.Single(Function(u) u.UserName = "anna").DisplayName)
+                Assert.Equal({"Bo", "Desk 1, floor 2"}, saved.Where(Function(u) u.UserName = "bo").Select(Function(u) {u.DisplayName, u.Comments}).Single())
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Location_AddedAndEdited()
         WithMainWindow(
             Sub(app)
@@ -291,6 +338,19 @@ Public Class AdministrationTests
                 control.Init(New SMSMailSettings With {.MessageBody = "Old", .SMSBodyConfirmHost = "Old"}, MailSMSControl.MessagingTypes.HostMessaging, String.Empty, False, False)
                 control.SetSMSSetting(New SMSMailSettings With {.MessageBody = "New", .SMSBodyConfirmHost = "New", .SMSBodyCourierSigninHost = "Courier"})
                 Assert.Equal({"New", "Courier"}, {control.GetSMSSettings().MessageBody, control.GetSMSSettings().SMSBodyCourierSigninHost})
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SMSSettings_PastedPortFallsBackToTheDefaultPort()
+        WithMainWindow(
+            Sub(app)
+                Dim control As New SMSMessagingControl
+                control.Init(New SMSMailSettings, MailSMSControl.MessagingTypes.HostMessaging, String.Empty, False, False)
+                For Each text As String In {"25a", "99999999999"}
+                    Find(Of TextBox)(control, "txtSMSPort").Text = text
+                    Assert.Equal(25, control.GetSMSSettings().Port)
+                Next
             End Sub)
     End Sub
 
@@ -534,15 +594,30 @@ Public Class AdministrationTests
                             End Try
                         End Function
                     Dim until As Date = Date.Now.AddSeconds(60)
-                    While visits() Is Nothing AndAlso Date.Now < until
+                    Dim synced As JToken = visits()
+                    While synced Is Nothing AndAlso Date.Now < until
                         Threading.Thread.Sleep(500)
+                        synced = visits()
                     End While
-                    Dim visit As JProperty = Assert.Single(Assert.IsType(Of JObject)(visits()).Properties())
+                    Dim visit As JProperty = Assert.Single(Assert.IsType(Of JObject)(synced).Properties())
                     Assert.Equal(Environment.MachineName, CStr(visit.Value("sourcecomputername")), ignoreCase:=True)
                 End Sub)
         Finally
             cloud.Stop()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub Cloud_NorwegianConfirmSMSNamesTheVisitor()
+        WithMainWindow(
+            Sub(app)
+                app.LocalSettings.LanguageSpecificShortName = "no"
+                app.Pages.TryShowPage(CloudSettingsUI.Provider)
+                Dim repair As Reflection.MethodInfo = GetType(CloudSettingsUI).GetMethod("GetMessageSetting", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dim setting As MessagingSetting = DirectCast(repair.Invoke(app.Pages.ActivePage, {app.SelectedLocationID}), MessagingSetting)
+                Assert.Contains("#VisitorName#", setting.SMSMailSettings.SMSBodyConfirmHost)
+                Assert.Contains("#VisitorName#", setting.SMSMailSettings.MessageBody)
+            End Sub)
     End Sub
 
     <Fact>

@@ -84,6 +84,7 @@ Public Module ManagerRun
                     If failure Is Nothing Then failure = ex
                 Finally
                     RemoveHandler Application.Idle, idle
+                    StopServices(instance)
                 End Try
             End Sub)
         thread.SetApartmentState(ApartmentState.STA)
@@ -94,6 +95,20 @@ Public Module ManagerRun
         End If
         Return failure
     End Function
+
+    ''' <summary>
+    ''' Stops the background services of a program that has ended. No process ends between the
+    ''' runs here, so they would go on against the next run's database and slow every later run.
+    ''' </summary>
+    Private Sub StopServices(ByVal instance As Object)
+        If instance Is Nothing Then Return
+        For Each f As Reflection.FieldInfo In instance.GetType().GetFields()
+            If f.FieldType.Namespace Is Nothing OrElse Not f.FieldType.Namespace.StartsWith("SolveZo") Then Continue For
+            For Each m As Reflection.MethodInfo In f.FieldType.GetMethods()
+                If m.Name.StartsWith("Stop") AndAlso Not m.IsStatic AndAlso m.GetParameters().Length = 0 Then m.Invoke(f.GetValue(instance), Nothing)
+            Next
+        Next
+    End Sub
 
     ''' <summary>
     ''' Starts the Manager on a new database and runs the job once its main window shows. Under

@@ -133,6 +133,18 @@ Public Class ReceptionTests
         Return page
     End Function
 
+    ''' <summary>
+    ''' The pixels of a cell of the visit lists as the lists draw it, from x = left on.
+    ''' </summary>
+    Private Shared Function Cell(ByVal column As ColumnTypeEnum, ByVal vo As VisitOccasion, Optional ByVal left As Integer = 0) As Integer()
+        Dim renderer As New VisitOccasionListViewRenderer
+        renderer.SetFont(New Font("Arial", 9))
+        Using picture As New Bitmap(200, 48), gfx As Graphics = Graphics.FromImage(picture)
+            renderer.DrawPart(New VisitOccasionListColumnManager.VisitOccasionColumnHeader(column, "") With {.Width = 300}, column, vo, New Rectangle(0, 0, 200, 48), gfx, Nothing, False)
+            Return (From y In Enumerable.Range(0, 48) From x In Enumerable.Range(left, 184) Select picture.GetPixel(x, y).ToArgb()).ToArray()
+        End Using
+    End Function
+
     <Fact>
     Public Sub SignIn_VisitShowsInActiveAndTodaysLists()
         WithMainWindow(
@@ -704,6 +716,26 @@ Public Class ReceptionTests
                     Assert.DoesNotContain(header.InfoHeaderText, {"_header", ""})
                     Assert.DoesNotContain(header.InfoText, {"_text", ""})
                 Next
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DurationColumn_ShowsTheHoursOfAVisitOverADayAndTwoDigitMinutes()
+        Dim vo As New VisitOccasion With {.GroupName = "26:05"}
+        vo.LoginTime.Value = #1/5/2026 9:00:00 AM#
+        vo.LogoutTime.Value = #1/6/2026 11:05:00 AM#
+        ' The duration's text follows its 12 px marker; the group name's has none.
+        Assert.Equal(Cell(ColumnTypeEnum.GroupName, vo, 4), Cell(ColumnTypeEnum.Duration, vo, 16))
+    End Sub
+
+    <Fact>
+    Public Sub ParkingColumn_DrawsAVisitOfALocationWithoutKioskScreenSettings()
+        WithMainWindow(
+            Sub(app)
+                Dim vo As New VisitOccasion With {.Visitor = New Visitor("Anna Visitor", "ACME")}
+                vo.Location.ID.Number = 99
+                Assert.DoesNotContain(app.GlobalSettings.LocationVisitorScreen, Function(l) l.LocationID = 99)
+                Assert.Equal(Cell(ColumnTypeEnum.GroupName, New VisitOccasion), Cell(ColumnTypeEnum.ParkingTicketResponse, vo))
             End Sub)
     End Sub
 

@@ -159,7 +159,8 @@ Public Class StartTests
                 vo.Location.ID.Number = app.SelectedLocationID
                 vo.LoginTime.Value = Date.Now
                 Call New BsOccasionSave(vo, False).Execute()
-                Assert.Equal("1", Find(Of Label)(app.MainForm, "lblCurrentVisitCount").Text)
+                ' A refresh of the 3-second timer that is still running skips this one; the next shows it.
+                Assert.True(Until(Function() Find(Of Label)(app.MainForm, "lblCurrentVisitCount").Text = "1"))
                 ' A sign-out that the status manager is not told of, as from a kiosk.
                 vo.LogoutTime.Value = Date.Now
                 Call New BsOccasionUpdateLogOut(vo).Execute()
@@ -184,7 +185,8 @@ Public Class StartTests
                 Call New BsOccasionSave(vo, False).Execute()
                 Dim combo As ComboBox = Find(Of ComboBox)(app.MainForm, "cmbMyLocation")
                 combo.SelectedItem = combo.Items.Cast(Of Location)().Single(Function(l) l.ID.Number = annex.ID.Number)
-                Assert.Equal("1", Find(Of Label)(app.MainForm, "lblCurrentVisitCount").Text)
+                ' A refresh of the 3-second timer that is still running skips this one; the next shows it.
+                Assert.True(Until(Function() Find(Of Label)(app.MainForm, "lblCurrentVisitCount").Text = "1"))
             End Sub)
     End Sub
 

@@ -319,4 +319,88 @@ Public Class ProviderTests
         Assert.Equal(url & "#500", text)
     End Sub
 
+    ''' <summary>
+    ''' A deleted survey no longer holds its location against the activation of another survey.
+    ''' </summary>
+    <Fact>
+    Public Sub SurveyActivation_IgnoresADeletedSurvey()
+        Dim place As New Location With {.LocationName = "Survey Office"}
+        Dim old As New Survey With {.Name = "Old Safety", .Status = "Active", .LanguageID = "eng"}
+        Dim fresh As New Survey With {.Name = "New Safety", .Status = "Active", .LanguageID = "eng"}
+        Run(Sub(s)
+                Provider.Location.Save(s.Transaction, place)
+                Provider.Survey.Save(s.Transaction, old)
+                Provider.SurveyLocation.Save(s.Transaction, New SurveyLocation With {.SurveyId = old.ID.Number, .LocationId = place.ID.Number})
+                Provider.Survey.Save(s.Transaction, fresh)
+            End Sub)
+        fresh.SurveyAllowedLocationList.Add(place)
+        Dim active = Function()
+                         Dim result As Boolean
+                         Run(Sub(s) result = Provider.Survey.AlreadyActiveted(s.Transaction, fresh))
+                         Return result
+                     End Function
+        Assert.True(active())
+        Run(Sub(s) Provider.Survey.Delete(s, old))
+        Assert.False(active())
+    End Sub
+
+    ''' <summary>
+    ''' The date search of the survey list finds the surveys made within the days asked for
+    ''' under a culture that writes the day first.
+    ''' </summary>
+    <Fact>
+    Public Sub SurveyFind_TakesTheDatesUnderADayFirstCulture()
+        Dim survey As New Survey With {.Name = "Dated Survey", .Status = "Inactive", .LanguageID = "eng",
+                                       .CreatedDate = New NullableDate(New Date(2026, 3, 5, 10, 0, 0))}
+        Run(Sub(s) Provider.Survey.Save(s.Transaction, survey))
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Dim found As Survey.List = Nothing
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            Run(Sub(s) found = Provider.Survey.Find(s.Transaction, "", New Date(2026, 3, 4), New Date(2026, 3, 6)))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.Equal({"Dated Survey"}, found.Select(Function(x) x.Name))
+    End Sub
+
+    ''' <summary>
+    ''' A user taken out of their only group can no longer sign in.
+    ''' </summary>
+    <Fact>
+    Public Sub LoginUser_TakenOutOfTheGroup_IsRefused()
+        Dim user As New User With {.UserName = "gina.group", .DisplayName = "Gina Group", .Password = "secret"}
+        Dim group As New Group With {.GroupName = "Reception Desk"}
+        Dim login = Function()
+                        Dim result As User = Nothing
+                        Run(Sub(s) result = Provider.User.GetLoginUser(s.Transaction, "gina.group"))
+                        Return result
+                    End Function
+        Run(Sub(s)
+                Provider.User.Save(s.Transaction, user)
+                Provider.Group.Save(s.Transaction, group)
+                group.AllowedUserList.Add(user)
+                Provider.Group.SaveAll(s.Transaction, group, New AllowedUserList())
+            End Sub)
+        Assert.NotNull(login())
+
+        group.AllowedUserList.Clear()
+        Run(Sub(s) Provider.Group.SaveAll(s.Transaction, group, New AllowedUserList From {user}))
+        Assert.Null(login())
+    End Sub
+
+    ''' <summary>
+    ''' A stored object of a nonzero version is gone once its key is deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfigData_DeletedKeyOfAVersion_IsGone()
+        Dim manager As New XmlConfigDataManager()
+        Dim db = DirectCast(Provider, Alnovik.Provider.GenericSql.IDBProvider)
+        Run(Sub(s) manager.SaveObject("testkey", "stored text", s.Transaction, db, 3))
+        Run(Sub(s) manager.DelObject("testkey", String.Empty, s.Transaction, db))
+        Dim loaded As Object = "not read"
+        Run(Sub(s) loaded = manager.LoadObject("testkey", GetType(String), s.Transaction, db, 3))
+        Assert.Null(loaded)
+    End Sub
+
 End Class

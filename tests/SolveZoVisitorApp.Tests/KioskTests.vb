@@ -727,6 +727,88 @@ Public Class KioskTests
     End Sub
 
     <Fact>
+    Public Sub TheStaffDetailsPanelStopsListeningOnItsPipeWhenLeft()
+        AddHost("Lars Leaving", "S-37")
+        _app.LocalSettings.ActivateStaffModule = True
+        Try
+            OpenKiosk()
+            Dim page = Field(Of StaffClockUI)("_staffClockPage")
+            Run("ShowStaffPage", False)
+            Member(Of TextBox)(page, "txtEmployeeNo").Text = "S-37"
+            Invoke(page, GetType(StaffClockUI), "btnDetails_Click", Nothing, EventArgs.Empty)
+            Dim details = Member(Of StaffDetailsUI)(page, "_staffDetailsPage")
+            Dim pipe = Member(Of String)(details, "_listenServer")
+            Invoke(details, GetType(StaffDetailsUI), "btnNavigateBack_Click", Nothing, EventArgs.Empty)
+            Pump(500)
+            Using client As New IO.Pipes.NamedPipeClientStream(".", pipe, IO.Pipes.PipeDirection.Out)
+                Assert.Throws(Of TimeoutException)(Sub() client.Connect(1000))
+            End Using
+        Finally
+            _app.LocalSettings.ActivateStaffModule = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ADefaultLanguageHiddenAtTheKioskGivesTheFirstVisibleLanguage()
+        Dim screen = _app.GlobalSettings.LocationVisitorScreen.First(Function(l) l.LocationID = _app.LocalSettings.LocationId)
+        Dim languages = _app.GlobalSettings.VisitorScreenLanguage.LanguageList
+        Dim hidden = languages.Last(), wasVisible = hidden.IsVisibleAtKiosk
+        hidden.IsVisibleAtKiosk = False
+        screen.KioskDefaultLanguageId = hidden.ID
+        Try
+            OpenKiosk()
+            Assert.Same(languages.First(Function(l) l.IsVisibleAtKiosk), Field(Of VisitorLanguage)("_language"))
+        Finally
+            hidden.IsVisibleAtKiosk = wasVisible
+            screen.KioskDefaultLanguageId = String.Empty
+        End Try
+    End Sub
+
+    ''' <summary>A fingerprint reader that tells whether its background scan runs.</summary>
+    Private Class ScanRecorder
+        Implements IFingerprintScannerManager
+        Public Event ApplyScannedVisitor(ByVal visitor As SolveZo.BusinessObjects.Visitor) Implements IFingerprintScannerManager.ApplyScannedVisitor
+        Public Property FingerPrintScanFlag As FingerPrintScanFlags Implements IFingerprintScannerManager.FingerPrintScanFlag
+        Public Property FingerprintTemplate As Byte() Implements IFingerprintScannerManager.FingerprintTemplate
+        Public Scanning As Boolean = True
+        Public Sub RunAsDialog(ByVal language As VisitorLanguage, ByVal isShowCancelButton As Boolean, ByVal seconds As Integer) Implements IFingerprintScannerManager.RunAsDialog
+        End Sub
+        Public Function GetNumberOfDevice() As Integer Implements IFingerprintScannerManager.GetNumberOfDevice
+            Return 1
+        End Function
+        Public Sub StartScan() Implements IFingerprintScannerManager.StartScan
+            Scanning = True
+        End Sub
+        Public Sub StopScan() Implements IFingerprintScannerManager.StopScan
+            Scanning = False
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub AFingerprintLibraryThatFailsToLoadAtSignInLeavesTheBackgroundScanRunning()
+        OpenKiosk()
+        Dim reader As New ScanRecorder()
+        GetType(VisitorBaseUI).GetField("_fingerpintManager", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(_ui, reader)
+        ' The reader's library is not beside the tests, so loading it for the sign-in scan fails and
+        ' the kiosk says so in a message, which is closed here.
+        _app.LocalSettings.ActivateFingerPrintScannerAtKiosk = True
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each dlg In Application.OpenForms.OfType(Of Form)().Where(Function(f) f IsNot _ui).ToList()
+                                        dlg.Close()
+                                    Next
+                                End Sub
+        closer.Start()
+        Try
+            Assert.False(CBool(Run("ScanFingerImage")))
+            Assert.True(reader.Scanning)
+        Finally
+            closer.Stop()
+            _app.LocalSettings.ActivateFingerPrintScannerAtKiosk = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub QueueNumbersCountUpForTheQueueHost()
         Dim host = AddHost("Quentin Queue")
         _app.LocalSettings.ActivateQueueModule = True
@@ -829,6 +911,31 @@ Public Class KioskTests
         closer.Stop()
 
         Assert.Contains("Eva Evacuee", listed)
+    End Sub
+
+    ''' <summary>The pixels of a cell of the Manager's visit list as it draws it.</summary>
+    Private Shared Function Cell(ByVal column As SolveZo.Manager.App.VisitOccasionListColumnManager.ColumnTypeEnum, ByVal vo As VisitOccasion) As Integer()
+        Dim renderer As New SolveZo.Manager.App.VisitOccasionListViewRenderer
+        renderer.SetFont(New System.Drawing.Font("Arial", 9))
+        Using picture As New System.Drawing.Bitmap(200, 48), gfx As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(picture)
+            renderer.DrawPart(New SolveZo.Manager.App.VisitOccasionListColumnManager.VisitOccasionColumnHeader(column, ""), column, vo, New System.Drawing.Rectangle(0, 0, 200, 48), gfx, Nothing, False)
+            Return (From y In Enumerable.Range(0, 48) From x In Enumerable.Range(0, 200) Select picture.GetPixel(x, y).ToArgb()).ToArray()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub EmergencyList_ShowsTheVisitorIdAndParkingColumnsOfTheManagersList()
+        ' The kiosk's emergency list is the Manager's list with the columns the Manager's user
+        ' picked, drawn in the kiosk, where the Manager's application is not.
+        Dim vo As New VisitOccasion With {.Visitor = New SolveZo.BusinessObjects.Visitor("Eva Evacuee", "ACME"), .GroupName = "K-000007"}
+        vo.Visitor.ID.Number = 7
+        _app.GlobalSettings.VisitorIDPrefix = "K-"
+        Try
+            Assert.Equal(Cell(SolveZo.Manager.App.VisitOccasionListColumnManager.ColumnTypeEnum.GroupName, vo), Cell(SolveZo.Manager.App.VisitOccasionListColumnManager.ColumnTypeEnum.VisitorID, vo))
+            Assert.Equal(Cell(SolveZo.Manager.App.VisitOccasionListColumnManager.ColumnTypeEnum.GroupName, New VisitOccasion), Cell(SolveZo.Manager.App.VisitOccasionListColumnManager.ColumnTypeEnum.ParkingTicketResponse, vo))
+        Finally
+            _app.GlobalSettings.VisitorIDPrefix = String.Empty
+        End Try
     End Sub
 
 End Class
