@@ -137,11 +137,11 @@ Public Class DeleteVirtualCardRemoveAccessGroupRightFromPhysicalCard
 
                     End If
 
-
-                    ' Every pass with integration on waits here, including passes where neither
-                    ' model branch matched.
-                    Thread.Sleep(1800000) ' wait for 30 min
                 End If
+
+                ' Every pass waits here, including passes with the integration off and passes where
+                ' neither model branch matched.
+                Thread.Sleep(1800000) ' wait for 30 min
 
             Catch ex As Exception When Not TypeOf ex Is System.Threading.ThreadAbortException
                 LogEvent.AddEventLog(Me, "DeleteVirtualCardRemoveAccessGroupRightFromCard:AsignAccessGroupRightsToHost:" & ex.Message)

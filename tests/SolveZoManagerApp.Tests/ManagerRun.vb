@@ -88,6 +88,8 @@ Public Module ManagerRun
                 End Try
             End Sub)
         thread.SetApartmentState(ApartmentState.STA)
+        ' A program thread that a time-out could not end must not keep the test host from exiting.
+        thread.IsBackground = True
         thread.Start()
         If Not thread.Join(seconds * 1000) Then
             thread.Abort()
